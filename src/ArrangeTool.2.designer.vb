@@ -1,0 +1,52 @@
+Partial Class ArrangeTool
+    Inherits System.Windows.Forms.UserControl
+
+    Friend WithEvents SnButtonGroup1 As DControls.SNButtonGroup
+    Friend WithEvents TabControl1 As System.Windows.Forms.TabControl
+    Friend WithEvents TabPage1 As System.Windows.Forms.TabPage
+    Friend WithEvents TabPage2 As System.Windows.Forms.TabPage
+    Friend WithEvents TabPage3 As System.Windows.Forms.TabPage
+    Friend WithEvents TabPage4 As System.Windows.Forms.TabPage
+    Friend WithEvents CollapsePanel1 As DControls.CollapsePanel
+    Friend WithEvents edPosZ_Line As DControls.InputLabel
+    Friend WithEvents edPosY_Line As DControls.InputLabel
+    Friend WithEvents edPosX_Line As DControls.InputLabel
+    Friend WithEvents cbRealtime_Line As System.Windows.Forms.CheckBox
+    Friend WithEvents btnArrangeLine As System.Windows.Forms.Button
+    Friend WithEvents CollapsePanel2 As DControls.CollapsePanel
+    Friend WithEvents cbLineAnglesActive As System.Windows.Forms.CheckBox
+    Friend WithEvents edRotZ_Line As DControls.InputLabel
+    Friend WithEvents edRotY_Line As DControls.InputLabel
+    Friend WithEvents edRotX_Line As DControls.InputLabel
+    Friend WithEvents CollapsePanel3 As DControls.CollapsePanel
+    Friend WithEvents rbYAxisCircle As System.Windows.Forms.RadioButton
+    Friend WithEvents rbXAxisCircle As System.Windows.Forms.RadioButton
+    Friend WithEvents edRadiusCircle As DControls.InputLabel
+    Friend WithEvents Label3 As System.Windows.Forms.Label
+    Friend WithEvents Label2 As System.Windows.Forms.Label
+    Friend WithEvents Label1 As System.Windows.Forms.Label
+    Friend WithEvents rbZAxisCircle As System.Windows.Forms.RadioButton
+    Friend WithEvents edStopCircle As DControls.InputLabel
+    Friend WithEvents edStartCircle As DControls.InputLabel
+    Friend WithEvents Label5 As System.Windows.Forms.Label
+    Friend WithEvents Label4 As System.Windows.Forms.Label
+    Friend WithEvents edRotZ_Line_to As DControls.InputLabel
+    Friend WithEvents edRotY_Line_to As DControls.InputLabel
+    Friend WithEvents edRotX_Line_To As DControls.InputLabel
+    Friend WithEvents CollapsePanel4 As DControls.CollapsePanel
+    Friend WithEvents cbAnglesActiveCircle As System.Windows.Forms.CheckBox
+    Friend WithEvents edRotZCircle As DControls.InputLabel
+    Friend WithEvents edRotYCircle As DControls.InputLabel
+    Friend WithEvents edRotXCircle As DControls.InputLabel
+    Friend WithEvents cbRealtimeCircle As System.Windows.Forms.CheckBox
+    Friend WithEvents btnArrangeCircle As System.Windows.Forms.Button
+    Friend WithEvents CollapsePanel6 As DControls.CollapsePanel
+    Friend WithEvents cbSplineAnglesActive As System.Windows.Forms.CheckBox
+    Friend WithEvents edSplineRotOffZ As DControls.InputLabel
+    Friend WithEvents edSplineRotOffY As DControls.InputLabel
+    Friend WithEvents edSplineRotOffX As DControls.InputLabel
+    Friend WithEvents CollapsePanel5 As DControls.CollapsePanel
+    Friend WithEvents Label8 As System.Windows.Forms.Label
+    Friend WithEvents Label6 As System.Windows.Forms.Label
+    Friend WithEvents Label7 As System.Windows.Forms.Label
+End Class

@@ -1,0 +1,52 @@
+Partial Class ArrangeTool
+    Inherits System.Windows.Forms.UserControl
+
+    Friend WithEvents edSpline As System.Windows.Forms.TextBox
+    Friend WithEvents edSplineEndPos As DControls.InputLabel
+    Friend WithEvents edSplineStartPos As DControls.InputLabel
+    Friend WithEvents cbRealtimeSpline As System.Windows.Forms.CheckBox
+    Friend WithEvents btnArrangeSpline As System.Windows.Forms.Button
+    Friend WithEvents cbSplineAlign As System.Windows.Forms.ComboBox
+    Friend WithEvents Button1 As System.Windows.Forms.Button
+    Friend WithEvents edSplineShift As DControls.InputLabel
+    Friend WithEvents CollapsePanel8 As DControls.CollapsePanel
+    Friend WithEvents cbMatrixZOrder As System.Windows.Forms.ComboBox
+    Friend WithEvents Label22 As System.Windows.Forms.Label
+    Friend WithEvents cbMatrixOrientation As System.Windows.Forms.ComboBox
+    Friend WithEvents Label21 As System.Windows.Forms.Label
+    Friend WithEvents cbMatrixStartCorner As System.Windows.Forms.ComboBox
+    Friend WithEvents Label20 As System.Windows.Forms.Label
+    Friend WithEvents CollapsePanel7 As DControls.CollapsePanel
+    Friend WithEvents Label12 As System.Windows.Forms.Label
+    Friend WithEvents edMatrixCountZ As DControls.InputLabel
+    Friend WithEvents Label13 As System.Windows.Forms.Label
+    Friend WithEvents edMatrixCountY As DControls.InputLabel
+    Friend WithEvents Label14 As System.Windows.Forms.Label
+    Friend WithEvents edMatrixCountX As DControls.InputLabel
+    Friend WithEvents Label11 As System.Windows.Forms.Label
+    Friend WithEvents edMatrixSizeZ As DControls.InputLabel
+    Friend WithEvents Label10 As System.Windows.Forms.Label
+    Friend WithEvents edMatrixSizeY As DControls.InputLabel
+    Friend WithEvents Label9 As System.Windows.Forms.Label
+    Friend WithEvents edMatrixSizeX As DControls.InputLabel
+    Friend WithEvents CollapsePanel9 As DControls.CollapsePanel
+    Friend WithEvents Label15 As System.Windows.Forms.Label
+    Friend WithEvents edMatrixRotZ As DControls.InputLabel
+    Friend WithEvents Label16 As System.Windows.Forms.Label
+    Friend WithEvents edMatrixRotY As DControls.InputLabel
+    Friend WithEvents Label17 As System.Windows.Forms.Label
+    Friend WithEvents edMatrixRotX As DControls.InputLabel
+    Friend WithEvents Label18 As System.Windows.Forms.Label
+    Friend WithEvents edMatrixOffsetZ As DControls.InputLabel
+    Friend WithEvents Label19 As System.Windows.Forms.Label
+    Friend WithEvents edMatrixOffsetY As DControls.InputLabel
+    Friend WithEvents Label23 As System.Windows.Forms.Label
+    Friend WithEvents edMatrixOffsetX As DControls.InputLabel
+    Friend WithEvents Panel1 As System.Windows.Forms.Panel
+    Friend WithEvents cbRealtimeMatrix As System.Windows.Forms.CheckBox
+    Friend WithEvents btnArrangeMatrix As System.Windows.Forms.Button
+    Friend WithEvents rbLineArrangeMode As DControls.SNButtonGroup
+    Friend WithEvents Label24 As System.Windows.Forms.Label
+    Friend WithEvents Panel2 As System.Windows.Forms.Panel
+    Friend WithEvents Panel3 As System.Windows.Forms.Panel
+End Class

@@ -1,0 +1,6 @@
+''' <summary>
+''' Form without behaviour; its designer part sets only size and caption.
+''' </summary>
+Public Class dlgEditExportTemplate
+
+End Class

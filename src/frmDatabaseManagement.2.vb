@@ -1,0 +1,250 @@
+Imports System.IO
+
+Imports DevExpress.XtraGrid.Views.Grid
+Imports Rentelin.Shared
+Imports Rentelin.SharedHelper
+Imports Globals
+
+Partial Public Class frmDatabaseManagement
+    Inherits System.Windows.Forms.Form
+
+    Private database As DBEngine
+    Private editStatusTable As DataTable
+    Private folderImages As ImageList
+
+    Private mainForm As frmMain
+    Private nodeToSelect As TreeNode
+
+    Sub Show(_MainForm As frmMain, _DB As DBEngine)
+        mainForm = _MainForm
+        database = _DB
+
+        TreeView1.AllowDrop = True
+
+        folderImages = New ImageList
+        folderImages.ColorDepth = ColorDepth.Depth32Bit
+        folderImages.ImageSize = New Size(16, 16)
+        folderImages.Images.Add(My.Resources.folder)
+        folderImages.Images.Add(My.Resources.folder_stage)
+        folderImages.Images.Add(My.Resources.folder_fountain)
+        folderImages.Images.Add(My.Resources.folder_fx)
+        folderImages.Images.Add(My.Resources.folder_animate)
+
+        TreeView1.ImageList = folderImages
+
+
+        currentUser = DataBaseAction.LoadUser(database, Core.AssetBuilderUser.GUID)
+        lbUsername.Text = currentUser.Username
+
+        ' Tabs 2 to 5 show only when the loaded user has the matching right, so currentUser must
+        ' be loaded first. CalculateTabs runs after the visibility changes.
+        LinedTabSelector1.Items(2).Visible = database.IntToBool(currentUser.UserRequests)
+        LinedTabSelector1.Items(3).Visible = database.IntToBool(currentUser.Report)
+        LinedTabSelector1.Items(4).Visible = database.IntToBool(currentUser.Administrator)
+        LinedTabSelector1.Items(5).Visible = database.IntToBool(currentUser.Administrator)
+        LinedTabSelector1.CalculateTabs()
+
+        editStatusTable = DataBaseAction.ReadEditStatusTable(database)
+
+        FillTreeList()
+
+
+        TabControl1.Appearance = TabAppearance.FlatButtons
+        ' A one-pixel fixed item height with flat buttons hides the tab header strip.
+        TabControl1.ItemSize = New Size(0, 1)
+        TabControl1.SizeMode = TabSizeMode.Fixed
+
+
+        Show_Users()
+
+        Show_WorkFixture()
+
+
+        Show_WorkTime()
+
+        ' The form is shown with the main form as owner only after every list is filled.
+        MyBase.Show(_MainForm)
+    End Sub
+
+    ''' <summary>
+    ''' The indexes follow the order the images are added to folderImages in Show: 0 folder, 1
+    ''' stage, 2 fountain, 3 fx, 4 animate. Keep the two in step.
+    ''' </summary>
+    Private Function ModulesToImageIndex(ByVal moduleValue As Modules) As Integer
+        Select Case moduleValue
+            Case Modules.Sound
+                Return 4
+            Case Modules.Graphics
+                Return 1
+            Case Modules.Build3D
+                Return 2
+            Case Modules.Animate
+                Return 3
+            Case Else
+                Return 0
+        End Select
+    End Function
+
+    ''' <summary>
+    ''' Rebuilds the whole tree from the category table. Clears nodeToSelect first so a node from an
+    ''' earlier fill is never reselected.
+    ''' </summary>
+    Private Sub FillTreeList()
+        Dim catAll As New List(Of DataRow)
+        Dim catHandled As New List(Of DataRow)
+        Dim list As New List(Of TreeNode)
+        nodeToSelect = Nothing
+
+
+        For Each row As DataRow In DataBaseAction.GetCategorys(database).Rows
+            catAll.Add(row)
+        Next
+
+
+        ' Categories can come in any order, so each pass places only rows whose parent node is
+        ' already built. The rest wait for a later pass. For example, a grandchild listed before
+        ' its parent is placed one pass after that parent.
+        Do While catAll.Count <> 0
+            For i As Integer = 0 To catAll.Count - 1
+                Dim row = catAll(i)
+
+                If AddCategoryToTree(list, row) Then
+                    catHandled.Add(row)
+                End If
+            Next
+
+
+            ' Placed rows are removed after the indexed loop, because removing them inside it
+            ' would shift the indexes still to be visited.
+            For Each row In catHandled
+                catAll.Remove(row)
+            Next
+            catHandled.Clear()
+        Loop
+
+
+        ' Only root nodes go into the TreeView. Child nodes are already attached to their parents
+        ' through node.Nodes.
+        TreeView1.Nodes.Clear()
+        For Each n As TreeNode In list
+            If CType(n.Tag, DataRow)("ParentGUID").ToString() = "" Then
+                TreeView1.Nodes.Add(n)
+            End If
+        Next
+        TreeView1.Sort()
+
+
+        ' nodeToSelect was set during the fill when a row's GUID matched LastSelectedNode. It
+        ' stays Nothing if no row matched.
+        TreeView1.SelectedNode = nodeToSelect
+
+        If nodeToSelect IsNot Nothing Then nodeToSelect.Expand()
+    End Sub
+
+    ''' <summary>
+    ''' Returns False when the row's parent is not yet in list, so the caller retries it on a later
+    ''' pass. list holds every placed node at any depth, so a parent can be found wherever it sits.
+    ''' </summary>
+    Private Function AddCategoryToTree(list As List(Of TreeNode), row As DataRow) As Boolean
+        Dim n As New TreeNode(CStr(row("Category")))
+        n.Tag = row
+        Dim level As Integer = CInt(row("Level"))
+        ' The Level column holds a Modules value as an integer, and it picks the folder icon.
+        n.ImageIndex = ModulesToImageIndex(CType(level, Modules))
+        If row("GUID") = LastSelectedNode Then nodeToSelect = n
+
+
+        If row("ParentGUID").ToString() = "" Then
+            list.Add(n)
+            Return True
+
+        Else
+            For Each node In list
+                Dim row1 = CType(node.Tag, DataRow)
+                If row("ParentGUID") = row1("GUID") Then
+                    node.Nodes.Add(n)
+                    list.Add(n)
+                    Return True
+                End If
+            Next
+        End If
+
+        Return False
+    End Function
+
+    Private Sub TreeView1_MouseUp(ByVal sender As Object, ByVal e As MouseEventArgs) Handles TreeView1.MouseUp
+        ' The menu opens only on a right click and only for users allowed to edit categories.
+        If e.Button = MouseButtons.Right And database.IntToBool(currentUser.EditCategories) Then
+            Dim menu As New ContextMenuStrip()
+
+            menu.Items.Add("Add new Node", Nothing, AddressOf NewNode_Click)
+
+            ' Entries that act on a category are offered only when a node is selected.
+            If TreeView1.SelectedNode IsNot Nothing Then
+                menu.Items.Add("Rename Node", Nothing, AddressOf Rename_Click)
+                menu.Items.Add("Delete Node", Nothing, AddressOf DeleteNode_Click)
+                menu.Items.Add("-")
+                menu.Items.Add("Import Asset From File...", Nothing, AddressOf ImportAssets_Click)
+                menu.Items.Add("Import Assets from Folder...", Nothing, AddressOf ImportDirectory_Click)
+                menu.Items.Add("-")
+                menu.Items.Add("Set Category Module requirement recursive", Nothing, AddressOf SetCategoryLevelRecursive_Click)
+            End If
+
+            menu.Show(Control.MousePosition)
+        End If
+    End Sub
+
+    Private Sub SetCategoryLevelRecursive_Click(ByVal sender As Object, ByVal e As EventArgs)
+        Dim iD As String = CType(TreeView1.SelectedNode.Tag, DataRow)("GUID")
+        Dim level As Integer = DataBaseAction.GetCategoryLevel(database, iD)
+
+        Dim frmModuleInput As New dlgCategoryLevel()
+        If frmModuleInput.ShowDialog(Me, CType(level, Modules)) = DialogResult.OK Then
+
+            Dim selectedModules As Modules = frmModuleInput.SelectedModules
+
+
+            SetCategoryLevelRecursive(iD, selectedModules)
+
+            ' Refills the tree so the changed branch shows its new module icons.
+            FillTreeList()
+        End If
+    End Sub
+
+
+    ''' <summary>
+    ''' The category gets the level first, then every child below it, depth first, with the same
+    ''' value.
+    ''' </summary>
+    Private Sub SetCategoryLevelRecursive(categoryID As String, level As Integer)
+        DataBaseAction.SetCategoryLevel(database, categoryID, level)
+        Dim childeCategories As DataTable = DataBaseAction.GetChildCategories(database, categoryID)
+
+        For Each childCategory In childeCategories.Rows
+            Dim childgUID As String = childCategory("GUID")
+            SetCategoryLevelRecursive(childgUID, level)
+        Next
+    End Sub
+    Private Sub ImportAssets_Click(ByVal sender As Object, ByVal e As EventArgs)
+        Dim node As TreeNode = TreeView1.SelectedNode
+        Dim categoryID As String = ""
+        ' Nothing is imported when no node is selected or the node has no row.
+        If node IsNot Nothing Then
+            Dim row As DataRow = node.Tag
+            If row IsNot Nothing Then
+                categoryID = row("GUID").ToString()
+
+                Dim fileDialogm As New OpenFileDialog
+                fileDialogm.Filter = "AssetFile|*.dfix;*.dmod"
+                If fileDialogm.ShowDialog() = DialogResult.OK Then
+                    Dim fi = New FileInfo(fileDialogm.FileName)
+
+                    AssetManagementTools.ImportAssetFromFile(database, fi, categoryID, False, False)
+
+                    ' Reloads the assets so the imported file appears.
+                    ReadAssetsFromDatabase()
+                End If
+            End If
+        End If
+    End Sub
+End Class

@@ -1,0 +1,50 @@
+Partial Class frmMain
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents BarPanel_Main As System.Windows.Forms.Panel
+    Friend WithEvents BarPanel_FixBuilder As System.Windows.Forms.Panel
+    Friend WithEvents BarPanel_ModelBuilder As System.Windows.Forms.Panel
+    Friend WithEvents BarPanel_MaterialBuilder As System.Windows.Forms.Panel
+    Friend WithEvents ToolStrip1 As System.Windows.Forms.ToolStrip
+    Friend WithEvents btnRoundCube As System.Windows.Forms.ToolStripButton
+    Friend WithEvents btnShaderBall As System.Windows.Forms.ToolStripButton
+    Friend WithEvents btnCube As System.Windows.Forms.ToolStripButton
+    Friend WithEvents btnSphere As System.Windows.Forms.ToolStripButton
+    Friend WithEvents btnPlane As System.Windows.Forms.ToolStripButton
+    Friend WithEvents UploadCloseAssetToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents DiscardMyChangesAndCloseAssetToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripMenuItem18 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents CarllaonToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ImportSingleFixtureToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents PhotometricTestExportToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStrip2 As System.Windows.Forms.ToolStrip
+    Friend WithEvents ToolStripDropDownButton1 As System.Windows.Forms.ToolStripDropDownButton
+    Friend WithEvents ImportMovingHead3DTemplateToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ImportScanner3DTemplateToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ImportSpot3DTemplateToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents btnTestroom As System.Windows.Forms.ToolStripDropDownButton
+    Friend WithEvents NoTestroomToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents IndoorTestroomToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents OutdoorTestareaToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents btnDisableDMX As System.Windows.Forms.ToolStripButton
+    Friend WithEvents btnLEDEditor As System.Windows.Forms.ToolStripButton
+    Friend WithEvents FullscreenToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents WorkspaceToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ResetToDefaultToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents SaveWorkspaceToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripMenuItem20 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents FixtureHangToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents SelectionToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents FilterByTypeToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripMenuItem17 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents InverseOrderToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents OddToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents EvenToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripMenuItem19 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents ClearSelectionToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents GetMemoryUsageInfoToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripMenuItem21 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents Import3DModelToolStripMenuItem1 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripMenuItem22 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents CubeToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+End Class

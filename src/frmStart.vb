@@ -1,0 +1,20 @@
+Public Class frmStart
+    Private m_frm As Form = Nothing
+    Public Sub New()
+        Me.Visible = False
+
+        ' Dieser Aufruf ist für den Designer erforderlich.
+        InitializeComponent()
+        V3d.Translator.TranslateForm(Me)
+
+        Me.Visible = False
+
+    End Sub
+    Private Sub frmStart_Load(sender As Object, e As EventArgs) Handles Me.Load
+        Application.DoEvents()
+
+        ' Hides this minimized helper window first so only the shown form stays visible.
+        Me.Hide()
+        m_frm.Show()
+    End Sub
+End Class
