@@ -353,11 +353,6 @@ Namespace V3D.Photometrics
     End Class
 End Namespace
 
-Namespace V3D.Translator
-    Partial Public Class dcTranslation
-    End Class
-End Namespace
-
 Namespace Rentelin.V3D
     Partial Public Class HSVColor
     End Class
