@@ -284,6 +284,19 @@ Public Class Core
         TEvent.Raise_WindowVisibleChange(Nothing, Window)
     End Sub
 
+    Public Shared Function ShowMessage(ByVal Text As String, ByVal Caption As String, ByVal Buttons As MessageBoxButtons, ByVal Icon As MessageBoxIcon) As DialogResult
+        Return Helpers.DialogFunctions.ShowMessage(Text, Caption, Buttons, Icon)
+    End Function
+
+    Public Shared Function ShowError(ByVal Text As String, ByVal Style As MsgBoxStyle, ByVal Title As Object) As DialogResult
+        TCommand.Do(TCommand.TCommandTypes.Error, Text)
+        Return Helpers.DialogFunctions.ShowMsgBox(Text, Style Or MsgBoxStyle.Critical, Title)
+    End Function
+
+    Public Shared Sub LogWarning(ByVal Text As String)
+        TCommand.Do(TCommand.TCommandTypes.Fyi, Text)
+    End Sub
+
 
     Public Shared AssetBuilderUser As AssetBuilderCertificate
 

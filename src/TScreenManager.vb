@@ -42,7 +42,7 @@ Public Class TScreenManager
 
         ' Only ConceptBuilder uses default.view. FixtureBuilder, ModelBuilder and MaterialBuilder
         ' all share fixbuilder.view.
-        If SessionStartMode = SessionStartModes.ConceptBuilder Then
+        If SessionStartMode = SessionStartModes.Depence2 Then
             DefaultSchemaFile = New FileInfo(Path.Combine(Globals.Folders.Path_ApplicationSettings.FullName, "default.view"))
         Else
             DefaultSchemaFile = New FileInfo(Path.Combine(Globals.Folders.Path_ApplicationSettings.FullName, "fixbuilder.view"))
@@ -125,7 +125,7 @@ Public Class TScreenManager
         LoockUpScreenList = New List(Of Form)
         LoockUpScreenList.Clear()
 
-        If SessionStartMode = SessionStartModes.ConceptBuilder Then
+        If SessionStartMode = SessionStartModes.Depence2 Then
 
             ' A second render window. Its own Name keeps it apart from frmScreen_RenderWindow in
             ' the layout file and in LookUpScreen.

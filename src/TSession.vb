@@ -69,7 +69,7 @@ Public Class TSession
     End Sub
 
     Public Overridable Function Init(ByVal ProjectFile As FileInfo, ByVal StartMode As SessionStartModes) As Boolean
-        If Me._sessionStartMode = SessionStartModes.ProjectStartup Then
+        If Me._sessionStartMode = SessionStartModes.Depence2 Then
             ' Old-layout folders are only checked when the session starts as a project; other
             ' modes skip the conversion prompt.
             If Not CheckProjectConvert(ProjectFile.Directory) Then Return False
@@ -110,7 +110,7 @@ Public Class TSession
         End If
 
         ' Any start mode other than ProjectStartup opens the project as an asset builder.
-        If Me._sessionStartMode <> SessionStartModes.ProjectStartup Then
+        If Me._sessionStartMode <> SessionStartModes.Depence2 Then
             Project.IsAssetBuilder = True
         End If
 

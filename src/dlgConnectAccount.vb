@@ -13,23 +13,23 @@ Public Class dlgConnectAccount
         ' Checks stop at the first failure; a whitespace-only entry passes because only "" is
         ' rejected.
         If txtUser_Reg.Text = "" Then
-            MessageBox("No username", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            MessageBox.Show("No username", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
             Exit Sub
         End If
         If txtMail_Reg.Text = "" Then
-            MessageBox("No email", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            MessageBox.Show("No email", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
             Exit Sub
         End If
         If txtPass1_Reg.Text = "" Then
-            MessageBox("No password", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            MessageBox.Show("No password", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
             Exit Sub
         End If
         If txtPass1_Reg.Text <> txtPass2_Reg.Text Then
-            MessageBox("The passwords do not match", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            MessageBox.Show("The passwords do not match", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
             Exit Sub
         End If
         If cBoxPPReg.Checked = False Then
-            MessageBox("You need to accept the Privacy Policy to create an account", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            MessageBox.Show("You need to accept the Privacy Policy to create an account", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
             Exit Sub
         End If
         'Creating a JSON object
@@ -62,9 +62,9 @@ Public Class dlgConnectAccount
                 ' Only the exact value "fail" counts as failure; any other value, including a
                 ' missing one, is reported as success and closes the dialog.
                 If res.success = "fail" Then
-                    MessageBox("Creating and adding the dongle to your account failed with this error:" & vbNewLine & res.message, "Please try again", MessageBoxButtons.OK, MessageBoxIcon.Error)
+                    MessageBox.Show("Creating and adding the dongle to your account failed with this error:" & vbNewLine & res.message, "Please try again", MessageBoxButtons.OK, MessageBoxIcon.Error)
                 Else
-                    MessageBox("Dongle added successfully to your new account." & vbNewLine & "Please follow the step in the received e-mail", "Info", MessageBoxButtons.OK, MessageBoxIcon.Information)
+                    MessageBox.Show("Dongle added successfully to your new account." & vbNewLine & "Please follow the step in the received e-mail", "Info", MessageBoxButtons.OK, MessageBoxIcon.Information)
                     Me.Close()
 
                 End If
@@ -73,7 +73,7 @@ Public Class dlgConnectAccount
 
             End Using
         Catch
-            MessageBox("Something went wrong. Please try again", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            MessageBox.Show("Something went wrong. Please try again", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
 
     End Sub

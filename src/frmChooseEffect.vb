@@ -16,6 +16,8 @@ Public Class frmChooseEffect
 
     ' Add any initialization after the InitializeComponent() call.
     Translator.TranslateForm(Me)
+    AddHandler GC1.Gallery.ItemClick, AddressOf GC1_ItemClick
+    AddHandler GC1.Gallery.ItemDoubleClick, AddressOf GC1_ItemDoubleClick
   End Sub
 
   Overloads Function ShowDialog(owner As Form, EffectsToChoose As List(Of TFXBase)) As TFXBase
@@ -38,13 +40,13 @@ Public Class frmChooseEffect
     Next
   End Sub
 
-  Private Sub GC1_ItemClick(sender As Object, e As GalleryItemClickEventArgs) Handles GC1.Gallery.ItemClick
+  Private Sub GC1_ItemClick(sender As Object, e As GalleryItemClickEventArgs)
     If e.Item IsNot Nothing Then
       m_FX = DirectCast(e.Item.Tag, TFXBase)
     End If
   End Sub
 
-  Private Sub GC1_ItemDoubleClick(sender As Object, e As GalleryItemClickEventArgs) Handles GC1.Gallery.ItemDoubleClick
+  Private Sub GC1_ItemDoubleClick(sender As Object, e As GalleryItemClickEventArgs)
     If e.Item IsNot Nothing Then
       m_FX = DirectCast(e.Item.Tag, TFXBase)
       ' A double-click chooses and confirms at once.

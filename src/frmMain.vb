@@ -47,18 +47,6 @@ Partial Public Class frmMain
   <LocalizedField()> Const MSG_DO_YOU_WANT_TO_CLOSE_DEPENCE = "Do you want close Depence² ?"
 
   ''' <summary>
-  ''' Members take values in declaration order: Data = 0, FixtureBuilder = 1, ModelBuilder = 2,
-  ''' MaterialBuilder = 3. Add new screens at the end so existing members keep their numbers
-  ''' wherever the enum is converted to an integer.
-  ''' </summary>
-  Enum CurrentScreen
-    Data
-    FixtureBuilder
-    ModelBuilder
-    MaterialBuilder
-  End Enum
-
-  ''' <summary>
   ''' Until assigned, this field holds the enum default 0, which reads as Data.
   ''' </summary>
   Private _currScreen As CurrentScreen

@@ -81,7 +81,7 @@ Public Class frmNetworkSettings
     Private Sub Button1_Click(sender As Object, e As EventArgs) Handles Button1.Click
         ' Edits are already in setting_Network; this persists them.
         GlobalSettings.Save()
-        ns0.Class16.smethod_6(RestartMessage, RestartCaption, MessageBoxButtons.OK, System.Windows.Forms.MessageBoxIcon.Asterisk)
+        SSMsgBox.ShowMsgBox(RestartMessage, RestartCaption, MessageBoxButtons.OK, System.Windows.Forms.MessageBoxIcon.Asterisk)
         Me.DialogResult = System.Windows.Forms.DialogResult.OK
     End Sub
 
