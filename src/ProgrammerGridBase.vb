@@ -143,8 +143,8 @@ Public Class TProgrammerGridRow
         ' iFunctionColumn adds up the widths of the function columns already placed, giving each
         ' cell's x offset inside its parameter column. Cells are always drawn 50 by 24 whatever
         ' that width is.
-        For iParameterColumn = 0 To Me.ProgrammerGrid.ActualParameterColums.Count - 1
-            Dim ParameterColumn As TProgrammerGridParameterColumn = Me.ProgrammerGrid.ActualParameterColums(iParameterColumn)
+        For iParameterColumn = 0 To Me.ProgrammerGrid.list_ParameterColumn.Count - 1
+            Dim ParameterColumn As TProgrammerGridParameterColumn = Me.ProgrammerGrid.list_ParameterColumn(iParameterColumn)
 
             Dim iFunctionColumn As Integer = 0
             For jFunctionColumn = 0 To ParameterColumn.FunctionColumns.Count - 1

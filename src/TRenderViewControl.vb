@@ -519,7 +519,7 @@ Public Class TRenderViewControl
             MoveToLayerToolStripMenuItem.Enabled = True
             MoveToLayerToolStripMenuItem.DropDownItems.Clear()
 
-            For Each Layer In Session.Project.AllLayers
+            For Each Layer As TLayer In Session.Project.AllLayers
                 Dim Item As New ToolStripMenuItem
                 Item.Image = Layer.LayerImage
                 Item.Text = Layer.Name

@@ -1448,6 +1448,10 @@ Public Class TimeLineControl
     ''' Marks the chosen buffers dirty, then invalidates. Use this when content, scroll or zoom
     ''' changed. All is expanded only when passed alone, because the test uses =.
     ''' </summary>
+    Private Function TimeToTimeCodeString(ByVal Time As Double) As String
+        Return New Globals.TTimeCode(Time, Me._Resolution).ToString
+    End Function
+
     Public Sub UpdateTimeLine(ByVal Type As TimeLineViewTypes)
         If (Type = TimeLineViewTypes.All) Then
             Type = TimeLineViewTypes.BlockView Or TimeLineViewTypes.TrackView Or TimeLineViewTypes.RulerView
@@ -1863,6 +1867,8 @@ Public Class TimeLineControl
         ''' RefreshTimeLine expand to the other three.
         ''' </summary>
         All = 8
+        FullUpdate = All
+        Timeline = All
     End Enum
 #End Region
 

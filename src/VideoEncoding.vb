@@ -6,4 +6,6 @@ Public Enum VideoEncoding
     JPEG
     VP8
     VP9
+    PNG
+    BMP
 End Enum

@@ -401,6 +401,19 @@ Public Class frmScreen_Programmer
 
     End Sub
 
+    ''' <summary>
+    ''' Marks the window's tab with a star while set.
+    ''' </summary>
+    Private Property MarkTab As Boolean
+        Get
+            Return TabText IsNot Nothing AndAlso TabText.EndsWith(" *")
+        End Get
+        Set(value As Boolean)
+            If value = MarkTab Then Return
+            TabText = If(value, Text & " *", Text)
+        End Set
+    End Property
+
     Private Sub tiCheckUpdateStatus_Tick(sender As Object, e As EventArgs) Handles tiCheckUpdateStatus.Tick
         ' With the 500 ms interval, the highlight icon alternates every tick, so it blinks with a
         ' one-second period while highlight is on.
