@@ -1,6 +1,6 @@
 Imports Globals.GDIHelper
 
-Public Class ColorPicker
+Public Class ColorPickerHSV
 
 
     Private Const BoxWidth As Integer = 20

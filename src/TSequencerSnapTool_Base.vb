@@ -8,12 +8,12 @@ Imports V3D
 ''' within SnapRadiusPixel, and CheckTimes then sets _lastDelta.
 ''' </summary>
 Public MustInherit Class TSequencerSnapTool_Base
-    Private _timeLine As TimeLine.TimeLineControl
+    Private _timeLine As TimeLineControl
 
     Protected memPoint As Point
     Protected _currentDelta As Integer
     Protected _lastDelta As Integer
-    Public Sub New(ByVal Timeline As TimeLine.TimeLineControl)
+    Public Sub New(ByVal Timeline As TimeLineControl)
         _timeLine = Timeline
     End Sub
 

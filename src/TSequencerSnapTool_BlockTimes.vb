@@ -11,7 +11,7 @@ Imports V3D
 Public Class TSequencerSnapTool_BlockTimes
     Inherits TSequencerSnapTool_Base
 
-    Public Sub New(ByVal Timeline As TimeLine.TimeLineControl)
+    Public Sub New(ByVal Timeline As TimeLineControl)
         MyBase.New(Timeline)
     End Sub
 

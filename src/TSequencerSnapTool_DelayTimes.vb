@@ -11,7 +11,7 @@ Public Class TSequencerSnapTool_DelayTimes
     Inherits TSequencerSnapTool_Base
 
 
-    Public Sub New(ByVal Timeline As TimeLine.TimeLineControl)
+    Public Sub New(ByVal Timeline As TimeLineControl)
         MyBase.New(Timeline)
     End Sub
 

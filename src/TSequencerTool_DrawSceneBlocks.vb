@@ -11,7 +11,7 @@ Imports Rentelin.Shared
 Public Class TSequencerTool_DrawSceneBlocks
     Inherits TSequencerEditorBaseTool
 
-    Public Sub New(ByVal mTimeLine As TimeLine.TimeLineControl)
+    Public Sub New(ByVal mTimeLine As TimeLineControl)
         TimeLine = mTimeLine
     End Sub
 

@@ -13,7 +13,7 @@ Public Class TSequencerTool_MoveBlocks
     Private memPoint As Point
     Private blocklist As New List(Of TBaseBlock)
     Private snapTool As TSequencerSnapTool_Base
-    Public Sub New(ByVal mTimeLine As TimeLine.TimeLineControl)
+    Public Sub New(ByVal mTimeLine As TimeLineControl)
         TimeLine = mTimeLine
         Me.snapTool = New TSequencerSnapTool_BlockTimes(TimeLine)
     End Sub

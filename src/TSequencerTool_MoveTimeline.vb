@@ -7,7 +7,7 @@ Option Explicit On
 Public Class TSequencerTool_MoveTimeline
     Inherits TSequencerEditorBaseTool
     Private memPoint As Point
-    Public Sub New(ByVal mTimeLine As TimeLine.TimeLineControl)
+    Public Sub New(ByVal mTimeLine As TimeLineControl)
         TimeLine = mTimeLine
     End Sub
     Public Overrides Sub MouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs)

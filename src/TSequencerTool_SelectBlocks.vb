@@ -11,7 +11,7 @@ Imports Rentelin.Shared
 Public Class TSequencerTool_SelectBlocks
     Inherits TSequencerEditorBaseTool
 
-    Public Sub New(ByVal mTimeLine As TimeLine.TimeLineControl)
+    Public Sub New(ByVal mTimeLine As TimeLineControl)
         TimeLine = mTimeLine
     End Sub
     Public Overrides Sub MouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs)

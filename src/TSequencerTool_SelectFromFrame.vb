@@ -8,7 +8,7 @@ Public Class TSequencerTool_SelectFromFrame
     Inherits TSequencerEditorBaseTool
     Private framedraged As Boolean = False
     Private memPoint As Point
-    Public Sub New(ByVal mTimeLine As TimeLine.TimeLineControl)
+    Public Sub New(ByVal mTimeLine As TimeLineControl)
         TimeLine = mTimeLine
     End Sub
     Public Overrides Sub MouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs)
