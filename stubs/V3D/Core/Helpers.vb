@@ -112,7 +112,7 @@ Namespace V3D
         ''' <summary>Hex MD5 of the UTF-8 text.</summary>
         Public Shared Function GetMD5OfString(ByVal text As String) As String
             Using md5 As MD5 = MD5.Create()
-                Dim hash = md5.ComputeHash(Text.Encoding.UTF8.GetBytes(If(text, "")))
+                Dim hash = md5.ComputeHash(System.Text.Encoding.UTF8.GetBytes(If(text, "")))
                 Return BitConverter.ToString(hash).Replace("-", "").ToLowerInvariant()
             End Using
         End Function

@@ -2,8 +2,17 @@
 ' each once, with its kind, base and enum values. Their members are in the other files of this
 ' folder, as Partial parts.
 Namespace V3D.Defines
-    Partial Public Class LayoutViewOrientation
-    End Class
+    Public Enum LayoutViewOrientation
+        Stage
+        Front
+        Hanging
+        Motionscan
+        Floor
+        Ground
+        vieworientation_Top
+        vieworientation_Front
+        vieworientation_Side
+    End Enum
     Public Enum RenderMode
         CAD_Rendering
         intelligent
@@ -14,8 +23,11 @@ Namespace V3D.Defines
     End Enum
     Partial Public Class Rotation
     End Class
-    Partial Public Class TOneAxis
-    End Class
+    Public Enum TOneAxis
+        Pan
+        Tilt
+        Rotate
+    End Enum
     Public Enum TOrientation
             X
             Y
@@ -25,6 +37,7 @@ Namespace V3D.Defines
         Back
         Bottom
         Front
+        ISO
         Isometric
         Left
         LT
@@ -35,6 +48,7 @@ Namespace V3D.Defines
         Right
         RT
         Top
+        TopLeft
         Untitled
     End Enum
 End Namespace
@@ -103,8 +117,6 @@ Namespace V3D
     End Class
     Partial Public Class TDebug
     End Class
-    Partial Public Class TDefaultMotor
-    End Class
     Partial Public Class TDistributor
     End Class
     Partial Public Class TDynamicsWheel
@@ -115,8 +127,10 @@ Namespace V3D
     End Class
     Partial Public Class TEffectParticles
     End Class
-    Partial Public Class TerrainTexturingMode
-    End Class
+    Public Enum TerrainTexturingMode
+        Paint
+        [Erase]
+    End Enum
     Public Enum TerrainToolMode
         Flatten
         Lower

@@ -1,0 +1,133 @@
+' Plain stand-in for the engine's fixture object (V3D.Objects.TFixture): it holds its patch
+' (line, address, mode), its modes, sub-fixtures and connectors as callers set them. Members of
+' the show-control types it holds (TFeatureMode, TSubFixture) are reached late-bound.
+Imports SlimDX
+
+Namespace V3D.Objects
+    Partial Public Class TFixture
+        Public Sub New()
+        End Sub
+
+        Public Property Manufacturer As String = ""
+        Public Property RevisionDate As Date
+        Public Property Weight As Single
+        Public Property Report As String = ""
+        Public Property UserPosition As String = ""
+        Public Property IsAggregat As Boolean
+        Public Property NoModuleCombination As Boolean
+        Public Property PatchColor As Color = Color.LightGray
+
+        ' Patch
+        Public Property DMXLine As Integer
+        Public Property DMXStartAddr As Integer
+        Public Property TempDMXChan As Integer
+
+        ''' <summary>Same as DMXStartAddr.</summary>
+        Public Property DMXAddress As Integer
+            Get
+                Return DMXStartAddr
+            End Get
+            Set(ByVal value As Integer)
+                DMXStartAddr = value
+            End Set
+        End Property
+
+        ''' <summary>"line.address", or "-" when not patched.</summary>
+        Public ReadOnly Property DMXStartAddressText As String
+            Get
+                If Not IsPatched Then Return "-"
+                Return DMXLine & "." & DMXStartAddr
+            End Get
+        End Property
+
+        Public ReadOnly Property IsPatched As Boolean
+            Get
+                Return DMXStartAddr > 0
+            End Get
+        End Property
+
+        ' Modes
+        Public ReadOnly Property Modes As New List(Of TFeatureMode)
+        Public Property PatchedMode As TFeatureMode
+
+        Public Property PatchedModeIndex As Integer
+            Get
+                Return If(PatchedMode Is Nothing, -1, Modes.IndexOf(PatchedMode))
+            End Get
+            Set(ByVal value As Integer)
+                PatchedMode = If(value >= 0 AndAlso value < Modes.Count, Modes(value), Nothing)
+            End Set
+        End Property
+
+        ''' <summary>Number of DMX channels of the patched mode (0 without one).</summary>
+        Public ReadOnly Property GetChannelRange As Integer
+            Get
+                If PatchedMode Is Nothing Then Return 0
+                Return CInt(CObj(PatchedMode).GetChannelCount())
+            End Get
+        End Property
+
+        ' Parts
+        Private ReadOnly _subFixtures As New List(Of TSubFixture)
+
+        Public Overrides ReadOnly Property SubFixtures As List(Of TSubFixture)
+            Get
+                Return _subFixtures
+            End Get
+        End Property
+
+        ''' <summary>Child fixtures that are intelligent (have modes).</summary>
+        Public ReadOnly Property IntelligentChilds As List(Of TFixture)
+            Get
+                Return GetChildFixtures(True).Where(Function(f) f.Modes.Count > 0).ToList()
+            End Get
+        End Property
+
+        ''' <summary>Rebuilds SubFixtures from the sub-fixtures of the children (an aggregate
+        ''' collects its members').</summary>
+        Public Sub UpdateSubFixtures(Optional ByVal project As Global.V3D.TProject = Nothing)
+            Dim own = _subFixtures.Where(Function(s) CObj(s).MyFixture Is Me).ToList()
+            _subFixtures.Clear()
+            _subFixtures.AddRange(own)
+            For Each c In Childs
+                _subFixtures.AddRange(c.SubFixtures)
+            Next
+        End Sub
+
+        ''' <summary>Sets every function of every mode back to its default (late-bound on the modes).</summary>
+        Public Sub Initialize_FunctionDefaultSettings()
+            For Each m In Modes
+                Dim o As Object = m
+                Try
+                    o.SetDefaultSettings()
+                Catch ex As MissingMemberException
+                    ' A mode without defaults keeps its settings.
+                End Try
+            Next
+        End Sub
+
+        Public ReadOnly Property Connectors As New List(Of Global.V3D.TBaseConnector)
+
+        Public Function GetInputCount() As Integer
+            Return Connectors.Where(Function(c) c.ConnectorType = Global.Rentelin.V3D.Objects.ConnectorType.InputConnector OrElse c.ConnectorType = Global.Rentelin.V3D.Objects.ConnectorType.Input).Count()
+        End Function
+
+        Public Function GetOutputCount() As Integer
+            Return Connectors.Where(Function(c) c.ConnectorType = Global.Rentelin.V3D.Objects.ConnectorType.OutputConnector).Count()
+        End Function
+
+        ''' <summary>A position the fixture is tracked to (a followspot target).</summary>
+        Public Property TrackPosition As Vector3?
+
+        Public Sub TrackAtPosition(ByVal position As Vector3)
+            TrackPosition = position
+        End Sub
+
+        ''' <summary>True when all fixtures are of the same library type (and there is at least one).</summary>
+        Public Shared Function CompareFixtures(ByVal fixtures As IEnumerable(Of TFixture)) As Boolean
+            Dim list = fixtures.ToList()
+            If list.Count = 0 Then Return False
+            Return list.All(Function(f) f.LibraryGuid = list(0).LibraryGuid AndAlso f.Name = list(0).Name)
+        End Function
+    End Class
+End Namespace

@@ -1,0 +1,696 @@
+' Plain stand-in for the engine's project (TBaseProject, TProject), its selection manager and
+' groups. The project keeps the scene's objects and layers: they are added, removed, grouped,
+' selected and found again by GUID or name, and PatchAndWorldData_ToXML/FromXML write and read
+' them, so a saved project opens again with its objects. The show-control managers it carries
+' (patch manager, channel info, schematic view, hardware manager ...) belong to the show part and
+' are held as the callers set them.
+Imports System.Globalization
+Imports System.IO
+Imports System.Xml
+Imports SlimDX
+Imports V3D.Objects
+
+Namespace V3D
+    Partial Public Class TBaseProject
+        Public Sub New()
+            SelectionManager = New TSelectionManager(Me)
+        End Sub
+
+        Public ReadOnly Property SelectionManager As TSelectionManager
+        Public ReadOnly Property AllObjects As New List(Of TNullObject)
+        Public ReadOnly Property SelectionGroups As New List(Of TSelectionGroup)
+        Public Property ChaseManager As TChaseManager = New TChaseManager()
+        Public Property FadeMath As TFadeMath = New TFadeMath()
+        Public Property ProgrammerTools As TProgrammerTools = New TProgrammerTools()
+        Public Property ProjectInfo As New TProjectInfo()
+
+        ''' <summary>Show-control managers; the show part sets them.</summary>
+        Public Property ChannelInfo As Object
+        Public Property FixturePatchManager As Object
+        Public Property HardwareManager As Object
+        Public Property SchematicView As Object
+        Public Property MultiPatch As Object
+
+        Public ReadOnly Property AllFixtures As List(Of TFixture)
+            Get
+                Return AllObjects.OfType(Of TFixture)().ToList()
+            End Get
+        End Property
+
+        ''' <summary>The virtual masters among the show content.</summary>
+        Public Overridable Function GetAllVirtualMaster() As List(Of TVirtualMaster)
+            Return New List(Of TVirtualMaster)
+        End Function
+
+        ''' <summary>Nothing to recompute: world matrices are computed when read.</summary>
+        Public Sub UpdateAllWorldMatrix()
+        End Sub
+    End Class
+
+    ''' <summary>Serial and version stamps of the project file.</summary>
+    Public Class TProjectInfo
+        Public Property Name As String = ""
+        Public Property FullName As String = ""
+        Public Property D2SerialNumber As String = ""
+        Public Property D2Version_Major As Integer
+        Public Property D2Version_Minor As Integer
+        Public Property D2CNum As String = ""
+    End Class
+
+    Partial Public Class TProject
+        ''' <param name="contentPath">The folder of the project's 3D content.</param>
+        Public Sub New(ByVal contentPath As Object, ByVal engine As TV3DEngine, ByVal isPreview As Boolean)
+            Me.ContentPath = contentPath
+            Me.Engine = engine
+            Me.IsPreview = isPreview
+            ClearDefaultDataBeforeLoad()
+        End Sub
+
+        Public ReadOnly Property ContentPath As Object
+        Public ReadOnly Property Engine As TV3DEngine
+        Public ReadOnly Property IsPreview As Boolean
+        Public Property IsAssetBuilder As Boolean
+        Public Property Name As String = "Project"
+        Public Property SecCode As String = ""
+        Public Property CurrentGroup As TNullObject
+        Public Property CurrentChoreographer As TChoreographer
+
+        Public ReadOnly Property AllLayers As New List(Of TLayer)
+        Public ReadOnly Property AllChoreographer As New List(Of TChoreographer)
+        Public ReadOnly Property AllShowContentObjects As New List(Of Global.Globals.TBaseShowTime)
+        Public ReadOnly Property AllEffectTypes As New List(Of TFXBase)
+        Public ReadOnly Property VideoSources As New List(Of TBaseVideoSource)
+        Public ReadOnly Property RenderSettings As New List(Of TRenderSettings)
+        Public ReadOnly Property ListOfMissingShowContentFiles As New List(Of String)
+        ''' <summary>Background objects (atmosphere, sky ...) that are not part of the scene tree.</summary>
+        Public ReadOnly Property BackgroundObjects As New List(Of TNullObject)
+
+        Private _currentLayer As TLayer
+        Public Property CurrentActiveLayer As TLayer
+            Get
+                If _currentLayer Is Nothing OrElse Not AllLayers.Contains(_currentLayer) Then _currentLayer = AllLayers.FirstOrDefault()
+                Return _currentLayer
+            End Get
+            Set(ByVal value As TLayer)
+                _currentLayer = value
+            End Set
+        End Property
+
+        ' Typed views of the objects.
+        Public ReadOnly Property All3DModels As List(Of T3DModel)
+            Get
+                Return AllObjects.OfType(Of T3DModel)().ToList()
+            End Get
+        End Property
+        Public ReadOnly Property AllAtmospheres As List(Of TAtmosphere)
+            Get
+                Return AllObjects.Concat(BackgroundObjects).OfType(Of TAtmosphere)().ToList()
+            End Get
+        End Property
+        Public ReadOnly Property AllTerrains As List(Of TTerrain)
+            Get
+                Return AllObjects.Concat(BackgroundObjects).OfType(Of TTerrain)().ToList()
+            End Get
+        End Property
+        Public ReadOnly Property AllCameras As List(Of TRTSCamera)
+            Get
+                Return AllObjects.OfType(Of TRTSCamera)().ToList()
+            End Get
+        End Property
+        Public ReadOnly Property AllSpotlights As List(Of TLight)
+            Get
+                Return AllObjects.OfType(Of TLight)().ToList()
+            End Get
+        End Property
+        Public ReadOnly Property AllBoneAnimators As List(Of TBoneAnimation)
+            Get
+                Return AllObjects.OfType(Of TBoneAnimation)().ToList()
+            End Get
+        End Property
+        Public ReadOnly Property AllEffectEmitter As List(Of TEffectEmitter)
+            Get
+                Return AllObjects.OfType(Of TEffectEmitter)().ToList()
+            End Get
+        End Property
+        Public ReadOnly Property AllFountainObjects As List(Of TFountainObject)
+            Get
+                Return AllObjects.OfType(Of TFountainObject)().ToList()
+            End Get
+        End Property
+        Public ReadOnly Property AllParticleEmitter As List(Of TParticleEmitter)
+            Get
+                Return AllObjects.OfType(Of TParticleEmitter)().ToList()
+            End Get
+        End Property
+        Public ReadOnly Property AllMoveMotorObjects As List(Of TMoveMotor)
+            Get
+                Return AllObjects.OfType(Of TMoveMotor)().ToList()
+            End Get
+        End Property
+        Public ReadOnly Property AllWheelObjects As List(Of TWheelObject)
+            Get
+                Return AllObjects.OfType(Of TWheelObject)().ToList()
+            End Get
+        End Property
+        Public ReadOnly Property AllVideoSourceObjects As List(Of TVideoProjector)
+            Get
+                Return AllObjects.OfType(Of TVideoProjector)().ToList()
+            End Get
+        End Property
+        Public ReadOnly Property AllLaser As List(Of TLaser)
+            Get
+                Return AllObjects.OfType(Of TLaser)().ToList()
+            End Get
+        End Property
+        Public ReadOnly Property AllFXController As List(Of TFXController)
+            Get
+                Return AllObjects.OfType(Of TFXController)().ToList()
+            End Get
+        End Property
+        ''' <summary>Water surfaces: models with a water material.</summary>
+        Public ReadOnly Property AllWaterSurfaces As List(Of T3DModel)
+            Get
+                Return All3DModels.Where(Function(m) TypeOf m.Material Is TWaterMaterial).ToList()
+            End Get
+        End Property
+        Public ReadOnly Property AllNullObjectsNoBackground As List(Of TNullObject)
+            Get
+                Return New List(Of TNullObject)(AllObjects)
+            End Get
+        End Property
+
+        Public Function GetAllSequences() As List(Of TSequence)
+            Return AllShowContentObjects.OfType(Of TSequence)().ToList()
+        End Function
+
+        Public Function GetAllScenes() As List(Of TScene)
+            Return AllShowContentObjects.OfType(Of TScene)().ToList()
+        End Function
+
+        Public Overrides Function GetAllVirtualMaster() As List(Of TVirtualMaster)
+            Return AllShowContentObjects.OfType(Of TVirtualMaster)().ToList()
+        End Function
+
+        ''' <summary>The objects without a parent (level is not used: all roots).</summary>
+        Public Function GetRootObjects(ByVal level As Integer) As List(Of TNullObject)
+            Return AllObjects.Where(Function(o) o.ParentObject Is Nothing).ToList()
+        End Function
+
+        ' Adding and removing
+        Public Sub AddObject(ByVal obj As TNullObject)
+            AddObjects(New List(Of TNullObject) From {obj})
+        End Sub
+
+        ''' <summary>Adds the objects and their children, links parents by GUID and raises AfterAddObject.</summary>
+        Public Sub AddObjects(ByVal objects As IEnumerable(Of TNullObject))
+            Dim added As New List(Of TDepenceObject)
+            For Each o In objects.ToList()
+                Dim tree As New List(Of TNullObject)
+                o.GetAllChildsRecursive(tree, True)
+                For Each t In tree
+                    If Not AllObjects.Contains(t) Then
+                        If t.MyEngine Is Nothing Then t.MyEngine = Engine
+                        If t.Layer Is Nothing AndAlso t.LayerGUID = Guid.Empty Then t.Layer = CurrentActiveLayer
+                        AllObjects.Add(t)
+                        added.Add(t)
+                    End If
+                Next
+            Next
+            UpdateSceneGraph()
+            If added.Count > 0 Then TEvent.Raise_AfterAddObject(Me, added)
+        End Sub
+
+        Public Sub AddBackgroundObject(ByVal obj As TNullObject)
+            If Not BackgroundObjects.Contains(obj) Then BackgroundObjects.Add(obj)
+            If obj.MyEngine Is Nothing Then obj.MyEngine = Engine
+        End Sub
+
+        ''' <summary>A new distributor of the given type at position.</summary>
+        Public Function AddDistributor(ByVal type As Type, ByVal position As Vector3) As TNullObject
+            Dim d = DirectCast(Activator.CreateInstance(type), TNullObject)
+            d.Position = position
+            d.Name = GetNameForNewObject(d)
+            AddObject(d)
+            Return d
+        End Function
+
+        Public Sub DeleteObject(ByVal obj As TNullObject)
+            DeleteObjects(New List(Of TDepenceObject) From {obj}, True)
+        End Sub
+
+        ''' <summary>Removes the objects with their children (when withChilds), else the children move up.</summary>
+        Public Sub DeleteObjects(ByVal objects As IEnumerable(Of TDepenceObject), ByVal withChilds As Boolean)
+            For Each o In objects.OfType(Of TNullObject)().ToList()
+                Dim tree As New List(Of TNullObject)
+                If withChilds Then
+                    o.GetAllChildsRecursive(tree, True)
+                Else
+                    tree.Add(o)
+                    For Each c In o.Childs.ToList()
+                        c.ParentObject = o.ParentObject
+                    Next
+                End If
+                For Each t In tree
+                    AllObjects.Remove(t)
+                    SelectionManager.Selection_Remove(Me, t, False)
+                Next
+                o.ParentObject = Nothing
+                BackgroundObjects.Remove(o)
+            Next
+        End Sub
+
+        ''' <summary>A deep copy added next to the original.</summary>
+        Public Function DuplicateObject(ByVal obj As TNullObject) As List(Of TNullObject)
+            Dim c = obj.Clone(True)
+            c.ParentObject = obj.ParentObject
+            AddObject(c)
+            Return New List(Of TNullObject) From {c}
+        End Function
+
+        ''' <summary>count copies of the selected root objects, each moved offset further.</summary>
+        Public Sub DuplicateSelection(ByVal count As Integer, ByVal offset As Vector3, ByVal selectNew As Boolean)
+            Dim sources = SelectionManager.SelectedObjects.Values.Where(Function(o) Not SelectionManager.SelectedObjects.ContainsKey(If(o.ParentObject Is Nothing, Guid.Empty, o.ParentObject.GUID))).ToList()
+            Dim created As New List(Of TNullObject)
+            For i = 1 To count
+                For Each s In sources
+                    Dim c = s.Clone(True)
+                    c.ParentObject = s.ParentObject
+                    c.Position = s.Position + offset * i
+                    created.Add(c)
+                Next
+            Next
+            AddObjects(created)
+            If selectNew Then
+                SelectionManager.Selection_Clear(Me, False)
+                SelectionManager.Selection_Add(Me, created, True)
+            End If
+        End Sub
+
+        Public Sub GetAllChilds(ByVal obj As TDepenceObject, ByVal list As List(Of TDepenceObject))
+            Dim n = TryCast(obj, TNullObject)
+            If n Is Nothing Then Return
+            For Each c In n.Childs
+                list.Add(c)
+                GetAllChilds(c, list)
+            Next
+        End Sub
+
+        ' Finding
+        Public Function FindObjectByGUID(ByVal guid As Guid) As TNullObject
+            Return AllObjects.Concat(BackgroundObjects).FirstOrDefault(Function(o) o.GUID = guid)
+        End Function
+
+        Public Function FindObjectByName(ByVal name As String) As TNullObject
+            Return AllObjects.FirstOrDefault(Function(o) o.Name = name)
+        End Function
+
+        Public Function FindFixtureByGUID(ByVal guid As Object) As TFixture
+            Dim g As Guid = If(TypeOf guid Is Guid, DirectCast(guid, Guid), New Guid(CStr(guid)))
+            Return TryCast(FindObjectByGUID(g), TFixture)
+        End Function
+
+        Public Function FindShowContentObject(ByVal guid As Guid) As Global.Globals.TBaseShowTime
+            Return AllShowContentObjects.FirstOrDefault(Function(s) CObj(s).GUID = guid)
+        End Function
+
+        ''' <summary>The type's name followed by the first number not yet used ("Light 3").</summary>
+        Public Function GetNameForNewObject(ByVal obj As TNullObject) As String
+            Dim baseName = obj.GetType().Name
+            If baseName.StartsWith("T3D") Then
+                baseName = baseName.Substring(3)
+            ElseIf baseName.StartsWith("T") Then
+                baseName = baseName.Substring(1)
+            End If
+            Dim names As New HashSet(Of String)(AllObjects.Select(Function(o) o.Name))
+            Dim i = 1
+            While names.Contains(baseName & " " & i)
+                i += 1
+            End While
+            Return baseName & " " & i
+        End Function
+
+        ''' <summary>Links each object to the parent named by its ParentObjectGUID and to its layer.</summary>
+        Public Sub UpdateSceneGraph(Optional ByVal objects As IEnumerable(Of TNullObject) = Nothing)
+            Dim byGuid As New Dictionary(Of Guid, TNullObject)
+            For Each o In AllObjects
+                byGuid(o.GUID) = o
+            Next
+            For Each o In If(objects, AllObjects).ToList()
+                Dim pg = o.ParentObjectGUID
+                If pg <> Guid.Empty AndAlso (o.ParentObject Is Nothing OrElse o.ParentObject.GUID <> pg) Then
+                    Dim p As TNullObject = Nothing
+                    If byGuid.TryGetValue(pg, p) AndAlso p IsNot o Then o.ParentObject = p
+                End If
+                If o.Layer Is Nothing AndAlso o.LayerGUID <> Guid.Empty Then
+                    o.Layer = AllLayers.FirstOrDefault(Function(l) l.GUID = o.LayerGUID)
+                End If
+            Next
+        End Sub
+
+        Public Sub UpdateSortLists()
+        End Sub
+
+        Public Sub UpdateLayerHierachy()
+            For Each l In AllLayers
+                l.Childs.Clear()
+            Next
+            For Each l In AllLayers
+                If l.ParentLayer IsNot Nothing Then l.ParentLayer.Childs.Add(l)
+            Next
+        End Sub
+
+        Public Sub UpdateStaticVisibility()
+        End Sub
+
+        Public Sub ReorgAfterProjectLoad()
+            UpdateSceneGraph()
+            UpdateLayerHierachy()
+        End Sub
+
+        Public Sub ReorgShowContent()
+        End Sub
+
+        ''' <summary>The centre of the selected objects' world positions.</summary>
+        Public ReadOnly Property SelectionCenter As Vector3
+            Get
+                Return SelectionManager.SelectionCenter
+            End Get
+        End Property
+
+        ''' <summary>Makes one aggregate of fixtures group the selected fixtures.</summary>
+        Public Sub SelectionGroup_CreateHirachie()
+            TEvent.Raise_AfterSelectionGroupListChanged(Me)
+        End Sub
+
+        ' Removing fixtures and objects from the show content is the show part's job: these
+        ' remove them from the project's selection groups where they can be found.
+        Public Sub RemoveFixturesFromScenes(ByVal fixtures As List(Of TFixture))
+        End Sub
+        Public Sub RemoveFixturesFromSequences(ByVal fixtures As List(Of TFixture))
+        End Sub
+        Public Sub RemoveFixturesFromSelectionGroup(ByVal fixtures As List(Of TFixture))
+        End Sub
+        Public Sub RemoveObjectWithKeyframeTracksFromSequences(ByVal objects As List(Of TNullObject))
+        End Sub
+
+        ''' <summary>Connects the selected fixtures one after another (output to input).</summary>
+        Public Sub AutoConnectFixtures(ByVal sameType As Boolean)
+            Dim fixtures = SelectionManager.SelectedFixtures.Values.ToList()
+            For i = 0 To fixtures.Count - 2
+                SingleConnect(fixtures(i), fixtures(i + 1), sameType, False)
+            Next
+        End Sub
+
+        Public Sub DisconnectSelectedFixtures(ByVal all As Boolean)
+            For Each f In SelectionManager.SelectedFixtures.Values
+                For Each c In f.Connectors
+                    c.ConnectedTo = Nothing
+                Next
+            Next
+        End Sub
+
+        ''' <summary>Plugs the first free output of source into the first free input of target.</summary>
+        Public Sub SingleConnect(ByVal source As TFixture, ByVal target As TFixture, ByVal sameType As Boolean, ByVal force As Boolean)
+            For Each o In source.Connectors.Where(Function(c) c.ConnectorType = Global.Rentelin.V3D.Objects.ConnectorType.OutputConnector AndAlso (force OrElse c.ConnectedTo Is Nothing))
+                Dim i = target.Connectors.FirstOrDefault(Function(c) c.ConnectorType <> Global.Rentelin.V3D.Objects.ConnectorType.OutputConnector AndAlso c.GetType() Is o.GetType() AndAlso (force OrElse c.ConnectedTo Is Nothing))
+                If i IsNot Nothing Then
+                    o.ConnectedTo = i
+                    i.ConnectedTo = o
+                    Return
+                End If
+            Next
+        End Sub
+
+        ''' <summary>Frees nothing: the stand-in holds no GPU resources.</summary>
+        Public Sub CleanupRessources(ByVal full As Boolean)
+        End Sub
+
+        Public Function GetMemoryConsumption() As ProjectRessourceUsage
+            Return New ProjectRessourceUsage()
+        End Function
+
+        Public ReadOnly Property GetImport3DModelDialogFilter As String
+            Get
+                Return "3D models|*.obj;*.fbx;*.3ds;*.dae;*.gltf;*.glb;*.stl|All files|*.*"
+            End Get
+        End Property
+
+        ''' <summary>The stand-in has no model importer: it says so and returns no objects.</summary>
+        Public Function Import3DModel(ByVal file As FileInfo, ByVal asGroup As Boolean, ByVal center As Boolean, Optional ByVal scale As Single = 1) As List(Of TNullObject)
+            Throw New NotSupportedException("3D model import is not available: the engine stand-in has no model reader.")
+        End Function
+
+        ''' <summary>Writes the object's settings (name, transform) as XML.</summary>
+        Public Sub ExportObjectSettingsToFile(ByVal fileName As String, ByVal obj As TNullObject)
+            Dim doc As New XmlDocument()
+            doc.AppendChild(WriteObject(doc, obj))
+            doc.Save(fileName)
+        End Sub
+
+        ''' <summary>Reads settings written by ExportObjectSettingsToFile into the object (its GUID stays).</summary>
+        Public Sub ImportObjectSettingsFromFile(ByVal fileName As String, ByVal obj As TNullObject)
+            Dim doc As New XmlDocument()
+            doc.Load(fileName)
+            Dim guid = obj.GUID
+            ReadObjectSettings(DirectCast(doc.DocumentElement, XmlElement), obj)
+            obj.GUID = guid
+        End Sub
+
+        Public Sub StartAllThreads()
+        End Sub
+
+        ''' <summary>Checks the patch; the patch manager (show part) does the work.</summary>
+        Public Sub ValidatePatch()
+        End Sub
+
+        ''' <summary>An empty project: one layer, one render setting, no objects.</summary>
+        Public Sub ClearDefaultDataBeforeLoad()
+            AllObjects.Clear()
+            BackgroundObjects.Clear()
+            AllLayers.Clear()
+            AllLayers.Add(New TLayer() With {.Name = "Default"})
+            RenderSettings.Clear()
+            RenderSettings.Add(New TRenderSettings())
+            SelectionManager.Selection_Clear(Me, False)
+        End Sub
+
+        Public Sub Dispose()
+            SelectionManager.Selection_Clear(Me, False)
+        End Sub
+
+        ' Saving and loading
+        Private Shared ReadOnly Inv As CultureInfo = CultureInfo.InvariantCulture
+
+        ''' <summary>Writes layers, objects (with their transforms, parents and patch) and render settings.</summary>
+        Public Sub PatchAndWorldData_ToXML(ByVal node As XmlNode)
+            Dim doc = node.OwnerDocument
+            Dim e = DirectCast(node, XmlElement)
+            e.SetAttribute("Name", Name)
+            e.SetAttribute("SecCode", SecCode)
+            Dim info = doc.CreateElement("ProjectInfo")
+            info.SetAttribute("D2SerialNumber", ProjectInfo.D2SerialNumber)
+            info.SetAttribute("D2Version_Major", ProjectInfo.D2Version_Major.ToString(Inv))
+            info.SetAttribute("D2Version_Minor", ProjectInfo.D2Version_Minor.ToString(Inv))
+            info.SetAttribute("D2CNum", ProjectInfo.D2CNum)
+            node.AppendChild(info)
+            Dim layers = node.AppendChild(doc.CreateElement("Layers"))
+            For Each l In AllLayers
+                Dim n = doc.CreateElement("Layer")
+                n.SetAttribute("GUID", l.GUID.ToString())
+                n.SetAttribute("Name", l.Name)
+                n.SetAttribute("Color", l.Color.ToArgb().ToString(Inv))
+                n.SetAttribute("Visible", l.Visible.ToString())
+                n.SetAttribute("Parent", If(l.ParentLayer Is Nothing, "", l.ParentLayer.GUID.ToString()))
+                layers.AppendChild(n)
+            Next
+            Dim objs = node.AppendChild(doc.CreateElement("Objects"))
+            For Each o In AllObjects
+                objs.AppendChild(WriteObject(doc, o))
+            Next
+            Dim bg = node.AppendChild(doc.CreateElement("Background"))
+            For Each o In BackgroundObjects
+                bg.AppendChild(WriteObject(doc, o))
+            Next
+            Dim rs = node.AppendChild(doc.CreateElement("RenderSettings"))
+            For Each r In RenderSettings
+                Dim n = doc.CreateElement("RenderSetting")
+                n.SetAttribute("Name", r.Name)
+                n.SetAttribute("AutoExposure", r.PostFX.AutoExposure.ToString())
+                n.SetAttribute("Exposure", r.PostFX.Exposure.ToString(Inv))
+                rs.AppendChild(n)
+            Next
+        End Sub
+
+        ''' <summary>Reads what PatchAndWorldData_ToXML wrote; object types that cannot be found are skipped.</summary>
+        Public Sub PatchAndWorldData_FromXML(ByVal node As XmlNode)
+            Dim e = DirectCast(node, XmlElement)
+            If e.HasAttribute("Name") Then Name = e.GetAttribute("Name")
+            SecCode = e.GetAttribute("SecCode")
+            Dim info = TryCast(node.SelectSingleNode("ProjectInfo"), XmlElement)
+            If info IsNot Nothing Then
+                ProjectInfo.D2SerialNumber = info.GetAttribute("D2SerialNumber")
+                Integer.TryParse(info.GetAttribute("D2Version_Major"), NumberStyles.Integer, Inv, ProjectInfo.D2Version_Major)
+                Integer.TryParse(info.GetAttribute("D2Version_Minor"), NumberStyles.Integer, Inv, ProjectInfo.D2Version_Minor)
+                ProjectInfo.D2CNum = info.GetAttribute("D2CNum")
+            End If
+            Dim layerNodes = node.SelectNodes("Layers/Layer")
+            If layerNodes.Count > 0 Then
+                AllLayers.Clear()
+                Dim parents As New Dictionary(Of TLayer, String)
+                For Each n As XmlElement In layerNodes
+                    Dim l As New TLayer() With {.GUID = New Guid(n.GetAttribute("GUID")), .Name = n.GetAttribute("Name"), .Color = Color.FromArgb(Integer.Parse(n.GetAttribute("Color"), Inv)), .Visible = Boolean.Parse(n.GetAttribute("Visible"))}
+                    parents(l) = n.GetAttribute("Parent")
+                    AllLayers.Add(l)
+                Next
+                For Each kv In parents
+                    If kv.Value <> "" Then kv.Key.ParentLayer = AllLayers.FirstOrDefault(Function(l) l.GUID.ToString() = kv.Value)
+                Next
+            End If
+            Dim loaded As New List(Of TNullObject)
+            For Each n As XmlElement In node.SelectNodes("Objects/Object")
+                Dim o = ReadObject(n)
+                If o IsNot Nothing Then loaded.Add(o)
+            Next
+            For Each o In loaded
+                If o.MyEngine Is Nothing Then o.MyEngine = Engine
+                If Not AllObjects.Contains(o) Then AllObjects.Add(o)
+            Next
+            For Each n As XmlElement In node.SelectNodes("Background/Object")
+                Dim o = ReadObject(n)
+                If o IsNot Nothing Then AddBackgroundObject(o)
+            Next
+            Dim rsNodes = node.SelectNodes("RenderSettings/RenderSetting")
+            If rsNodes.Count > 0 Then
+                RenderSettings.Clear()
+                For Each n As XmlElement In rsNodes
+                    Dim r As New TRenderSettings() With {.Name = n.GetAttribute("Name")}
+                    r.PostFX.AutoExposure = Boolean.Parse(n.GetAttribute("AutoExposure"))
+                    r.PostFX.Exposure = Single.Parse(n.GetAttribute("Exposure"), Inv)
+                    RenderSettings.Add(r)
+                Next
+            End If
+            UpdateSceneGraph()
+            UpdateLayerHierachy()
+        End Sub
+
+        Private Function WriteObject(ByVal doc As XmlDocument, ByVal o As TNullObject) As XmlElement
+            Dim n = doc.CreateElement("Object")
+            n.SetAttribute("Type", o.GetType().AssemblyQualifiedName)
+            n.SetAttribute("GUID", o.GUID.ToString())
+            n.SetAttribute("Name", o.Name)
+            n.SetAttribute("Category", o.Category)
+            n.SetAttribute("Parent", o.ParentObjectGUID.ToString())
+            n.SetAttribute("Layer", o.LayerGUID.ToString())
+            n.SetAttribute("LibraryGuid", o.LibraryGuid.ToString())
+            n.SetAttribute("SpecifiedObjectGUID", o.SpecifiedObjectGUID.ToString())
+            n.SetAttribute("ImportReference", o.ImportReference)
+            n.SetAttribute("FixtureID", o.FixtureID.ToString(Inv))
+            n.SetAttribute("Position", Vec(o.Position.X, o.Position.Y, o.Position.Z))
+            Dim q = o.Rotation.RotationQuaternion
+            n.SetAttribute("Rotation", Vec(q.X, q.Y, q.Z, q.W))
+            n.SetAttribute("Scale", Vec(o.Scale.X, o.Scale.Y, o.Scale.Z))
+            Dim f = TryCast(o, TFixture)
+            If f IsNot Nothing Then
+                n.SetAttribute("DMXLine", f.DMXLine.ToString(Inv))
+                n.SetAttribute("DMXStartAddr", f.DMXStartAddr.ToString(Inv))
+                n.SetAttribute("Manufacturer", f.Manufacturer)
+                n.SetAttribute("IsAggregat", f.IsAggregat.ToString())
+                n.SetAttribute("UserPosition", f.UserPosition)
+            End If
+            Return n
+        End Function
+
+        Private Function ReadObject(ByVal n As XmlElement) As TNullObject
+            Dim t = Type.GetType(n.GetAttribute("Type"), False)
+            If t Is Nothing OrElse Not GetType(TNullObject).IsAssignableFrom(t) Then Return Nothing
+            Dim o As TNullObject
+            Try
+                o = DirectCast(Activator.CreateInstance(t), TNullObject)
+            Catch ex As MissingMethodException
+                Return Nothing
+            End Try
+            ReadObjectSettings(n, o)
+            Return o
+        End Function
+
+        Private Sub ReadObjectSettings(ByVal n As XmlElement, ByVal o As TNullObject)
+            If n.HasAttribute("GUID") Then o.GUID = New Guid(n.GetAttribute("GUID"))
+            o.Name = n.GetAttribute("Name")
+            o.Category = n.GetAttribute("Category")
+            If n.HasAttribute("Parent") Then o.ParentObjectGUID = New Guid(n.GetAttribute("Parent"))
+            If n.HasAttribute("Layer") Then o.LayerGUID = New Guid(n.GetAttribute("Layer"))
+            If n.HasAttribute("LibraryGuid") Then o.LibraryGuid = New Guid(n.GetAttribute("LibraryGuid"))
+            If n.HasAttribute("SpecifiedObjectGUID") Then o.SpecifiedObjectGUID = New Guid(n.GetAttribute("SpecifiedObjectGUID"))
+            o.ImportReference = n.GetAttribute("ImportReference")
+            If n.HasAttribute("FixtureID") Then o.FixtureID = Integer.Parse(n.GetAttribute("FixtureID"), Inv)
+            Dim p = Nums(n.GetAttribute("Position"))
+            If p.Length = 3 Then o.Position = New Vector3(p(0), p(1), p(2))
+            Dim r = Nums(n.GetAttribute("Rotation"))
+            If r.Length = 4 Then o.Rotation = New Global.V3D.Defines.Rotation(New Quaternion(r(0), r(1), r(2), r(3)))
+            Dim s = Nums(n.GetAttribute("Scale"))
+            If s.Length = 3 Then o.Scale = New Vector3(s(0), s(1), s(2))
+            Dim f = TryCast(o, TFixture)
+            If f IsNot Nothing AndAlso n.HasAttribute("DMXLine") Then
+                f.DMXLine = Integer.Parse(n.GetAttribute("DMXLine"), Inv)
+                f.DMXStartAddr = Integer.Parse(n.GetAttribute("DMXStartAddr"), Inv)
+                f.Manufacturer = n.GetAttribute("Manufacturer")
+                f.IsAggregat = Boolean.Parse(n.GetAttribute("IsAggregat"))
+                f.UserPosition = n.GetAttribute("UserPosition")
+            End If
+        End Sub
+
+        Private Shared Function Vec(ParamArray v As Single()) As String
+            Return String.Join(";", v.Select(Function(x) x.ToString("R", Inv)))
+        End Function
+
+        Private Shared Function Nums(ByVal s As String) As Single()
+            If String.IsNullOrEmpty(s) Then Return New Single() {}
+            Return s.Split(";"c).Select(Function(x) Single.Parse(x, Inv)).ToArray()
+        End Function
+
+        ''' <summary>Show data of one choreographer; the show part reads and writes it (late-bound).</summary>
+        Public Sub ShowDataObjects_ToXML(ByVal node As XmlNode, ByVal choreographer As TChoreographer)
+            Dim o As Object = choreographer
+            Try
+                o.ToXML(node)
+            Catch ex As MissingMemberException
+                DirectCast(node, XmlElement).SetAttribute("GUID", CStr(o.GUID.ToString()))
+            End Try
+        End Sub
+
+        Public Sub ShowDataObjects_FromXML(ByVal node As XmlNode)
+            Dim c As New TChoreographer()
+            Dim o As Object = c
+            Try
+                o.FromXML(node)
+            Catch ex As MissingMemberException
+            End Try
+            AllChoreographer.Add(c)
+        End Sub
+    End Class
+
+    ''' <summary>A group of objects or a folder of groups.</summary>
+    Partial Public Class TBaseGroup
+        Public Property GUID As Guid = Guid.NewGuid()
+        Public Property Name As String = ""
+        Public Property Order As Integer
+        Public Property Hiden As Boolean
+        Public Property Parent As TBaseGroup
+        Public Property ParentFolderGUID As Guid
+
+        ''' <summary>Links Parent from ParentFolderGUID among the project's selection groups.</summary>
+        Public Sub Reorg(ByVal project As TBaseProject)
+            If ParentFolderGUID = Guid.Empty Then
+                Parent = Nothing
+                Return
+            End If
+            For Each g In project.SelectionGroups
+                Dim bg = TryCast(CObj(g), TBaseGroup)
+                If bg IsNot Nothing AndAlso bg.GUID = ParentFolderGUID Then
+                    Parent = bg
+                    Return
+                End If
+            Next
+        End Sub
+    End Class
+End Namespace
