@@ -109,11 +109,11 @@ Namespace V3D.Objects
         Public ReadOnly Property Connectors As New List(Of Global.V3D.TBaseConnector)
 
         Public Function GetInputCount() As Integer
-            Return Connectors.Where(Function(c) c.ConnectorType = Global.Rentelin.V3D.Objects.ConnectorType.InputConnector OrElse c.ConnectorType = Global.Rentelin.V3D.Objects.ConnectorType.Input).Count()
+            Return Connectors.Where(Function(c) c.ConnectorType = Global.V3D.Objects.ConnectorType.InputConnector OrElse c.ConnectorType = Global.V3D.Objects.ConnectorType.Input).Count()
         End Function
 
         Public Function GetOutputCount() As Integer
-            Return Connectors.Where(Function(c) c.ConnectorType = Global.Rentelin.V3D.Objects.ConnectorType.OutputConnector).Count()
+            Return Connectors.Where(Function(c) c.ConnectorType = Global.V3D.Objects.ConnectorType.OutputConnector).Count()
         End Function
 
         ''' <summary>A position the fixture is tracked to (a followspot target).</summary>

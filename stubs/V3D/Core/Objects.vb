@@ -50,7 +50,7 @@ Namespace V3D.Objects
         Public Property Selected As Boolean
         Public Property SelectionIndex As Integer
         Public Property ImportReference As String = ""
-        Public Property LibraryGuid As Guid
+        Public Property LibraryGuid As String = ""
         Public Property Visible As Boolean = True
 
         Public Property Position_X As Single
@@ -760,7 +760,7 @@ Namespace V3D
     ''' <summary>A connector of a fixture (power, water, light/data).</summary>
     Partial Public Class TBaseConnector
         Public Property Name As String = "Connector"
-        Public Property ConnectorType As Global.Rentelin.V3D.Objects.ConnectorType
+        Public Property ConnectorType As Global.V3D.Objects.ConnectorType
         Public Property MyFixture As Global.V3D.Objects.TFixture
         ''' <summary>The connector this one is plugged into.</summary>
         Public Property ConnectedTo As TBaseConnector
@@ -771,7 +771,7 @@ Namespace V3D
     End Class
 End Namespace
 
-Namespace Rentelin.V3D.Objects
+Namespace V3D.Objects
     Partial Public Class TPowerConnector
         Inherits Global.V3D.TBaseConnector
         Public Sub New()

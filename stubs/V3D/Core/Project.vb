@@ -411,8 +411,8 @@ Namespace V3D
 
         ''' <summary>Plugs the first free output of source into the first free input of target.</summary>
         Public Sub SingleConnect(ByVal source As TFixture, ByVal target As TFixture, ByVal sameType As Boolean, ByVal force As Boolean)
-            For Each o In source.Connectors.Where(Function(c) c.ConnectorType = Global.Rentelin.V3D.Objects.ConnectorType.OutputConnector AndAlso (force OrElse c.ConnectedTo Is Nothing))
-                Dim i = target.Connectors.FirstOrDefault(Function(c) c.ConnectorType <> Global.Rentelin.V3D.Objects.ConnectorType.OutputConnector AndAlso c.GetType() Is o.GetType() AndAlso (force OrElse c.ConnectedTo Is Nothing))
+            For Each o In source.Connectors.Where(Function(c) c.ConnectorType = Global.V3D.Objects.ConnectorType.OutputConnector AndAlso (force OrElse c.ConnectedTo Is Nothing))
+                Dim i = target.Connectors.FirstOrDefault(Function(c) c.ConnectorType <> Global.V3D.Objects.ConnectorType.OutputConnector AndAlso c.GetType() Is o.GetType() AndAlso (force OrElse c.ConnectedTo Is Nothing))
                 If i IsNot Nothing Then
                     o.ConnectedTo = i
                     i.ConnectedTo = o
@@ -573,81 +573,6 @@ Namespace V3D
             UpdateLayerHierachy()
         End Sub
 
-        Private Function WriteObject(ByVal doc As XmlDocument, ByVal o As TNullObject) As XmlElement
-            Dim n = doc.CreateElement("Object")
-            n.SetAttribute("Type", o.GetType().AssemblyQualifiedName)
-            n.SetAttribute("GUID", o.GUID.ToString())
-            n.SetAttribute("Name", o.Name)
-            n.SetAttribute("Category", o.Category)
-            n.SetAttribute("Parent", o.ParentObjectGUID.ToString())
-            n.SetAttribute("Layer", o.LayerGUID.ToString())
-            n.SetAttribute("LibraryGuid", o.LibraryGuid.ToString())
-            n.SetAttribute("SpecifiedObjectGUID", o.SpecifiedObjectGUID.ToString())
-            n.SetAttribute("ImportReference", o.ImportReference)
-            n.SetAttribute("FixtureID", o.FixtureID.ToString(Inv))
-            n.SetAttribute("Position", Vec(o.Position.X, o.Position.Y, o.Position.Z))
-            Dim q = o.Rotation.RotationQuaternion
-            n.SetAttribute("Rotation", Vec(q.X, q.Y, q.Z, q.W))
-            n.SetAttribute("Scale", Vec(o.Scale.X, o.Scale.Y, o.Scale.Z))
-            Dim f = TryCast(o, TFixture)
-            If f IsNot Nothing Then
-                n.SetAttribute("DMXLine", f.DMXLine.ToString(Inv))
-                n.SetAttribute("DMXStartAddr", f.DMXStartAddr.ToString(Inv))
-                n.SetAttribute("Manufacturer", f.Manufacturer)
-                n.SetAttribute("IsAggregat", f.IsAggregat.ToString())
-                n.SetAttribute("UserPosition", f.UserPosition)
-            End If
-            Return n
-        End Function
-
-        Private Function ReadObject(ByVal n As XmlElement) As TNullObject
-            Dim t = Type.GetType(n.GetAttribute("Type"), False)
-            If t Is Nothing OrElse Not GetType(TNullObject).IsAssignableFrom(t) Then Return Nothing
-            Dim o As TNullObject
-            Try
-                o = DirectCast(Activator.CreateInstance(t), TNullObject)
-            Catch ex As MissingMethodException
-                Return Nothing
-            End Try
-            ReadObjectSettings(n, o)
-            Return o
-        End Function
-
-        Private Sub ReadObjectSettings(ByVal n As XmlElement, ByVal o As TNullObject)
-            If n.HasAttribute("GUID") Then o.GUID = New Guid(n.GetAttribute("GUID"))
-            o.Name = n.GetAttribute("Name")
-            o.Category = n.GetAttribute("Category")
-            If n.HasAttribute("Parent") Then o.ParentObjectGUID = New Guid(n.GetAttribute("Parent"))
-            If n.HasAttribute("Layer") Then o.LayerGUID = New Guid(n.GetAttribute("Layer"))
-            If n.HasAttribute("LibraryGuid") Then o.LibraryGuid = New Guid(n.GetAttribute("LibraryGuid"))
-            If n.HasAttribute("SpecifiedObjectGUID") Then o.SpecifiedObjectGUID = New Guid(n.GetAttribute("SpecifiedObjectGUID"))
-            o.ImportReference = n.GetAttribute("ImportReference")
-            If n.HasAttribute("FixtureID") Then o.FixtureID = Integer.Parse(n.GetAttribute("FixtureID"), Inv)
-            Dim p = Nums(n.GetAttribute("Position"))
-            If p.Length = 3 Then o.Position = New Vector3(p(0), p(1), p(2))
-            Dim r = Nums(n.GetAttribute("Rotation"))
-            If r.Length = 4 Then o.Rotation = New Global.V3D.Defines.Rotation(New Quaternion(r(0), r(1), r(2), r(3)))
-            Dim s = Nums(n.GetAttribute("Scale"))
-            If s.Length = 3 Then o.Scale = New Vector3(s(0), s(1), s(2))
-            Dim f = TryCast(o, TFixture)
-            If f IsNot Nothing AndAlso n.HasAttribute("DMXLine") Then
-                f.DMXLine = Integer.Parse(n.GetAttribute("DMXLine"), Inv)
-                f.DMXStartAddr = Integer.Parse(n.GetAttribute("DMXStartAddr"), Inv)
-                f.Manufacturer = n.GetAttribute("Manufacturer")
-                f.IsAggregat = Boolean.Parse(n.GetAttribute("IsAggregat"))
-                f.UserPosition = n.GetAttribute("UserPosition")
-            End If
-        End Sub
-
-        Private Shared Function Vec(ParamArray v As Single()) As String
-            Return String.Join(";", v.Select(Function(x) x.ToString("R", Inv)))
-        End Function
-
-        Private Shared Function Nums(ByVal s As String) As Single()
-            If String.IsNullOrEmpty(s) Then Return New Single() {}
-            Return s.Split(";"c).Select(Function(x) Single.Parse(x, Inv)).ToArray()
-        End Function
-
         ''' <summary>Show data of one choreographer; the show part reads and writes it (late-bound).</summary>
         Public Sub ShowDataObjects_ToXML(ByVal node As XmlNode, ByVal choreographer As TChoreographer)
             Dim o As Object = choreographer
@@ -668,6 +593,86 @@ Namespace V3D
             AllChoreographer.Add(c)
         End Sub
     End Class
+
+    ''' <summary>Writes and reads scene objects as XML elements (projects and packages).</summary>
+    Friend Module SceneXml
+        Private ReadOnly Inv As CultureInfo = CultureInfo.InvariantCulture
+
+        Public Function WriteObject(ByVal doc As XmlDocument, ByVal o As TNullObject) As XmlElement
+            Dim n = doc.CreateElement("Object")
+            n.SetAttribute("Type", o.GetType().AssemblyQualifiedName)
+            n.SetAttribute("GUID", o.GUID.ToString())
+            n.SetAttribute("Name", o.Name)
+            n.SetAttribute("Category", o.Category)
+            n.SetAttribute("Parent", o.ParentObjectGUID.ToString())
+            n.SetAttribute("Layer", o.LayerGUID.ToString())
+            n.SetAttribute("LibraryGuid", If(o.LibraryGuid, ""))
+            n.SetAttribute("SpecifiedObjectGUID", o.SpecifiedObjectGUID.ToString())
+            n.SetAttribute("ImportReference", o.ImportReference)
+            n.SetAttribute("FixtureID", o.FixtureID.ToString(Inv))
+            n.SetAttribute("Position", Vec(o.Position.X, o.Position.Y, o.Position.Z))
+            Dim q = o.Rotation.RotationQuaternion
+            n.SetAttribute("Rotation", Vec(q.X, q.Y, q.Z, q.W))
+            n.SetAttribute("Scale", Vec(o.Scale.X, o.Scale.Y, o.Scale.Z))
+            Dim f = TryCast(o, TFixture)
+            If f IsNot Nothing Then
+                n.SetAttribute("DMXLine", f.DMXLine.ToString(Inv))
+                n.SetAttribute("DMXStartAddr", f.DMXStartAddr.ToString(Inv))
+                n.SetAttribute("Manufacturer", f.Manufacturer)
+                n.SetAttribute("IsAggregat", f.IsAggregat.ToString())
+                n.SetAttribute("UserPosition", f.UserPosition)
+            End If
+            Return n
+        End Function
+
+        Public Function ReadObject(ByVal n As XmlElement) As TNullObject
+            Dim t = Type.GetType(n.GetAttribute("Type"), False)
+            If t Is Nothing OrElse Not GetType(TNullObject).IsAssignableFrom(t) Then Return Nothing
+            Dim o As TNullObject
+            Try
+                o = DirectCast(Activator.CreateInstance(t), TNullObject)
+            Catch ex As MissingMethodException
+                Return Nothing
+            End Try
+            ReadObjectSettings(n, o)
+            Return o
+        End Function
+
+        Public Sub ReadObjectSettings(ByVal n As XmlElement, ByVal o As TNullObject)
+            If n.HasAttribute("GUID") Then o.GUID = New Guid(n.GetAttribute("GUID"))
+            o.Name = n.GetAttribute("Name")
+            o.Category = n.GetAttribute("Category")
+            If n.HasAttribute("Parent") Then o.ParentObjectGUID = New Guid(n.GetAttribute("Parent"))
+            If n.HasAttribute("Layer") Then o.LayerGUID = New Guid(n.GetAttribute("Layer"))
+            o.LibraryGuid = n.GetAttribute("LibraryGuid")
+            If n.HasAttribute("SpecifiedObjectGUID") Then o.SpecifiedObjectGUID = New Guid(n.GetAttribute("SpecifiedObjectGUID"))
+            o.ImportReference = n.GetAttribute("ImportReference")
+            If n.HasAttribute("FixtureID") Then o.FixtureID = Integer.Parse(n.GetAttribute("FixtureID"), Inv)
+            Dim p = Nums(n.GetAttribute("Position"))
+            If p.Length = 3 Then o.Position = New Vector3(p(0), p(1), p(2))
+            Dim r = Nums(n.GetAttribute("Rotation"))
+            If r.Length = 4 Then o.Rotation = New Global.V3D.Defines.Rotation(New Quaternion(r(0), r(1), r(2), r(3)))
+            Dim s = Nums(n.GetAttribute("Scale"))
+            If s.Length = 3 Then o.Scale = New Vector3(s(0), s(1), s(2))
+            Dim f = TryCast(o, TFixture)
+            If f IsNot Nothing AndAlso n.HasAttribute("DMXLine") Then
+                f.DMXLine = Integer.Parse(n.GetAttribute("DMXLine"), Inv)
+                f.DMXStartAddr = Integer.Parse(n.GetAttribute("DMXStartAddr"), Inv)
+                f.Manufacturer = n.GetAttribute("Manufacturer")
+                f.IsAggregat = Boolean.Parse(n.GetAttribute("IsAggregat"))
+                f.UserPosition = n.GetAttribute("UserPosition")
+            End If
+        End Sub
+
+        Public Function Vec(ParamArray v As Single()) As String
+            Return String.Join(";", v.Select(Function(x) x.ToString("R", Inv)))
+        End Function
+
+        Public Function Nums(ByVal s As String) As Single()
+            If String.IsNullOrEmpty(s) Then Return New Single() {}
+            Return s.Split(";"c).Select(Function(x) Single.Parse(x, Inv)).ToArray()
+        End Function
+    End Module
 
     ''' <summary>A group of objects or a folder of groups.</summary>
     Partial Public Class TBaseGroup

@@ -60,13 +60,14 @@ End Namespace
 
 Namespace V3D
     Partial Public Class frmChooseFromListBox
+        Inherits System.Windows.Forms.Form
     End Class
     Partial Public Class G3D
     End Class
     Partial Public Interface IMaterial
     End Interface
-    Partial Public Class IUVMappable
-    End Class
+    Partial Public Interface IUVMappable
+    End Interface
     Partial Public Class LocalizedField
         Inherits System.Attribute
     End Class
@@ -74,8 +75,20 @@ Namespace V3D
     End Class
     Partial Public Class PackageInfo
     End Class
-    Partial Public Class PackageType
-    End Class
+    Public Enum PackageType
+        [Object]
+        Asset
+        Block
+        Material
+        MaterialLibrary
+        Model
+        [Module]
+        p3dModel
+        PBRMaterial
+        pFixture
+        pMaterial
+        Thumbnail
+    End Enum
     Partial Public Class ProjectRessourceUsage
     End Class
     Partial Public Class SpaceMouseDeltas
@@ -144,17 +157,16 @@ Namespace V3D
     Public Enum TextExportMode
         [Text]
     End Enum
-    Partial Public Class TextureMapping
-    End Class
+    Public Enum TextureMapping
+        UV
+        UV_Projected
+        UV_Projected2
+    End Enum
     Partial Public Class TFixtureHangTool
     End Class
     Partial Public Class TFixtureHangtoolEntry
     End Class
     Partial Public Class TFlameFountainObject
-    End Class
-    Partial Public Class TFormEditorTool_RotateFigur
-    End Class
-    Partial Public Class TFormEditorTool_ScaleFigur
     End Class
     Partial Public Class TFormulaSpline
     End Class
@@ -279,6 +291,19 @@ Namespace V3D.Meshes
 End Namespace
 
 Namespace V3D.Objects
+    ' Referenced in a few files as Rentelin.V3D.Objects.*: one namespace only, so that files
+    ' importing Rentelin.V3D still find V3D.Objects as "Objects".
+    Public Enum ConnectorType
+        Input
+        InputConnector
+        OutputConnector
+    End Enum
+    Partial Public Class TLightConnector
+    End Class
+    Partial Public Class TPowerConnector
+    End Class
+    Partial Public Class TWaterConnector
+    End Class
     Public Enum DistributorType
         Data
         Light
@@ -374,23 +399,4 @@ Namespace Rentelin.V3D
     End Class
 End Namespace
 
-Namespace Rentelin.V3D.Objects
-    Public Enum ConnectorType
-        Input
-        InputConnector
-        OutputConnector
-    End Enum
-    Partial Public Class TLightConnector
-    End Class
-    Partial Public Class TPowerConnector
-    End Class
-    Partial Public Class TWaterConnector
-    End Class
-End Namespace
-
-Namespace Rentelin.V3D.UI
-    Partial Public Class SNPropertyGrid
-        Inherits System.Windows.Forms.Control
-    End Class
-End Namespace
 

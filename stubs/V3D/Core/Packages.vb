@@ -1,0 +1,215 @@
+' Plain stand-in for the engine's asset packages (TPackageFile, PackageInfo), library drag data
+' and the model importer. A package this stand-in writes is a zip archive holding package.xml
+' (the package info), objects.xml or material.xml, and the files put into TempPath (e.g.
+' thumb.png); it reads those back. Packages of the real engine, and 3D model or animation files,
+' cannot be read without the engine: those calls say so with an exception.
+Imports System.IO
+Imports System.Globalization
+Imports System.Xml
+
+Namespace V3D
+    Partial Public Class PackageInfo
+        Public Property PackageType As PackageType = PackageType.Object
+        Public Property AssetName As String = ""
+        Public Property AssetManufacturer As String = ""
+        Public Property LibraryGUID As String = ""
+    End Class
+
+    Partial Public Class TPackageFile
+        Public Sub New(ByVal engine As TV3DEngine)
+            Me.Engine = engine
+        End Sub
+
+        Public ReadOnly Property Engine As TV3DEngine
+        Public Property PackageInfo As PackageInfo = New PackageInfo()
+
+        Private _tempPath As DirectoryInfo
+
+        ''' <summary>A folder whose files are packed with the package (created on first use).</summary>
+        Public ReadOnly Property TempPath As DirectoryInfo
+            Get
+                If _tempPath Is Nothing Then
+                    _tempPath = New DirectoryInfo(Path.Combine(Path.GetTempPath(), "V3DPackage_" & Guid.NewGuid().ToString("N")))
+                    _tempPath.Create()
+                End If
+                Return _tempPath
+            End Get
+        End Property
+
+        ''' <summary>Writes the objects (a TNullObject or a list of them, with their children) as a package.</summary>
+        Public Sub ExportObject(ByVal objects As Object, ByVal fileName As String, ByVal asAsset As Boolean)
+            Dim list As New List(Of Global.V3D.Objects.TNullObject)
+            If TypeOf objects Is Global.V3D.Objects.TNullObject Then
+                list.Add(DirectCast(objects, Global.V3D.Objects.TNullObject))
+            Else
+                list.AddRange(DirectCast(objects, IEnumerable).OfType(Of Global.V3D.Objects.TNullObject)())
+            End If
+            Dim doc As New XmlDocument()
+            Dim root = doc.AppendChild(doc.CreateElement("Objects"))
+            For Each top In list
+                Dim tree As New List(Of Global.V3D.Objects.TNullObject)
+                top.GetAllChildsRecursive(tree, True)
+                For Each o In tree
+                    Dim n = SceneXml.WriteObject(doc, o)
+                    If o Is top Then n.SetAttribute("Parent", Guid.Empty.ToString())
+                    root.AppendChild(n)
+                Next
+            Next
+            WritePackage(fileName, "objects.xml", doc)
+        End Sub
+
+        ''' <summary>The objects of a package written by ExportObject, with new GUIDs.</summary>
+        Public Function ImportObjectFromFile(ByVal fileName As String, ByVal keepGuids As Boolean) As List(Of Global.V3D.Objects.TNullObject)
+            Dim doc = ReadEntry(fileName, "objects.xml")
+            Dim all As New List(Of Global.V3D.Objects.TNullObject)
+            For Each n As XmlElement In doc.SelectNodes("/Objects/Object")
+                Dim o = SceneXml.ReadObject(n)
+                If o IsNot Nothing Then all.Add(o)
+            Next
+            Dim byGuid = all.ToDictionary(Function(o) o.GUID)
+            For Each o In all
+                Dim p As Global.V3D.Objects.TNullObject = Nothing
+                If byGuid.TryGetValue(o.ParentObjectGUID, p) Then o.ParentObject = p Else o.ParentObjectGUID = Guid.Empty
+                If Engine IsNot Nothing Then o.Init(Engine)
+            Next
+            If Not keepGuids Then
+                For Each o In all
+                    o.GUID = Guid.NewGuid()
+                Next
+                For Each o In all
+                    If o.ParentObject IsNot Nothing Then o.ParentObjectGUID = o.ParentObject.GUID
+                Next
+            End If
+            Return all.Where(Function(o) o.ParentObject Is Nothing).ToList()
+        End Function
+
+        ''' <summary>Writes a PBR material's settings as a package.</summary>
+        Public Sub ExportMaterialToPackage(ByVal material As IMaterial, ByVal fileName As String)
+            Dim doc As New XmlDocument()
+            Dim e = doc.CreateElement("Material")
+            doc.AppendChild(e)
+            e.SetAttribute("Type", material.GetType().AssemblyQualifiedName)
+            e.SetAttribute("Name", material.Name)
+            Dim pbr = TryCast(material, TPBRMaterial)
+            If pbr IsNot Nothing Then
+                Dim inv = CultureInfo.InvariantCulture
+                e.SetAttribute("DiffuseColor", pbr.DiffuseColor.ToArgb().ToString(inv))
+                e.SetAttribute("UOffset", pbr.UOffset.ToString("R", inv))
+                e.SetAttribute("VOffset", pbr.VOffset.ToString("R", inv))
+                e.SetAttribute("UScale", pbr.UScale.ToString("R", inv))
+                e.SetAttribute("VScale", pbr.VScale.ToString("R", inv))
+                e.SetAttribute("RoughnessOffset", pbr.RoughnessOffset.ToString("R", inv))
+                e.SetAttribute("MappingMode", pbr.MappingMode.ToString())
+                e.SetAttribute("InvertNormal", pbr.InvertNormal.ToString())
+            End If
+            WritePackage(fileName, "material.xml", doc)
+        End Sub
+
+        Public Function ImportMaterialFromPackage(ByVal file As FileInfo) As IMaterial
+            Dim e = ReadEntry(file.FullName, "material.xml").DocumentElement
+            Dim t = Type.GetType(e.GetAttribute("Type"), False)
+            Dim m As IMaterial = If(t IsNot Nothing AndAlso GetType(IMaterial).IsAssignableFrom(t), DirectCast(Activator.CreateInstance(t), IMaterial), New TPBRMaterial())
+            m.Name = e.GetAttribute("Name")
+            Dim pbr = TryCast(m, TPBRMaterial)
+            If pbr IsNot Nothing AndAlso e.HasAttribute("DiffuseColor") Then
+                Dim inv = CultureInfo.InvariantCulture
+                pbr.DiffuseColor = Color.FromArgb(Integer.Parse(e.GetAttribute("DiffuseColor"), inv))
+                pbr.UOffset = Single.Parse(e.GetAttribute("UOffset"), inv)
+                pbr.VOffset = Single.Parse(e.GetAttribute("VOffset"), inv)
+                pbr.UScale = Single.Parse(e.GetAttribute("UScale"), inv)
+                pbr.VScale = Single.Parse(e.GetAttribute("VScale"), inv)
+                pbr.RoughnessOffset = Single.Parse(e.GetAttribute("RoughnessOffset"), inv)
+                [Enum].TryParse(e.GetAttribute("MappingMode"), pbr.MappingMode)
+                pbr.InvertNormal = Boolean.Parse(e.GetAttribute("InvertNormal"))
+            End If
+            If Engine IsNot Nothing Then m.Init(Engine)
+            Return m
+        End Function
+
+        ''' <summary>The package info of a package file (with the thumbnail check when wanted: no effect here).</summary>
+        Public Shared Function ReadPackageInfoFromFile(ByVal fileName As String, ByVal withThumbnail As Boolean) As PackageInfo
+            Dim e = ReadEntry(fileName, "package.xml").DocumentElement
+            Dim info As New PackageInfo()
+            [Enum].TryParse(e.GetAttribute("PackageType"), info.PackageType)
+            info.AssetName = e.GetAttribute("AssetName")
+            info.AssetManufacturer = e.GetAttribute("AssetManufacturer")
+            info.LibraryGUID = e.GetAttribute("LibraryGUID")
+            Return info
+        End Function
+
+        ''' <summary>The package's thumb.png, or Nothing when it has none.</summary>
+        Public Shared Function GetThumbnailFromPackageFile(ByVal fileName As String) As Image
+            Using zip = OpenPackage(fileName)
+                Dim entry = CObj(zip).GetEntry("thumb.png")
+                If entry Is Nothing Then Return Nothing
+                Using s As Stream = entry.Open(), ms As New MemoryStream()
+                    s.CopyTo(ms)
+                    ms.Position = 0
+                    Return New Bitmap(Image.FromStream(ms))
+                End Using
+            End Using
+        End Function
+
+        Private Sub WritePackage(ByVal fileName As String, ByVal contentName As String, ByVal content As XmlDocument)
+            Dim info As New XmlDocument()
+            Dim e = info.CreateElement("Package")
+            info.AppendChild(e)
+            e.SetAttribute("PackageType", PackageInfo.PackageType.ToString())
+            e.SetAttribute("AssetName", PackageInfo.AssetName)
+            e.SetAttribute("AssetManufacturer", PackageInfo.AssetManufacturer)
+            e.SetAttribute("LibraryGUID", PackageInfo.LibraryGUID)
+            If File.Exists(fileName) Then File.Delete(fileName)
+            Using zip = Global.V3D.Zip.Create(fileName)
+                Using s As Stream = CObj(zip).CreateEntry("package.xml").Open()
+                    info.Save(s)
+                End Using
+                Using s As Stream = CObj(zip).CreateEntry(contentName).Open()
+                    content.Save(s)
+                End Using
+                If _tempPath IsNot Nothing AndAlso _tempPath.Exists Then
+                    For Each f In _tempPath.GetFiles()
+                        Global.V3D.Zip.CreateEntryFromFile(zip, f.FullName, f.Name)
+                    Next
+                End If
+            End Using
+        End Sub
+
+        Private Shared Function OpenPackage(ByVal fileName As String) As IDisposable
+            Try
+                Return Global.V3D.Zip.OpenRead(fileName)
+            Catch ex As InvalidDataException
+                Throw New InvalidDataException("'" & Path.GetFileName(fileName) & "' is not a package this engine stand-in can read.", ex)
+            End Try
+        End Function
+
+        Private Shared Function ReadEntry(ByVal fileName As String, ByVal entryName As String) As XmlDocument
+            Using zip = OpenPackage(fileName)
+                Dim entry = CObj(zip).GetEntry(entryName)
+                If entry Is Nothing Then Throw New InvalidDataException("'" & Path.GetFileName(fileName) & "' has no " & entryName & ": it was not written by this engine stand-in, which cannot read it.")
+                Dim doc As New XmlDocument()
+                Using s As Stream = entry.Open()
+                    doc.Load(s)
+                End Using
+                Return doc
+            End Using
+        End Function
+    End Class
+
+    ''' <summary>What is dragged out of the asset library.</summary>
+    Partial Public Class TLibraryDragObject
+        Public Property Name As String = ""
+        Public Property FileToDrop As FileInfo
+        Public Property ModeIndex As Integer
+        Public Property RevisionDate As Date
+    End Class
+
+    ''' <summary>Imports models and animations; without the engine's importer it cannot read any.</summary>
+    Partial Public Class TAssimpImporter
+        Public Sub Init(ByVal engine As TV3DEngine, ByVal flipNormals As Boolean, ByVal optimize As Boolean)
+        End Sub
+
+        Public Sub ImportAnimationFromFile(ByVal fileName As String, ByVal target As TBoneAnimation)
+            Throw New NotSupportedException("Animation import is not available: the engine stand-in has no model reader.")
+        End Sub
+    End Class
+End Namespace
