@@ -11,7 +11,8 @@ Namespace V3D.Objects
         Public Property Manufacturer As String = ""
         Public Property RevisionDate As Date
         Public Property Weight As Single
-        Public Property Report As String = ""
+        ''' <summary>The fixture's row in the fixture report (the show part makes it).</summary>
+        Public Property Report As TFixtureManagerTableItem
         Public Property UserPosition As String = ""
         Public Property IsAggregat As Boolean
         Public Property NoModuleCombination As Boolean

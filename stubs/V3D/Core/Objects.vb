@@ -324,8 +324,12 @@ Namespace V3D.Objects
 
     ''' <summary>A layer objects can be put on.</summary>
     Partial Public Class TLayer
-        Public Property GUID As Guid = Guid.NewGuid()
-        Public Property Name As String = "Layer"
+        Inherits TDepenceObject
+
+        Public Sub New()
+            Name = "Layer"
+        End Sub
+
         Public Property Color As Color = Color.White
         Public Property Visible As Boolean = True
         Public Property Locked As Boolean
@@ -342,10 +346,6 @@ Namespace V3D.Objects
                 Return bmp
             End Get
         End Property
-
-        Public Overrides Function ToString() As String
-            Return Name
-        End Function
     End Class
 
     ''' <summary>A mesh object with a material.</summary>
@@ -617,21 +617,51 @@ Namespace V3D.Objects
         Public Property Height As Single
     End Class
 
-    ''' <summary>One property shown for several objects at once.</summary>
+    ''' <summary>One property shown for several objects at once: reads the first object's value,
+    ''' writes all of them.</summary>
     Partial Public Class TMultiPropertyDescriptor
+        Inherits ComponentModel.PropertyDescriptor
+
         Public Sub New(ByVal baseDescriptor As ComponentModel.PropertyDescriptor, ByVal objects As IEnumerable(Of Object))
+            MyBase.New(baseDescriptor)
             Me.BaseDescriptor = baseDescriptor
-            _objects = objects.ToList()
+            Me.Objects = objects.ToList()
         End Sub
 
-        Private ReadOnly _objects As List(Of Object)
         Public ReadOnly Property BaseDescriptor As ComponentModel.PropertyDescriptor
+        Public ReadOnly Property Objects As List(Of Object)
 
-        Public ReadOnly Property Objects(ByVal index As Integer) As Object
+        Public Overrides ReadOnly Property ComponentType As Type
             Get
-                Return _objects(index)
+                Return BaseDescriptor.ComponentType
             End Get
         End Property
+        Public Overrides ReadOnly Property IsReadOnly As Boolean
+            Get
+                Return BaseDescriptor.IsReadOnly
+            End Get
+        End Property
+        Public Overrides ReadOnly Property PropertyType As Type
+            Get
+                Return BaseDescriptor.PropertyType
+            End Get
+        End Property
+        Public Overrides Function CanResetValue(ByVal component As Object) As Boolean
+            Return False
+        End Function
+        Public Overrides Function GetValue(ByVal component As Object) As Object
+            Return If(Objects.Count = 0, Nothing, BaseDescriptor.GetValue(Objects(0)))
+        End Function
+        Public Overrides Sub ResetValue(ByVal component As Object)
+        End Sub
+        Public Overrides Sub SetValue(ByVal component As Object, ByVal value As Object)
+            For Each o In Objects
+                BaseDescriptor.SetValue(o, value)
+            Next
+        End Sub
+        Public Overrides Function ShouldSerializeValue(ByVal component As Object) As Boolean
+            Return False
+        End Function
     End Class
 End Namespace
 

@@ -13,6 +13,7 @@ Namespace V3D
         Public Property AssetName As String = ""
         Public Property AssetManufacturer As String = ""
         Public Property LibraryGUID As String = ""
+        Public Property CarallonId As String = ""
     End Class
 
     Partial Public Class TPackageFile
@@ -134,6 +135,7 @@ Namespace V3D
             info.AssetName = e.GetAttribute("AssetName")
             info.AssetManufacturer = e.GetAttribute("AssetManufacturer")
             info.LibraryGUID = e.GetAttribute("LibraryGUID")
+            info.CarallonId = e.GetAttribute("CarallonId")
             Return info
         End Function
 
@@ -158,6 +160,7 @@ Namespace V3D
             e.SetAttribute("AssetName", PackageInfo.AssetName)
             e.SetAttribute("AssetManufacturer", PackageInfo.AssetManufacturer)
             e.SetAttribute("LibraryGUID", PackageInfo.LibraryGUID)
+            e.SetAttribute("CarallonId", PackageInfo.CarallonId)
             If File.Exists(fileName) Then File.Delete(fileName)
             Using zip = Global.V3D.Zip.Create(fileName)
                 Using s As Stream = CObj(zip).CreateEntry("package.xml").Open()

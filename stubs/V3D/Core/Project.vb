@@ -197,9 +197,19 @@ Namespace V3D
         End Function
 
         ' Adding and removing
-        Public Sub AddObject(ByVal obj As TNullObject)
-            AddObjects(New List(Of TNullObject) From {obj})
+        ''' <summary>Adds a scene object, or a layer to AllLayers.</summary>
+        Public Sub AddObject(ByVal obj As TDepenceObject)
+            If TypeOf obj Is TLayer Then
+                If Not AllLayers.Contains(DirectCast(obj, TLayer)) Then AllLayers.Add(DirectCast(obj, TLayer))
+                Return
+            End If
+            AddObjects(New List(Of TNullObject) From {DirectCast(obj, TNullObject)})
         End Sub
+
+        ''' <summary>The selected objects of type T.</summary>
+        Public Function GetSelectedObjectFilterBy(Of T As TNullObject)() As List(Of T)
+            Return SelectionManager.SelectedObjectsSorted.OfType(Of T)().ToList()
+        End Function
 
         ''' <summary>Adds the objects and their children, links parents by GUID and raises AfterAddObject.</summary>
         Public Sub AddObjects(ByVal objects As IEnumerable(Of TNullObject))

@@ -164,3 +164,12 @@ Namespace V3D.Translator
         End Function
     End Module
 End Namespace
+
+Namespace V3D
+    Public Module MessageModule
+        ''' <summary>Shows text with a stop sign and an OK button.</summary>
+        Public Sub msgboxStop(ByVal text As String)
+            System.Windows.Forms.MessageBox.Show(Translator.GetTranslation(text), "", MessageBoxButtons.OK, MessageBoxIcon.Stop)
+        End Sub
+    End Module
+End Namespace
