@@ -177,13 +177,13 @@ Public Class TerrainTexturingTool
     End Sub
 
     Private Sub btnFill_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnFill.Click
-        If (GetInputBox(string_0, string_1, MessageBoxButtons.YesNo, MessageBoxIcon.Question) = Windows.Forms.DialogResult.Yes) Then
+        If (Helpers.ShowMessage(string_0, string_1, MessageBoxButtons.YesNo, MessageBoxIcon.Question) = Windows.Forms.DialogResult.Yes) Then
             Me.tterrainTexturePainter.FillLayer()
         End If
     End Sub
 
     Private Sub btnClear_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnClear.Click
-        If (GetInputBox(string_0, string_1, MessageBoxButtons.YesNo, MessageBoxIcon.Question) = Windows.Forms.DialogResult.Yes) Then
+        If (Helpers.ShowMessage(string_0, string_1, MessageBoxButtons.YesNo, MessageBoxIcon.Question) = Windows.Forms.DialogResult.Yes) Then
             Me.tterrainTexturePainter.ClearLayer()
         End If
     End Sub
@@ -204,7 +204,7 @@ Public Class TerrainTexturingTool
 
     Private Sub DeleteLayerToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles DeleteLayerToolStripMenuItem.Click
         If (Me.HorzImageList1.SelectedIndex >= 0) Then
-            If (GetInputBox(string_2, string_3, MessageBoxButtons.YesNo) = Windows.Forms.DialogResult.Yes) Then
+            If (Helpers.ShowMessage(string_2, string_3, MessageBoxButtons.YesNo) = Windows.Forms.DialogResult.Yes) Then
                 V3D.ThreadSync.PauseThread_3D_Only()
 
                 ' The list is rebuilt afterwards because every later item shifts down one index.

@@ -211,7 +211,7 @@ Public Class ctrWheel
             Dim countcheck As Integer = 0
             Dim Imput As String
             Do
-                Imput = InputBoxHelper.ShowInputBox(ADD_SLOTS, HOWMANY, "1", False)
+                Imput = Helpers.ShowInputBox(ADD_SLOTS, HOWMANY, "1", False)
                 countcheck = 0
             Loop Until Integer.TryParse(Imput, countcheck)
             For i = 0 To countcheck - 1
