@@ -271,7 +271,7 @@ Namespace DControls
             End Using
             g.DrawRectangle(SystemPens.ControlDark, swatch)
             Dim text As String = String.Format("{0}, {1}, {2}", _selectedColor.R, _selectedColor.G, _selectedColor.B)
-            TextRenderer.DrawText(g, text, Font, swatch, If(_selectedColor.GetBrightness() > 0.5, Color.Black, Color.White),
+            TextRenderer.DrawText(g, text, Font, swatch, If(_selectedColor.GetBrightness() >= 0.5, Color.Black, Color.White),
                                   TextFormatFlags.HorizontalCenter Or TextFormatFlags.VerticalCenter)
             For c As Integer = 0 To Columns - 1
                 For r As Integer = 0 To Rows - 1

@@ -60,7 +60,9 @@ Namespace DControls
                 Dim state = g.Save()
                 g.TranslateTransform(0, Height)
                 g.RotateTransform(-90)
-                TextRenderer.DrawText(g, _verticalText, Font, New Rectangle(0, 0, Height, Math.Max(1, cx - 3)), ForeColor, TextFormatFlags.Left Or TextFormatFlags.VerticalCenter)
+                Using b As New SolidBrush(ForeColor), sf As New StringFormat With {.LineAlignment = StringAlignment.Center}
+                    g.DrawString(_verticalText, Font, b, New RectangleF(2, 0, Height - 4, Math.Max(1, cx - 3)), sf)
+                End Using
                 g.Restore(state)
             End If
             Dim y As Integer = CInt((1 - Math.Max(0, Math.Min(1, _value))) * Travel)
