@@ -152,7 +152,7 @@ Partial Public Class frmMain
                     ' No matching user record for the certificate GUID gives the limitation
                     ' message and no management window.
                     If AssetBuilderUser.User Is Nothing Then
-                        ShowMessageBox(LimitiationMessage1, LimitiationMessage2, MessageBoxButtons.OK, MessageBoxIcon.Error)
+                        ShowMessageBox(MSG_USER_NOT_REGISTERED, MSG_ERROR, MessageBoxButtons.OK, MessageBoxIcon.Error)
                     Else
 
                         ' Only users flagged active get the database management window.
@@ -387,7 +387,7 @@ Partial Public Class frmMain
         ' Items enabled by an earlier check stay enabled even if this check finds nothing. The
         ' message appears only when neither update is pending.
         If Not UpdateToolStripMenuItem.Visible Then
-            ShowMessageBox(NonFoundUpdateMessage1, NonFoundUpdateMessage2, MessageBoxButtons.OK, MessageBoxIcon.Information)
+            ShowMessageBox(MSG_NO_LIBRARY_UPDATE_AVAILABLE, MSG_NO_LIBRARY_UPDATE_TITLE, MessageBoxButtons.OK, MessageBoxIcon.Information)
             Return
         End If
 
@@ -482,7 +482,7 @@ Partial Public Class frmMain
                 End Select
             Else
 
-                If ShowMessageBox(AssetBuilderExitMessage1, AssetBuilderExitMessage2, MessageBoxButtons.YesNo, MessageBoxIcon.Question) <> Windows.Forms.DialogResult.Yes Then
+                If ShowMessageBox(MSG_DO_YOU_WANT_TO_CLOSE_DEPENCE, MSG_EXIT_DEPENCE, MessageBoxButtons.YesNo, MessageBoxIcon.Question) <> Windows.Forms.DialogResult.Yes Then
                     e.Cancel = True
                     Exit Sub
                 End If

@@ -293,7 +293,7 @@ Partial Public Class frmMain
     ''' </summary>
     Private Sub NewProjectToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles NewProjectToolStripMenuItem.Click
         If Not Session Is Nothing Then
-            If TLanguage.ShowMessage(MsgNew, MsgNewCaption, MessageBoxButtons.YesNo, MessageBoxIcon.Question) = System.Windows.Forms.DialogResult.Yes Then
+            If TLanguage.ShowMessage(MSG_DO_YOU_WANT_TO_CLOSE_PROJECT, MSG_CLOSE_PROJECT, MessageBoxButtons.YesNo, MessageBoxIcon.Question) = System.Windows.Forms.DialogResult.Yes Then
                 Me.CurrentScreenMode = CurrentScreen.ConstructionMode
 
                 Core.CloseSession()
@@ -313,7 +313,7 @@ Partial Public Class frmMain
     Private Sub OpenProjectToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles OpenProjectToolStripMenuItem.Click
 
         If Not Session Is Nothing Then
-            If TLanguage.ShowMessage(MsgNew, MsgNewCaption, MessageBoxButtons.YesNo, MessageBoxIcon.Question) = System.Windows.Forms.DialogResult.Yes Then
+            If TLanguage.ShowMessage(MSG_DO_YOU_WANT_TO_CLOSE_PROJECT, MSG_CLOSE_PROJECT, MessageBoxButtons.YesNo, MessageBoxIcon.Question) = System.Windows.Forms.DialogResult.Yes Then
                 Me.CurrentScreenMode = CurrentScreen.ConstructionMode
                 Core.CloseSession()
                 CreateSessionObject()
@@ -419,7 +419,7 @@ Partial Public Class frmMain
         ' stays open with its local file.
         If AssetManagementTools.UploadAssetAndUnlock(Database, New IO.FileInfo(m_LocalAssetFilename), Session.CurrentAsset.LibraryGUID, True) Then
             Rentelin.Cloud.DataBaseAction.AddHistoryEntry(Database, Session.CurrentAsset.LibraryGUID, l_HistoryEvent)
-            TLanguage.ShowMessage(MsgAssetUpLoad, MsgAssetUpLoadCaption, MessageBoxButtons.OK, MessageBoxIcon.Information)
+            TLanguage.ShowMessage(MSG_UPLOAD_ASSET_SUCCSESS, MSG_UPLOAD_ASSET_SUCCSESS_TITLE, MessageBoxButtons.OK, MessageBoxIcon.Information)
             Core.CloseSession()
             CreateSessionObject()
             MenueEnabled(False)
@@ -433,7 +433,7 @@ Partial Public Class frmMain
     ''' is reset before the session closes.
     ''' </summary>
     Private Sub DiscardMyChangesAndCloseAssetToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles DiscardMyChangesAndCloseAssetToolStripMenuItem.Click
-        If TLanguage.ShowMessage(MsgDiscard, MsgDiscardCaption, MessageBoxButtons.YesNo, MessageBoxIcon.Question) = System.Windows.Forms.DialogResult.Yes Then
+        If TLanguage.ShowMessage(MSG_DO_YOU_WANT_TO_DISCARD_CHANGES, MSG_DISCARD_CHANGED, MessageBoxButtons.YesNo, MessageBoxIcon.Question) = System.Windows.Forms.DialogResult.Yes Then
             Dim l_LocalAsset As New IO.FileInfo(m_LocalAssetFilename)
             If l_LocalAsset.Exists Then
                 l_LocalAsset.Delete()
@@ -528,7 +528,7 @@ Partial Public Class frmMain
         l_Atmo.BlurryCubemap = True
         Dim l_territoryfile As New IO.FileInfo(IO.Path.Combine(Folders.Path_EngineResources.FullName, "panorama_map.hdr"))
         If Not l_territoryfile.Exists Then
-            TLanguage.ShowMessage(MsgTerritoryNotfound, MsgBoxStyle.Critical, Nothing)
+            TLanguage.ShowMessage(MSG_ATMOSPHERE_NOT_FOUND, MsgBoxStyle.Critical, Nothing)
         Else
             l_Atmo.CustomMap_Selector = l_territoryfile.FullName
         End If
@@ -680,7 +680,7 @@ Partial Public Class frmMain
         l_Atmo.BlurryCubemap = True
         Dim l_territoryfile As New IO.FileInfo(IO.Path.Combine(Folders.Path_EngineResources.FullName, "panorama_map.hdr"))
         If Not l_territoryfile.Exists Then
-            TLanguage.ShowMessage(MsgTerritoryNotfound, MsgBoxStyle.Critical, Nothing)
+            TLanguage.ShowMessage(MSG_ATMOSPHERE_NOT_FOUND, MsgBoxStyle.Critical, Nothing)
         Else
             l_Atmo.CustomMap_Selector = l_territoryfile.FullName
         End If

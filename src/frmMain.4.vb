@@ -193,11 +193,11 @@ Partial Public Class frmMain
         Dim projs As List(Of V3D.Objects.TNullObject) = Session.Project.GetRootObjects
 
         If projs.Count = 0 Then
-            MessageBox.Show(MsgAssetSaveNoRoot, TextDepenceMsgBox, MessageBoxButtons.OK, MessageBoxIcon.Error)
+            MessageBox.Show(MSG_ERROR_NO_OBJECT_TO_SAVE, MSG_ERROR, MessageBoxButtons.OK, MessageBoxIcon.Error)
             AssetSavePreCheck = False
             Exit Function
         ElseIf projs.Count > 1 Then
-            MessageBox.Show(MsgAssetSaveManyRoot, TextDepenceMsgBox, MessageBoxButtons.OK, MessageBoxIcon.Error)
+            MessageBox.Show(MSG_ONE_ROOT_OBJECT_ERROR, MSG_ERROR, MessageBoxButtons.OK, MessageBoxIcon.Error)
             AssetSavePreCheck = False
             Exit Function
         Else

@@ -536,7 +536,7 @@ Partial Class frmMain
         '
         Me.CloseToolStripMenuItem.Name = "CloseToolStripMenuItem"
         Me.CloseToolStripMenuItem.Size = New System.Drawing.Size(303, 22)
-        Me.CloseToolStripMenuItem.Text = CloseApplicationText
+        Me.CloseToolStripMenuItem.Text = MSG_EXIT_DEPENCE
         '
         'FileAssetToolStripMenuItem
         '
@@ -662,7 +662,7 @@ Partial Class frmMain
         '
         Me.CloseToolStripMenuItem1.Name = "CloseToolStripMenuItem1"
         Me.CloseToolStripMenuItem1.Size = New System.Drawing.Size(264, 22)
-        Me.CloseToolStripMenuItem1.Text = CloseApplicationText
+        Me.CloseToolStripMenuItem1.Text = MSG_EXIT_DEPENCE
         '
         'EditToolStripMenuItem
         '

@@ -1,5 +1,5 @@
-' Stands in for the remaining members the gap list places in DControls (FourFramingShutters and two
-' unqualified members of unknown owner). Plain stand-ins.
+' Stands in for DControls' FourFramingShutters, the value that the framing shutter editor hands
+' back. Plain stand-in.
 Namespace DControls
 
     ''' <summary>The A and B values of four framing shutters, index 0 to 3.</summary>
@@ -8,17 +8,5 @@ Namespace DControls
         Public B(3) As Single
     End Class
 
-    Public Module DControlsTexts
-        ''' <summary>Text of the menu entries that close the program.</summary>
-        Public ReadOnly Property CloseApplicationText As String
-            Get
-                Return "Exit"
-            End Get
-        End Property
-
-        ''' <summary>Plain stand-in: there is no build version to set.</summary>
-        Public Sub SetBuildningVersion()
-        End Sub
-    End Module
 
 End Namespace
