@@ -324,9 +324,9 @@ Partial Public Class frmMain
 
     Private Sub Init()
         AddHandler TEvent.ResetToDefaultTool, AddressOf ResetToDefaultToolHandler
-        AddHandler TEvent.AfterSelectionChange, AddressOf AfterSelectionChangeHandler
+        AddHandler TEvent.AfterSelectionChange, AddressOf m_V3DEngine_SelectionChanged
 
-        AddHandler TEvent.ToolWasChanged, AddressOf SetModeAfterToolWasChangedHandler
+        AddHandler TEvent.ToolWasChanged, AddressOf ToolSelected
 
         AddHandler TEvent.AfterLoadProject, AddressOf Event_AfterLoadProject
 

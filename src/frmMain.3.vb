@@ -105,6 +105,13 @@ Partial Public Class frmMain
     End Sub
 
     ''' <summary>
+    ''' After a project is closed, an empty session, with its engine and no project, replaces it.
+    ''' </summary>
+    Private Sub CreateSessionObject()
+        Core.Session = New TSession
+    End Sub
+
+    ''' <summary>
     ''' Checks the one tool menu item whose Tag equals newTooltype and unchecks every other tool
     ''' item. Each tool item must carry its TToolType in Tag. Separators and other non-menu items
     ''' are skipped.
@@ -267,7 +274,7 @@ Partial Public Class frmMain
     ''' </summary>
     Private Sub SaveAsToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles SaveAsToolStripMenuItem.Click
         GUIActionControl.SaveProjectAs()
-        UpdateTitle()
+        SetCaption()
     End Sub
 
     ''' <summary>
@@ -277,7 +284,7 @@ Partial Public Class frmMain
     Private Sub SaveToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles SaveToolStripMenuItem.Click
 
         If TGlobal.IsFixtureBuilder Then
-            BackstageBar_Save_ItemClick(sender, e)
+            SaveAssetToolStripMenuItem_Click(sender, e)
             Exit Sub
         End If
 
@@ -306,7 +313,7 @@ Partial Public Class frmMain
 
         ' If no project is created, the open/save dialog is shown instead.
         If Not GUIActionControl.NewProject Then
-            ShowOpenSaveDialog()
+            InitBrowser()
         End If
     End Sub
 
@@ -326,7 +333,7 @@ Partial Public Class frmMain
         ' If no project is opened, the open/save dialog is shown again. The two legacy import
         ' items are hidden only after a project has been opened.
         If Not GUIActionControl.OpenProjectFromDialog Then
-            ShowOpenSaveDialog()
+            InitBrowser()
             Exit Sub
         Else
             ImportRealizzer1ProjectToolStripMenuItem.Visible = False
@@ -353,8 +360,8 @@ Partial Public Class frmMain
         Core.CloseSession()
         CreateSessionObject()
         MenueEnabled(False)
-        ShowOpenSaveDialog()
-        UpdateTitle()
+        InitBrowser()
+        SetCaption()
 
     End Sub
 
@@ -372,7 +379,7 @@ Partial Public Class frmMain
     End Sub
 
     ''' <summary>
-    ''' Each builder call below clears m_LocalAssetFilename, so the path must be set after it. The
+    ''' Each builder call below clears CurrentProjectPath, so the path must be set after it. The
     ''' extension follows the type: asset name "Spot" as a fixture gives "Spot.dfix" in the current
     ''' open assets folder. Other package types leave the filename as it was. DatabaseAsset must not
     ''' be Nothing here, even though the builders accept Nothing.
@@ -382,13 +389,13 @@ Partial Public Class frmMain
         Select Case AssetType
             Case PackageType.pFixture
                 NewFixtureAsset(DatabaseAsset)
-                m_LocalAssetFilename = IO.Path.Combine(Folders.Path_CurrentOpenAssets.FullName, DatabaseAsset.AssetName & ".dfix")
+                CurrentProjectPath = IO.Path.Combine(Folders.Path_CurrentOpenAssets.FullName, DatabaseAsset.AssetName & ".dfix")
             Case PackageType.pMaterial
                 NewMaterialAsset(DatabaseAsset)
-                m_LocalAssetFilename = IO.Path.Combine(Folders.Path_CurrentOpenAssets.FullName, DatabaseAsset.AssetName & ".dmat")
+                CurrentProjectPath = IO.Path.Combine(Folders.Path_CurrentOpenAssets.FullName, DatabaseAsset.AssetName & ".dmat")
             Case PackageType.p3dModel
                 NewModelAsset(DatabaseAsset)
-                m_LocalAssetFilename = IO.Path.Combine(Folders.Path_CurrentOpenAssets.FullName, DatabaseAsset.AssetName & ".dmod")
+                CurrentProjectPath = IO.Path.Combine(Folders.Path_CurrentOpenAssets.FullName, DatabaseAsset.AssetName & ".dmod")
         End Select
 
     End Sub
@@ -411,13 +418,13 @@ Partial Public Class frmMain
             Dim dlg As New dlgAddAssetHistory
             If dlg.ShowDialog(Me, l_HistoryEvent) <> System.Windows.Forms.DialogResult.OK Then Exit Sub
         End If
-        ' The local save runs first so the file at m_LocalAssetFilename is current before the
+        ' The local save runs first so the file at CurrentProjectPath is current before the
         ' database record is saved and the file is uploaded.
-        BackstageBar_Save_ItemClick(Nothing, New System.EventArgs)
+        SaveAssetToolStripMenuItem_Click(Nothing, New System.EventArgs)
         Rentelin.Cloud.DataBaseAction.SaveAsset(Database, Session.CurrentAsset)
         ' The history entry is added only when the upload succeeds. On failure the builder session
         ' stays open with its local file.
-        If AssetManagementTools.UploadAssetAndUnlock(Database, New IO.FileInfo(m_LocalAssetFilename), Session.CurrentAsset.LibraryGUID, True) Then
+        If AssetManagementTools.UploadAssetAndUnlock(Database, New IO.FileInfo(CurrentProjectPath), Session.CurrentAsset.LibraryGUID, True) Then
             Rentelin.Cloud.DataBaseAction.AddHistoryEntry(Database, Session.CurrentAsset.LibraryGUID, l_HistoryEvent)
             TLanguage.ShowMessage(MSG_UPLOAD_ASSET_SUCCSESS, MSG_UPLOAD_ASSET_SUCCSESS_TITLE, MessageBoxButtons.OK, MessageBoxIcon.Information)
             Core.CloseSession()
@@ -434,7 +441,7 @@ Partial Public Class frmMain
     ''' </summary>
     Private Sub DiscardMyChangesAndCloseAssetToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles DiscardMyChangesAndCloseAssetToolStripMenuItem.Click
         If TLanguage.ShowMessage(MSG_DO_YOU_WANT_TO_DISCARD_CHANGES, MSG_DISCARD_CHANGED, MessageBoxButtons.YesNo, MessageBoxIcon.Question) = System.Windows.Forms.DialogResult.Yes Then
-            Dim l_LocalAsset As New IO.FileInfo(m_LocalAssetFilename)
+            Dim l_LocalAsset As New IO.FileInfo(CurrentProjectPath)
             If l_LocalAsset.Exists Then
                 l_LocalAsset.Delete()
             End If
@@ -453,7 +460,7 @@ Partial Public Class frmMain
     ''' </summary>
     Public Sub NewFixtureAsset(DatabaseAsset As TDatabaseAsset)
         TCommand.CurrentProgress = "Create new Asset..."
-        m_LocalAssetFilename = ""
+        CurrentProjectPath = ""
         SetWaitDirectory()
         If Core.OpenSession(New IO.FileInfo(IO.Path.Combine(m_LatestOutputPath, "project.depence")), Core.SessionStartModes.FixtureBuilder) Then
             Dim l_Fixture As New TFixture
@@ -512,11 +519,11 @@ Partial Public Class frmMain
     ''' </summary>
     Public Sub MaterialBuilderChangeCurrentMatrial(newMat As IMaterial)
         CurrentMaterial = newMat
-        m_CylinderTest_1.Material = newMat
-        m_CylinderTest_2.Material = newMat
-        m_CylinderTest_3.Material = newMat
-        m_CylinderTest_4.Material = newMat
-        m_CylinderTest_5.Material = newMat
+        PreviewCube.Material = newMat
+        PreviewSphere.Material = newMat
+        PreviewRoundCube.Material = newMat
+        PreviewShaderBall.Material = newMat
+        PreviewPlane.Material = newMat
     End Sub
 
     ''' <summary>
@@ -584,56 +591,56 @@ Partial Public Class frmMain
 
         InitMaterialtestBackground()
 
-        m_CylinderTest_1 = CreateTestMeshFromObject(Session.V3DEngine.GeometryGenerator.CreateBox(200, 200, 200, False, False))
-        m_CylinderTest_1.Material = CurrentMaterial
-        Session.Project.AddBackgroundObject(m_CylinderTest_1)
-        m_CylinderTest_1.HardInvisible = True
+        PreviewCube = CreateTestMeshFromObject(Session.V3DEngine.GeometryGenerator.CreateBox(200, 200, 200, False, False))
+        PreviewCube.Material = CurrentMaterial
+        Session.Project.AddBackgroundObject(PreviewCube)
+        PreviewCube.HardInvisible = True
 
-        m_CylinderTest_2 = CreateTestMeshFromObject(Session.V3DEngine.GeometryGenerator.CreateSphere(100, 60, 60, False))
-        m_CylinderTest_2.Material = CurrentMaterial
-        Session.Project.AddBackgroundObject(m_CylinderTest_2)
-        m_CylinderTest_2.HardInvisible = True
+        PreviewSphere = CreateTestMeshFromObject(Session.V3DEngine.GeometryGenerator.CreateSphere(100, 60, 60, False))
+        PreviewSphere.Material = CurrentMaterial
+        Session.Project.AddBackgroundObject(PreviewSphere)
+        PreviewSphere.HardInvisible = True
 
-        m_CylinderTest_5 = CreateTestMeshFromObject(Session.V3DEngine.GeometryGenerator.CreatePlane(200, 200, Defines.TOrientation.Y))
-        m_CylinderTest_5.Material = CurrentMaterial
-        Session.Project.AddBackgroundObject(m_CylinderTest_5)
-        m_CylinderTest_5.HardInvisible = True
+        PreviewPlane = CreateTestMeshFromObject(Session.V3DEngine.GeometryGenerator.CreatePlane(200, 200, Defines.TOrientation.Y))
+        PreviewPlane.Material = CurrentMaterial
+        Session.Project.AddBackgroundObject(PreviewPlane)
+        PreviewPlane.HardInvisible = True
 
 
         Dim l_RoundCubeFile As New IO.FileInfo(IO.Path.Combine(Folders.Path_EngineResources.FullName, "RoundedCube.dmod"))
 
-        m_CylinderTest_3 = Add3DModelAsObject(l_RoundCubeFile)
+        PreviewRoundCube = Add3DModelAsObject(l_RoundCubeFile)
 
         ' Falls back to the box when RoundedCube.dmod cannot be loaded, so no preview slot is ever
         ' Nothing.
-        If m_CylinderTest_3 Is Nothing Then
-            m_CylinderTest_3 = m_CylinderTest_1
+        If PreviewRoundCube Is Nothing Then
+            PreviewRoundCube = PreviewCube
         Else
-            m_CylinderTest_3.HardInvisible = True
-            m_CylinderTest_3.Material = CurrentMaterial
+            PreviewRoundCube.HardInvisible = True
+            PreviewRoundCube.Material = CurrentMaterial
         End If
 
         Dim l_shadeRBallFile As New IO.FileInfo(IO.Path.Combine(Folders.Path_EngineResources.FullName, "ShaderBall.dmod"))
 
-        m_CylinderTest_4 = Add3DModelAsObject(l_shadeRBallFile)
+        PreviewShaderBall = Add3DModelAsObject(l_shadeRBallFile)
 
 
         ' Same fallback for ShaderBall.dmod. Only the loaded shader ball is moved down 100 units
         ' on Y.
-        If m_CylinderTest_4 Is Nothing Then
-            m_CylinderTest_4 = m_CylinderTest_1
+        If PreviewShaderBall Is Nothing Then
+            PreviewShaderBall = PreviewCube
         Else
-            m_CylinderTest_4.HardInvisible = True
-            m_CylinderTest_4.Position = New Vector3(0, -100, 0)
-            m_CylinderTest_4.Material = CurrentMaterial
+            PreviewShaderBall.HardInvisible = True
+            PreviewShaderBall.Position = New Vector3(0, -100, 0)
+            PreviewShaderBall.Material = CurrentMaterial
         End If
 
         ' The shader ball, or the box if it failed to load, is the first preview shown. The flag
         ' is raised only while it is made visible.
-        m_IgnoreNextModeChange = True
-        m_LastDisplayedObject = m_CylinderTest_4
-        m_LastDisplayedObject.HardInvisible = False
-        m_IgnoreNextModeChange = False
+        PreviewModelLocked = True
+        CurrentPreviewModel = PreviewShaderBall
+        CurrentPreviewModel.HardInvisible = False
+        PreviewModelLocked = False
 
 
         Dim l_TestHumanFile As New IO.FileInfo(IO.Path.Combine(Folders.Path_EngineResources.FullName, "male.dmod"))
@@ -648,7 +655,7 @@ Partial Public Class frmMain
         ' object.
         Session.Project.SelectionManager.Selection_Clear(Me, False)
 
-        Session.Project.SelectionManager.Selection_Add(Me, m_LastDisplayedObject, True)
+        Session.Project.SelectionManager.Selection_Add(Me, CurrentPreviewModel, True)
 
         ' World matrices are rebuilt after the position change above.
         Session.Project.UpdateAllWorldMatrix()
@@ -687,16 +694,16 @@ Partial Public Class frmMain
         l_Atmo.SunAzimut = 90
         l_Atmo.AtmosphereWasChanged = True
         Session.Project.AddBackgroundObject(l_Atmo)
-        m_ModellingTestAtmo = l_Atmo
-        ' The test atmosphere starts hidden and stays reachable through m_ModellingTestAtmo.
-        m_ModellingTestAtmo.HardInvisible = True
+        CurrentAtmosphere = l_Atmo
+        ' The test atmosphere starts hidden and stays reachable through CurrentAtmosphere.
+        CurrentAtmosphere.HardInvisible = True
     End Sub
 
     Public Sub NewMaterialAsset(DatabaseAsset As TDatabaseAsset)
 
         TCommand.CurrentProgress = "Create new Asset..."
 
-        m_LocalAssetFilename = ""
+        CurrentProjectPath = ""
 
         SetWaitDirectory()
 

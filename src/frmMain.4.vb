@@ -24,24 +24,24 @@ Partial Public Class frmMain
     Public Sub NewModelAsset(DatabaseAsset As TDatabaseAsset)
         TCommand.CurrentProgress = "Create new Asset..."
         CurrentProjectPath = ""
-        LoadProjectOrCreate()
+        SetWaitDirectory()
 
 
-        If OpenSession(New IO.FileInfo(IO.Path.Combine(ProjectWorkPath, "project.depence")), Core.SessionStartModes.ModelBuilder) Then
+        If OpenSession(New IO.FileInfo(IO.Path.Combine(m_LatestOutputPath, "project.depence")), Core.SessionStartModes.ModelBuilder) Then
             Core.Session.CurrentAssetPackageInfo = New V3D.PackageInfo
             Core.Session.CurrentAssetPackageInfo.PackageType = V3D.PackageType.Model
             If DatabaseAsset IsNot Nothing Then
                 Core.Session.CurrentAssetPackageInfo.AssetName = DatabaseAsset.AssetName
             End If
             Core.Session.CurrentAsset = DatabaseAsset
-            ModelBuilder_Init()
+            InitModelTest()
             ' Listeners are notified only after ModelBuilder_Init, so they see the initialised
             ' builder.
             TEvent.Raise_AfterLoadProject(Core.Session.Project)
             TEvent.Raise_AfterSelectionChange(Me)
             CurrentScreenMode = CurrentScreen.ModelMode
 
-            SetWorkSpaceSelection()
+            swf_RestoreLayout()
             BarPanel_FixBuilder.Visible = False
             BarPanel_Main.Visible = False
             BarPanel_MaterialBuilder.Visible = False
@@ -54,7 +54,7 @@ Partial Public Class frmMain
             ' Reset last, so none of the setup steps can be undone.
             UndoRedo.UndoManager.Reset()
         Else
-            MsgBox("Error on open Project " & ProjectWorkPath)
+            MsgBox("Error on open Project " & m_LatestOutputPath)
         End If
     End Sub
 
@@ -110,14 +110,14 @@ Partial Public Class frmMain
         DockPanel1.BringToFront()
 
         ' Clearing the path before LoadProjectOrCreate makes it use the work project under
-        ' ProjectWorkPath. The old session is closed before the new one opens in the chosen
+        ' m_LatestOutputPath. The old session is closed before the new one opens in the chosen
         ' builder mode.
         CurrentProjectPath = ""
-        LoadProjectOrCreate()
+        SetWaitDirectory()
         CloseSession()
 
-        If Not OpenSession(New IO.FileInfo(IO.Path.Combine(ProjectWorkPath, "project.depence")), ImportType) Then
-            MsgBox("Error on open Project " & ProjectWorkPath)
+        If Not OpenSession(New IO.FileInfo(IO.Path.Combine(m_LatestOutputPath, "project.depence")), ImportType) Then
+            MsgBox("Error on open Project " & m_LatestOutputPath)
         End If
 
         ' Assigned before loading, so the builder init code already sees which database asset, if
@@ -126,14 +126,14 @@ Partial Public Class frmMain
 
         If CurrentScreenMode = CurrentScreen.BuilderMode Then
             GUIAction3D.FixtureBuilder_LoadFixture(fi)
-            FixtureBuilderInit()
+            InitModelTest()
             CurrentProjectPath = fi.FullName
         End If
 
         ' Model mode initialises the builder first and then loads the file. Fixture mode loads
         ' first and then initialises.
         If CurrentScreenMode = CurrentScreen.ModelMode Then
-            ModelBuilder_Init()
+            InitModelTest()
             GUIAction3D.FixtureBuilder_LoadFixture(fi)
             CurrentProjectPath = fi.FullName
         End If
@@ -141,7 +141,7 @@ Partial Public Class frmMain
         If CurrentScreenMode = CurrentScreen.MaterialMode Then
             Dim p As New TPackageFile(Session.V3DEngine)
             CurrentMaterial = p.ImportMaterialFromPackage(fi)
-            MaterialBuilder_Init()
+            InitMaterialtest()
             CurrentProjectPath = fi.FullName
         End If
 
@@ -153,7 +153,7 @@ Partial Public Class frmMain
         TEvent.Raise_AfterSelectionChange(Me)
 
         Me.Cursor = Cursors.Default
-        SetWorkSpaceSelection()
+        swf_RestoreLayout()
         ' The undo history is cleared after loading, so the load itself cannot be undone.
         UndoRedo.UndoManager.Reset()
 
@@ -288,6 +288,13 @@ Partial Public Class frmMain
     ''' Closes the session. If a builder team user is logged in, it also logs out, disables the
     ''' menus and reopens the database management window.
     ''' </summary>
+    ''' <summary>
+    ''' Signs the builder's team user out; the database window signs in again from the certificate.
+    ''' </summary>
+    Private Sub AssetBuilderTeamLogout()
+        AssetBuilderUser.User = Nothing
+    End Sub
+
     Private Sub CloseAssetToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles CloseAssetToolStripMenuItem.Click
         CloseSession()
         If AssetBuilderUser IsNot Nothing AndAlso AssetBuilderUser.User IsNot Nothing Then
@@ -438,6 +445,17 @@ Partial Public Class frmMain
         Session.Project.SelectionManager.Selection_Clear(Me, False)
         Session.Project.SelectionManager.Selection_Add(Me, CurrentPreviewModel, True)
         Session.Project.UpdateSortLists()
+    End Sub
+
+    ''' <summary>
+    ''' Adds the fixture builder's commands (template builder, hot track, fixture to moving head)
+    ''' to its tool bar, once.
+    ''' </summary>
+    Private Sub CreateRibbonMenu_Fixturebuilder()
+        If ToolStrip2.Items.ContainsKey("btnTemplateBuilder") Then Return
+        ToolStrip2.Items.Add(New ToolStripButton(Translator.GetTranslation("Template Builder"), Nothing, Sub(s, e) Toolstrip_FixBuilder_ButtonClick(s, Nothing), "btnTemplateBuilder"))
+        ToolStrip2.Items.Add(New ToolStripButton(Translator.GetTranslation("Hot Track"), Nothing, Sub(s, e) Toolstrip_FixBuilder_HotTrack(s, Nothing), "btnHotTrack"))
+        ToolStrip2.Items.Add(New ToolStripButton(Translator.GetTranslation("Fixture to Moving Head"), Nothing, Sub(s, e) Toolstrip_FixBuilder_FixtureToMovingHead(s, Nothing), "btnFixtureToMovingHead"))
     End Sub
 
     Private Sub Toolstrip_FixBuilder_ButtonClick(sender As Object, e As ItemClickEventArgs)

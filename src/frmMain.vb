@@ -68,7 +68,7 @@ Partial Public Class frmMain
   ''' DirectoryInfo caches Exists and the timestamps from its first query. Call Refresh after the
   ''' directory is created, moved or deleted, or those properties keep reporting the old state.
   ''' </summary>
-  Dim diProjectDirectory As DirectoryInfo
+  Dim DirectoryProjectPath As DirectoryInfo
 
   Private _lastModel As V3D.Objects.T3DModel
 
@@ -83,13 +83,19 @@ Partial Public Class frmMain
   ''' Each preview model starts as Nothing and stays so until created. Check for Nothing before
   ''' dereferencing one of them.
   ''' </summary>
-  Dim StandardMatball As V3D.Objects.T3DModel
-  Dim StandardRoundCube As V3D.Objects.T3DModel
-  Dim StandardCube As V3D.Objects.T3DModel
-  Dim StandardSphere As V3D.Objects.T3DModel
-  Dim StandardPlane As V3D.Objects.T3DModel
+  Dim PreviewShaderBall As V3D.Objects.T3DModel
+  Dim PreviewRoundCube As V3D.Objects.T3DModel
+  Dim PreviewCube As V3D.Objects.T3DModel
+  Dim PreviewSphere As V3D.Objects.T3DModel
+  Dim PreviewPlane As V3D.Objects.T3DModel
   Dim AssetMaterialball As V3D.Objects.T3DModel
   Dim CurrentAtmosphere As V3D.Objects.TAtmosphere
+  Dim CurrentPreviewModel As V3D.Objects.T3DModel
+  Dim PreviewModelLocked As Boolean
+  Dim m_HumanTest As V3D.Objects.T3DModel
+  Dim m_TestFloor As V3D.Objects.T3DCube
+  Dim m_LatestOutputPath As String
+  Dim CurrentProjectPath As String = ""
 
   Private TrussView As V3D.Objects.T3DModel
 
