@@ -59,9 +59,9 @@ Partial Class frmAddObjects
         Me.Label2.AutoSize = True
         Me.Label2.Location = New System.Drawing.Point(12, 42)
         Me.Label2.Name = "Label2"
-        Me.Label2.Size = New System.Drawing.Size(66, 13)
+        Me.Label2.Size = New System.Drawing.Size(42, 13)
         Me.Label2.TabIndex = 2
-        Me.Label2.Text = "Offset (m):"
+        Me.Label2.Text = "Offset:"
         '
         'InputLabel_0
         '

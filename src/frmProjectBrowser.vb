@@ -22,7 +22,11 @@ Public Class frmProjectBrowser
 
     Private Sub AfterLoadProject(sender As Object)
         If IsDisposed Then Exit Sub
-        Hide()
+        If InvokeRequired Then
+            BeginInvoke(New MethodInvoker(AddressOf Hide))
+        Else
+            Hide()
+        End If
     End Sub
 
     Private Sub frmProjectBrowser_FormClosed(sender As Object, e As FormClosedEventArgs) Handles Me.FormClosed
