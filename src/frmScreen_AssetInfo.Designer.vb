@@ -1,0 +1,55 @@
+<Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
+Partial Class frmScreen_AssetInfo
+    Inherits WeifenLuo.WinFormsUI.Docking.DockContent
+
+    'Form overrides dispose to clean up the component list.
+    <System.Diagnostics.DebuggerNonUserCode()> _
+    Protected Overrides Sub Dispose(ByVal disposing As Boolean)
+        Try
+            If disposing AndAlso components IsNot Nothing Then
+                components.Dispose()
+            End If
+        Finally
+            MyBase.Dispose(disposing)
+        End Try
+    End Sub
+
+    'Required by the Windows Form Designer
+    Private components As System.ComponentModel.IContainer
+
+    'NOTE: The following procedure is required by the Windows Form Designer
+    'It can be modified using the Windows Form Designer.  
+    'Do not modify it using the code editor.
+    <System.Diagnostics.DebuggerStepThrough()> _
+    Private Sub InitializeComponent()
+        Me.pgInfo = New System.Windows.Forms.PropertyGrid()
+        Me.SuspendLayout()
+        '
+        'pgInfo
+        '
+        Me.pgInfo.Dock = System.Windows.Forms.DockStyle.Fill
+        Me.pgInfo.HelpVisible = False
+        Me.pgInfo.Location = New System.Drawing.Point(0, 0)
+        Me.pgInfo.Name = "pgInfo"
+        Me.pgInfo.PropertySort = System.Windows.Forms.PropertySort.Alphabetical
+        Me.pgInfo.Size = New System.Drawing.Size(300, 300)
+        Me.pgInfo.TabIndex = 0
+        Me.pgInfo.ToolbarVisible = False
+        '
+        'frmScreen_AssetInfo
+        '
+        Me.AutoScaleDimensions = New System.Drawing.SizeF(6.0!, 13.0!)
+        Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
+        Me.ClientSize = New System.Drawing.Size(300, 300)
+        Me.Controls.Add(Me.pgInfo)
+        Me.DockAreas = CType((WeifenLuo.WinFormsUI.Docking.DockAreas.Float Or WeifenLuo.WinFormsUI.Docking.DockAreas.Document), WeifenLuo.WinFormsUI.Docking.DockAreas)
+        Me.Font = New System.Drawing.Font("Microsoft Sans Serif", 8.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.HideOnClose = True
+        Me.Name = "frmScreen_AssetInfo"
+        Me.Text = "Asset Info"
+        Me.ResumeLayout(False)
+
+    End Sub
+
+    Friend WithEvents pgInfo As System.Windows.Forms.PropertyGrid
+End Class
