@@ -91,7 +91,7 @@ Namespace V3D
         Inherits Global.V3D.TBaseBlock
     End Class
     Partial Public Class TBlock_WithScene
-        Inherits Global.V3D.TBaseBlock
+        Inherits Global.V3D.TBlock_Scene
     End Class
     Partial Public Class TBlockProperties_SceneFadeDelay
     End Class
@@ -172,8 +172,10 @@ Namespace V3D
     Partial Public Class TFeatureMode
     End Class
     Partial Public Class TFixtureFunction
-        Partial Public Class ChannelPrioritys
-        End Class
+        Public Enum ChannelPrioritys
+            HTP
+            LTP
+        End Enum
     End Class
     Partial Public Class TFixtureGroupItem
     End Class
@@ -316,9 +318,10 @@ Namespace V3D
     Partial Public Class TTimeLineInformation
     End Class
     Partial Public Class TTrack_AnyScene
-        Inherits Global.V3D.TBaseTrack
+        Inherits Global.V3D.TTrack_BaseTrackWithScenes
     End Class
     Partial Public Class TTrack_Audio
+        Inherits Global.V3D.TBaseTrack
     End Class
     Partial Public Class TTrack_BaseKeyFrame
         Inherits Global.V3D.TBaseTrack
@@ -327,14 +330,16 @@ Namespace V3D
         Inherits Global.V3D.TBaseTrack
     End Class
     Partial Public Class TTrack_FixtureGroup
-        Inherits Global.V3D.TBaseTrack
+        Inherits Global.V3D.TTrack_BaseTrackWithScenes
     End Class
     Partial Public Class TTrack_Function
-        Inherits Global.V3D.TBaseTrack
+        Inherits Global.V3D.TTrack_BaseTrackWithScenes
     End Class
     Partial Public Class TTrack_KeyframeObject
+        Inherits Global.V3D.TBaseTrack
     End Class
     Partial Public Class TTrack_KeyframeProperty
+        Inherits Global.V3D.TBaseTrack
     End Class
     Partial Public Class TTrack_MasterChase
         Inherits Global.V3D.TBaseTrack
@@ -343,12 +348,13 @@ Namespace V3D
         Inherits Global.V3D.TBaseTrack
     End Class
     Partial Public Class TTrack_Parameter
-        Inherits Global.V3D.TBaseTrack
+        Inherits Global.V3D.TTrack_BaseTrackWithScenes
     End Class
     Partial Public Class TTrack_Scenes
-        Inherits Global.V3D.TBaseTrack
+        Inherits Global.V3D.TTrack_BaseTrackWithScenes
     End Class
     Partial Public Class TTrack_Video
+        Inherits Global.V3D.TBaseTrack
     End Class
     Partial Public Class TVirtualMaster
     End Class
@@ -356,25 +362,34 @@ End Namespace
 
 Namespace V3D.Features
     Partial Public Class TFeature_Amber
+        Inherits Global.V3D.TBaseFeature
     End Class
     Partial Public Class TFeature_Blue
+        Inherits Global.V3D.TBaseFeature
     End Class
     Partial Public Class TFeature_Cyan
+        Inherits Global.V3D.TBaseFeature
     End Class
     Partial Public Class TFeature_Green
+        Inherits Global.V3D.TBaseFeature
     End Class
     Partial Public Class TFeature_Magenta
+        Inherits Global.V3D.TBaseFeature
     End Class
     Partial Public Class TFeature_PumpPower
+        Inherits Global.V3D.TBaseFeature
     End Class
     Partial Public Class TFeature_Red
+        Inherits Global.V3D.TBaseFeature
     End Class
     Partial Public Class TFeature_WheelSlotSelect
         Inherits Global.V3D.TBaseFeature
     End Class
     Partial Public Class TFeature_White
+        Inherits Global.V3D.TBaseFeature
     End Class
     Partial Public Class TFeature_Yellow
+        Inherits Global.V3D.TBaseFeature
     End Class
 End Namespace
 
