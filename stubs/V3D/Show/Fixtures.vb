@@ -336,7 +336,7 @@ Namespace V3D
 
         Public Property Fixture As TFixture
         Public Property Name As String = "Mode"
-        Public Property GUID As Guid = Guid.NewGuid
+        Public Property GUID As String = System.Guid.NewGuid.ToString
 
         Public ReadOnly Property DataSources As List(Of TSource_DMX)
             Get

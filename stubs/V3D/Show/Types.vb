@@ -57,11 +57,11 @@ Namespace V3D
     Partial Public Class TBaseShowPlayerHardware
         Inherits Global.Globals.TBaseShowTime
         Public Enum ShowPlayerTypes
-            LiveController
-            Virtual
-            VizKey
-            vNano
-            vServer
+            <System.ComponentModel.Description("Live Controller")> LiveController
+            <System.ComponentModel.Description("Virtual Show Player")> Virtual
+            <System.ComponentModel.Description("VizKey")> VizKey
+            <System.ComponentModel.Description("vNano")> vNano
+            <System.ComponentModel.Description("vServer")> vServer
         End Enum
     End Class
     Partial Public Class TBaseTrack
@@ -277,6 +277,7 @@ Namespace V3D
     Partial Public Class TSchematic_Page
     End Class
     Partial Public Class TSchematic_TextObject
+        Inherits Global.V3D.TSchematic_BaseObject
     End Class
     Partial Public Class TScript
     End Class
