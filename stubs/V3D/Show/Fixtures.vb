@@ -208,9 +208,22 @@ Namespace V3D
             Return bmp
         End Function
 
+        ''' <summary>The source's current output as the feature's logical value with its unit.</summary>
+        Public Function GetWorldValue() As TFeatureWorldValue
+            Dim raw As Single = If(Source Is Nothing, 0, Source.Value_Output_PreSimulation)
+            Dim v As Single = Conv_FeatureValue_To_LogicalValue(Conv_RAW_To_FeatureValue(raw))
+            Return New TFeatureWorldValue With {.Value = v, .WorldValue = Math.Round(v, 1).ToString & Logical_Unit}
+        End Function
+
         Public Overrides Function ToString() As String
             Return Text
         End Function
+    End Class
+
+    ''' <summary>A feature value in the feature's own unit.</summary>
+    Public Class TFeatureWorldValue
+        Public Property Value As Single
+        Public Property WorldValue As String = ""
     End Class
 
     Partial Public Class TFeature_RAW

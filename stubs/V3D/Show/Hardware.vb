@@ -26,9 +26,9 @@ Namespace V3D
         Public Property DeviceLongName As String = ""
         Public Property MuteOutput As Boolean
         Public Overridable ReadOnly Property DeviceType As String = "Show Player"
-        Public ReadOnly Property DeviceVersion As String = ""
-        Public ReadOnly Property DeviceLabel As String = ""
-        Public ReadOnly Property SerialNumber As String = ""
+        Public Property DeviceVersion As String = ""
+        Public Property DeviceLabel As String = ""
+        Public Property SerialNumber As String = ""
 
         ''' <summary>True for hardware that is reached over the network; the virtual player is not.</summary>
         Public Overridable ReadOnly Property ConnectableDevice As Boolean
@@ -419,7 +419,7 @@ Namespace V3D
     ''' <summary>A report template for the fixture list export.</summary>
     Partial Public Class TReport_FixtureList
         Public Property Name As String = "Fixture List"
-        Public Property GetTemplateFilename As String = ""
+        Public Property GetTemplateFilename As IO.FileInfo
     End Class
 
 #End Region
