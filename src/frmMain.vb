@@ -47,18 +47,6 @@ Partial Public Class frmMain
   <LocalizedField()> Const MSG_DO_YOU_WANT_TO_CLOSE_DEPENCE = "Do you want close Depence² ?"
 
   ''' <summary>
-  ''' Members take values in declaration order: Data = 0, FixtureBuilder = 1, ModelBuilder = 2,
-  ''' MaterialBuilder = 3. Add new screens at the end so existing members keep their numbers
-  ''' wherever the enum is converted to an integer.
-  ''' </summary>
-  Enum CurrentScreen
-    Data
-    FixtureBuilder
-    ModelBuilder
-    MaterialBuilder
-  End Enum
-
-  ''' <summary>
   ''' Until assigned, this field holds the enum default 0, which reads as Data.
   ''' </summary>
   Private _currScreen As CurrentScreen
@@ -80,7 +68,7 @@ Partial Public Class frmMain
   ''' DirectoryInfo caches Exists and the timestamps from its first query. Call Refresh after the
   ''' directory is created, moved or deleted, or those properties keep reporting the old state.
   ''' </summary>
-  Dim diProjectDirectory As DirectoryInfo
+  Dim DirectoryProjectPath As DirectoryInfo
 
   Private _lastModel As V3D.Objects.T3DModel
 
@@ -95,13 +83,19 @@ Partial Public Class frmMain
   ''' Each preview model starts as Nothing and stays so until created. Check for Nothing before
   ''' dereferencing one of them.
   ''' </summary>
-  Dim StandardMatball As V3D.Objects.T3DModel
-  Dim StandardRoundCube As V3D.Objects.T3DModel
-  Dim StandardCube As V3D.Objects.T3DModel
-  Dim StandardSphere As V3D.Objects.T3DModel
-  Dim StandardPlane As V3D.Objects.T3DModel
+  Dim PreviewShaderBall As V3D.Objects.T3DModel
+  Dim PreviewRoundCube As V3D.Objects.T3DModel
+  Dim PreviewCube As V3D.Objects.T3DModel
+  Dim PreviewSphere As V3D.Objects.T3DModel
+  Dim PreviewPlane As V3D.Objects.T3DModel
   Dim AssetMaterialball As V3D.Objects.T3DModel
   Dim CurrentAtmosphere As V3D.Objects.TAtmosphere
+  Dim CurrentPreviewModel As V3D.Objects.T3DModel
+  Dim PreviewModelLocked As Boolean
+  Dim m_HumanTest As V3D.Objects.T3DModel
+  Dim m_TestFloor As V3D.Objects.T3DCube
+  Dim m_LatestOutputPath As String
+  Dim CurrentProjectPath As String = ""
 
   Private TrussView As V3D.Objects.T3DModel
 
