@@ -117,13 +117,21 @@ Namespace V3D
     Partial Public Interface IHardwareManager
         ReadOnly Property CurrentDevice As TBaseShowPlayerHardware
         Sub SetCurrentDevice(device As TBaseShowPlayerHardware)
+        Sub Save(folder As IO.DirectoryInfo)
+        Sub Load(folder As IO.DirectoryInfo)
+        Function MissingModulesCount() As Integer
     End Interface
 
-    ''' <summary>Holds the project's current show player.</summary>
+    ''' <summary>Holds the project's current show player and keeps its type and name in Controller.xml.</summary>
     Public Class THardwareManager
         Implements IHardwareManager
 
+        Private ReadOnly _project As TProject
         Private _device As TBaseShowPlayerHardware
+
+        Public Sub New(project As TProject)
+            _project = project
+        End Sub
 
         Public ReadOnly Property CurrentDevice As TBaseShowPlayerHardware Implements IHardwareManager.CurrentDevice
             Get
@@ -134,6 +142,39 @@ Namespace V3D
         Public Sub SetCurrentDevice(device As TBaseShowPlayerHardware) Implements IHardwareManager.SetCurrentDevice
             _device = device
         End Sub
+
+        Public Sub Save(folder As IO.DirectoryInfo) Implements IHardwareManager.Save
+            Dim doc As New Xml.XmlDocument
+            Dim root As Xml.XmlElement = doc.CreateElement("Controller")
+            doc.AppendChild(root)
+            If _device IsNot Nothing Then
+                root.SetAttribute("Type", _device.GetType.FullName)
+                root.SetAttribute("Name", _device.Name)
+            End If
+            doc.Save(IO.Path.Combine(folder.FullName, "Controller.xml"))
+        End Sub
+
+        Public Sub Load(folder As IO.DirectoryInfo) Implements IHardwareManager.Load
+            _device = Nothing
+            Dim file As String = IO.Path.Combine(folder.FullName, "Controller.xml")
+            If Not IO.File.Exists(file) Then Return
+            Dim doc As New Xml.XmlDocument
+            doc.Load(file)
+            Dim t As Type = GetType(TBaseShowPlayerHardware).Assembly.GetType(doc.DocumentElement.GetAttribute("Type"))
+            If t Is Nothing OrElse Not t.IsSubclassOf(GetType(TBaseShowPlayerHardware)) Then Return
+            _device = CType(Activator.CreateInstance(t, _project), TBaseShowPlayerHardware)
+            _device.Name = doc.DocumentElement.GetAttribute("Name")
+        End Sub
+
+        ''' <summary>The licence modules the loaded device needs; every device but the virtual one and VizKey needs Device_Depence2, which is never licensed here.</summary>
+        Public Function MissingModulesCount() As Integer Implements IHardwareManager.MissingModulesCount
+            If _device Is Nothing OrElse TypeOf _device Is TShowPlayer_Virtual OrElse TypeOf _device Is TShowPlayer_VizKey Then Return 0
+            Try
+                Return Convert.ToInt32([Enum].Parse(GetType(Globals.Modules), "Device_Depence2"))
+            Catch ex As ArgumentException
+                Return 1
+            End Try
+        End Function
     End Class
 
     Partial Public Interface IHardwareEditorControl

@@ -43,6 +43,7 @@ Namespace V3D
         Inherits Global.V3D.TBasePositionObjectTracker
     End Class
     Partial Public Class TAutoTrigger
+        Inherits Global.V3D.Objects.TNullObject
     End Class
     Partial Public Class TBaseBlock
     End Class
@@ -152,6 +153,7 @@ Namespace V3D
     Partial Public Class TConnectionDebug
     End Class
     Partial Public Class TDeskDough
+        Inherits Global.V3D.Objects.TNullObject
     End Class
     Partial Public Class TFadeCommand
     End Class
@@ -193,6 +195,7 @@ Namespace V3D
     Partial Public Class TFXColorGardient
     End Class
     Partial Public Class TFXController
+        Inherits Global.V3D.Objects.TNullObject
     End Class
     Partial Public Class TFXNothing
         Inherits Global.V3D.TFXBase
@@ -206,6 +209,7 @@ Namespace V3D
         Inherits Global.V3D.TBaseGroup
     End Class
     Partial Public Class TInternalLaserDevice
+        Inherits Global.V3D.Objects.TNullObject
     End Class
     Partial Public Class TKeyPoint
     End Class
@@ -239,6 +243,7 @@ Namespace V3D
     Partial Public Class TPlayListItem
     End Class
     Partial Public Class TPositionObject
+        Inherits Global.V3D.Objects.TNullObject
     End Class
     Partial Public Class TPositionProtocol
     End Class
