@@ -54,7 +54,12 @@ Namespace V3D
         Public Property LoopState As Boolean
         Public Property LeftLocator As Double
         Public Property RightLocator As Double
-        Public Property GetState As SequencePlayStates = SequencePlayStates.stopped
+        ''' <summary>Nothing plays here, so the sequence is always stopped.</summary>
+        Public ReadOnly Property GetState As SequencePlayStates
+            Get
+                Return SequencePlayStates.stopped
+            End Get
+        End Property
 
         ''' <summary>The end of the last block, at least 60 seconds.</summary>
         Public ReadOnly Property SequenceLenght As Double
@@ -130,23 +135,126 @@ Namespace V3D
         Public Sub DeleteStreamFiles()
         End Sub
 
+        ''' <summary>Writes the sequence, its tracks and their blocks (their plain settings) under the node.</summary>
         Public Sub ToXML(node As Xml.XmlNode)
             Dim doc As Xml.XmlDocument = If(TypeOf node Is Xml.XmlDocument, CType(node, Xml.XmlDocument), node.OwnerDocument)
             Dim e As Xml.XmlElement = doc.CreateElement("Sequence")
-            e.SetAttribute("Name", Name)
-            e.SetAttribute("LoopState", LoopState.ToString)
+            Dim self As Object = Me
+            Try
+                e.SetAttribute("GUID", self.GUID.ToString)
+            Catch ex As MissingMemberException
+            End Try
             e.SetAttribute("SongPosition", _songPosition.ToString(Globalization.CultureInfo.InvariantCulture))
+            ShowXml.WriteProperties(e, Me)
+            For Each t As TBaseTrack In _tracks
+                e.AppendChild(ShowXml.WriteTrack(doc, t))
+            Next
             node.AppendChild(e)
         End Sub
 
         Public Sub FromXML(node As Xml.XmlNode)
-            Dim e As Xml.XmlNode = If(node.Name = "Sequence", node, node.SelectSingleNode("Sequence"))
-            If e Is Nothing OrElse e.Attributes Is Nothing Then Return
-            If e.Attributes("Name") IsNot Nothing Then Name = e.Attributes("Name").Value
-            If e.Attributes("LoopState") IsNot Nothing Then LoopState = CBool(e.Attributes("LoopState").Value)
-            If e.Attributes("SongPosition") IsNot Nothing Then _songPosition = Double.Parse(e.Attributes("SongPosition").Value, Globalization.CultureInfo.InvariantCulture)
+            Dim e As Xml.XmlElement = TryCast(If(node.Name = "Sequence", node, node.SelectSingleNode("Sequence")), Xml.XmlElement)
+            If e Is Nothing Then Return
+            If e.HasAttribute("GUID") Then
+                Try
+                    Dim self As Object = Me
+                    self.GUID = New Guid(e.GetAttribute("GUID"))
+                Catch ex As Exception
+                End Try
+            End If
+            If e.HasAttribute("SongPosition") Then _songPosition = Double.Parse(e.GetAttribute("SongPosition"), Globalization.CultureInfo.InvariantCulture)
+            ShowXml.ReadProperties(e, Me)
+            _tracks.Clear()
+            For Each te As Xml.XmlElement In e.SelectNodes("Track")
+                Dim t As TBaseTrack = ShowXml.ReadTrack(te, Me)
+                If t IsNot Nothing Then _tracks.Add(t)
+            Next
         End Sub
     End Class
+
+    ''' <summary>Writes and reads tracks and blocks as elements holding their plain read/write properties.</summary>
+    Friend Module ShowXml
+        Private Function IsPlain(t As Type) As Boolean
+            Return t.IsPrimitive OrElse t.IsEnum OrElse t Is GetType(String) OrElse t Is GetType(Guid) OrElse t Is GetType(Double) OrElse t Is GetType(Decimal)
+        End Function
+
+        Friend Sub WriteProperties(e As Xml.XmlElement, o As Object)
+            For Each p As Reflection.PropertyInfo In o.GetType.GetProperties()
+                If Not p.CanRead OrElse Not p.CanWrite OrElse p.GetIndexParameters.Length > 0 OrElse Not IsPlain(p.PropertyType) Then Continue For
+                Dim v As Object = p.GetValue(o, Nothing)
+                If v IsNot Nothing Then e.SetAttribute(p.Name, Convert.ToString(v, Globalization.CultureInfo.InvariantCulture))
+            Next
+        End Sub
+
+        Friend Sub ReadProperties(e As Xml.XmlElement, o As Object)
+            For Each p As Reflection.PropertyInfo In o.GetType.GetProperties()
+                If Not p.CanWrite OrElse p.GetIndexParameters.Length > 0 OrElse Not IsPlain(p.PropertyType) OrElse Not e.HasAttribute(p.Name) Then Continue For
+                Dim s As String = e.GetAttribute(p.Name)
+                Try
+                    Dim v As Object
+                    If p.PropertyType.IsEnum Then
+                        v = [Enum].Parse(p.PropertyType, s)
+                    ElseIf p.PropertyType Is GetType(Guid) Then
+                        v = New Guid(s)
+                    Else
+                        v = Convert.ChangeType(s, p.PropertyType, Globalization.CultureInfo.InvariantCulture)
+                    End If
+                    p.SetValue(o, v, Nothing)
+                Catch ex As Exception
+                End Try
+            Next
+        End Sub
+
+        Friend Function WriteTrack(doc As Xml.XmlDocument, t As TBaseTrack) As Xml.XmlElement
+            Dim e As Xml.XmlElement = doc.CreateElement("Track")
+            e.SetAttribute("Type", t.GetType.FullName)
+            WriteProperties(e, t)
+            For Each b As TBaseBlock In t.Blocks
+                Dim be As Xml.XmlElement = doc.CreateElement("Block")
+                be.SetAttribute("Type", b.GetType.FullName)
+                WriteProperties(be, b)
+                Dim sb As TBlock_Scene = TryCast(b, TBlock_Scene)
+                If sb IsNot Nothing Then
+                    Dim fe As Xml.XmlElement = doc.CreateElement("Fade")
+                    WriteProperties(fe, sb.FadeOptions)
+                    be.AppendChild(fe)
+                End If
+                e.AppendChild(be)
+            Next
+            For Each c As TBaseTrack In t.ChildTracks
+                e.AppendChild(WriteTrack(doc, c))
+            Next
+            Return e
+        End Function
+
+        Friend Function ReadTrack(e As Xml.XmlElement, sequence As TSequence) As TBaseTrack
+            Dim t As TBaseTrack = CType(Create(e, GetType(TBaseTrack), sequence), TBaseTrack)
+            If t Is Nothing Then Return Nothing
+            ReadProperties(e, t)
+            t.MySequence = sequence
+            For Each be As Xml.XmlElement In e.SelectNodes("Block")
+                Dim b As TBaseBlock = CType(Create(be, GetType(TBaseBlock), Nothing), TBaseBlock)
+                If b Is Nothing Then Continue For
+                ReadProperties(be, b)
+                Dim fe As Xml.XmlElement = TryCast(be.SelectSingleNode("Fade"), Xml.XmlElement)
+                If fe IsNot Nothing AndAlso TypeOf b Is TBlock_Scene Then ReadProperties(fe, CType(b, TBlock_Scene).FadeOptions)
+                t.AddBlock(b)
+            Next
+            For Each ce As Xml.XmlElement In e.SelectNodes("Track")
+                Dim c As TBaseTrack = ReadTrack(ce, sequence)
+                If c IsNot Nothing Then t.AddTrack(c)
+            Next
+            Return t
+        End Function
+
+        Private Function Create(e As Xml.XmlElement, baseType As Type, sequence As TSequence) As Object
+            Dim t As Type = GetType(ShowXml).Assembly.GetType(e.GetAttribute("Type"))
+            If t Is Nothing OrElse Not baseType.IsAssignableFrom(t) OrElse t.IsAbstract Then Return Nothing
+            If sequence IsNot Nothing AndAlso t.GetConstructor({GetType(TSequence)}) IsNot Nothing Then Return Activator.CreateInstance(t, sequence)
+            If t.GetConstructor(Type.EmptyTypes) IsNot Nothing Then Return Activator.CreateInstance(t)
+            Return Nothing
+        End Function
+    End Module
 
     Partial Public Class TBaseTrack
         Private _blocks As New List(Of TBaseBlock)
