@@ -367,10 +367,11 @@ Namespace V3D
             Return res
         End Function
 
+        ''' <summary>The topmost block under the point's X; the caller has already found the track by Y.</summary>
         Public Function GetBlockAtPoint(p As Point) As TBaseBlock
             For i As Integer = _blocks.Count - 1 To 0 Step -1
                 Dim r As Rectangle = _blocks(i).DrawingRectangle
-                If p.X >= r.Left AndAlso p.X <= r.Right AndAlso (p.Y = 0 OrElse (p.Y >= r.Top AndAlso p.Y <= r.Bottom)) Then Return _blocks(i)
+                If p.X >= r.Left AndAlso p.X <= r.Right Then Return _blocks(i)
             Next
             Return Nothing
         End Function
