@@ -329,8 +329,11 @@ Namespace V3D
 
         Public Sub AddTrack(track As TBaseTrack)
             track.ParentTrack = Me
-            Dim self As Object = Me
-            track.ParentTrackGUID = self.GUID
+            Try
+                Dim self As Object = Me
+                track.ParentTrackGUID = CType(self.GUID, Guid)
+            Catch ex As MissingMemberException
+            End Try
             If track.MySequence Is Nothing Then track.MySequence = MySequence
             _children.Add(track)
         End Sub
