@@ -50,7 +50,7 @@ Namespace V3D
         Public Property Editor_TimeWidth As Double = 20
         Public Property Editor_TimeZoomFactor As Single = 1.0F
         Public Property Editor_TrackZoomFactor As Single = 1.0F
-        Public Property EditorResolution As Globals.TimeCodeResolution
+        Public Property EditorResolution As Globals.TimeCodeResolution = Globals.TimeCodeResolution.TC_30
         Public Property LoopState As Boolean
         Public Property LeftLocator As Double
         Public Property RightLocator As Double
