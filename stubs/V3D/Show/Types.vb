@@ -43,6 +43,7 @@ Namespace V3D
         Inherits Global.V3D.TBasePositionObjectTracker
     End Class
     Partial Public Class TAutoTrigger
+        Inherits Global.V3D.Objects.TNullObject
     End Class
     Partial Public Class TBaseBlock
     End Class
@@ -57,11 +58,11 @@ Namespace V3D
     Partial Public Class TBaseShowPlayerHardware
         Inherits Global.Globals.TBaseShowTime
         Public Enum ShowPlayerTypes
-            LiveController
-            Virtual
-            VizKey
-            vNano
-            vServer
+            <System.ComponentModel.Description("Live Controller")> LiveController
+            <System.ComponentModel.Description("Virtual Show Player")> Virtual
+            <System.ComponentModel.Description("VizKey")> VizKey
+            <System.ComponentModel.Description("vNano")> vNano
+            <System.ComponentModel.Description("vServer")> vServer
         End Enum
     End Class
     Partial Public Class TBaseTrack
@@ -91,7 +92,7 @@ Namespace V3D
         Inherits Global.V3D.TBaseBlock
     End Class
     Partial Public Class TBlock_WithScene
-        Inherits Global.V3D.TBaseBlock
+        Inherits Global.V3D.TBlock_Scene
     End Class
     Partial Public Class TBlockProperties_SceneFadeDelay
     End Class
@@ -152,6 +153,7 @@ Namespace V3D
     Partial Public Class TConnectionDebug
     End Class
     Partial Public Class TDeskDough
+        Inherits Global.V3D.Objects.TNullObject
     End Class
     Partial Public Class TFadeCommand
     End Class
@@ -172,8 +174,10 @@ Namespace V3D
     Partial Public Class TFeatureMode
     End Class
     Partial Public Class TFixtureFunction
-        Partial Public Class ChannelPrioritys
-        End Class
+        Public Enum ChannelPrioritys
+            HTP
+            LTP
+        End Enum
     End Class
     Partial Public Class TFixtureGroupItem
     End Class
@@ -191,6 +195,7 @@ Namespace V3D
     Partial Public Class TFXColorGardient
     End Class
     Partial Public Class TFXController
+        Inherits Global.V3D.Objects.TNullObject
     End Class
     Partial Public Class TFXNothing
         Inherits Global.V3D.TFXBase
@@ -204,6 +209,7 @@ Namespace V3D
         Inherits Global.V3D.TBaseGroup
     End Class
     Partial Public Class TInternalLaserDevice
+        Inherits Global.V3D.Objects.TNullObject
     End Class
     Partial Public Class TKeyPoint
     End Class
@@ -237,6 +243,7 @@ Namespace V3D
     Partial Public Class TPlayListItem
     End Class
     Partial Public Class TPositionObject
+        Inherits Global.V3D.Objects.TNullObject
     End Class
     Partial Public Class TPositionProtocol
     End Class
@@ -275,6 +282,7 @@ Namespace V3D
     Partial Public Class TSchematic_Page
     End Class
     Partial Public Class TSchematic_TextObject
+        Inherits Global.V3D.TSchematic_BaseObject
     End Class
     Partial Public Class TScript
     End Class
@@ -316,9 +324,10 @@ Namespace V3D
     Partial Public Class TTimeLineInformation
     End Class
     Partial Public Class TTrack_AnyScene
-        Inherits Global.V3D.TBaseTrack
+        Inherits Global.V3D.TTrack_BaseTrackWithScenes
     End Class
     Partial Public Class TTrack_Audio
+        Inherits Global.V3D.TBaseTrack
     End Class
     Partial Public Class TTrack_BaseKeyFrame
         Inherits Global.V3D.TBaseTrack
@@ -327,14 +336,16 @@ Namespace V3D
         Inherits Global.V3D.TBaseTrack
     End Class
     Partial Public Class TTrack_FixtureGroup
-        Inherits Global.V3D.TBaseTrack
+        Inherits Global.V3D.TTrack_BaseTrackWithScenes
     End Class
     Partial Public Class TTrack_Function
-        Inherits Global.V3D.TBaseTrack
+        Inherits Global.V3D.TTrack_BaseTrackWithScenes
     End Class
     Partial Public Class TTrack_KeyframeObject
+        Inherits Global.V3D.TBaseTrack
     End Class
     Partial Public Class TTrack_KeyframeProperty
+        Inherits Global.V3D.TBaseTrack
     End Class
     Partial Public Class TTrack_MasterChase
         Inherits Global.V3D.TBaseTrack
@@ -343,12 +354,13 @@ Namespace V3D
         Inherits Global.V3D.TBaseTrack
     End Class
     Partial Public Class TTrack_Parameter
-        Inherits Global.V3D.TBaseTrack
+        Inherits Global.V3D.TTrack_BaseTrackWithScenes
     End Class
     Partial Public Class TTrack_Scenes
-        Inherits Global.V3D.TBaseTrack
+        Inherits Global.V3D.TTrack_BaseTrackWithScenes
     End Class
     Partial Public Class TTrack_Video
+        Inherits Global.V3D.TBaseTrack
     End Class
     Partial Public Class TVirtualMaster
     End Class
@@ -356,25 +368,34 @@ End Namespace
 
 Namespace V3D.Features
     Partial Public Class TFeature_Amber
+        Inherits Global.V3D.TBaseFeature
     End Class
     Partial Public Class TFeature_Blue
+        Inherits Global.V3D.TBaseFeature
     End Class
     Partial Public Class TFeature_Cyan
+        Inherits Global.V3D.TBaseFeature
     End Class
     Partial Public Class TFeature_Green
+        Inherits Global.V3D.TBaseFeature
     End Class
     Partial Public Class TFeature_Magenta
+        Inherits Global.V3D.TBaseFeature
     End Class
     Partial Public Class TFeature_PumpPower
+        Inherits Global.V3D.TBaseFeature
     End Class
     Partial Public Class TFeature_Red
+        Inherits Global.V3D.TBaseFeature
     End Class
     Partial Public Class TFeature_WheelSlotSelect
         Inherits Global.V3D.TBaseFeature
     End Class
     Partial Public Class TFeature_White
+        Inherits Global.V3D.TBaseFeature
     End Class
     Partial Public Class TFeature_Yellow
+        Inherits Global.V3D.TBaseFeature
     End Class
 End Namespace
 
