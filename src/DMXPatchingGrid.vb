@@ -251,7 +251,7 @@ SkipCell:
         Return False
     End Function
 
-    Private Sub VS1_Scroll(ByVal sender As Object, ByVal e As ScrollEventArgs)
+    Private Sub VS1_Scroll(ByVal sender As Object, ByVal e As ScrollEventArgs) Handles VS1.Scroll, HS1.Scroll
         Me.Invalidate()
     End Sub
 
