@@ -11,8 +11,12 @@ Namespace V3D.Objects
         Public Property Manufacturer As String = ""
         Public Property RevisionDate As Date
         Public Property Weight As Single
-        ''' <summary>The fixture's row in the fixture report (the show part makes it).</summary>
-        Public Property Report As TFixtureManagerTableItem
+        ''' <summary>The fixture's row in the fixture report.</summary>
+        Public ReadOnly Property Report As TFixtureManagerTableItem
+            Get
+                Return New TFixtureManagerTableItem(Me)
+            End Get
+        End Property
         Public Property UserPosition As String = ""
         Public Property IsAggregat As Boolean
         Public Property NoModuleCombination As Boolean

@@ -24,10 +24,9 @@ Namespace V3D
         Public Property ProgrammerTools As TProgrammerTools = New TProgrammerTools()
         Public Property ProjectInfo As New TProjectInfo()
 
-        ''' <summary>Show-control managers; the show part sets them.</summary>
+        ''' <summary>Show-control managers (patch, channels, schematic, multi-patch); the show part sets them.</summary>
         Public Property ChannelInfo As Object
         Public Property FixturePatchManager As Object
-        Public Property HardwareManager As Object
         Public Property SchematicView As Object
         Public Property MultiPatch As Object
 
@@ -63,12 +62,14 @@ Namespace V3D
             Me.ContentPath = contentPath
             Me.Engine = engine
             Me.IsPreview = isPreview
+            HardwareManager = New THardwareManager(Me)
             ClearDefaultDataBeforeLoad()
         End Sub
 
         Public ReadOnly Property ContentPath As Object
         Public ReadOnly Property Engine As TV3DEngine
         Public ReadOnly Property IsPreview As Boolean
+        Public Property HardwareManager As IHardwareManager
         Public Property IsAssetBuilder As Boolean
         Public Property Name As String = "Project"
         Public Property SecCode As String = ""
