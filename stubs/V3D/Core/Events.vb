@@ -243,6 +243,18 @@ Namespace V3D
         Public Shared Sub Raise_Sequence_StopOnEnd(ByVal sequence As Object)
             RaiseEvent Sequence_StopOnEnd(sequence)
         End Sub
+        Public Shared Sub Raise_Sequence_Editor_Press_Play(ByVal sender As Object)
+            RaiseEvent Sequence_Editor_Press_Play(sender)
+        End Sub
+        Public Shared Sub Raise_Sequence_Editor_Press_Stop(ByVal sender As Object)
+            RaiseEvent Sequence_Editor_Press_Stop(sender)
+        End Sub
+        Public Shared Sub Raise_Sequence_Editor_Press_JumpFirst(ByVal sender As Object)
+            RaiseEvent Sequence_Editor_Press_JumpFirst(sender)
+        End Sub
+        Public Shared Sub Raise_Sequence_Editor_ComputeState(ByVal sender As Object)
+            RaiseEvent Sequence_Editor_ComputeState(sender)
+        End Sub
         Public Shared Sub Raise_Sequencer_InvalidateView(ByVal sender As Object)
             RaiseEvent Sequencer_InvalidateView(sender)
         End Sub

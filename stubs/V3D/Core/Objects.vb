@@ -52,6 +52,8 @@ Namespace V3D.Objects
         Public Property ImportReference As String = ""
         Public Property LibraryGuid As String = ""
         Public Property Visible As Boolean = True
+        ''' <summary>Hidden whatever the layer says (e.g. preview models).</summary>
+        Public Property HardInvisible As Boolean
 
         Public Property Position_X As Single
             Get

@@ -467,6 +467,11 @@ Namespace V3D
             obj.GUID = guid
         End Sub
 
+        ''' <summary>Would renew the fixtures from their asset library definitions. The stand-in has no
+        ''' asset library to read them from, so the fixtures stay as they are.</summary>
+        Public Sub UpdateFixturesFromLibrary(ByVal fixtures As List(Of TFixture))
+        End Sub
+
         Public Sub StartAllThreads()
         End Sub
 
