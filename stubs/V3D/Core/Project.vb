@@ -18,7 +18,8 @@ Namespace V3D
 
         Public ReadOnly Property SelectionManager As TSelectionManager
         Public ReadOnly Property AllObjects As New List(Of TNullObject)
-        Public ReadOnly Property SelectionGroups As New List(Of TSelectionGroup)
+        ''' <summary>Selection groups and their folders.</summary>
+        Public ReadOnly Property SelectionGroups As New List(Of TBaseGroup)
         Public Property ChaseManager As TChaseManager = New TChaseManager()
         Public Property FadeMath As TFadeMath = New TFadeMath()
         Public Property ProgrammerTools As TProgrammerTools = New TProgrammerTools()
@@ -705,13 +706,7 @@ Namespace V3D
                 Parent = Nothing
                 Return
             End If
-            For Each g In project.SelectionGroups
-                Dim bg = TryCast(CObj(g), TBaseGroup)
-                If bg IsNot Nothing AndAlso bg.GUID = ParentFolderGUID Then
-                    Parent = bg
-                    Return
-                End If
-            Next
+            Parent = project.SelectionGroups.FirstOrDefault(Function(g) g.GUID = ParentFolderGUID)
         End Sub
     End Class
 End Namespace

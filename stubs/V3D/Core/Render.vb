@@ -32,7 +32,7 @@ Namespace V3D
         Public Property RenderMode As Global.V3D.Defines.RenderMode = Global.V3D.Defines.RenderMode.Shaded
         Public Property Wireframe As Boolean
         Public Property ShowLineal As Boolean
-        Public Property LastMouseDownPos As Point
+        Public Property LastMouseDownPos As Vector2
 
         ''' <summary>The camera the view looks through (Nothing: the editor camera).</summary>
         Public Property ActiveCamera As Global.V3D.Objects.TRTSCamera
