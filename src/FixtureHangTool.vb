@@ -88,7 +88,7 @@ Public Class FixtureHangTool
                             ' Several objects are refused because one bar entry holds one dragged
                             ' object. The user has to group them first.
                             If TNO.Count > 1 Then
-                                V3D.msgbox(HangtoolMultipleObjectsSel, HangtoolOnlyOneObject, MessageBoxButtons.OK, MessageBoxIcon.Information)
+                                MyMessageBox.Show(HangtoolMultipleObjectsSel, HangtoolOnlyOneObject, MessageBoxButtons.OK, MessageBoxIcon.Information)
                                 HorzImageList1.DragDropAddingNewItemDrop = False
                                 HorzImageList1.DragDropReplaceItem = -1
                                 HorzImageList1.Invalidate()

@@ -23,7 +23,7 @@ Partial Class frmFixtureDebug
     <System.Diagnostics.DebuggerStepThrough()> _
     Private Sub InitializeComponent()
         Me.TV1 = New System.Windows.Forms.TreeView()
-        Me.SnPropertyGrid1 = New Rentelin.V3D.UI.SNPropertyGrid()
+        Me.SnPropertyGrid1 = New SNPropertyGrid()
         Me.SplitContainer1 = New System.Windows.Forms.SplitContainer()
         CType(Me.SplitContainer1, System.ComponentModel.ISupportInitialize).BeginInit()
         Me.SplitContainer1.Panel1.SuspendLayout()
@@ -83,6 +83,6 @@ Partial Class frmFixtureDebug
     End Sub
 
     Friend WithEvents TV1 As System.Windows.Forms.TreeView
-    Friend WithEvents SnPropertyGrid1 As Rentelin.V3D.UI.SNPropertyGrid
+    Friend WithEvents SnPropertyGrid1 As SNPropertyGrid
     Friend WithEvents SplitContainer1 As System.Windows.Forms.SplitContainer
 End Class

@@ -566,11 +566,11 @@ Partial Public Class frmMain
 
         Dim l_3DTestMesh As V3D.Objects.T3DModel = Nothing
         If modelFileInfo.Exists Then
-            Dim l_PackageFile As New Rentelin.V3D.TPackageFile(Session.V3DEngine)
+            Dim l_PackageFile As New V3D.TPackageFile(Session.V3DEngine)
             Dim m_Mesh As List(Of Objects.TNullObject) = l_PackageFile.ImportObjectFromFile(modelFileInfo.FullName, False)
             For Each l_obj In m_Mesh
                 Session.Project.AddBackgroundObject(l_obj)
-                If TypeOf l_obj Is Rentelin.V3D.Objects.T3DModel Then l_3DTestMesh = l_obj
+                If TypeOf l_obj Is V3D.Objects.T3DModel Then l_3DTestMesh = l_obj
             Next
         End If
         Return l_3DTestMesh

@@ -106,7 +106,7 @@ Namespace AssetAnalyzing
                 If TypeOf Obj Is TFountainObject Then
                     Dim HasLightInputConnector As Boolean = False
                     For Each c In Fixture.Connectors
-                        If (TypeOf (c) Is TLightConnector) And (c.ConnectorType = Rentelin.V3D.Objects.ConnectorType.Input) Then
+                        If (TypeOf (c) Is TLightConnector) And (c.ConnectorType = V3D.Objects.ConnectorType.Input) Then
                             HasLightInputConnector = True
                             Exit For
                         End If
