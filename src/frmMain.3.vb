@@ -678,7 +678,7 @@ Partial Public Class frmMain
         l_tem.Init(Session.V3DEngine)
         l_tem.DiffuseColor = Color.FromArgb(128, 128, 128)
         t3dFloor.Material = l_tem
-        m_TestFloor = t3dFloor
+        TestroomModel = t3dFloor
 
         Session.Project.AddBackgroundObject(t3dFloor)
 
@@ -694,9 +694,9 @@ Partial Public Class frmMain
         l_Atmo.SunAzimut = 90
         l_Atmo.AtmosphereWasChanged = True
         Session.Project.AddBackgroundObject(l_Atmo)
-        CurrentAtmosphere = l_Atmo
-        ' The test atmosphere starts hidden and stays reachable through CurrentAtmosphere.
-        CurrentAtmosphere.HardInvisible = True
+        TestAtmosphere = l_Atmo
+        ' The test atmosphere starts hidden and stays reachable through TestAtmosphere.
+        TestAtmosphere.HardInvisible = True
     End Sub
 
     Public Sub NewMaterialAsset(DatabaseAsset As TDatabaseAsset)

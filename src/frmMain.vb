@@ -89,11 +89,11 @@ Partial Public Class frmMain
   Dim PreviewSphere As V3D.Objects.T3DModel
   Dim PreviewPlane As V3D.Objects.T3DModel
   Dim AssetMaterialball As V3D.Objects.T3DModel
-  Dim CurrentAtmosphere As V3D.Objects.TAtmosphere
+  Dim TestAtmosphere As V3D.Objects.TAtmosphere
   Dim CurrentPreviewModel As V3D.Objects.T3DModel
   Dim PreviewModelLocked As Boolean
   Dim m_HumanTest As V3D.Objects.T3DModel
-  Dim m_TestFloor As V3D.Objects.T3DCube
+  Dim TestroomModel As V3D.Objects.T3DCube
   Dim m_LatestOutputPath As String
   Dim CurrentProjectPath As String = ""
 
