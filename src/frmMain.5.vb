@@ -133,7 +133,7 @@ Partial Public Class frmMain
         End If
     End Sub
 
-    Private Sub DMXChannelDebugToolStripMenuItem1_Click(sender As System.Object, e As System.EventArgs) Handles DMXChannelDebugToolStripMenuItem1.Click
+    Private Sub DMXChannelDebugToolStripMenuItem1_Click(sender As System.Object, e As System.EventArgs) Handles DMXChannelDebugToolStripMenuItem1.Click, DMXChannelDebugToolStripMenuItem.Click
         Dim frmDebugDMXOut As New frmGraphicDMXOut()
         frmDebugDMXOut.Show(Me)
     End Sub
@@ -141,6 +141,33 @@ Partial Public Class frmMain
     Private Sub ShowcontrolDebugToolStripMenuItem_Click(sender As System.Object, e As System.EventArgs) Handles ShowcontrolDebugToolStripMenuItem.Click
         Dim frmDebugger As New frmDebuggerControlPropertys()
         frmDebugger.Show(Me)
+    End Sub
+
+    Private Sub StartControlToolStripMenuItem_Click(sender As System.Object, e As System.EventArgs) Handles StartControlToolStripMenuItem.Click
+        If Core.Session.Project.HardwareManager.CurrentDevice IsNot Nothing Then Core.Session.Project.HardwareManager.CurrentDevice.Connect()
+    End Sub
+
+    Private Sub StopControlToolStripMenuItem_Click(sender As System.Object, e As System.EventArgs) Handles StopControlToolStripMenuItem.Click
+        If Core.Session.Project.HardwareManager.CurrentDevice IsNot Nothing Then Core.Session.Project.HardwareManager.CurrentDevice.Disconnect()
+    End Sub
+
+    Private Sub ControlDebugSettingsToolStripMenuItem_Click(sender As System.Object, e As System.EventArgs) Handles ControlDebugSettingsToolStripMenuItem.Click
+        Dim frm As New frmDebugSettings()
+        frm.PropertyGrid1.SelectedObject = Core.Session.Project.HardwareManager.CurrentDevice
+        frm.Show(Me)
+    End Sub
+
+    ''' <summary>
+    ''' Patches the selected fixtures, as fixtures added from the library are patched.
+    ''' </summary>
+    Private Sub AutoPatchToolStripMenuItem_Click(sender As System.Object, e As System.EventArgs) Handles AutoPatchToolStripMenuItem.Click
+        Dim Fixtures As List(Of V3D.Objects.TFixture) = Core.Session.Project.SelectionManager.SelectedObjects().Values.OfType(Of V3D.Objects.TFixture).ToList()
+        Core.Session.Project.FixturePatchManager.AutoPatch(Fixtures, 0, 1, 0, 101, True)
+    End Sub
+
+    Private Sub PositionCameraToolStripMenuItem_Click(sender As System.Object, e As System.EventArgs) Handles PositionCameraToolStripMenuItem.Click
+        Dim cam As V3D.Objects.TPositionCamera = Core.GUIAction3D.AddSceneObject(GetType(V3D.Objects.TPositionCamera), True, True)
+        cam.NoCameraInterpolation = True
     End Sub
 
     Private Sub BillboardToolStripMenuItem_Click(sender As System.Object, e As System.EventArgs) Handles BillboardToolStripMenuItem.Click

@@ -409,6 +409,10 @@ Public Class frmScreen_Hierachy
         GUIAction3D.AddSceneObject(GetType(TFXController), True, True)
     End Sub
 
+    Private Sub DMXCameraToolStripMenuItem_Click(sender As Object, e As EventArgs)
+        GUIAction3D.AddSceneObject(GetType(TDMXCamera), True, True)
+    End Sub
+
     Private Sub CameraToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles CameraToolStripMenuItem.Click
         ' New cameras are created with interpolation turned off.
         Dim o As TRTSCamera = GUIAction3D.AddSceneObject(GetType(TRTSCamera), True, True)
