@@ -32,6 +32,12 @@ Namespace Rentelin.Cloud.AssetLibrary
         End Sub
     End Class
 
+    ' Fixtures loaded from the asset library, by library GUID (the library is not available, so
+    ' it stays empty).
+    Public Class FixturePool
+        Public Shared ReadOnly Property Pool As New Dictionary(Of String, Object)
+    End Class
+
 End Namespace
 
 Namespace Rentelin.Shared
@@ -58,6 +64,24 @@ Namespace Rentelin.Shared
 
         Public Sub StartFixtureImport()
         End Sub
+    End Class
+
+    ' Single-fixture import from the Carallon library and its photometric export: not available;
+    ' the fixture is left as it is and no file is written. (engine, fixture and package info are
+    ' engine objects.)
+    Public Class CarallonImporter
+        Public Shared Sub ImportFixture(importer As Carallon.TImporter, engine As Object, fixtureId As String, fixture As Object, packageInfo As Object)
+        End Sub
+
+        Public Shared Sub PhotometricTestExport(fileName As String)
+        End Sub
+    End Class
+
+    ' Counts the program's window handles (a Windows diagnostic; nothing to count here).
+    Public Class HWndCounter
+        Public Shared Function GetWindowHandlesForCurrentProcess(parent As IntPtr) As Integer
+            Return 0
+        End Function
     End Class
 
     ' The local network adapters.

@@ -109,6 +109,18 @@ Namespace Rentelin.Shared
     End Class
 
     Public Module SharedDialogs
+        Public Function ShowMessageBox(text As String) As MsgBoxResult
+            Return MsgBox(text)
+        End Function
+
+        Public Function ShowMessageBox(text As String, style As MsgBoxStyle, title As Object) As MsgBoxResult
+            Return MsgBox(text, style, title)
+        End Function
+
+        Public Function ShowMessageBox(text As String, caption As String, buttons As MessageBoxButtons, icon As MessageBoxIcon) As DialogResult
+            Return MessageBox.Show(text, caption, buttons, icon)
+        End Function
+
         Public Sub MsgBox_(text As String)
             MessageBox.Show(text)
         End Sub
