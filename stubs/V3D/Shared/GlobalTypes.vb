@@ -15,13 +15,24 @@ Namespace Globals
         Private ReadOnly mSeconds As Double
         Private ReadOnly mResolution As TimeCodeResolution
 
+        ' An empty time code: no time was given (for example, an input dialog was cancelled).
+        Public Sub New()
+            mResolution = TimeCodeResolution.TC_30
+            Empty = True
+        End Sub
+
         Public Sub New(seconds As Double, resolution As TimeCodeResolution)
             mSeconds = Math.Max(0, seconds)
             mResolution = resolution
         End Sub
 
-        ' True when no time was given (for example, an input dialog was cancelled).
-        Public Property Empty As Boolean
+        Public ReadOnly Property Empty As Boolean
+
+        Public ReadOnly Property Resolution As TimeCodeResolution
+            Get
+                Return mResolution
+            End Get
+        End Property
 
         Public ReadOnly Property TotalSeconds As Double
             Get
