@@ -108,6 +108,22 @@ Namespace Rentelin.Shared
         End Function
     End Class
 
+    ' Texts in the user's language (no translations are available: texts stay as written) and
+    ' message boxes.
+    Public Class TLanguage
+        Public Shared Function Tra(text As String) As String
+            Return text
+        End Function
+
+        Public Shared Function ShowMessage(text As String, style As MsgBoxStyle, title As Object) As MsgBoxResult
+            Return MsgBox(text, style, title)
+        End Function
+
+        Public Shared Function ShowMessage(text As String, caption As String, buttons As MessageBoxButtons, icon As MessageBoxIcon) As DialogResult
+            Return MessageBox.Show(text, caption, buttons, icon)
+        End Function
+    End Class
+
     Public Module SharedDialogs
         Public Function ShowMessageBox(text As String) As MsgBoxResult
             Return MsgBox(text)
@@ -120,6 +136,14 @@ Namespace Rentelin.Shared
         Public Function ShowMessageBox(text As String, caption As String, buttons As MessageBoxButtons, icon As MessageBoxIcon) As DialogResult
             Return MessageBox.Show(text, caption, buttons, icon)
         End Function
+
+        Public Sub MsgBoxStyleEx(text As String, caption As String)
+            MessageBox.Show(text, caption)
+        End Sub
+
+        Public Sub MsgBoxStyleEx(text As String, style As MsgBoxStyle)
+            MsgBox(text, style)
+        End Sub
 
         Public Sub MsgBox_(text As String)
             MessageBox.Show(text)
