@@ -62,7 +62,11 @@ Namespace Globals
 
         ' Reads the settings file; settings it lacks keep their defaults.
         Public Sub Load()
-            Dim adapters = NetworkInterface.GetAllNetworkInterfaces()
+            Dim adapters As NetworkInterface() = {}
+            Try
+                adapters = NetworkInterface.GetAllNetworkInterfaces()
+            Catch ex As NetworkInformationException
+            End Try
             setting_Network.Protocols.Clear()
             If adapters.Length > 0 Then
                 For Each name In mProtocolNames

@@ -79,8 +79,8 @@ Namespace Rentelin.Shared
 
     ' A small text input dialog.
     Public Class ucSearchbox
-        ' Hands back the text entered, or the default text when the dialog is cancelled
-        ' (the last argument is accepted and not needed).
+        ' Hands back the text entered, or "" when the dialog is cancelled (the last argument is
+        ' accepted and not needed).
         Public Shared Function InputBox(prompt As String, title As String, defaultText As String, unused As Boolean) As String
             Using f As New Form, l As New Label, t As New TextBox, ok As New Button, cancel As New Button
                 f.Text = title
@@ -103,7 +103,7 @@ Namespace Rentelin.Shared
                 f.AcceptButton = ok
                 f.CancelButton = cancel
                 If f.ShowDialog() = DialogResult.OK Then Return t.Text
-                Return defaultText
+                Return ""
             End Using
         End Function
     End Class
@@ -153,7 +153,7 @@ Namespace Rentelin.Shared
             Return MsgBox(text)
         End Function
 
-        ' Asks for a text; hands back what was entered (the default when cancelled).
+        ' Asks for a text; hands back what was entered ("" when cancelled).
         Public Function AskDepenceMsgDlg(prompt As String, title As String, defaultText As String, unused As Boolean) As String
             Return ucSearchbox.InputBox(prompt, title, defaultText, unused)
         End Function

@@ -103,9 +103,29 @@ Namespace Rentelin.Shared.UndoRedo
             EndAction()
         End Sub
 
+        ' List operations on an IList, or late bound on another collection.
+        Private Shared Function ListContains(list As Object, obj As Object) As Boolean
+            If TypeOf list Is IList Then Return CType(list, IList).Contains(obj)
+            Return CBool(list.Contains(obj))
+        End Function
+
+        Private Shared Sub ListRemove(list As Object, obj As Object)
+            If TypeOf list Is IList Then CType(list, IList).Remove(obj) Else list.Remove(obj)
+        End Sub
+
+        Private Shared Sub ListAdd(list As Object, obj As Object, index As Integer)
+            If ListContains(list, obj) Then Return
+            If TypeOf list Is IList Then
+                Dim l = CType(list, IList)
+                If index >= 0 AndAlso index <= l.Count Then l.Insert(index, obj) Else l.Add(obj)
+            Else
+                list.Add(obj)
+            End If
+        End Sub
+
         ' Call once obj has been added to list: undo takes it out again.
         Public Shared Sub AddObject(list As Object, obj As Object)
-            Record(Sub() list.Remove(obj), Sub() If Not list.Contains(obj) Then list.Add(obj))
+            Record(Sub() ListRemove(list, obj), Sub() ListAdd(list, obj, -1))
         End Sub
 
         Public Shared Sub AddObjectList(list As Object, objects As IEnumerable)
@@ -114,22 +134,11 @@ Namespace Rentelin.Shared.UndoRedo
             Next
         End Sub
 
-        ' Call when obj is taken out of list (before or after): undo puts it back.
+        ' Call when obj is taken out of list (before or after): undo puts it back, at its old place
+        ' when it was still in the list.
         Public Shared Sub DeleteObject(list As Object, obj As Object)
-            Dim index As Integer = -1
-            Try
-                index = CInt(list.IndexOf(obj))
-            Catch ex As MissingMemberException
-            End Try
-            Record(Sub()
-                       If list.Contains(obj) Then Return
-                       If index >= 0 AndAlso index <= CInt(list.Count) AndAlso TypeOf list Is IList Then
-                           CType(list, IList).Insert(index, obj)
-                       Else
-                           list.Add(obj)
-                       End If
-                   End Sub,
-                   Sub() list.Remove(obj))
+            Dim index As Integer = If(TypeOf list Is IList, CType(list, IList).IndexOf(obj), -1)
+            Record(Sub() ListAdd(list, obj, index), Sub() ListRemove(list, obj))
         End Sub
 
         Public Shared Sub DeleteObjectList(list As Object, objects As IEnumerable)

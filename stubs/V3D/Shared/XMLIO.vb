@@ -83,7 +83,7 @@ Namespace Rentelin.Shared
                 If t.IsEnum Then Return [Enum].Parse(t, text, True)
                 If t Is GetType(Color) Then Return Color.FromArgb(Integer.Parse(text, MyCulture))
                 If t Is GetType(Guid) Then Return New Guid(text)
-                If t Is GetType(Boolean) Then Return Boolean.Parse(text)
+                If t Is GetType(Boolean) Then Return text = "1" OrElse String.Equals(text, "True", StringComparison.OrdinalIgnoreCase)
                 If t Is GetType(Date) Then Return Date.Parse(text, CultureInfo.InvariantCulture, DateTimeStyles.RoundtripKind)
                 Return Convert.ChangeType(text, t, MyCulture)
             Catch ex As Exception When TypeOf ex Is FormatException OrElse TypeOf ex Is OverflowException OrElse TypeOf ex Is ArgumentException OrElse TypeOf ex Is InvalidCastException
