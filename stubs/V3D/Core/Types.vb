@@ -2,8 +2,17 @@
 ' each once, with its kind, base and enum values. Their members are in the other files of this
 ' folder, as Partial parts.
 Namespace V3D.Defines
-    Partial Public Class LayoutViewOrientation
-    End Class
+    Public Enum LayoutViewOrientation
+        Stage
+        Front
+        Hanging
+        Motionscan
+        Floor
+        Ground
+        vieworientation_Top
+        vieworientation_Front
+        vieworientation_Side
+    End Enum
     Public Enum RenderMode
         CAD_Rendering
         intelligent
@@ -14,8 +23,11 @@ Namespace V3D.Defines
     End Enum
     Partial Public Class Rotation
     End Class
-    Partial Public Class TOneAxis
-    End Class
+    Public Enum TOneAxis
+        Pan
+        Tilt
+        Rotate
+    End Enum
     Public Enum TOrientation
             X
             Y
@@ -25,6 +37,7 @@ Namespace V3D.Defines
         Back
         Bottom
         Front
+        ISO
         Isometric
         Left
         LT
@@ -35,6 +48,7 @@ Namespace V3D.Defines
         Right
         RT
         Top
+        TopLeft
         Untitled
     End Enum
 End Namespace
@@ -46,13 +60,14 @@ End Namespace
 
 Namespace V3D
     Partial Public Class frmChooseFromListBox
+        Inherits System.Windows.Forms.Form
     End Class
     Partial Public Class G3D
     End Class
     Partial Public Interface IMaterial
     End Interface
-    Partial Public Class IUVMappable
-    End Class
+    Partial Public Interface IUVMappable
+    End Interface
     Partial Public Class LocalizedField
         Inherits System.Attribute
     End Class
@@ -60,8 +75,20 @@ Namespace V3D
     End Class
     Partial Public Class PackageInfo
     End Class
-    Partial Public Class PackageType
-    End Class
+    Public Enum PackageType
+        [Object]
+        Asset
+        Block
+        Material
+        MaterialLibrary
+        Model
+        [Module]
+        p3dModel
+        PBRMaterial
+        pFixture
+        pMaterial
+        Thumbnail
+    End Enum
     Partial Public Class ProjectRessourceUsage
     End Class
     Partial Public Class SpaceMouseDeltas
@@ -103,8 +130,6 @@ Namespace V3D
     End Class
     Partial Public Class TDebug
     End Class
-    Partial Public Class TDefaultMotor
-    End Class
     Partial Public Class TDistributor
     End Class
     Partial Public Class TDynamicsWheel
@@ -115,8 +140,10 @@ Namespace V3D
     End Class
     Partial Public Class TEffectParticles
     End Class
-    Partial Public Class TerrainTexturingMode
-    End Class
+    Public Enum TerrainTexturingMode
+        Paint
+        [Erase]
+    End Enum
     Public Enum TerrainToolMode
         Flatten
         Lower
@@ -130,17 +157,16 @@ Namespace V3D
     Public Enum TextExportMode
         [Text]
     End Enum
-    Partial Public Class TextureMapping
-    End Class
+    Public Enum TextureMapping
+        UV
+        UV_Projected
+        UV_Projected2
+    End Enum
     Partial Public Class TFixtureHangTool
     End Class
     Partial Public Class TFixtureHangtoolEntry
     End Class
     Partial Public Class TFlameFountainObject
-    End Class
-    Partial Public Class TFormEditorTool_RotateFigur
-    End Class
-    Partial Public Class TFormEditorTool_ScaleFigur
     End Class
     Partial Public Class TFormulaSpline
     End Class
@@ -265,6 +291,19 @@ Namespace V3D.Meshes
 End Namespace
 
 Namespace V3D.Objects
+    ' Referenced in a few files as Rentelin.V3D.Objects.*: one namespace only, so that files
+    ' importing Rentelin.V3D still find V3D.Objects as "Objects".
+    Public Enum ConnectorType
+        Input
+        InputConnector
+        OutputConnector
+    End Enum
+    Partial Public Class TLightConnector
+    End Class
+    Partial Public Class TPowerConnector
+    End Class
+    Partial Public Class TWaterConnector
+    End Class
     Public Enum DistributorType
         Data
         Light
@@ -353,11 +392,6 @@ Namespace V3D.Photometrics
     End Class
 End Namespace
 
-Namespace V3D.Translator
-    Partial Public Class dcTranslation
-    End Class
-End Namespace
-
 Namespace Rentelin.V3D
     Partial Public Class HSVColor
     End Class
@@ -365,23 +399,4 @@ Namespace Rentelin.V3D
     End Class
 End Namespace
 
-Namespace Rentelin.V3D.Objects
-    Public Enum ConnectorType
-        Input
-        InputConnector
-        OutputConnector
-    End Enum
-    Partial Public Class TLightConnector
-    End Class
-    Partial Public Class TPowerConnector
-    End Class
-    Partial Public Class TWaterConnector
-    End Class
-End Namespace
-
-Namespace Rentelin.V3D.UI
-    Partial Public Class SNPropertyGrid
-        Inherits System.Windows.Forms.Control
-    End Class
-End Namespace
 
