@@ -490,7 +490,7 @@ Public Class TSession
         ' For example, with no Laser licence and two lasers in the project, only the Laser bit is
         ' set and the dialog lists that one module.
         If Modules > 0 Then
-            Dim dlg As New dlgProjectMissingModules
+            Dim dlg As New dlgMissingModule
             dlg.ShowDialog(Core.MainForm, Modules)
         End If
 

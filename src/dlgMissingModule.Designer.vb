@@ -1,6 +1,6 @@
-' Designer part of dlgProjectMissingModules (the program's own dialog, missing from the sources: a working replacement).
+' Designer part of dlgMissingModule (the program's own dialog, missing from the sources: a working replacement).
 <Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
-Partial Class dlgProjectMissingModules
+Partial Class dlgMissingModule
     Inherits System.Windows.Forms.Form
 
     'Form overrides dispose to clean up the component list.
@@ -56,7 +56,7 @@ Partial Class dlgProjectMissingModules
         Me.btnOK.Text = "OK"
         Me.btnOK.UseVisualStyleBackColor = True
         '
-        'dlgProjectMissingModules
+        'dlgMissingModule
         '
         Me.AutoScaleDimensions = New System.Drawing.SizeF(6.0!, 13.0!)
         Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
@@ -69,7 +69,7 @@ Partial Class dlgProjectMissingModules
         Me.FormBorderStyle = System.Windows.Forms.FormBorderStyle.FixedDialog
         Me.MaximizeBox = False
         Me.MinimizeBox = False
-        Me.Name = "dlgProjectMissingModules"
+        Me.Name = "dlgMissingModule"
         Me.ShowInTaskbar = False
         Me.StartPosition = System.Windows.Forms.FormStartPosition.CenterParent
         Me.Text = "Missing Modules"

@@ -1,9 +1,9 @@
 ' The program's own dialog, missing from the sources: a working replacement.
 
 ''' <summary>
-''' Lists the modules a loaded project uses that the licence does not include.
+''' Lists the modules that a loaded project or a command uses and the licence does not include.
 ''' </summary>
-Public Class dlgProjectMissingModules
+Public Class dlgMissingModule
 
     Public Sub New()
         InitializeComponent()
@@ -20,5 +20,14 @@ Public Class dlgProjectMissingModules
         Next
         Return ShowDialog(Owner)
     End Function
+
+    ''' <summary>
+    ''' Tells the user which modules a command needs that the licence does not include.
+    ''' </summary>
+    Public Shared Sub ShowMe(Owner As IWin32Window, Modules As Globals.Modules)
+        Using dlg As New dlgMissingModule
+            dlg.ShowDialog(Owner, Modules)
+        End Using
+    End Sub
 
 End Class
