@@ -9,13 +9,15 @@ Public Class dlgFixtureChildSelector
         V3D.Translator.TranslateForm(Me)
     End Sub
 
+    Private Picked As Object
+
     ''' <summary>
-    ''' The picked object, or Nothing when no node is selected.
+    ''' The object picked with OK, or Nothing. It is kept apart from the tree, which may drop its
+    ''' selection when the window closes.
     ''' </summary>
     Public ReadOnly Property SelectedObject As Object
         Get
-            If TreeView1.SelectedNode Is Nothing Then Return Nothing
-            Return TreeView1.SelectedNode.Tag
+            Return Picked
         End Get
     End Property
 
@@ -35,7 +37,9 @@ Public Class dlgFixtureChildSelector
 
     Private Sub btnOK_Click(sender As Object, e As EventArgs) Handles btnOK.Click
         ' With nothing selected OK does nothing, so the dialog stays open.
-        If SelectedObject IsNot Nothing Then Me.DialogResult = Windows.Forms.DialogResult.OK
+        If TreeView1.SelectedNode Is Nothing Then Exit Sub
+        Picked = TreeView1.SelectedNode.Tag
+        Me.DialogResult = Windows.Forms.DialogResult.OK
     End Sub
 
     Private Sub TreeView1_NodeMouseDoubleClick(sender As Object, e As TreeNodeMouseClickEventArgs) Handles TreeView1.NodeMouseDoubleClick
