@@ -54,7 +54,7 @@ Public Class RenderSettingsControl
 
 
     Private Sub New_Click(ByVal sender As Object, ByVal e As EventArgs) Handles NewRenderSettingsToolStripMenuItem.Click
-        Dim name As String = Localizer.Text("Name: ", TXT_NAME, "My Settings", False)
+        Dim name As String = ShowInputBox("Name: ", TXT_NAME, "My Settings", False)
         Dim renderSettings As New TRenderSettings With {.Name = name}
         Core.Session.Project.RenderSettings.Add(renderSettings)
         Core.Session.V3DEngine.CurrentRenderSettings = renderSettings
@@ -68,7 +68,7 @@ Public Class RenderSettingsControl
         Dim renderSettings As TRenderSettings = _renderSettings.Clone
         ' The prompt defaults to the source name, so accepting it unchanged leaves two presets
         ' with one name.
-        renderSettings.Name = Localizer.Text("Name: ", TXT_NAME, renderSettings.Name, False)
+        renderSettings.Name = ShowInputBox("Name: ", TXT_NAME, renderSettings.Name, False)
         Core.Session.Project.RenderSettings.Add(renderSettings)
         Core.Session.V3DEngine.CurrentRenderSettings = renderSettings
         _renderSettings = renderSettings
@@ -78,14 +78,14 @@ Public Class RenderSettingsControl
 
 
     Private Sub Rename_Click(ByVal sender As Object, ByVal e As EventArgs) Handles RenameToolStripMenuItem.Click
-        _renderSettings.Name = Localizer.Text("Name : ", TXT_NAME, _renderSettings.Name, False)
+        _renderSettings.Name = ShowInputBox("Name : ", TXT_NAME, _renderSettings.Name, False)
         ' Only the name changes, so the grid keeps its object and just the dropdown is rebuilt.
         UpdateDropdown()
     End Sub
 
 
     Private Sub Delete_Click(ByVal sender As Object, ByVal e As EventArgs) Handles DeleteToolStripMenuItem.Click
-        If Localizer.MsgBox(TXT_DELETE_QUESTION, TXT_DELETE_TITLE, _
+        If ShowMessage(TXT_DELETE_QUESTION, TXT_DELETE_TITLE, _
                          MessageBoxButtons.YesNo, MessageBoxIcon.Question) = DialogResult.Yes Then
             Core.Session.Project.RenderSettings.Remove(_renderSettings)
             ' Falls back to the first preset. Index 0 exists because Delete is disabled while only

@@ -276,7 +276,7 @@ Public Class TSession
 
             End If
         Else
-            WarningBoxOK(_msgProjectFileDamaged, _msgError, MessageBoxButtons.OK, MessageBoxIcon.Hand)
+            ShowMessage(_msgProjectFileDamaged, _msgError, MessageBoxButtons.OK, MessageBoxIcon.Hand)
 
         End If
         Cursor.Current = Cursors.Default
@@ -622,7 +622,7 @@ Public Class TSession
         ' A project stamped with a serial number and a major version above 0 must pass CheckSecure
         ' on its SecCode; otherwise it is rejected as coming from a newer version.
         If Project.ProjectInfo.D2SerialNumber <> "" And Project.ProjectInfo.D2Version_Major > 0 AndAlso Not Globals.D2Dng.CheckSecure(Project.SecCode) Then
-            WarningBoxOK(_msgNewerVersion, _msgError, MessageBoxButtons.OK, MessageBoxIcon.Hand)
+            ShowMessage(_msgNewerVersion, _msgError, MessageBoxButtons.OK, MessageBoxIcon.Hand)
             projectOk = False
         End If
 

@@ -308,7 +308,7 @@ NotFound:
             Dim Effect As TFXBase = WaveView.Effect.Clone(True)
 
             ' An empty name cancels the save. No check against existing effect names is made here.
-            Dim coolname As String = ShowInputDialog(msgID, "", "", False)
+            Dim coolname As String = ShowInputBox(msgID, "", "", False)
             If coolname <> "" Then
                 Effect.Name = coolname
                 Core.Session.Project.AllEffectTypes.Add(Effect)

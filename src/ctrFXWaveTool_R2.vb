@@ -267,7 +267,7 @@ Insert_This:
             ' A clone is stored, so later edits in this panel do not go through the saved entry.
             ' An empty name, or cancelling the box, saves nothing.
             Dim newEffect As TFXBase = WaveView.Effect.Clone(True)
-            Dim newname = InputBox_R2(Insert_effect_name, "", "", False)
+            Dim newname = ShowInputBox(Insert_effect_name, "", "", False)
             If newname <> "" Then
                 newEffect.Name = newname
                 Core.Session.Project.AllEffectTypes.Add(newEffect)
@@ -325,7 +325,7 @@ Insert_This:
     End Sub
 
     Private Sub lblMinMax_DoubleClick(sender As Object, ByVal e As System.EventArgs) Handles lblMinMax.DoubleClick
-        Dim result As String = InputBox_R2("Insert Amplitude values. {min ... max}", "", lblMinMax.Text, False)
+        Dim result As String = ShowInputBox("Insert Amplitude values. {min ... max}", "", lblMinMax.Text, False)
         If result <> "" Then
             ' The text must split into exactly two parts on "...". Val reads the leading number
             ' and gives 0 for text, and each part is clamped to 0..100 before being divided by
@@ -360,7 +360,7 @@ Insert_This:
 
 
     Private Sub lblCutLR_DoubleClick(sender As Object, ByVal e As System.EventArgs) Handles lblCutLR.DoubleClick
-        Dim result As String = InputBox_R2("Insert Cut values. {min ... max}", "", lblCutLR.Text, False)
+        Dim result As String = ShowInputBox("Insert Cut values. {min ... max}", "", lblCutLR.Text, False)
         If result <> "" Then
             Dim separator() As String = Split(result, "...")
             If separator.Length = 2 Then

@@ -99,7 +99,7 @@ Public Class ctrSet_FeatureSettings
         ' The selection count is read through the first feature's project, while each feature
         ' below reads its own.
         If CType(CType(List_Features(0).Source.MyFixture, TNullObject).MyEngine.MyProject, TBaseProject).SelectionManager.SelectedObjects.Count = 0 Then Exit Sub 'Checks if something is selected
-        If DialogHelper.MsgBox(sz1, sz2, MessageBoxButtons.YesNo) <> System.Windows.Forms.DialogResult.Yes Then Exit Sub
+        If ShowMessage(sz1, sz2, MessageBoxButtons.YesNo) <> System.Windows.Forms.DialogResult.Yes Then Exit Sub
         For Each f As TBaseFeature In List_Features
             Dim lst As List(Of TNullObject) = CType(CType(f.Source.MyFixture, TNullObject).MyEngine.MyProject, TBaseProject).SelectionManager.SelectedObjects.Values.ToList
             If lst.Count > 0 Then
@@ -117,7 +117,7 @@ Public Class ctrSet_FeatureSettings
     Private Sub btnDelLink_Click(sender As Object, e As System.EventArgs) Handles btnDelLink.Click
         If Me.ListBox1.SelectedItem Is Nothing Then Exit Sub
 
-        If DialogHelper.MsgBox(sz3, MsgBoxStyle.YesNo Or MsgBoxStyle.Question, Nothing) <> System.Windows.Forms.DialogResult.Yes Then Exit Sub
+        If ShowMsgBox(sz3, MsgBoxStyle.YesNo Or MsgBoxStyle.Question, Nothing) <> System.Windows.Forms.DialogResult.Yes Then Exit Sub
         Dim obj As TDepenceObject = Me.ListBox1.SelectedItem
         For Each f As TBaseFeature In List_Features
             ' A selected item only enables the button; every link of every feature is cleared, not
@@ -150,7 +150,7 @@ Public Class ctrSet_FeatureSettings
 
     Private Sub ToolStripButton2_Click(sender As Object, e As EventArgs) Handles ToolStripButton2.Click
         If List_Features.Count > 1 Then
-            If DialogHelper.MsgBox(sz4, "Conditions", MessageBoxButtons.OKCancel, MessageBoxIcon.Exclamation) = DialogResult.Cancel Then Exit Sub
+            If ShowMessage(sz4, "Conditions", MessageBoxButtons.OKCancel, MessageBoxIcon.Exclamation) = DialogResult.Cancel Then Exit Sub
         End If
         Dim nConditions As New dlgConditions
         ' The dialog is modeless, so copying to the other features waits until it closes.

@@ -260,7 +260,7 @@ Public Class dlgTracker
             End If
 
             ' Nothing is removed unless the user answers Yes.
-            If (ShowMsgBox(strDeleteQuestion, strDeleteTitle, MessageBoxButtons.YesNo, MessageBoxIcon.Question) = Windows.Forms.DialogResult.Yes) Then
+            If (ShowMessage(strDeleteQuestion, strDeleteTitle, MessageBoxButtons.YesNo, MessageBoxIcon.Question) = Windows.Forms.DialogResult.Yes) Then
                 ThreadSync.PauseThread_3D_Only()
                 ' The tracker leaves the collection before it is disposed, and both steps happen
                 ' while the 3D thread is paused.
@@ -287,7 +287,7 @@ Public Class dlgTracker
     Private Sub ToolStripMenuItem2_Click(sender As Object, e As EventArgs) Handles ToolStripMenuItem2.Click
         ' The returned text becomes the name directly; camera trackers added here keep their
         ' default ID and IsOutput.
-        Dim camerName = MsgBoxResult2(strTrackerNameTitle, "Name: ", "SP Net Camera Tracker " + CStr(Core.Session.Project.Camera.Count + 1), False)
+        Dim camerName = ShowInputBox(strTrackerNameTitle, "Name: ", "SP Net Camera Tracker " + CStr(Core.Session.Project.Camera.Count + 1), False)
         Dim tracker As New TSPNetPositionCamera
         tracker.Name = camerName
         ThreadSync.PauseThread_3D_Only()
@@ -311,7 +311,7 @@ Public Class dlgTracker
                 Return
             End If
 
-            If (ShowMsgBox(strDeleteQuestion, strDeleteTitle, MessageBoxButtons.YesNo, MessageBoxIcon.Question) = Windows.Forms.DialogResult.Yes) Then
+            If (ShowMessage(strDeleteQuestion, strDeleteTitle, MessageBoxButtons.YesNo, MessageBoxIcon.Question) = Windows.Forms.DialogResult.Yes) Then
                 ThreadSync.PauseThread_3D_Only()
                 ' As with object trackers, remove before Dispose inside the pause.
                 Core.Session.Project.Camera.Remove(workCameraTracker)
@@ -429,7 +429,7 @@ Public Class dlgTracker
     End Sub
 
     Private Sub AddPSNCameraTrackerToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles AddPSNCameraTrackerToolStripMenuItem.Click
-        Dim camerName = MsgBoxResult2(strTrackerNameTitle, "Name: ", "PSN Net Camera Tracker " + CStr(Core.Session.Project.Camera.Count + 1), False)
+        Dim camerName = ShowInputBox(strTrackerNameTitle, "Name: ", "PSN Net Camera Tracker " + CStr(Core.Session.Project.Camera.Count + 1), False)
         Dim tracker As New TPSNPositionCamera
         tracker.Name = camerName
         ThreadSync.PauseThread_3D_Only()

@@ -67,6 +67,32 @@ Partial Public Class frmDatabaseManagement
     End Sub
 
     ''' <summary>
+    ''' Lists the users in the user page and in the time record page.
+    ''' </summary>
+    Private Sub Show_Users()
+        Dim users As DataTable = DataBaseAction.ReadUserTable(database)
+        DGV_User.DataSource = users
+        dgvUser2.DataSource = users
+    End Sub
+
+    ''' <summary>
+    ''' A user who has begun work can only end it, and the other way round.
+    ''' </summary>
+    Private Sub Show_WorkFixture()
+        Dim working As Boolean = database.IntToBool(currentUser.Registred)
+        btnBeginWork.Enabled = Not working
+        btnEndWork.Enabled = working
+        txtWorkFixtureName.Enabled = working
+    End Sub
+
+    ''' <summary>
+    ''' Shows the current user's time clock entries of this month.
+    ''' </summary>
+    Private Sub Show_WorkTime()
+        dgvTime.DataSource = New TAssetBuilderTimeClock(database, currentUser).GetTable(currentUser.GUID, Now.Year, Now.Month)
+    End Sub
+
+    ''' <summary>
     ''' The indexes follow the order the images are added to folderImages in Show: 0 folder, 1
     ''' stage, 2 fountain, 3 fx, 4 animate. Keep the two in step.
     ''' </summary>
@@ -242,7 +268,7 @@ Partial Public Class frmDatabaseManagement
                     AssetManagementTools.ImportAssetFromFile(database, fi, categoryID, False, False)
 
                     ' Reloads the assets so the imported file appears.
-                    ReadAssetsFromDatabase()
+                    RefreshCurrentNode()
                 End If
             End If
         End If

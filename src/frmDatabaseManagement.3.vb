@@ -5,12 +5,8 @@ Imports Rentelin.Cloud.AssetLibrary
 Partial Public Class frmDatabaseManagement
     Inherits System.Windows.Forms.Form
 
-    Private dbengine_0 As Rentelin.Shared.DBEngine
-    Private dataTable_0 As DataTable
 
-    Private frmMain_0 As frmMain
 
-    Private tuser_0 As TUser
 
     Private directoryInfo_0 As DirectoryInfo
     Private fileInfo_0 As FileInfo
@@ -21,7 +17,7 @@ Partial Public Class frmDatabaseManagement
 
 
     '!!NODE GUI
-    Private Sub btnImport_Click(sender As Object, e As EventArgs)
+    Private Sub ImportDirectory_Click(sender As Object, e As EventArgs)
         Dim selectedNode As TreeNode = Me.TreeView1.SelectedNode
         Dim nodeGUID As String = ""
 
@@ -76,14 +72,14 @@ Partial Public Class frmDatabaseManagement
                         ' i counts from 0, so the first file shows as "(0/5)".
                         ppwait.Label1.Text = "Import: " & assetFile.Name & " (" & i & "/" & list.Count & ")"
                         ppwait.ProgressBar1.Value = v
-                        AssetManagementTools.ImportAssetFromFile(dbengine_0, assetFile, nodeGUID, withFolders, True)
+                        AssetManagementTools.ImportAssetFromFile(database, assetFile, nodeGUID, withFolders, True)
                         i = i + 1
                     Next
                     ppwait.Close()
                     MsgBox("Done.")
 
 
-                    Call RefreshTreeView()
+                    Call FillTreeList()
                     Call RefreshCurrentNode()
                     Exit Sub
                 End If
@@ -94,7 +90,7 @@ Partial Public Class frmDatabaseManagement
         End If
     End Sub
 
-    Private Sub btnNewNode_Click(sender As Object, e As EventArgs)
+    Private Sub NewNode_Click(sender As Object, e As EventArgs)
         Dim selectedNode As TreeNode = Me.TreeView1.SelectedNode
         ' With no node selected the parent GUID stays "", and the new category is created at the
         ' top level.
@@ -113,13 +109,13 @@ Partial Public Class frmDatabaseManagement
         ' nothing.
         If Not nodeName = "" Then
             Dim nodeID As String = System.Guid.NewGuid.ToString
-            If DataBaseAction.CreateCategory(dbengine_0, nodeID, nodeGUID, nodeName) = True Then
-                Call RefreshTreeView()
+            If DataBaseAction.CreateCategory(database, nodeID, nodeGUID, nodeName) = True Then
+                Call FillTreeList()
             End If
         End If
     End Sub
 
-    Private Sub btnNode_Rename_Click(sender As Object, e As EventArgs)
+    Private Sub Rename_Click(sender As Object, e As EventArgs)
         Dim selectedNode As TreeNode = Me.TreeView1.SelectedNode
         If Not selectedNode Is Nothing Then
             Dim data As DataRow = selectedNode.Tag
@@ -136,7 +132,7 @@ Partial Public Class frmDatabaseManagement
 
                 Dim newName As String = InputBox("Insert new node name", , oldName)
                 If Not newName = "" Then
-                    If DataBaseAction.RenameCategory(dbengine_0, nodeGUID, newName) = True Then
+                    If DataBaseAction.RenameCategory(database, nodeGUID, newName) = True Then
                         selectedNode.Text = newName
                     End If
                 End If
@@ -144,7 +140,7 @@ Partial Public Class frmDatabaseManagement
         End If
     End Sub
 
-    Private Sub btnNode_Delete_Click(sender As Object, e As EventArgs)
+    Private Sub DeleteNode_Click(sender As Object, e As EventArgs)
         Dim selectedNode As TreeNode = Me.TreeView1.SelectedNode
         If Not selectedNode Is Nothing Then
             Dim data As DataRow = selectedNode.Tag
@@ -157,7 +153,7 @@ Partial Public Class frmDatabaseManagement
 
                 If MsgBox("Delete Node?", MsgBoxStyle.YesNo + MsgBoxStyle.Question) = DialogResult.Yes Then
                     DeleteCategory(selectedNode)
-                    Call RefreshTreeView()
+                    Call FillTreeList()
                 Else
                     Exit Sub
                 End If
@@ -172,7 +168,7 @@ Partial Public Class frmDatabaseManagement
     ''' </summary>
     Private Sub DeleteCategory(treeNode As TreeNode)
         Dim categoryGUID As String = CType(treeNode.Tag, DataRow)("GUID").ToString
-        DataBaseAction.DeleteCategory(dbengine_0, categoryGUID)
+        DataBaseAction.DeleteCategory(database, categoryGUID)
         For Each innerNode As TreeNode In treeNode.Nodes
             DeleteCategory(innerNode)
         Next
@@ -181,7 +177,7 @@ Partial Public Class frmDatabaseManagement
 
     Private Sub TreeView1_ItemDrag(sender As Object, e As ItemDragEventArgs) Handles TreeView1.ItemDrag
         'Set the drag node and initiate the DragDrop
-        If dbengine_0.IntToBool(tuser_0.EditCategories) Then
+        If database.IntToBool(currentUser.EditCategories) Then
             DoDragDrop(e.Item, DragDropEffects.Move)
         End If
     End Sub
@@ -191,7 +187,7 @@ Partial Public Class frmDatabaseManagement
     End Sub
 
     Private Sub TreeView1_DragDrop(sender As Object, e As DragEventArgs) Handles TreeView1.DragDrop
-        If Not dbengine_0.IntToBool(tuser_0.EditCategories) Then
+        If Not database.IntToBool(currentUser.EditCategories) Then
             Exit Sub
         End If
 
@@ -225,7 +221,7 @@ Partial Public Class frmDatabaseManagement
                     ' checks see the new parent without reloading the tree.
                     draggedNodeRoot("ParentGUID") = ""
 
-                    DataBaseAction.WriteCategoryParentGUID(dbengine_0, draggedNodeRootGUID, "")
+                    DataBaseAction.WriteCategoryParentGUID(database, draggedNodeRootGUID, "")
 
                 ElseIf Not targetNode Is draggedNode Then
                     'set the parent node of the draggedNode to targetNode
@@ -238,7 +234,7 @@ Partial Public Class frmDatabaseManagement
                     Dim draggedNodeRootGUID As String = draggedNodeRoot("GUID").ToString
 
 
-                    DataBaseAction.WriteCategoryParentGUID(dbengine_0, draggedNodeRootGUID, rootGUID)
+                    DataBaseAction.WriteCategoryParentGUID(database, draggedNodeRootGUID, rootGUID)
                     ' Same as for the root move: the row's ParentGUID must match the database, or
                     ' the next drag would test against the old parent.
                     draggedNodeRoot("ParentGUID") = rootGUID
@@ -320,12 +316,12 @@ Partial Public Class frmDatabaseManagement
                 dbEntry.EditStateGUID = "cbdb614e-9313-4d41-a80c-7baef7e8645e"
                 dbEntry.VisibleFor = AssetVisibleFor.vis_Realizer Or AssetVisibleFor.vis_Show
                 'Save to Db
-                DataBaseAction.SaveAsset(dbengine_0, dbEntry)
+                DataBaseAction.SaveAsset(database, dbEntry)
 
                 'load entry dlg
                 Dim en As New frmEditSingleAssetEntry
-                If en.ShowDialog(Me, dbengine_0, dbEntry.LibraryGUID) <> DialogResult.OK Then
-                    DataBaseAction.DeleteAsset(dbengine_0, dbEntry.LibraryGUID)
+                If en.ShowDialog(Me, database, dbEntry.LibraryGUID) <> DialogResult.OK Then
+                    DataBaseAction.DeleteAsset(database, dbEntry.LibraryGUID)
                 End If
                 Call RefreshCurrentNode()
             End If
@@ -341,7 +337,7 @@ Partial Public Class frmDatabaseManagement
             Dim selectedAssetLibraryGUID As String = dr("LibraryGUID").ToString
 
             Dim en As New frmEditSingleAssetEntry
-            If en.ShowDialog(Me, dbengine_0, selectedAssetLibraryGUID) = DialogResult.OK Then
+            If en.ShowDialog(Me, database, selectedAssetLibraryGUID) = DialogResult.OK Then
                 Call RefreshCurrentNode()
             End If
         End If
@@ -363,8 +359,8 @@ Partial Public Class frmDatabaseManagement
             If selectedAssetLibraryGUID <> "" Then
                 ' The asset and its history events are removed together. Rows with an empty
                 ' LibraryGUID are skipped.
-                DataBaseAction.DeleteAsset(dbengine_0, selectedAssetLibraryGUID)
-                DataBaseAction.DeleteHistoryEventsFromAsset(dbengine_0, selectedAssetLibraryGUID)
+                DataBaseAction.DeleteAsset(database, selectedAssetLibraryGUID)
+                DataBaseAction.DeleteHistoryEventsFromAsset(database, selectedAssetLibraryGUID)
             End If
         Next
 
@@ -380,7 +376,7 @@ Partial Public Class frmDatabaseManagement
         Dim EditStateCaptions As New List(Of String)
         Dim SelectedStateFound As Boolean = False
 
-        For Each row In dataTable_0.Rows
+        For Each row In editStatusTable.Rows
             EditStateCaptions.Add(row("EditStateName").ToString)
         Next
 
@@ -413,7 +409,7 @@ Partial Public Class frmDatabaseManagement
 
             ' The caption is mapped back to its GUID by name, so the first state with that name is
             ' used.
-            For Each row In dataTable_0.Rows
+            For Each row In editStatusTable.Rows
                 If row("EditStateName").ToString = selectedStateCaption Then
                     selectedStateGUID = row("GUID").ToString
                     Exit For
@@ -427,7 +423,7 @@ Partial Public Class frmDatabaseManagement
             For Each dgvRow As DataGridViewRow In Me.DGV1.SelectedRows
                 Dim dr As DataRow = CType(dgvRow.Tag, DataRow)
                 Dim selectedAssetLibraryGUID As String = dr("LibraryGUID").ToString
-                DataBaseAction.ChangeAssetEditState(dbengine_0, selectedAssetLibraryGUID, selectedStateGUID)
+                DataBaseAction.ChangeAssetEditState(database, selectedAssetLibraryGUID, selectedStateGUID)
             Next
             Call RefreshCurrentNode()
         End If
@@ -458,7 +454,7 @@ Partial Public Class frmDatabaseManagement
             For Each dgvRow As DataGridViewRow In Me.DGV1.SelectedRows
                 Dim drNew As DataRow = CType(dgvRow.Tag, DataRow)
                 selectedAssetLibraryGUID = drNew("LibraryGUID").ToString
-                DataBaseAction.ChangeVisibleFor(dbengine_0, selectedAssetLibraryGUID, CInt(newVisibility))
+                DataBaseAction.ChangeVisibleFor(database, selectedAssetLibraryGUID, CInt(newVisibility))
             Next
             Call RefreshCurrentNode()
         End If
@@ -471,7 +467,7 @@ Partial Public Class frmDatabaseManagement
         Dim dr As DataRow = CType(Me.DGV1.SelectedRows(0).Tag, DataRow)
         selectedAssetLibraryGUID = dr("LibraryGUID").ToString
 
-        Dim dbEntry As TDatabaseAsset = DataBaseAction.LoadAsset(dbengine_0, selectedAssetLibraryGUID)
+        Dim dbEntry As TDatabaseAsset = DataBaseAction.LoadAsset(database, selectedAssetLibraryGUID)
         ' A locked asset is never opened or locked again; the lock holder's name is shown instead.
         If dbEntry.LockedFrom <> "" Then
             MessageBox.Show("This Asset is already in use by " & dbEntry.LockedFrom, "Locked", MessageBoxButtons.OK)
@@ -482,18 +478,18 @@ Partial Public Class frmDatabaseManagement
             Dim localFile As FileInfo = Nothing
             ' The lock is set only after a successful download. On failure nothing is locked and
             ' the window stays open.
-            If AssetManagementTools.DownloadAsset(dbengine_0, dbEntry, localFile) Then
-                DataBaseAction.SetLockedFrom(dbengine_0, selectedAssetLibraryGUID, tuser_0.Username)
-                frmMain_0.OpenAsset(localFile.FullName, dbEntry)
+            If AssetManagementTools.DownloadAsset(database, dbEntry, localFile) Then
+                DataBaseAction.SetLockedFrom(database, selectedAssetLibraryGUID, currentUser.Username)
+                mainForm.OpenAsset(localFile.FullName, dbEntry)
                 Me.Close()
                 Exit Sub
             End If
         Else
             ' Without a file, the asset is locked and a new package of its type is started in the
             ' main window.
-            DataBaseAction.SetLockedFrom(dbengine_0, selectedAssetLibraryGUID, tuser_0.Username)
+            DataBaseAction.SetLockedFrom(database, selectedAssetLibraryGUID, currentUser.Username)
             Dim assetPackage As V3D.PackageInfo = AssetManagementTools.GetPackageInfoFromDatabaseEntry(dbEntry)
-            frmMain_0.NewAsset(assetPackage.PackageType, dbEntry)
+            mainForm.NewAsset(assetPackage.PackageType, dbEntry)
             Me.Close()
         End If
 
@@ -507,7 +503,7 @@ Partial Public Class frmDatabaseManagement
         Dim dr As DataRow = CType(Me.DGV1.SelectedRows(0).Tag, DataRow)
         selectedAssetLibraryGUID = dr("LibraryGUID").ToString
 
-        Dim tdass As TDatabaseAsset = DataBaseAction.LoadAsset(dbengine_0, selectedAssetLibraryGUID)
+        Dim tdass As TDatabaseAsset = DataBaseAction.LoadAsset(database, selectedAssetLibraryGUID)
         If tdass.LockedFrom <> "" Then
             MessageBox.Show("This Asset is actually in use by " & tdass.LockedFrom, "Locked", MessageBoxButtons.OK)
             Exit Sub
@@ -523,7 +519,7 @@ Partial Public Class frmDatabaseManagement
             Dim newFilename As String = tdass.LibraryGUID & fi.Extension
             ' If the file cannot be copied, nothing has been saved yet, so no record is left
             ' behind.
-            If Not AssetManagementTools.DublicateAsset(dbengine_0, tdass.Filename, newFilename) Then
+            If Not AssetManagementTools.DublicateAsset(database, tdass.Filename, newFilename) Then
                 MsgBox("Asset could not be cloned!")
                 Exit Sub
             Else
@@ -533,15 +529,15 @@ Partial Public Class frmDatabaseManagement
         End If
         tdass.AssetName &= " Copy"
 
-        DataBaseAction.SaveAsset(dbengine_0, tdass)
+        DataBaseAction.SaveAsset(database, tdass)
 
         'load entry dlg
         Dim en As New frmEditSingleAssetEntry
         ' Cancelling removes the cloned record. The history entry saying where it came from is
         ' written only when the clone is kept.
-        If en.ShowDialog(Me, dbengine_0, tdass.LibraryGUID) <> DialogResult.OK Then
+        If en.ShowDialog(Me, database, tdass.LibraryGUID) <> DialogResult.OK Then
             'remove if canceled
-            DataBaseAction.DeleteAsset(dbengine_0, tdass.LibraryGUID)
+            DataBaseAction.DeleteAsset(database, tdass.LibraryGUID)
         Else
             'Loging Entry
             Dim he As New THistoryEvent
@@ -551,7 +547,7 @@ Partial Public Class frmDatabaseManagement
             he.LibraryGUID = tdass.LibraryGUID
             he.EventType = HistoryEventType.pCreation
             he.Description = ("Cloned from " & oldAssetName)
-            DataBaseAction.AddHistoryEntry(dbengine_0, tdass.LibraryGUID, he)
+            DataBaseAction.AddHistoryEntry(database, tdass.LibraryGUID, he)
         End If
 
         Call RefreshCurrentNode()
@@ -566,12 +562,12 @@ Partial Public Class frmDatabaseManagement
         selectedAssetLibraryGUID = dr("LibraryGUID").ToString
 
         Dim fh As New frmAssetHistory
-        fh.ShowDialog(Me, dbengine_0, selectedAssetLibraryGUID)
+        fh.ShowDialog(Me, database, selectedAssetLibraryGUID)
     End Sub
     '!!
     '!!DGV1 Functions
     Private Sub ReadDGV1(ByVal ParentGuid As String)
-        Dim dt As DataTable = DataBaseAction.ReadAssetTableFromCategory(dbengine_0, ParentGuid)
+        Dim dt As DataTable = DataBaseAction.ReadAssetTableFromCategory(database, ParentGuid)
         Me.DGV1.Rows.Clear()
         ' The grid's Tag keeps the whole table, and each row's Tag keeps its DataRow. The edit,
         ' delete, state, visibility, load, duplicate and history handlers read LibraryGUID from
@@ -647,13 +643,13 @@ Partial Public Class frmDatabaseManagement
             ' The file may have been removed since the list was filled.
             If openFile.Exists Then
 
-                Dim tbass As TDatabaseAsset = AssetManagementTools.GetDatabaseEntryFromFile(dbengine_0, openFile.FullName)
+                Dim tbass As TDatabaseAsset = AssetManagementTools.GetDatabaseEntryFromFile(database, openFile.FullName)
                 ' An asset missing from the database is still opened, with a Nothing entry, after
                 ' the warning.
                 If tbass Is Nothing Then
                     MsgBox("WARNING: This Asset seams to be not listed in our Database yet! Use Import function instead!")
                 End If
-                Call frmMain_0.OpenAsset(openFile.FullName, tbass)
+                Call mainForm.OpenAsset(openFile.FullName, tbass)
                 Me.Close()
             End If
         End If
@@ -713,7 +709,7 @@ Partial Public Class frmDatabaseManagement
         dlgPleaseWait_0.Show(Me)
 
         ' StartFixtureImport returns before the import ends; the timer polls its state.
-        tcarallonImport_0 = New TCarallonImport(dbengine_0, fixturesFolder, manufacturersFile)
+        tcarallonImport_0 = New TCarallonImport(database, fixturesFolder, manufacturersFile)
         tcarallonImport_0.StartFixtureImport()
 
         ' The timer is enabled only after the importer exists, so a tick never reads a null
@@ -735,7 +731,7 @@ Partial Public Class frmDatabaseManagement
             dlgPleaseWait_0.Close()
             dlgPleaseWait_0.Dispose()
             dlgPleaseWait_0 = Nothing
-            Call RefreshTreeView()
+            Call FillTreeList()
         Else
             dlgPleaseWait_0.lblInfo1.Text = tcarallonImport_0.ExportText
             dlgPleaseWait_0.lblInfo2.Text = "Number : " & tcarallonImport_0.ExportCounter

@@ -118,7 +118,7 @@ Public Class frmExportFixtureInformations
 
     Private Sub EventOption(sender As Object, e As EventArgs)
         Dim caption As String = CurrentColumnColumn.Caption
-        caption = Request.GetInput("Insert new Caption", "", caption, False)
+        caption = ShowInputBox("Insert new Caption", "", caption, False)
         ' An empty answer keeps the current caption.
         If caption <> "" Then
             CurrentColumnColumn.Caption = caption

@@ -129,7 +129,7 @@ Public Class frmPhotometricDialog
             Try
                 data = parser.Parse
             Catch
-                DialogHelper.ShowMessage(CannotLoadIESFile, "Error", MessageBoxButtons.OK)
+                ShowMessage(CannotLoadIESFile, "Error", MessageBoxButtons.OK)
                 Return
             End Try
 
@@ -149,7 +149,7 @@ Public Class frmPhotometricDialog
             Next
 
             If maxPercent = 0 Then
-                DialogHelper.ShowMessage(CannotFindSuiteableCandelaValue, "Error", MessageBoxButtons.OK)
+                ShowMessage(CannotFindSuiteableCandelaValue, "Error", MessageBoxButtons.OK)
                 Return
             End If
 
@@ -189,7 +189,7 @@ Public Class frmPhotometricDialog
 
     Private Sub btnDelete_Click(sender As Object, e As EventArgs) Handles btnDelete.Click
         If ListBox1.SelectedItem IsNot Nothing Then
-            If DialogHelper.ShowQuestion(DeleteSelectedItemText, DeleteCaption, MessageBoxButtons.YesNo, MessageBoxIcon.Question) = Windows.Forms.DialogResult.Yes Then
+            If ShowMessage(DeleteSelectedItemText, DeleteCaption, MessageBoxButtons.YesNo, MessageBoxIcon.Question) = Windows.Forms.DialogResult.Yes Then
                 ' Removed from Entries first because SelectedItem is Nothing once the ListBox item
                 ' is gone.
                 PhotometricList.Entries.Remove(ListBox1.SelectedItem)
@@ -214,7 +214,7 @@ Public Class frmPhotometricDialog
     Private Sub Button2_Click(sender As Object, e As EventArgs) Handles Button2.Click
         ' Beam angle must be strictly smaller than field angle; equal values are rejected too.
         If edBeamAngle.Value >= edFieldAngle.Value Then
-            DialogHelper.ShowMsgBox(BeamAngleMustBeSmallerFieldangle, MsgBoxStyle.OkOnly, Nothing)
+            ShowMsgBox(BeamAngleMustBeSmallerFieldangle, MsgBoxStyle.OkOnly, Nothing)
             Exit Sub
         End If
 
@@ -239,7 +239,7 @@ Public Class frmPhotometricDialog
     ''' </summary>
     Private Sub btnGenerateWithProfil_Click(sender As Object, e As EventArgs)
         If edBeamAngle.Value >= edFieldAngle.Value Then
-            DialogHelper.ShowMsgBox(BeamAngleMustBeSmallerFieldangle, MsgBoxStyle.OkOnly, Nothing)
+            ShowMsgBox(BeamAngleMustBeSmallerFieldangle, MsgBoxStyle.OkOnly, Nothing)
             Exit Sub
         End If
 

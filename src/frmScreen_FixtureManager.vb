@@ -76,7 +76,7 @@ Public Class frmScreen_FixtureManager
 				End If
 			Next
 		Catch
-			ShowMsg("Unknow Selection Values", MsgBoxStyle.Critical, Nothing)
+			ShowMsgBox("Unknow Selection Values", MsgBoxStyle.Critical, Nothing)
 		End Try
 		bNoSelection = False
 		UpdateProjectSelection_from_GridSelection()
@@ -253,7 +253,7 @@ Public Class frmScreen_FixtureManager
 						Me.GridView1.ExportToDocx(saveDialog.FileName)
 				End Select
 			Catch ex As Exception
-				ShowMsg(ex.Message, MsgBoxStyle.Critical, Nothing)
+				ShowMsgBox(ex.Message, MsgBoxStyle.Critical, Nothing)
 			End Try
 		End If
 	End Sub
@@ -336,7 +336,7 @@ Public Class frmScreen_FixtureManager
 				iErrFound = 1
 			End If
 			If iErrFound Then
-				ShowMsg("Wrong DMX Address", MsgBoxStyle.Exclamation, Nothing)
+				ShowMsgBox("Wrong DMX Address", MsgBoxStyle.Exclamation, Nothing)
 				Exit Sub
 			End If
 			Dim listFixtures As New List(Of Objects.TFixture)

@@ -102,7 +102,7 @@ Public Class frmScreen_SelectionGroups
 
     Private Sub btnNewFolder_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnNewFolder.Click
 
-        Dim folderName As String = Dialogs.InputBox(strNewName, strNewName, "New Folder", False)
+        Dim folderName As String = ShowInputBox(strNewName, strNewName, "New Folder", False)
 
         ' An empty name creates nothing.
         If folderName <> String.Empty Then
@@ -157,13 +157,13 @@ Public Class frmScreen_SelectionGroups
         actFixtures.AddRange(CType(Core.Session.Project, TBaseProject).SelectionManager.PreSelectedFixtures.Values.ToArray)
 
         If Not actFixtures.Count > 0 Then
-            Dialogs.MsgBox(strNoFixturesSelected, MsgBoxStyle.Exclamation, Nothing)
+            ShowMsgBox(strNoFixturesSelected, MsgBoxStyle.Exclamation, Nothing)
             Exit Sub
         Else
             ' When no group is returned, nothing is added and no message is shown.
             Dim newGroup As TSelectionGroup = TSelectionGroup.CreateGroupFromFixtures(actFixtures)
             If Not newGroup Is Nothing Then
-                Dim folderName As String = Dialogs.InputBox(strNewName, strNewName, "New Group", False)
+                Dim folderName As String = ShowInputBox(strNewName, strNewName, "New Group", False)
                 If folderName <> String.Empty Then
                     newGroup.Name = folderName
                     CType(Core.Session.Project, TBaseProject).SelectionGroups.Add(newGroup)
@@ -249,7 +249,7 @@ Public Class frmScreen_SelectionGroups
     End Sub
 
     Private Sub btnDelete_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnDelete.Click
-        If Dialogs.MsgBox(strRemoveSelectedGroups, strDelete, MessageBoxButtons.YesNo) = DialogResult.Yes Then
+        If ShowMessage(strRemoveSelectedGroups, strDelete, MessageBoxButtons.YesNo) = DialogResult.Yes Then
             If Me.TreeList.Selection.Count > 0 Then
                 Dim removeGroups As New List(Of Object)
 
@@ -389,7 +389,7 @@ Public Class frmScreen_SelectionGroups
 
                 If Not tGroup Is Nothing Then
 
-                    Dim folderName As String = Dialogs.InputBox(strNewName, "", "New Selection Group", False)
+                    Dim folderName As String = ShowInputBox(strNewName, "", "New Selection Group", False)
                     If folderName <> String.Empty Then
                         tGroup.Name = folderName
 

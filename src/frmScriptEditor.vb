@@ -56,7 +56,7 @@ Public Class frmScriptEditor
         CRTB1.LoadFile(ofd.FileName)
         m_Script.ScripText = CRTB1.Text
       Catch ex As Exception
-        Common.ShowMessageBox(ex.Message, MsgBoxStyle.Critical, Nothing)
+        ShowMsgBox(ex.Message, MsgBoxStyle.Critical, Nothing)
       End Try
 
     End If
@@ -72,7 +72,7 @@ Public Class frmScriptEditor
         If Not System.IO.Path.HasExtension(sFileName) Then sFileName = System.IO.Path.ChangeExtension(sFileName, "dsr")
         CRTB1.SaveFile(sFileName)
       Catch ex As Exception
-        Common.ShowMessageBox(ex.Message, MsgBoxStyle.Critical, Nothing)
+        ShowMsgBox(ex.Message, MsgBoxStyle.Critical, Nothing)
       End Try
 
     End If

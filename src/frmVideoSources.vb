@@ -99,7 +99,7 @@ Public Class frmVideoSources
     Private Sub AddMediaPlayerToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles AddMediaPlayerToolStripMenuItem.Click
         ' Count + 1 is evaluated before the concatenation, so with 2 sources the proposed name is
         ' "Video Source 3".
-        Dim MyNewName As String = DialogHelper.InputBox(STR_FORMVIDEOSOURCE_NAME_VIDEOSOURCE, "Name: ", "Video Source " & Core.Session.Project.VideoSources.Count + 1, False)
+        Dim MyNewName As String = ShowInputBox(STR_FORMVIDEOSOURCE_NAME_VIDEOSOURCE, "Name: ", "Video Source " & Core.Session.Project.VideoSources.Count + 1, False)
         Dim NewSource As New TMediaPlayerSource
         NewSource.Name = MyNewName
         ' The 3D thread is paused so it does not touch VideoSources while the list changes.
@@ -111,7 +111,7 @@ Public Class frmVideoSources
     End Sub
 
     Private Sub AddNDISourceToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles AddNDISourceToolStripMenuItem.Click
-        Dim MyNewName As String = DialogHelper.InputBox(STR_FORMVIDEOSOURCE_NAME_VIDEOSOURCE, "Name: ", "Video Source " & Core.Session.Project.VideoSources.Count + 1, False)
+        Dim MyNewName As String = ShowInputBox(STR_FORMVIDEOSOURCE_NAME_VIDEOSOURCE, "Name: ", "Video Source " & Core.Session.Project.VideoSources.Count + 1, False)
 
         Dim NewSource As New TNDISource
         NewSource.Name = MyNewName
@@ -201,11 +201,11 @@ Public Class frmVideoSources
             For Each SeqName In SequenceNames
                 msg &= "Sequence: " & SeqName & vbCrLf
             Next
-            DialogHelper.MessageBox(msg, "Error", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+            ShowMessage(msg, "Error", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
             Return
         End If
 
-        If DialogHelper.MessageBox(STR_FORMVIDEOSOURCE_REMOVE_SOURCE, STR_FORMVIDEOSOURCE_DELETE, MessageBoxButtons.YesNo, MessageBoxIcon.Question) = Windows.Forms.DialogResult.Yes Then
+        If ShowMessage(STR_FORMVIDEOSOURCE_REMOVE_SOURCE, STR_FORMVIDEOSOURCE_DELETE, MessageBoxButtons.YesNo, MessageBoxIcon.Question) = Windows.Forms.DialogResult.Yes Then
             ThreadSync.PauseThread_3D_Only()
             ' The source is removed from the list before Dispose while the 3D thread is paused, so
             ' that thread never reaches a disposed source through the list.

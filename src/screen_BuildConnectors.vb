@@ -102,7 +102,7 @@ Public Class screen_BuildConnectors
     End Sub
 
     Private Sub btnDelInput_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnDelInput.Click
-        If MsgBoxHelper.ShowMsgBoxWarning(DeleteInputConnectors, MsgBoxStyle.YesNo Or MsgBoxStyle.Question, Nothing) = Windows.Forms.DialogResult.Yes Then
+        If ShowMsgBox(DeleteInputConnectors, MsgBoxStyle.YesNo Or MsgBoxStyle.Question, Nothing) = Windows.Forms.DialogResult.Yes Then
             ' Removes from the fixture, not the ListView, so the selection being iterated is
             ' unchanged until RefreshBuffer. With nothing selected the prompt still appears and
             ' nothing is removed.
@@ -141,7 +141,7 @@ Public Class screen_BuildConnectors
     End Sub
 
     Private Sub btnDelOutput_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnDelOutput.Click
-        If MsgBoxHelper.ShowMsgBoxWarning(DeleteOutputConnectors, MsgBoxStyle.YesNo Or MsgBoxStyle.Question, Nothing) = Windows.Forms.DialogResult.Yes Then
+        If ShowMsgBox(DeleteOutputConnectors, MsgBoxStyle.YesNo Or MsgBoxStyle.Question, Nothing) = Windows.Forms.DialogResult.Yes Then
             For Each Item As ListViewItem In lvOutput.SelectedItems
                 _fixture.Connectors.Remove(CType(Item.Tag, TBaseConnector))
             Next
