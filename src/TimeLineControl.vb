@@ -1452,7 +1452,7 @@ Public Class TimeLineControl
         Return New Globals.TTimeCode(Time, Me._Resolution).ToString
     End Function
 
-    Public Sub UpdateTimeLine(ByVal Type As TimeLineViewTypes)
+    Public Sub UpdateTimeLine(Optional ByVal Type As TimeLineViewTypes = TimeLineViewTypes.All)
         If (Type = TimeLineViewTypes.All) Then
             Type = TimeLineViewTypes.BlockView Or TimeLineViewTypes.TrackView Or TimeLineViewTypes.RulerView
         End If

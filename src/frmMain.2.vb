@@ -473,7 +473,7 @@ Partial Public Class frmMain
                     ' No closes without saving.
                     Case Windows.Forms.DialogResult.No
                     Case Windows.Forms.DialogResult.Yes
-                        SaveToolStripMenuItem_ItemClick(SaveToolStripMenuItem, Nothing)
+                        SaveToolStripMenuItem_Click(SaveToolStripMenuItem, Nothing)
                     Case Windows.Forms.DialogResult.Cancel
                         ' Cancel returns before threads are paused or the core is disposed, so the
                         ' application keeps running.

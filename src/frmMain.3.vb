@@ -406,26 +406,26 @@ Partial Public Class frmMain
     ''' anything is written.
     ''' </summary>
     Private Sub UploadCloseAssetToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles UploadCloseAssetToolStripMenuItem.Click
-        Dim l_HistoryEvent As New Cloud.THistoryEvent
+        Dim l_HistoryEvent As New THistoryEvent
         l_HistoryEvent.EventDate = Date.Now
         l_HistoryEvent.UserItent = AssetBuilderUser.GUID
         l_HistoryEvent.LibraryGUID = Session.CurrentAsset.LibraryGUID
         If Session.CurrentAsset.Filename = "" Then
-            l_HistoryEvent.EventType = Cloud.HistoryEventType.pCreation
+            l_HistoryEvent.EventType = HistoryEventType.pCreation
             l_HistoryEvent.Description = "Initial Creation"
         Else
-            l_HistoryEvent.EventType = Cloud.HistoryEventType.pEdited
+            l_HistoryEvent.EventType = HistoryEventType.pEdited
             Dim dlg As New dlgAddAssetHistory
             If dlg.ShowDialog(Me, l_HistoryEvent) <> System.Windows.Forms.DialogResult.OK Then Exit Sub
         End If
         ' The local save runs first so the file at CurrentProjectPath is current before the
         ' database record is saved and the file is uploaded.
         SaveAssetToolStripMenuItem_Click(Nothing, New System.EventArgs)
-        Rentelin.Cloud.DataBaseAction.SaveAsset(Database, Session.CurrentAsset)
+        DataBaseAction.SaveAsset(Database, Session.CurrentAsset)
         ' The history entry is added only when the upload succeeds. On failure the builder session
         ' stays open with its local file.
         If AssetManagementTools.UploadAssetAndUnlock(Database, New IO.FileInfo(CurrentProjectPath), Session.CurrentAsset.LibraryGUID, True) Then
-            Rentelin.Cloud.DataBaseAction.AddHistoryEntry(Database, Session.CurrentAsset.LibraryGUID, l_HistoryEvent)
+            DataBaseAction.AddHistoryEntry(Database, Session.CurrentAsset.LibraryGUID, l_HistoryEvent)
             TLanguage.ShowMessage(MSG_UPLOAD_ASSET_SUCCSESS, MSG_UPLOAD_ASSET_SUCCSESS_TITLE, MessageBoxButtons.OK, MessageBoxIcon.Information)
             Core.CloseSession()
             CreateSessionObject()
@@ -445,7 +445,7 @@ Partial Public Class frmMain
             If l_LocalAsset.Exists Then
                 l_LocalAsset.Delete()
             End If
-            Rentelin.Cloud.DataBaseAction.SetLockedFrom(Database, Session.CurrentAsset.LibraryGUID, "")
+            DataBaseAction.SetLockedFrom(Database, Session.CurrentAsset.LibraryGUID, "")
             Core.CloseSession()
             CreateSessionObject()
             MenueEnabled(False)

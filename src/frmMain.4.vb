@@ -611,7 +611,7 @@ Partial Public Class frmMain
                 Dim le As New frmLEDEditor(DirectCast(Session.Project.SelectionManager.SelectedObjects.Values.ElementAtOrDefault(0), V3D.Objects.TLight))
                 le.Show(Me)
             Else
-                AskDepenceMsgDlg(textSelectOneLightLed)
+                AskDepenceMsgDlg(MSG_NEED_LIGHT_OBJECT_ERROR)
             End If
         End If
     End Sub

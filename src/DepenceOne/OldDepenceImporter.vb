@@ -136,7 +136,7 @@ Public Class OldDepenceImporter
                 End If
 
             Catch ex As Exception
-                TItExs(ex.Message, MsgBoxStyle.Critical, Nothing)
+                ShowMsgBox(ex.Message, MsgBoxStyle.Critical, Nothing)
                 Return False
             Finally
                 doc = Nothing
