@@ -326,7 +326,8 @@ Namespace DevExpress.XtraVerticalGrid
             End Try
         End Function
 
-        ''' <summary>Converts value to the property's type, writes it and raises the events.</summary>
+        ''' <summary>Converts value to the property's type, writes it and raises the events. An edit from the
+        ''' grid (raiseChanging) that leaves the value as it is raises nothing.</summary>
         Friend Sub ApplyValue(row As BaseRow, value As Object, raiseChanging As Boolean)
             Dim pd = row.Descriptor
             If pd.IsReadOnly OrElse _objects.Length = 0 Then Exit Sub
@@ -338,6 +339,7 @@ Namespace DevExpress.XtraVerticalGrid
                 End If
             End If
             If raiseChanging Then
+                If Object.Equals(GetRowValue(row), value) Then Exit Sub
                 If _ActiveEditor Is Nothing Then _ActiveEditor = New BaseEdit("TextEdit", row.Item)
                 RaiseEvent CellValueChanging(Me, New CellValueChangedEventArgs(row, value))
             End If
@@ -361,7 +363,7 @@ Namespace DevExpress.XtraVerticalGrid
             Return TypeOf row.Item Is RepositoryItemAnyControl OrElse (TypeOf row.Item Is RepositoryItemButtonEdit AndAlso Not TypeOf row.Item Is RepositoryItemColorEdit)
         End Function
 
-        ''' <summary>Opens the row's repository item below the cell; the value is written by the grid, so the original is returned.</summary>
+        ''' <summary>Opens the row's repository item below the cell. Changes are written here, and the row's current value is returned.</summary>
         Friend Function EditRow(row As BaseRow, svc As IWindowsFormsEditorService, value As Object) As Object
             Try
                 If TypeOf row.Item Is RepositoryItemAnyControl Then
@@ -377,7 +379,7 @@ Namespace DevExpress.XtraVerticalGrid
             Finally
                 _ActiveEditor = Nothing
             End Try
-            Return value
+            Return GetRowValue(row)
         End Function
 
         Private Sub EditWithControl(row As BaseRow, item As RepositoryItemAnyControl, svc As IWindowsFormsEditorService, value As Object)
@@ -418,7 +420,7 @@ Namespace DevExpress.XtraVerticalGrid
 
         ''' <summary>Drops down a panel with one button per editor button (combo buttons left out) above content; returns the button clicked.</summary>
         Private Function ChooseButton(item As RepositoryItemButtonEdit, svc As IWindowsFormsEditorService, content As Control) As EditorButton
-            Dim panel As New Panel With {.Width = Math.Max(120, _grid.Width \ 2)}
+            Dim panel As New Panel With {.Width = Math.Max(120, _grid.Width \ 2), .BackColor = SystemColors.Window}
             Dim strip As New FlowLayoutPanel With {.Dock = DockStyle.Bottom, .AutoSize = True, .AutoSizeMode = AutoSizeMode.GrowAndShrink}
             Dim pressed As EditorButton = Nothing
             For Each b In item.Buttons.Where(Function(x) x.Kind <> ButtonPredefines.Combo)
