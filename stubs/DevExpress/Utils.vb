@@ -191,14 +191,14 @@ Namespace DevExpress.Utils
     End Class
 
     ''' <summary>
-    ''' A panel that stays hidden until ShowBeakForm, which pops it up below its OwnerControl. A click
-    ''' outside it or HideBeakForm closes it.
+    ''' A panel that stays hidden until ShowBeakForm, which pops it up in a borderless window below its
+    ''' OwnerControl. Clicking elsewhere or HideBeakForm hides it.
     ''' </summary>
     Public Class FlyoutPanel
         Inherits Panel
         Implements ISupportInitialize
 
-        Private _dropDown As ToolStripDropDown
+        Private _popup As Form
 
         Public Sub New()
             Visible = False
@@ -210,25 +210,26 @@ Namespace DevExpress.Utils
 
         Friend ReadOnly Property IsShown As Boolean
             Get
-                Return _dropDown IsNot Nothing AndAlso _dropDown.Visible
+                Return _popup IsNot Nothing AndAlso _popup.Visible
             End Get
         End Property
 
         Public Sub ShowBeakForm()
-            If _dropDown Is Nothing Then
-                Dim size As Size = Me.Size
-                Dim host As New ToolStripControlHost(Me) With {.AutoSize = False, .Margin = Padding.Empty, .Padding = Padding.Empty, .Size = size}
-                _dropDown = New ToolStripDropDown With {.Padding = Padding.Empty}
-                _dropDown.Items.Add(host)
-                Visible = True
-            End If
             Dim anchor As Control = If(OwnerControl, Parent)
             If anchor Is Nothing Then Exit Sub
-            _dropDown.Show(anchor, New Point(0, anchor.Height))
+            If _popup Is Nothing Then
+                _popup = New Form With {.FormBorderStyle = FormBorderStyle.None, .ShowInTaskbar = False, .StartPosition = FormStartPosition.Manual, .ClientSize = Size}
+                _popup.Controls.Add(Me)
+                Location = Point.Empty
+                Visible = True
+                AddHandler _popup.Deactivate, Sub() _popup.Hide()
+            End If
+            _popup.Location = anchor.PointToScreen(New Point(0, anchor.Height))
+            _popup.Show(anchor.FindForm())
         End Sub
 
         Public Sub HideBeakForm()
-            If _dropDown IsNot Nothing Then _dropDown.Close()
+            If _popup IsNot Nothing Then _popup.Hide()
         End Sub
 
         Public Sub BeginInit() Implements ISupportInitialize.BeginInit

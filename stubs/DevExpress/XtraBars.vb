@@ -483,9 +483,15 @@ Namespace DevExpress.XtraBars.Navigation
 
         Public Sub New()
             Pages = New NavigationPageCollection(Me)
-            Padding = New Padding(0, HeaderHeight, 0, 0)
             SetStyle(ControlStyles.ResizeRedraw Or ControlStyles.OptimizedDoubleBuffer Or ControlStyles.AllPaintingInWmPaint Or ControlStyles.UserPaint, True)
         End Sub
+
+        ''' <summary>The area below the header strip, where the pages are docked.</summary>
+        Public Overrides ReadOnly Property DisplayRectangle As Rectangle
+            Get
+                Return New Rectangle(0, HeaderHeight, ClientSize.Width, Math.Max(0, ClientSize.Height - HeaderHeight))
+            End Get
+        End Property
 
         Public ReadOnly Property Pages As NavigationPageCollection
         Public Property RegularSize As Size
