@@ -625,8 +625,10 @@ Namespace DevExpress.XtraTreeList
                 Dim args As New CustomDrawNodeCellEventArgs(e.Graphics, cell, node, shown(i))
                 RaiseEvent CustomDrawNodeCell(Me, args)
                 If Not args.Handled Then
-                    Dim text = If(i = 0, node.Text, CellText(node, shown(i)))
+                    Dim text = If(node.Record Is Nothing OrElse shown(i).FieldName = "", node.Text, CellText(node, shown(i)))
                     TextRenderer.DrawText(e.Graphics, text, Font, cell, fore, TextFormatFlags.Left Or TextFormatFlags.VerticalCenter Or TextFormatFlags.NoPrefix)
+                    ' A record renamed since the nodes were built gets its new text, so the row is measured again.
+                    If i = 0 AndAlso text <> node.Text Then BeginInvoke(New MethodInvoker(Sub() node.Text = text))
                 End If
                 x = Math.Max(cell.Right + 4, shown.Take(i + 1).Sum(Function(c) c.Width))
             Next

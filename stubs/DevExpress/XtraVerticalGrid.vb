@@ -134,6 +134,7 @@ Namespace DevExpress.XtraVerticalGrid
         Private _pendingRow As BaseRow
         Private _pendingValue As Object
         Private _hasPending As Boolean
+        Private _expandOnShow As Boolean
 
         Public Sub New()
             Controls.Add(_grid)
@@ -214,8 +215,10 @@ Namespace DevExpress.XtraVerticalGrid
             If row IsNot Nothing AndAlso row.Descriptor IsNot Nothing Then ApplyValue(row, value, False)
         End Sub
 
+        ''' <summary>Expands every row now and again when the rows are next shown.</summary>
         Public Sub ExpandAllRows()
             _grid.ExpandAllGridItems()
+            _expandOnShow = True
         End Sub
 
         Public Sub ShowEditor()
@@ -305,6 +308,8 @@ Namespace DevExpress.XtraVerticalGrid
 
         Private Sub ShowGrid()
             _grid.SelectedObject = If(_objects.Length = 0, Nothing, New GridSource(Me))
+            If _expandOnShow Then _grid.ExpandAllGridItems()
+            _expandOnShow = False
         End Sub
 
         Friend Function VisibleDescriptors() As PropertyDescriptorCollection
@@ -340,8 +345,10 @@ Namespace DevExpress.XtraVerticalGrid
             End If
             If raiseChanging Then
                 If Object.Equals(GetRowValue(row), value) Then Exit Sub
-                If _ActiveEditor Is Nothing Then _ActiveEditor = New BaseEdit("TextEdit", row.Item)
+                Dim textEdit = _ActiveEditor Is Nothing
+                If textEdit Then _ActiveEditor = New BaseEdit("TextEdit", row.Item)
                 RaiseEvent CellValueChanging(Me, New CellValueChangedEventArgs(row, value))
+                If textEdit Then _ActiveEditor = Nothing
             End If
             pd.SetValue(_objects(0), value)
             RaiseEvent CellValueChanged(Me, New CellValueChangedEventArgs(row, value))
