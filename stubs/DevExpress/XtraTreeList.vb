@@ -1,6 +1,7 @@
 ' Stands in for DevExpress.XtraTreeList. Working replacement on Windows Forms: TreeList is a
 ' TreeView that builds its nodes from a bound list (key field, parent field, root value), keeps a
-' multi-node selection, draws the node cells (raising CustomDrawNodeCell), and lets nodes be
+' multi-node selection, draws the node cells (raising CustomDrawNodeCell), edits the first column's
+' text in place, and lets nodes be
 ' dragged onto other nodes, which writes the new parent key into the record.
 Imports System.ComponentModel
 Imports DevExpress.LookAndFeel
@@ -354,6 +355,7 @@ Namespace DevExpress.XtraTreeList
             HideSelection = False
             DrawMode = TreeViewDrawMode.OwnerDrawText
             AllowDrop = True
+            LabelEdit = True
         End Sub
 
         Public ReadOnly Property Selection As TreeListMultiSelection
@@ -633,6 +635,31 @@ Namespace DevExpress.XtraTreeList
                 x = Math.Max(cell.Right + 4, shown.Take(i + 1).Sum(Function(c) c.Width))
             Next
             If (e.State And TreeNodeStates.Focused) <> 0 Then ControlPaint.DrawFocusRectangle(e.Graphics, e.Bounds)
+        End Sub
+
+        ''' <summary>The writable property a node's text edits (the first shown column's field), or Nothing.</summary>
+        Private Function EditedProperty(node As TreeListNode) As PropertyDescriptor
+            Dim first = Columns.Shown().FirstOrDefault()
+            If node Is Nothing OrElse node.Record Is Nothing OrElse first Is Nothing Then Return Nothing
+            Dim pd = TypeDescriptor.GetProperties(node.Record).Find(first.FieldName, True)
+            Return If(pd Is Nothing OrElse pd.IsReadOnly, Nothing, pd)
+        End Function
+
+        Protected Overrides Sub OnBeforeLabelEdit(e As NodeLabelEditEventArgs)
+            If EditedProperty(TryCast(e.Node, TreeListNode)) Is Nothing Then e.CancelEdit = True
+            MyBase.OnBeforeLabelEdit(e)
+        End Sub
+
+        ''' <summary>Writes the edited text into the record's field.</summary>
+        Protected Overrides Sub OnAfterLabelEdit(e As NodeLabelEditEventArgs)
+            MyBase.OnAfterLabelEdit(e)
+            Dim pd = EditedProperty(TryCast(e.Node, TreeListNode))
+            If e.CancelEdit OrElse e.Label Is Nothing OrElse pd Is Nothing Then Exit Sub
+            Try
+                pd.SetValue(CType(e.Node, TreeListNode).Record, pd.Converter.ConvertFromString(e.Label))
+            Catch ex As Exception
+                e.CancelEdit = True
+            End Try
         End Sub
 
         Protected Overrides Sub OnItemDrag(e As ItemDragEventArgs)
