@@ -1,8 +1,8 @@
 ' Stands in for DevExpress.XtraTreeList. Working replacement on Windows Forms: TreeList is a
 ' TreeView that builds its nodes from a bound list (key field, parent field, root value), keeps a
 ' multi-node selection, draws the node cells (raising CustomDrawNodeCell), edits the first column's
-' text in place, and lets nodes be
-' dragged onto other nodes, which writes the new parent key into the record.
+' text in place, and lets nodes be dragged onto other nodes, which writes the new parent key into
+' the record.
 Imports System.ComponentModel
 Imports DevExpress.LookAndFeel
 Imports DevExpress.Utils
