@@ -191,18 +191,8 @@ Namespace DevExpress.XtraBars.Ribbon
             OnChanged()
         End Sub
 
-        Protected Overrides Sub RemoveItem(index As Integer)
-            MyBase.RemoveItem(index)
-            OnChanged()
-        End Sub
-
         Protected Overrides Sub ClearItems()
             MyBase.ClearItems()
-            OnChanged()
-        End Sub
-
-        Protected Overrides Sub SetItem(index As Integer, item As T)
-            MyBase.SetItem(index, item)
             OnChanged()
         End Sub
 
