@@ -120,7 +120,12 @@ Namespace DevExpress.XtraGrid
                 dc.SortMode = DataGridViewColumnSortMode.NotSortable
                 dc.ReadOnly = col.OptionsColumn.ReadOnly OrElse Not col.OptionsColumn.AllowEdit OrElse (pd IsNot Nothing AndAlso pd.IsReadOnly)
                 dc.MinimumWidth = 20
-                If _view.OptionsView.ColumnAutoWidth Then dc.FillWeight = Math.Max(1, col.Width) Else dc.Width = Math.Max(20, col.Width)
+                If _view.OptionsView.ColumnAutoWidth AndAlso Not col.OptionsColumn.FixedWidth Then
+                    dc.FillWeight = Math.Max(1, col.Width)
+                Else
+                    dc.AutoSizeMode = DataGridViewAutoSizeColumnMode.None
+                    dc.Width = Math.Max(20, col.Width)
+                End If
                 If col.DisplayFormat.FormatType <> FormatType.None Then dc.DefaultCellStyle.Format = col.DisplayFormat.FormatString
                 Select Case col.AppearanceCell.TextOptions.HAlignment
                     Case HorzAlignment.Center : dc.DefaultCellStyle.Alignment = DataGridViewContentAlignment.MiddleCenter
@@ -268,7 +273,7 @@ Namespace DevExpress.XtraGrid.Columns
 
         Public Property Width As Integer
             Get
-                Return If(DataColumn IsNot Nothing, DataColumn.Width, _width)
+                Return _width
             End Get
             Set(value As Integer)
                 _width = value
