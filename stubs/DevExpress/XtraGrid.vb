@@ -513,7 +513,7 @@ Namespace DevExpress.XtraGrid.Views.Grid
         Public ReadOnly Property DataRowCount As Integer
             Get
                 If Grid Is Nothing Then Return 0
-                Return Grid.Rows.Count - If(Grid.AllowUserToAddRows, 1, 0)
+                Return Grid.Rows.Count - If(Grid.NewRowIndex >= 0, 1, 0)
             End Get
         End Property
 
