@@ -154,9 +154,6 @@ Namespace V3D
     End Enum
     Partial Public Class TEvent
     End Class
-    Public Enum TextExportMode
-        [Text]
-    End Enum
     Public Enum TextureMapping
         UV
         UV_Projected
