@@ -189,3 +189,100 @@ Public Class TFormEditorTool_MoveFigur
   End Sub
 
 End Class
+
+''' <summary>
+''' Turns the whole path about its middle point as the mouse is dragged around it.
+''' </summary>
+Public Class TFormEditorTool_RotateFigur
+  Inherits tBaseFormEditorTool
+
+  Private Center As Drawing.PointF
+  Private LastAngle As Double
+
+  Public Sub New(ByVal Editor As ctrFormsEditor)
+    MyBase.New()
+    Me.FormsEditor = Editor
+  End Sub
+
+  Private Function MouseAngle(ByVal e As System.Windows.Forms.MouseEventArgs) As Double
+    Dim x As Single = CSng(e.X / Me.FormsEditor.Width)
+    Dim y As Single = CSng(1 - e.Y / Me.FormsEditor.Height)
+    Return Math.Atan2(y - Center.Y, x - Center.X)
+  End Function
+
+  Public Overrides Sub MouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs)
+    If Me.FormsEditor.PathEffect Is Nothing Then Exit Sub
+    Center = FindMiddlePoint()
+    LastAngle = MouseAngle(e)
+  End Sub
+
+  Public Overrides Sub MouseMove(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs)
+    If e.Button <> MouseButtons.Left OrElse Me.FormsEditor.PathEffect Is Nothing Then Exit Sub
+    Dim angle As Double = MouseAngle(e)
+    Dim c As Double = Math.Cos(angle - LastAngle), s As Double = Math.Sin(angle - LastAngle)
+    LastAngle = angle
+    For Each P As TKeyPoint In Me.FormsEditor.PathEffect.KeyPointList
+      Dim dx As Double = P.x - Center.X, dy As Double = P.y - Center.Y
+      P.x = CSng(Center.X + dx * c - dy * s)
+      P.y = CSng(Center.Y + dx * s + dy * c)
+    Next
+    Me.FormsEditor.Compute()
+    Me.FormsEditor.Invalidate()
+  End Sub
+
+  Public Overrides Sub MouseUp(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs)
+  End Sub
+
+  Public Overrides Sub MouseDoubleClick(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs)
+  End Sub
+
+End Class
+
+''' <summary>
+''' Scales the whole path about its middle point by how far the mouse is dragged from it.
+''' </summary>
+Public Class TFormEditorTool_ScaleFigur
+  Inherits tBaseFormEditorTool
+
+  Private Center As Drawing.PointF
+  Private LastDistance As Double
+
+  Public Sub New(ByVal Editor As ctrFormsEditor)
+    MyBase.New()
+    Me.FormsEditor = Editor
+  End Sub
+
+  Private Function MouseDistance(ByVal e As System.Windows.Forms.MouseEventArgs) As Double
+    Dim x As Single = CSng(e.X / Me.FormsEditor.Width)
+    Dim y As Single = CSng(1 - e.Y / Me.FormsEditor.Height)
+    Return Math.Sqrt((x - Center.X) ^ 2 + (y - Center.Y) ^ 2)
+  End Function
+
+  Public Overrides Sub MouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs)
+    If Me.FormsEditor.PathEffect Is Nothing Then Exit Sub
+    Center = FindMiddlePoint()
+    LastDistance = MouseDistance(e)
+  End Sub
+
+  Public Overrides Sub MouseMove(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs)
+    If e.Button <> MouseButtons.Left OrElse Me.FormsEditor.PathEffect Is Nothing Then Exit Sub
+    Dim distance As Double = MouseDistance(e)
+    ' A press on the middle point itself gives no scale.
+    If LastDistance < 0.001 Then LastDistance = distance : Exit Sub
+    Dim factor As Double = distance / LastDistance
+    LastDistance = distance
+    For Each P As TKeyPoint In Me.FormsEditor.PathEffect.KeyPointList
+      P.x = CSng(Center.X + (P.x - Center.X) * factor)
+      P.y = CSng(Center.Y + (P.y - Center.Y) * factor)
+    Next
+    Me.FormsEditor.Compute()
+    Me.FormsEditor.Invalidate()
+  End Sub
+
+  Public Overrides Sub MouseUp(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs)
+  End Sub
+
+  Public Overrides Sub MouseDoubleClick(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs)
+  End Sub
+
+End Class

@@ -284,7 +284,7 @@ Public Class Core
         TEvent.Raise_WindowVisibleChange(Nothing, Window)
     End Sub
 
-    Public Shared Function ShowMessage(ByVal Text As String, ByVal Caption As String, ByVal Buttons As MessageBoxButtons, ByVal Icon As MessageBoxIcon) As DialogResult
+    Public Shared Function ShowMessage(ByVal Text As String, Optional ByVal Caption As String = "", Optional ByVal Buttons As MessageBoxButtons = MessageBoxButtons.OK, Optional ByVal Icon As MessageBoxIcon = MessageBoxIcon.None) As DialogResult
         Return Helpers.DialogFunctions.ShowMessage(Text, Caption, Buttons, Icon)
     End Function
 

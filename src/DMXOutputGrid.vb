@@ -233,7 +233,7 @@ Public Class DMXOutputGrid
     If ts Is Nothing Then Exit Sub
 
     Dim eByte As Byte = DMX_Buffer.GetDMXOutput_ByChannel_Buffer4(CurrentChannel - 1)
-    Dim enmValue As String = InputDialog.ShowInput(Message01, "", CStr(eByte), False)
+    Dim enmValue As String = ShowInputBox(Message01, "", CStr(eByte), False)
     ' Empty text means the dialog was cancelled or cleared.
     If enmValue = "" Then Exit Sub
     If Not IsNumeric(enmValue) Then Exit Sub

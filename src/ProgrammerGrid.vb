@@ -969,7 +969,7 @@ Public Class ProgrammerGrid
                 ' The rename applies to the parent fixture, not the sub-fixture. An empty answer
                 ' keeps the old name.
                 Dim subFix As Objects.TFixture = gRow.SubFixture.ParentFixture
-                Dim test As String = InputBox_Ex("Insert new Name", "", subFix.Name, False)
+                Dim test As String = ShowInputBox("Insert new Name", "", subFix.Name, False)
                 If test <> "" Then
                     subFix.Name = test
                     pDraw.Invalidate()

@@ -200,7 +200,7 @@ Public Class TSession
             Dim fiProject As New FileInfo(Path.Combine(directoryInfo.FullName, "project.depence"))
 
             If fiProject.Exists Then
-                If MessageBoxShow(_msgOldBetaProject, _msgConvert, MessageBoxButtons.YesNo) = Windows.Forms.DialogResult.Yes Then
+                If ShowMessage(_msgOldBetaProject, _msgConvert, MessageBoxButtons.YesNo) = Windows.Forms.DialogResult.Yes Then
 
                     Dim dicInfoTemp As New DirectoryInfo(Path.Combine(Path.GetTempPath, "tmp_conv"))
                     dicInfoTemp.Create()

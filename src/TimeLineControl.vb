@@ -1787,7 +1787,7 @@ Public Class TimeLineControl
     Private Sub VuMeterControl1_OnChangeFrameRate(ByVal sender As Object, ByVal NewValue As Globals.TimeCodeResolution) Handles VuMeterControl1.OnChangeFrameRate
         If (Sequence IsNot Nothing) Then
             If (Sequence.EditorResolution <> NewValue) Then
-                If MessageHelper.ShowMessageBox("Warning: when changing the frame rate, events on the timeline can be moved or their length changed!", MsgBoxStyle.OkCancel Or MsgBoxStyle.Critical Or MsgBoxStyle.Question, Nothing) <> Windows.Forms.DialogResult.OK Then Return
+                If ShowMsgBox("Warning: when changing the frame rate, events on the timeline can be moved or their length changed!", MsgBoxStyle.OkCancel Or MsgBoxStyle.Critical Or MsgBoxStyle.Question, Nothing) <> Windows.Forms.DialogResult.OK Then Return
                 Sequence.EditorResolution = NewValue
             End If
         End If

@@ -247,7 +247,7 @@ Public Class ctrFXGradientTool
             Dim EffectClone = DirectCast(Me.ColorView.Effect.Clone(True), TFXBase)
 
             ' An empty name aborts the save; the clone is then discarded.
-            Dim Text = InputBoxHelper.InputBox(AssetName, "", "", False)
+            Dim Text = ShowInputBox(AssetName, "", "", False)
             If Text <> "" Then
                 EffectClone.Name = Text
                 Core.Session.Project.AllEffectTypes.Add(EffectClone)

@@ -25,7 +25,7 @@ Public Class dlgAbout
             lastDateVersion = f.LastWriteTime.ToShortDateString
         End If
 
-        lbVersion.Text = "Version: " & GlobalProductVariables.Info.Version.ToString & "  Build: " & lastDateVersion
+        lbVersion.Text = "Version: " & My.Application.Info.Version.ToString & "  Build: " & lastDateVersion
 
     End Sub
 

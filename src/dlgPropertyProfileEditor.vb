@@ -85,7 +85,7 @@ Public Class dlgPropertyProfileEditor
                     ProfileEditWindow1.Compute()
                     ProfileEditWindow1.Invalidate()
                 Else
-                    MsgError("Wrong file format!")
+                    ShowMsgBox("Wrong file format!", MsgBoxStyle.Critical)
                 End If
             Finally
                 xmldata = Nothing
