@@ -177,6 +177,14 @@ Partial Public Class frmMain
 
 #End Region ' Constructor
 
+    ''' <summary>
+    ''' Sets which program this build is: the asset builder when the core was started in one of
+    ''' the builders' modes, else the project version.
+    ''' </summary>
+    Private Sub SetBuildningVersion()
+        TGlobal.IsFixtureBuilder = Core.SessionStartMode <> Core.SessionStartModes.Depence2
+    End Sub
+
 #Region " Properties "
 
     Private WithEvents Browser As frmProjectBrowser

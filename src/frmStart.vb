@@ -6,6 +6,9 @@ Public Class frmStart
         ' Dieser Aufruf ist für den Designer erforderlich.
         InitializeComponent()
         V3d.Translator.TranslateForm(Me)
+        ' The start form stays hidden behind the main window, which closes it when it closes.
+        TGlobal.StartForm = Me
+        m_frm = New frmMain
 
         Me.Visible = False
 

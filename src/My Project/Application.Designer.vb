@@ -1,5 +1,5 @@
 ' Stands in for the Visual Studio-generated My Project\Application.Designer.vb (the application
-' framework settings). Working replacement: frmMain is the main form; frmMain shows its own splash screen.
+' framework settings). Working replacement: frmStart starts the program and shows frmMain, the main window, which shows its own splash screen.
 Option Strict On
 Option Explicit On
 
@@ -18,7 +18,7 @@ Namespace My
 
     <Global.System.Diagnostics.DebuggerStepThrough()>
     Protected Overrides Sub OnCreateMainForm()
-      Me.MainForm = Global.Depence_2.frmMain
+      Me.MainForm = Global.Depence_2.frmStart
     End Sub
 
   End Class
