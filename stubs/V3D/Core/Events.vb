@@ -75,6 +75,9 @@ Namespace V3D
         Public Shared Event SetProgrammerParameterFilter(ByVal Prog_ParaType As Global.Globals.PARAMETER_TYPES, ByVal ChannelType As Integer)
         Public Shared Event ResetProgrammerParameterFilter()
 
+        ' Devices. The stand-in has no MIDI input, so nothing raises this.
+        Public Shared Event MidiMessageReceived(ByVal sender As Object, ByVal Status As Byte, ByVal Data1 As Byte, ByVal Data2 As Byte)
+
         ' Sequencer
         Public Shared Event RefreshSequencerForm(ByVal sender As Object)
         Public Shared Event LoadSequenceInSequencerForm(ByVal sender As Object)

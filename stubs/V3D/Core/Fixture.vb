@@ -1,6 +1,6 @@
 ' Plain stand-in for the engine's fixture object (V3D.Objects.TFixture): it holds its patch
-' (line, address, mode), its modes, sub-fixtures and connectors as callers set them. Members of
-' the show-control types it holds (TFeatureMode, TSubFixture) are reached late-bound.
+' (line, address, mode), its modes, sub-fixtures and connectors as callers set them, and counts
+' every change of its patch so the project's channel info knows when to build its map again.
 Imports SlimDX
 
 Namespace V3D.Objects
@@ -22,9 +22,35 @@ Namespace V3D.Objects
         Public Property NoModuleCombination As Boolean
         Public Property PatchColor As Color = Color.LightGray
 
-        ' Patch
+        ' Patch: the DMX line (universe) counts from 0, the start address from 1 (0: not patched).
+        Private _dmxLine As Integer
+        Private _dmxStartAddr As Integer
+        Private _patchedMode As TFeatureMode
+
+        ''' <summary>Counts changes of any fixture's patch (line, address, mode); the channel info
+        ''' builds its channel map again when it has moved on.</summary>
+        Friend Shared PatchVersion As Integer
+
         Public Property DMXLine As Integer
+            Get
+                Return _dmxLine
+            End Get
+            Set(ByVal value As Integer)
+                _dmxLine = value
+                PatchVersion += 1
+            End Set
+        End Property
+
         Public Property DMXStartAddr As Integer
+            Get
+                Return _dmxStartAddr
+            End Get
+            Set(ByVal value As Integer)
+                _dmxStartAddr = value
+                PatchVersion += 1
+            End Set
+        End Property
+
         Public Property TempDMXChan As Integer
 
         ''' <summary>Same as DMXStartAddr.</summary>
@@ -37,11 +63,11 @@ Namespace V3D.Objects
             End Set
         End Property
 
-        ''' <summary>"line.address", or "-" when not patched.</summary>
+        ''' <summary>"universe.address" with the universe counted from 1, or "-" when not patched.</summary>
         Public ReadOnly Property DMXStartAddressText As String
             Get
                 If Not IsPatched Then Return "-"
-                Return DMXLine & "." & DMXStartAddr
+                Return (DMXLine + 1) & "." & DMXStartAddr
             End Get
         End Property
 
@@ -54,6 +80,14 @@ Namespace V3D.Objects
         ' Modes
         Public ReadOnly Property Modes As New List(Of TFeatureMode)
         Public Property PatchedMode As TFeatureMode
+            Get
+                Return _patchedMode
+            End Get
+            Set(ByVal value As TFeatureMode)
+                _patchedMode = value
+                PatchVersion += 1
+            End Set
+        End Property
 
         Public Property PatchedModeIndex As Integer
             Get
@@ -68,7 +102,7 @@ Namespace V3D.Objects
         Public ReadOnly Property GetChannelRange As Integer
             Get
                 If PatchedMode Is Nothing Then Return 0
-                Return CInt(CObj(PatchedMode).GetChannelCount())
+                Return PatchedMode.GetChannelCount
             End Get
         End Property
 
@@ -91,7 +125,7 @@ Namespace V3D.Objects
         ''' <summary>Rebuilds SubFixtures from the sub-fixtures of the children (an aggregate
         ''' collects its members').</summary>
         Public Sub UpdateSubFixtures(Optional ByVal project As Global.V3D.TProject = Nothing)
-            Dim own = _subFixtures.Where(Function(s) CObj(s).MyFixture Is Me).ToList()
+            Dim own = _subFixtures.Where(Function(s) s.ParentFixture Is Me).ToList()
             _subFixtures.Clear()
             _subFixtures.AddRange(own)
             For Each c In Childs

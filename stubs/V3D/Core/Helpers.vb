@@ -1,5 +1,6 @@
 ' Plain stand-in for the engine's small helpers (V3D.Helper, G3D, TDebug, THashing, TEditor,
-' V3D.EngineCore). The value maths is real; BassAudio plays nothing.
+' Command, TMeshTools, V3D.EngineCore). The value maths is real; BassAudio plays nothing; the
+' command interpreter only logs what it is given.
 Imports System.Security.Cryptography
 
 Namespace V3D.Helper
@@ -102,6 +103,30 @@ Namespace V3D
 
         Public Shared Sub WriteInfoLine(ByVal text As String)
             Debug.WriteLine(text)
+        End Sub
+    End Class
+
+    ''' <summary>The engine's command interpreter. There is no script engine here: each non-empty
+    ''' line is written to the log (as a cmd line) and nothing runs.</summary>
+    Public Class Command
+        Private Sub New()
+        End Sub
+
+        Public Shared Sub Execute(ByVal Text As String)
+            If Text Is Nothing Then Return
+            For Each line In Text.Split({vbCrLf, vbLf, vbCr}, StringSplitOptions.None)
+                If line.Trim() <> "" Then Global.Rentelin.Shared.TCommand.Do(Global.Rentelin.Shared.TCommand.TCommandTypes.cmd, line)
+            Next
+        End Sub
+    End Class
+
+    ''' <summary>Mesh tools. The stand-in's meshes hold only their size, no vertices or normals.</summary>
+    Public Class TMeshTools
+        Private Sub New()
+        End Sub
+
+        ''' <summary>Would compute the models' surface normals; there are none to compute here.</summary>
+        Public Shared Sub CalculateNormals(ByVal models As List(Of Global.V3D.Objects.T3DModel))
         End Sub
     End Class
 

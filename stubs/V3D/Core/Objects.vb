@@ -407,6 +407,16 @@ Namespace V3D.Objects
         Public Property FieldOfView As Single = 45
     End Class
 
+    ''' <summary>A camera a position tracker moves (Objects > Tracked Camera).</summary>
+    Public Class TPositionCamera
+        Inherits TRTSCamera
+    End Class
+
+    ''' <summary>A camera whose position and view DMX channels would drive.</summary>
+    Public Class TDMXCamera
+        Inherits TRTSCamera
+    End Class
+
     Partial Public Class TBarndoors
         Public Property Frames As Single
         Public Property FrameRotation As Single
@@ -671,6 +681,22 @@ Namespace V3D
     ' Scene objects of the engine's own namespace.
     Partial Public Class TTruss
         Inherits Global.V3D.Objects.T3DModel
+    End Class
+    ' Truss elements: straight, circle, angle and corner pieces, and Layher scaffold.
+    Public Class TTrussStreight
+        Inherits TTruss
+    End Class
+    Public Class TTrussCircle
+        Inherits TTruss
+    End Class
+    Public Class TTrussAngle
+        Inherits TTruss
+    End Class
+    Public Class TTrussCorner
+        Inherits TTruss
+    End Class
+    Public Class TTrussLayher
+        Inherits TTruss
     End Class
     Partial Public Class T3D_MH_Frame
         Inherits Global.V3D.Objects.TNullObject

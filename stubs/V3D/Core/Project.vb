@@ -2,8 +2,8 @@
 ' groups. The project keeps the scene's objects and layers: they are added, removed, grouped,
 ' selected and found again by GUID or name, and PatchAndWorldData_ToXML/FromXML write and read
 ' them, so a saved project opens again with its objects. The show-control managers it carries
-' (patch manager, channel info, schematic view, hardware manager ...) belong to the show part and
-' are held as the callers set them.
+' (patch manager, channel info, schematic view, multi-patch, hardware manager) are made with it;
+' their classes belong to the show part.
 Imports System.Globalization
 Imports System.IO
 Imports System.Xml
@@ -14,6 +14,10 @@ Namespace V3D
     Partial Public Class TBaseProject
         Public Sub New()
             SelectionManager = New TSelectionManager(Me)
+            FixturePatchManager = New TFixturePatchManager(Me)
+            ChannelInfo = New TChannelInfo(Me)
+            SchematicView = New TSchematicView()
+            MultiPatch = New TMultiPatch()
         End Sub
 
         Public ReadOnly Property SelectionManager As TSelectionManager
@@ -25,11 +29,11 @@ Namespace V3D
         Public Property ProgrammerTools As TProgrammerTools = New TProgrammerTools()
         Public Property ProjectInfo As New TProjectInfo()
 
-        ''' <summary>Show-control managers (patch, channels, schematic, multi-patch); the show part sets them.</summary>
-        Public Property ChannelInfo As Object
-        Public Property FixturePatchManager As Object
-        Public Property SchematicView As Object
-        Public Property MultiPatch As Object
+        ''' <summary>Show-control managers (patch, channels, schematic, multi-patch), made with the project.</summary>
+        Public ReadOnly Property ChannelInfo As TChannelInfo
+        Public ReadOnly Property FixturePatchManager As TFixturePatchManager
+        Public ReadOnly Property SchematicView As TSchematicView
+        Public ReadOnly Property MultiPatch As TMultiPatch
 
         Public ReadOnly Property AllFixtures As List(Of TFixture)
             Get
@@ -193,8 +197,8 @@ Namespace V3D
             Return AllShowContentObjects.OfType(Of TVirtualMaster)().ToList()
         End Function
 
-        ''' <summary>The objects without a parent (level is not used: all roots).</summary>
-        Public Function GetRootObjects(ByVal level As Integer) As List(Of TNullObject)
+        ''' <summary>The objects without a parent.</summary>
+        Public Function GetRootObjects() As List(Of TNullObject)
             Return AllObjects.Where(Function(o) o.ParentObject Is Nothing).ToList()
         End Function
 
@@ -225,6 +229,7 @@ Namespace V3D
                         If t.Layer Is Nothing AndAlso t.LayerGUID = Guid.Empty Then t.Layer = CurrentActiveLayer
                         AllObjects.Add(t)
                         added.Add(t)
+                        If TypeOf t Is TFixture Then TFixture.PatchVersion += 1
                     End If
                 Next
             Next
@@ -264,6 +269,7 @@ Namespace V3D
                 End If
                 For Each t In tree
                     AllObjects.Remove(t)
+                    If TypeOf t Is TFixture Then TFixture.PatchVersion += 1
                     SelectionManager.Selection_Remove(Me, t, False)
                 Next
                 o.ParentObject = Nothing
@@ -483,6 +489,7 @@ Namespace V3D
         ''' <summary>An empty project: one layer, one render setting, no objects.</summary>
         Public Sub ClearDefaultDataBeforeLoad()
             AllObjects.Clear()
+            TFixture.PatchVersion += 1
             BackgroundObjects.Clear()
             AllLayers.Clear()
             AllLayers.Add(New TLayer() With {.Name = "Default"})
@@ -590,23 +597,15 @@ Namespace V3D
             UpdateLayerHierachy()
         End Sub
 
-        ''' <summary>Show data of one choreographer; the show part reads and writes it (late-bound).</summary>
+        ''' <summary>Writes one choreographer (a show file) into node.</summary>
         Public Sub ShowDataObjects_ToXML(ByVal node As XmlNode, ByVal choreographer As TChoreographer)
-            Dim o As Object = choreographer
-            Try
-                o.ToXML(node)
-            Catch ex As MissingMemberException
-                DirectCast(node, XmlElement).SetAttribute("GUID", CStr(o.GUID.ToString()))
-            End Try
+            choreographer.ToXML(node)
         End Sub
 
+        ''' <summary>Reads a choreographer from a show file and adds it to AllChoreographer.</summary>
         Public Sub ShowDataObjects_FromXML(ByVal node As XmlNode)
             Dim c As New TChoreographer()
-            Dim o As Object = c
-            Try
-                o.FromXML(node)
-            Catch ex As MissingMemberException
-            End Try
+            c.FromXML(node)
             AllChoreographer.Add(c)
         End Sub
     End Class

@@ -48,6 +48,13 @@ Namespace V3D
             Return _positions.ToArray
         End Function
 
+        ''' <summary>Sets the gradient's stops: positions (0..1) and their colours, pair by pair.</summary>
+        Public Sub SetGradient(positions As Single(), colors As Color())
+            Dim n As Integer = Math.Min(positions.Length, colors.Length)
+            _positions = positions.Take(n).ToList
+            _colors = colors.Take(n).ToList
+        End Sub
+
         Public ReadOnly Property GetColors As Color()
             Get
                 Return _colors.ToArray
@@ -228,7 +235,7 @@ Namespace V3D
         End Property
 
         ''' <summary>Recomputes the run-time path: 10 steps between each pair of key points, closed.</summary>
-        Public Sub UpdateEffect()
+        Public Overrides Sub UpdateEffect()
             _runTime = New List(Of PointF)
             If _keys.Count = 0 Then Return
             For i As Integer = 0 To _keys.Count - 1

@@ -56,13 +56,17 @@ Namespace V3D
             End Get
         End Property
 
+        ''' <summary>VisibleFeatures is read from the features' Hidden flags each time, so there is no list to rebuild.</summary>
+        Public Sub UpdateVisibleFeatureList()
+        End Sub
+
         Public ReadOnly Property VirtualMasters As List(Of TVirtualMaster)
             Get
                 Return _masters
             End Get
         End Property
 
-        ''' <summary>The absolute DMX address (1 based, 512 per line) of the first slot, from the fixture's patch.</summary>
+        ''' <summary>The absolute DMX address (1 based, 512 per line; lines count from 0) of the first slot, from the fixture's patch.</summary>
         Public ReadOnly Property GetSlotAddress As Integer
             Get
                 Return FixtureStart() + Slot1 - 1
@@ -77,14 +81,7 @@ Namespace V3D
 
         Private Function FixtureStart() As Integer
             If MyFixture Is Nothing Then Return 1
-            Dim fix As Object = MyFixture
-            Dim line As Integer = 1, start As Integer = 1
-            Try
-                line = Math.Max(1, CInt(fix.DMXLine))
-                start = Math.Max(1, CInt(fix.DMXStartAddr))
-            Catch ex As Exception
-            End Try
-            Return (line - 1) * 512 + start
+            Return Math.Max(0, MyFixture.DMXLine) * 512 + Math.Max(1, MyFixture.DMXStartAddr)
         End Function
 
         ''' <summary>The value this source sends now (0..1), read back from the DMX buffer.</summary>

@@ -25,7 +25,8 @@ Namespace V3D
         Public Property IPAddress As String = ""
         Public Property DeviceLongName As String = ""
         Public Property MuteOutput As Boolean
-        Public Overridable ReadOnly Property DeviceType As String = "Show Player"
+        ''' <summary>The kind of device; each player type sets its own, a poll reply may set what the device reports.</summary>
+        Public Property DeviceType As String = "Show Player"
         Public Property DeviceVersion As String = ""
         Public Property DeviceLabel As String = ""
         Public Property SerialNumber As String = ""
@@ -77,8 +78,8 @@ Namespace V3D
     Partial Public Class TShowPlayer_Virtual
         Public Sub New(project As TProject)
             MyBase.New(project)
+            DeviceType = "Virtual"
         End Sub
-        Public Overrides ReadOnly Property DeviceType As String = "Virtual"
         Public Overrides ReadOnly Property ConnectableDevice As Boolean
             Get
                 Return False
@@ -89,29 +90,29 @@ Namespace V3D
     Partial Public Class TShowPlayer_vServer4
         Public Sub New(project As TProject)
             MyBase.New(project)
+            DeviceType = "vServer"
         End Sub
-        Public Overrides ReadOnly Property DeviceType As String = "vServer"
     End Class
 
     Partial Public Class TShowPlayer_vNano
         Public Sub New(project As TProject)
             MyBase.New(project)
+            DeviceType = "vNano"
         End Sub
-        Public Overrides ReadOnly Property DeviceType As String = "vNano"
     End Class
 
     Partial Public Class TShowPlayer_LiveController
         Public Sub New(project As TProject)
             MyBase.New(project)
+            DeviceType = "Live Controller"
         End Sub
-        Public Overrides ReadOnly Property DeviceType As String = "Live Controller"
     End Class
 
     Partial Public Class TShowPlayer_VizKey
         Public Sub New(project As TProject)
             MyBase.New(project)
+            DeviceType = "VizKey"
         End Sub
-        Public Overrides ReadOnly Property DeviceType As String = "VizKey"
     End Class
 
     Partial Public Interface IHardwareManager
@@ -317,7 +318,9 @@ Namespace V3D
     ''' <summary>A position protocol listener (PSN, SPNet) and the sources it has seen.</summary>
     Partial Public Class TPositionProtocol
         Public Property ProtocolType As PositionProtocolType
-        Public ReadOnly Property Sources As New List(Of Object)
+        ''' <summary>The cameras and object trackers heard so far (TPSN/TSPNet CameraInfo and PositionInfo); none, as nothing listens.</summary>
+        Public ReadOnly Property CameraInfos As New List(Of Object)
+        Public ReadOnly Property TrackerInfos As New List(Of Object)
     End Class
 
     ''' <summary>The position protocols that are listening; none here, nothing listens on the network.</summary>

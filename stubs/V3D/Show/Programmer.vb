@@ -228,6 +228,14 @@ Namespace V3D
         Public Property HighLightEnabled As Boolean
         Public Property EffectsPaused As Boolean
 
+        ' Changes of the palette folders and buttons. The stand-in has no member that stores,
+        ' deletes or moves palette folders or buttons, so nothing raises these.
+        Public Event PaletteButtonFoldersChanged(sender As Object)
+        Public Event PaletteButtonFolderAdded(sender As Object)
+        Public Event PaletteButtonFolderMoved(sender As Object, index As Integer)
+        Public Event PaletteButtonAdded(sender As Object)
+        Public Event PaletteButtonRemoved(sender As Object)
+
         Public Function GetProgrammerChase() As TChase
             Return _chase
         End Function

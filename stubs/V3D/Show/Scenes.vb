@@ -30,7 +30,6 @@ Namespace V3D
         Private _items As New List(Of TSceneItem)
 
         Public Property Name As String = "Scene"
-        Public Property GUID As Guid = Guid.NewGuid
         Public Property Hide As Boolean
         Public Property Choreographer As TChoreographer
         Public Property UpdateOnlyExistParameter As Boolean
@@ -137,12 +136,40 @@ Namespace V3D
         Public Property AllowStoreParameterType As Object
     End Class
 
+    ''' <summary>A team member (or the public workspace) the show content belongs to.</summary>
     Partial Public Class TChoreographer
         Public Property Name As String = "Choreographer"
         Public Property GUID As Guid = Guid.NewGuid
         Public Property AllowDelete As Boolean = True
         Public Property ImageIndex As Integer
         Public Property IsPublicUser As Boolean
+
+        ''' <summary>Writes a Choreographer element with name, GUID and flags into node.</summary>
+        Public Sub ToXML(node As Xml.XmlNode)
+            Dim doc As Xml.XmlDocument = If(TypeOf node Is Xml.XmlDocument, CType(node, Xml.XmlDocument), node.OwnerDocument)
+            Dim e As Xml.XmlElement = doc.CreateElement("Choreographer")
+            e.SetAttribute("Name", Name)
+            e.SetAttribute("GUID", GUID.ToString)
+            e.SetAttribute("AllowDelete", AllowDelete.ToString)
+            e.SetAttribute("IsPublicUser", IsPublicUser.ToString)
+            node.AppendChild(e)
+        End Sub
+
+        ''' <summary>Reads what ToXML wrote (node is the Choreographer element or holds it).</summary>
+        Public Sub FromXML(node As Xml.XmlNode)
+            Dim e As Xml.XmlElement = TryCast(If(node.Name = "Choreographer", node, node.SelectSingleNode("Choreographer")), Xml.XmlElement)
+            If e Is Nothing Then Return
+            If e.HasAttribute("Name") Then Name = e.GetAttribute("Name")
+            Dim g As Guid
+            If Guid.TryParse(e.GetAttribute("GUID"), g) Then GUID = g
+            Dim b As Boolean
+            If Boolean.TryParse(e.GetAttribute("AllowDelete"), b) Then AllowDelete = b
+            If Boolean.TryParse(e.GetAttribute("IsPublicUser"), b) Then IsPublicUser = b
+        End Sub
+
+        Public Overrides Function ToString() As String
+            Return Name
+        End Function
     End Class
 
     ''' <summary>A named list of fixtures (and their sub fixtures) to select together.</summary>

@@ -1,6 +1,7 @@
 ' Plain stand-in for the engine's schematic view: pages of fixture and text objects placed in
 ' centimetres, with a view origin and zoom. It holds the objects, their positions and selection,
-' converts between pixels and page units for real and paints the objects as plain boxes.
+' converts between pixels and page units for real, lays objects out (3D position, line, matrix)
+' for real and paints the objects as plain boxes.
 Imports System.Drawing
 
 Namespace V3D
@@ -178,6 +179,107 @@ Namespace V3D
                     g.FillRectangle(b, p.X, p.Y, SelectionFrame.Width * Zoom, SelectionFrame.Height * Zoom)
                 End Using
             End If
+        End Sub
+    End Class
+
+    ''' <summary>The project's schematic pages and the layouts that place fixture objects on a page.</summary>
+    Public Class TSchematicView
+        Public ReadOnly Property Pages As New List(Of TSchematic_Page)
+
+        ''' <summary>Deselects the objects of every page.</summary>
+        Public Sub DeSelectAll()
+            For Each p As TSchematic_Page In Pages
+                p.DeselectAll()
+            Next
+        End Sub
+
+        ''' <summary>Takes the objects of the fixtures' sub fixtures off every page.</summary>
+        Public Sub RemoveFixtures(fixtures As List(Of Objects.TFixture))
+            For Each p As TSchematic_Page In Pages
+                p.Items.RemoveAll(Function(o) TypeOf o Is TSchematic_FixtureObject AndAlso
+                    DirectCast(o, TSchematic_FixtureObject).SubFixture IsNot Nothing AndAlso
+                    fixtures.Contains(DirectCast(o, TSchematic_FixtureObject).SubFixture.ParentFixture))
+            Next
+        End Sub
+
+        ''' <summary>One selected fixture object per sub fixture, added to the page.</summary>
+        Public Function CreateAndAddSchematicFixtures(page As TSchematic_Page, subFixtures As List(Of TSubFixture)) As List(Of TSchematic_BaseObject)
+            Dim res As New List(Of TSchematic_BaseObject)
+            For Each sf As TSubFixture In subFixtures
+                Dim o As New TSchematic_FixtureObject With {.SubFixture = sf, .Selected = True}
+                page.Items.Add(o)
+                res.Add(o)
+            Next
+            Return res
+        End Function
+
+        ''' <summary>Places each fixture object where its fixture is in the world (1 cm to 1 cm),
+        ''' seen from the side the orientation names: Stage from the top, Front from the front,
+        ''' Hanging from the left, Motionscan from the bottom, Floor from the back, Ground from the
+        ''' right. World X is right, Y up, Z towards the back.</summary>
+        Public Sub Arrange_In3DPosition(page As TSchematic_Page, items As List(Of TSchematic_BaseObject), orientation As Defines.LayoutViewOrientation)
+            For Each o As TSchematic_BaseObject In items
+                Dim f As TSchematic_FixtureObject = TryCast(o, TSchematic_FixtureObject)
+                If f Is Nothing OrElse f.SubFixture Is Nothing OrElse f.SubFixture.ParentFixture Is Nothing Then Continue For
+                Dim p As SlimDX.Vector3 = f.SubFixture.ParentFixture.GetWorldSpacePosition
+                Select Case orientation
+                    Case Defines.LayoutViewOrientation.Front, Defines.LayoutViewOrientation.vieworientation_Front
+                        f.x = p.X : f.y = -p.Y
+                    Case Defines.LayoutViewOrientation.Hanging, Defines.LayoutViewOrientation.vieworientation_Side
+                        f.x = -p.Z : f.y = -p.Y
+                    Case Defines.LayoutViewOrientation.Motionscan
+                        f.x = p.X : f.y = p.Z
+                    Case Defines.LayoutViewOrientation.Floor
+                        f.x = -p.X : f.y = -p.Y
+                    Case Defines.LayoutViewOrientation.Ground
+                        f.x = p.Z : f.y = -p.Y
+                    Case Else
+                        f.x = p.X : f.y = -p.Z
+                End Select
+            Next
+        End Sub
+
+        ''' <summary>Puts the objects in a row from start, distance apart, to the right (or down
+        ''' when vertical); inverted runs the row to the left (or up).</summary>
+        Public Sub Arrange_InLine(page As TSchematic_Page, items As List(Of TSchematic_BaseObject), vertical As Boolean, distance As Single, start As PointF, inverted As Boolean)
+            Dim dirn As Single = If(inverted, -distance, distance)
+            For i As Integer = 0 To items.Count - 1
+                items(i).x = start.X + If(vertical, 0, i * dirn)
+                items(i).y = start.Y + If(vertical, i * dirn, 0)
+            Next
+        End Sub
+
+        ''' <summary>Puts the objects in a grid from start, distance apart, perLine in each row
+        ''' (or in each column when vertical); invertX and invertY run it left and up.</summary>
+        Public Sub Arrange_InMatrix(page As TSchematic_Page, items As List(Of TSchematic_BaseObject), vertical As Boolean, distance As Single, start As PointF, perLine As Integer, invertX As Boolean, invertY As Boolean)
+            perLine = Math.Max(1, perLine)
+            Dim dx As Single = If(invertX, -distance, distance)
+            Dim dy As Single = If(invertY, -distance, distance)
+            For i As Integer = 0 To items.Count - 1
+                Dim inLine As Integer = i Mod perLine
+                Dim lineNo As Integer = i \ perLine
+                items(i).x = start.X + dx * If(vertical, lineNo, inLine)
+                items(i).y = start.Y + dy * If(vertical, inLine, lineNo)
+            Next
+        End Sub
+
+        ''' <summary>Sizes the object of each fixture's first sub fixture so it frames the objects
+        ''' of that fixture's other sub fixtures among the items.</summary>
+        Public Sub ComputeSub0Dimensions(items As List(Of TSchematic_BaseObject))
+            Dim byFixture = items.OfType(Of TSchematic_FixtureObject)().Where(Function(o) o.SubFixture IsNot Nothing AndAlso o.SubFixture.ParentFixture IsNot Nothing).GroupBy(Function(o) o.SubFixture.ParentFixture)
+            For Each g In byFixture
+                Dim list = g.OrderBy(Function(o) o.SubFixture.SubFixID).ToList()
+                If list.Count < 2 Then Continue For
+                Dim r As RectangleF = list(1).Bounds
+                For i As Integer = 2 To list.Count - 1
+                    r = RectangleF.Union(r, list(i).Bounds)
+                Next
+                r.Inflate(5, 5)
+                list(0).x = r.X + r.Width / 2
+                list(0).y = r.Y + r.Height / 2
+                list(0).Width = r.Width
+                list(0).Height = r.Height
+            Next
         End Sub
     End Class
 

@@ -201,6 +201,7 @@ Namespace V3D
         Inherits Global.V3D.TFXBase
     End Class
     Partial Public Class TFXPathXY
+        Inherits Global.V3D.TFXBase
     End Class
     Partial Public Class TFXWave
         Inherits Global.V3D.TFXBase
@@ -271,6 +272,7 @@ Namespace V3D
     Partial Public Class TReport_FixtureList
     End Class
     Partial Public Class TScene
+        Inherits Global.Globals.TBaseShowTime
     End Class
     Partial Public Class TSceneItem
     End Class
