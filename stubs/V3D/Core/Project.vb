@@ -482,8 +482,10 @@ Namespace V3D
         Public Sub StartAllThreads()
         End Sub
 
-        ''' <summary>Checks the patch; the patch manager (show part) does the work.</summary>
+        ''' <summary>Takes the fixtures' patch as it is now into the channel map and the multi-patch.</summary>
         Public Sub ValidatePatch()
+            ChannelInfo.Update()
+            FixturePatchManager.UpdateCurrentMultiPatch()
         End Sub
 
         ''' <summary>An empty project: one layer, one render setting, no objects.</summary>
