@@ -200,7 +200,7 @@ Public Class TSession
             Dim fiProject As New FileInfo(Path.Combine(directoryInfo.FullName, "project.depence"))
 
             If fiProject.Exists Then
-                If MessageBoxShow(_msgOldBetaProject, _msgConvert, MessageBoxButtons.YesNo) = Windows.Forms.DialogResult.Yes Then
+                If ShowMessage(_msgOldBetaProject, _msgConvert, MessageBoxButtons.YesNo) = Windows.Forms.DialogResult.Yes Then
 
                     Dim dicInfoTemp As New DirectoryInfo(Path.Combine(Path.GetTempPath, "tmp_conv"))
                     dicInfoTemp.Create()
@@ -276,7 +276,7 @@ Public Class TSession
 
             End If
         Else
-            WarningBoxOK(_msgProjectFileDamaged, _msgError, MessageBoxButtons.OK, MessageBoxIcon.Hand)
+            ShowMessage(_msgProjectFileDamaged, _msgError, MessageBoxButtons.OK, MessageBoxIcon.Hand)
 
         End If
         Cursor.Current = Cursors.Default
@@ -622,7 +622,7 @@ Public Class TSession
         ' A project stamped with a serial number and a major version above 0 must pass CheckSecure
         ' on its SecCode; otherwise it is rejected as coming from a newer version.
         If Project.ProjectInfo.D2SerialNumber <> "" And Project.ProjectInfo.D2Version_Major > 0 AndAlso Not Globals.D2Dng.CheckSecure(Project.SecCode) Then
-            WarningBoxOK(_msgNewerVersion, _msgError, MessageBoxButtons.OK, MessageBoxIcon.Hand)
+            ShowMessage(_msgNewerVersion, _msgError, MessageBoxButtons.OK, MessageBoxIcon.Hand)
             projectOk = False
         End If
 
