@@ -7,7 +7,7 @@ Public Class frmStart
         InitializeComponent()
         V3d.Translator.TranslateForm(Me)
         ' The start form stays hidden behind the main window, which closes it when it closes.
-        TGlobal.StartForm = Me
+        Globals.TGlobal.StartForm = Me
         m_frm = New frmMain
 
         Me.Visible = False
