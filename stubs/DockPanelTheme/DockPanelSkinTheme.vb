@@ -83,7 +83,7 @@ Namespace WeifenLuo.WinFormsUI.Docking
         End Function
 
         Public Function CreateDockIndicator(handler As DockPanel.DockDragHandler) As DockPanel.DockDragHandler.DockIndicator Implements DockPanelExtender.IDockIndicatorFactory.CreateDockIndicator
-            Return New DockPanel.DockDragHandler.DockIndicator(handler)
+            Return New SkinDockIndicator(handler)
         End Function
 
         Public Function CreateDockOutline() As DockOutlineBase Implements DockPanelExtender.IDockOutlineFactory.CreateDockOutline

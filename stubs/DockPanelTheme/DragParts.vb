@@ -61,7 +61,10 @@ Namespace WeifenLuo.WinFormsUI.Docking
         End Sub
 
         Protected Overrides Sub OnClose()
-            If m_form IsNot Nothing Then m_form.Close()
+            If m_form IsNot Nothing Then
+                m_form.Hide()
+                m_form.Dispose()
+            End If
             m_form = Nothing
         End Sub
 
@@ -86,6 +89,20 @@ Namespace WeifenLuo.WinFormsUI.Docking
             End Select
             Return r
         End Function
+    End Class
+
+    ' DockPanelSuite's own indicator window; under Mono a DragForm stays on screen when closed, so it hides itself.
+    Friend Class SkinDockIndicator
+        Inherits DockPanel.DockDragHandler.DockIndicator
+
+        Public Sub New(handler As DockPanel.DockDragHandler)
+            MyBase.New(handler)
+        End Sub
+
+        Protected Overrides Sub WndProc(ByRef m As Message)
+            If m.Msg = &H10 Then Hide() ' WM_CLOSE
+            MyBase.WndProc(m)
+        End Sub
     End Class
 
     ' A square target of a dock indicator: lit when the mouse is over it.
