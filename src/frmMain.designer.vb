@@ -1529,7 +1529,6 @@ Partial Class frmMain
         AutoHideStripSkin1.TabGradient = TabGradient1
         AutoHideStripSkin1.TextFont = New System.Drawing.Font("Segoe UI", 9.0!)
         DockPanelSkin1.AutoHideStripSkin = AutoHideStripSkin1
-        DockPanelSkin1.Depence2 = True
         TabGradient2.EndColor = System.Drawing.SystemColors.ControlLightLight
         TabGradient2.StartColor = System.Drawing.SystemColors.ControlLightLight
         TabGradient2.TextColor = System.Drawing.SystemColors.ControlText
@@ -1567,7 +1566,7 @@ Partial Class frmMain
         DockPaneStripToolWindowGradient1.InactiveTabGradient = TabGradient7
         DockPaneStripSkin1.ToolWindowGradient = DockPaneStripToolWindowGradient1
         DockPanelSkin1.DockPaneStripSkin = DockPaneStripSkin1
-        Me.DockPanel1.Skin = DockPanelSkin1
+        Me.DockPanel1.Theme = New WeifenLuo.WinFormsUI.Docking.DockPanelSkinTheme(DockPanelSkin1)
         Me.DockPanel1.TabIndex = 3
         '
         'WorkSpaceSelector
