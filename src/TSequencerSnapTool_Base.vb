@@ -54,7 +54,7 @@ Public MustInherit Class TSequencerSnapTool_Base
         If e.Button = Windows.Forms.MouseButtons.Left Then
             ' When a snap is found, the delta set by CheckTimes is used. Holding Alt ignores the
             ' snap and the raw mouse delta is used.
-            If CheckSnap(e.Location) And Not My.Computer.Keyboard.AltKeyDown Then
+            If _timeLine.SnappingEnabled AndAlso CheckSnap(e.Location) And Not My.Computer.Keyboard.AltKeyDown Then
                 _currentDelta = _lastDelta
             Else
                 _currentDelta = e.Location.X - Me.memPoint.X

@@ -249,7 +249,7 @@ Public Class TSequencerTool_DrawAnySceneBlocks
                                 Dim mcsq As TSequence = Me.TimeLine.Sequence
                                 If Not mClone Is Nothing Then
 
-                                    Dim SceneAnyName As String = Multilanguage.Language.TLT(String_InsertText, "", "", False)
+                                    Dim SceneAnyName As String = Translator.GetTranslation(String_InsertText)
 
                                     mClone.Hide = True
                                     UndoRedo.UndoManager.BeginAction("Add Objects")

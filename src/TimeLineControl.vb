@@ -663,6 +663,8 @@ Public Class TimeLineControl
             _LastTrack = Track
         End If
         If Track IsNot Nothing Then Track.OnMouseMove(sender, e)
+        ' Moving with the left button held from a track's grip starts the track drag.
+        If e.Button = MouseButtons.Left AndAlso Track IsNot Nothing AndAlso Track_DragSource Is Nothing Then StartTrackDrag(Track, e)
         RaiseEvent OnTrackView_MouseMove(sender, e)
         Me.UpdateTrackMarker()
     End Sub
@@ -705,6 +707,8 @@ Public Class TimeLineControl
     End Sub
     Private Sub pTrack_DragOver(sender As Object, e As DragEventArgs) Handles pTrack.DragOver
         If Sequence Is Nothing Then Return
+        ' A track dragged from this view is moved by the control itself.
+        If Track_DragSource IsNot Nothing Then TrackDragOver(sender, e) : Return
         RaiseEvent OnTrackView_DragOver(sender, e)
     End Sub
     Private Sub pTrack_DragLeave(sender As Object, e As EventArgs) Handles pTrack.DragLeave
@@ -713,6 +717,7 @@ Public Class TimeLineControl
     End Sub
     Private Sub pTrack_DragDrop(sender As Object, e As DragEventArgs) Handles pTrack.DragDrop
         If Sequence Is Nothing Then Return
+        If Track_DragSource IsNot Nothing Then DropTrack(sender, e) : Return
         ' Only the drop is converted to pTrack client coordinates here. Enter and over handlers
         ' get screen coordinates.
         Dim pDrop As System.Drawing.Point = pTrack.PointToClient(New System.Drawing.Point(e.X, e.Y))
@@ -742,6 +747,7 @@ Public Class TimeLineControl
             If Track.rc_DragDropGrid.Contains(e.Location) Then
                 Track_DragSource = Track
                 Me.DoDragDrop(Track, DragDropEffects.Move Or DragDropEffects.Scroll)
+                Track_DragSource = Nothing
                 Return
             End If
             Track_DragSource = Nothing
@@ -817,11 +823,15 @@ Public Class TimeLineControl
                 If DestinationTrack.ParentTrack IsNot Nothing Then
                     Dim index As Integer = DestinationTrack.ParentTrack.ChildTracks().IndexOf(DestinationTrack)
                     DestinationTrack.ParentTrack.ChildTracks().Insert(index, Track_DragSource)
+                Else : Tracks().Insert(Tracks().IndexOf(DestinationTrack), Track_DragSource)
                 End If
             ElseIf DestinationTrack.ParentTrack IsNot Nothing Then
                 Dim index As Integer = DestinationTrack.ParentTrack.ChildTracks().IndexOf(DestinationTrack)
                 DestinationTrack.ParentTrack.ChildTracks().Insert(index + 1, Track_DragSource)
+            Else : Tracks().Insert(Tracks().IndexOf(DestinationTrack) + 1, Track_DragSource)
             End If
+            Track_DragSource.ParentTrack = DestinationTrack.ParentTrack
+            Track_DragSource.ParentTrackGUID = If(DestinationTrack.ParentTrack Is Nothing, Guid.Empty, CType(DestinationTrack.ParentTrack, Globals.TBaseShowTime).GUID)
         Else
             ' ParentTrackGUID is set together with ParentTrack so both always name the same
             ' parent. Guid.Empty marks a root track.
@@ -1787,7 +1797,7 @@ Public Class TimeLineControl
     Private Sub VuMeterControl1_OnChangeFrameRate(ByVal sender As Object, ByVal NewValue As Globals.TimeCodeResolution) Handles VuMeterControl1.OnChangeFrameRate
         If (Sequence IsNot Nothing) Then
             If (Sequence.EditorResolution <> NewValue) Then
-                If MessageHelper.ShowMessageBox("Warning: when changing the frame rate, events on the timeline can be moved or their length changed!", MsgBoxStyle.OkCancel Or MsgBoxStyle.Critical Or MsgBoxStyle.Question, Nothing) <> Windows.Forms.DialogResult.OK Then Return
+                If ShowMsgBox("Warning: when changing the frame rate, events on the timeline can be moved or their length changed!", MsgBoxStyle.OkCancel Or MsgBoxStyle.Critical Or MsgBoxStyle.Question, Nothing) <> Windows.Forms.DialogResult.OK Then Return
                 Sequence.EditorResolution = NewValue
             End If
         End If

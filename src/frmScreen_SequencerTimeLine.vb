@@ -92,4 +92,6 @@ Partial Public Class frmScreen_SequencerTimeLine
     Private Const MSG_NOTHING_TO_STORE As String = "There is nothing to store."
     <LocalizedField()>
     Private Const MSG_INSERT_NEW_SCENE_NAME As String = "Insert new Scene Name"
+    <LocalizedField()>
+    Private Const MSG_NUMBER_OF_BEATS As String = "Number of beats between the locators"
 End Class
