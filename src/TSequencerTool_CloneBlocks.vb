@@ -45,6 +45,8 @@ Public Class TSequencerTool_CloneBlocks
     End Sub
 
     Public Overrides Sub MouseUp(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs)
+        ' Ends the move of the copies, which closes the undo action the move tool opened.
+        If moving Then Command_MoveBlocks.MouseUp(sender, e)
         For Each v As TBaseBlock In TimeLine.GetSelectedBlocks
             If TypeOf v Is TBlock_VideoFile Then
                 ' A video block's ParentTrack must be a TTrack_Video here, otherwise DirectCast

@@ -285,7 +285,6 @@ Partial Public Class frmScreen_SequencerTimeLine
     Dim t As Double = mSequence.GetSongPosition + mValue1 * TimeLine1.TimeWidth / 100
     mSequence.SetSongPosition(Math.Max(0, Math.Min(t, mSequence.SequenceLenght)))
     FollowSongPosition()
-    TimeLine1.UpdateTimeLine(TLView.RulerView Or TLView.BlockView)
   End Sub
 
   Private Sub tiRefreshView_Tick(sender As Object, e As EventArgs) Handles tiRefreshView.Tick
@@ -521,9 +520,11 @@ Partial Public Class frmScreen_SequencerTimeLine
     Dim name As String = ShowInputBox(MSG_INSERT_NEW_SCENE_NAME, "", scene.Name)
     If name = "" Then Return
     scene.Name = name
+    UndoManager.BeginAction("Add Scene Track")
     mSequence.InternalSceneList.Add(scene)
-    UndoManager.SingleActionAddObject("Add Scene", mSequence.InternalSceneList, scene)
+    UndoManager.AddObject(mSequence.InternalSceneList, scene)
     AddNewTrack(New TTrack_Scenes With {.Scene = scene}, name)
+    UndoManager.EndAction()
   End Sub
 
   Private Sub NewFixtureTrackFromSelectedFixturesToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles NewFixtureTrackFromSelectedFixturesToolStripMenuItem.Click
@@ -584,8 +585,8 @@ Partial Public Class frmScreen_SequencerTimeLine
       If tracks.Contains(track.ParentTrack) Then Continue For
       UndoManager.DeleteObject(ListOfTrack(track), track)
       ListOfTrack(track).Remove(track)
-      UndoManager.BeforePropertyChangeList({track}, "ParentTrack")
-      UndoManager.BeforePropertyChangeList({track}, "ParentTrackGUID")
+      UndoManager.BeforePropertyChange(track, "ParentTrack")
+      UndoManager.BeforePropertyChange(track, "ParentTrackGUID")
       group.AddTrack(track)
       UndoManager.AddObject(group.ChildTracks(), track)
     Next
