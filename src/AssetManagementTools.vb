@@ -4,6 +4,7 @@ Imports System.IO
 Imports Rentelin.Shared
 
 Public Class AssetManagementTools
+    ' The transfers show no progress dialog (showUI False): Mono's My.Computer.Network throws building it.
     Public Const Timeout As Integer = 60000
     <V3D.LocalizedField>
     Private Const AlreadyOpenedMessage As String = "You have already opened this Asset!"
@@ -13,13 +14,13 @@ Public Class AssetManagementTools
 
         Dim DestFile As New FileInfo(System.IO.Path.Combine(System.IO.Path.GetTempPath(), DestFilename))
         Try
-            My.Computer.Network.DownloadFile(text, DestFile.FullName, FTPAccess.Username, FTPAccess.Password, True, Timeout, True)
+            My.Computer.Network.DownloadFile(text, DestFile.FullName, FTPAccess.Username, FTPAccess.Password, False, Timeout, True)
 
             If Not DestFile.Exists Then Return False
 
             Dim DestNewURL As String = "ftp://assetuser@ftp.example/library_files/" & DestFilename
 
-            My.Computer.Network.UploadFile(DestFile.FullName, DestNewURL, FTPAccess.Username, FTPAccess.Password, True, Timeout)
+            My.Computer.Network.UploadFile(DestFile.FullName, DestNewURL, FTPAccess.Username, FTPAccess.Password, False, Timeout)
             DestFile.Delete()
 
 
@@ -44,7 +45,7 @@ Public Class AssetManagementTools
         End If
 
         Try
-            My.Computer.Network.DownloadFile(text, DestFile.FullName, FTPAccess.Username, FTPAccess.Password, True, Timeout, True)
+            My.Computer.Network.DownloadFile(text, DestFile.FullName, FTPAccess.Username, FTPAccess.Password, False, Timeout, True)
         Catch ex As System.Exception
             Core.ShowError(ex.Message, MsgBoxStyle.OkOnly, Nothing)
             Return False
@@ -132,7 +133,7 @@ Public Class AssetManagementTools
         Dim text As String = "ftp://assetuser@ftp.example/library_files/" & ServerFileName
 
         Try
-            My.Computer.Network.UploadFile(AssetFile.FullName, text, FTPAccess.Username, FTPAccess.Password, True, Timeout)
+            My.Computer.Network.UploadFile(AssetFile.FullName, text, FTPAccess.Username, FTPAccess.Password, False, Timeout)
         Catch ex As Exception
             Core.ShowError(ex.Message, MsgBoxStyle.OkOnly, Nothing)
             Return False

@@ -190,7 +190,8 @@ Public Class DatabaseDump
         Dim FTPAccess As TFTPAccess = DataBaseAction.GetFTPAccess(dataBase)
 
         Try
-            My.Computer.Network.UploadFile(AFilename.FullName, Uri, FTPAccess.Username, FTPAccess.Password, True, 500)
+            ' No progress dialog (showUI False): Mono's My.Computer.Network throws building it.
+            My.Computer.Network.UploadFile(AFilename.FullName, Uri, FTPAccess.Username, FTPAccess.Password, False, 500)
         Catch ex As Exception
             Core.ShowError(ex.Message, MsgBoxStyle.OkOnly, Nothing)
             Return False

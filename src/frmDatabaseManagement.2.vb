@@ -47,6 +47,7 @@ Partial Public Class frmDatabaseManagement
         editStatusTable = DataBaseAction.ReadEditStatusTable(database)
 
         FillTreeList()
+        LoadOpenAssets()
 
 
         TabControl1.Appearance = TabAppearance.FlatButtons
@@ -90,6 +91,104 @@ Partial Public Class frmDatabaseManagement
     ''' </summary>
     Private Sub Show_WorkTime()
         dgvTime.DataSource = New TAssetBuilderTimeClock(database, currentUser).GetTable(currentUser.GUID, Now.Year, Now.Month)
+    End Sub
+
+    ''' <summary>
+    ''' The GUID of the user in the grid's current row, "" when there is none.
+    ''' </summary>
+    Private Function SelectedUserGUID(grid As DataGridView) As String
+        If grid.CurrentRow Is Nothing OrElse grid.CurrentRow.DataBoundItem Is Nothing Then Return ""
+        Return CType(grid.CurrentRow.DataBoundItem, DataRowView)("GUID").ToString
+    End Function
+
+    Private Sub btnAddUser_Click(sender As Object, e As EventArgs) Handles btnAddUser.Click
+        Dim user As New TUser(Guid.NewGuid.ToString) With {.AssetManagement = 1, .Active = 1}
+        If EditUser(user) Then
+            DataBaseAction.SaveUser(database, user)
+            Show_Users()
+        End If
+    End Sub
+
+    Private Sub btnEditUser_Click(sender As Object, e As EventArgs) Handles btnEditUser.Click
+        Dim userGUID As String = SelectedUserGUID(DGV_User)
+        If userGUID = "" Then Exit Sub
+        Dim user As TUser = DataBaseAction.LoadUser(database, userGUID)
+        If user IsNot Nothing AndAlso EditUser(user) Then
+            DataBaseAction.SaveUser(database, user)
+            Show_Users()
+        End If
+    End Sub
+
+    ''' <summary>
+    ''' Asks for the name, the initials and the rights as six digits 0 or 1 (asset management,
+    ''' user requests, report, edit categories, administrator, active), e.g. "100101". False, and
+    ''' the user unchanged, when a prompt is cancelled or the digits do not fit.
+    ''' </summary>
+    Private Function EditUser(user As TUser) As Boolean
+        Dim name As String = InputBox("User name", , user.Username)
+        If name = "" Then Return False
+        Dim initials As String = InputBox("Initials", , user.Initials)
+        Dim rights As String = InputBox("Rights as 0 or 1: asset management, user requests, report, edit categories, administrator, active", ,
+                                        String.Concat(user.AssetManagement, user.UserRequests, user.Report, user.EditCategories, user.Administrator, user.Active))
+        If Not rights Like "[01][01][01][01][01][01]" Then Return False
+        user.Username = name
+        user.Initials = initials
+        user.AssetManagement = Val(rights(0)) : user.UserRequests = Val(rights(1)) : user.Report = Val(rights(2))
+        user.EditCategories = Val(rights(3)) : user.Administrator = Val(rights(4)) : user.Active = Val(rights(5))
+        Return True
+    End Function
+
+    ''' <summary>
+    ''' Writes the selected user's certificate (*.abc): the user's GUID and this database's
+    ''' connection, which the program reads at start to log the user in.
+    ''' </summary>
+    Private Sub btnUSerCert_Click(sender As Object, e As EventArgs) Handles btnUSerCert.Click
+        Dim userGUID As String = SelectedUserGUID(DGV_User)
+        If userGUID = "" Then Exit Sub
+        Dim dlg As New SaveFileDialog With {.Filter = "Asset Builder Certificate|*.abc"}
+        If dlg.ShowDialog(Me) = DialogResult.OK Then
+            Dim cert As New AssetBuilderCertificate With {.GUID = userGUID, .DB_ConnectionString = database.ConnectionString}
+            cert.ToFile(dlg.FileName)
+        End If
+    End Sub
+
+    Private Sub btnBeginWork_Click(sender As Object, e As EventArgs) Handles btnBeginWork.Click
+        Call New TAssetBuilderTimeClock(database, currentUser).BeginWork()
+        Show_WorkFixture()
+        Show_WorkTime()
+    End Sub
+
+    Private Sub btnEndWork_Click(sender As Object, e As EventArgs) Handles btnEndWork.Click
+        ' The fixture worked on and the description of the changes make up the comment.
+        Call New TAssetBuilderTimeClock(database, currentUser).EndWork(Trim(txtWorkFixtureName.Text & " " & InputBox(cComment)))
+        Show_WorkFixture()
+        Show_WorkTime()
+    End Sub
+
+    Private Sub btnGetWorkHour_Click(sender As Object, e As EventArgs) Handles btnGetWorkHour.Click
+        Dim hours As Double = New TAssetBuilderTimeClock(database, currentUser).GetUserTime(currentUser.GUID, Now.Year, Now.Month)
+        MsgBox(Format(hours, "0.00") & " h")
+    End Sub
+
+    ''' <summary>
+    ''' Opens the time record page on the user selected in the user page.
+    ''' </summary>
+    Private Sub btnShowWorkTime_Click(sender As Object, e As EventArgs) Handles btnShowWorkTime.Click
+        If DGV_User.CurrentRow Is Nothing Then Exit Sub
+        LinedTabSelector1.SelectedIndex = 5
+        TabControl1.SelectedIndex = 5
+        dgvUser2.CurrentCell = dgvUser2.Rows(DGV_User.CurrentRow.Index).Cells(0)
+        dgvUser2_SelectionChanged(dgvUser2, EventArgs.Empty)
+    End Sub
+
+    Private Sub dgvUser2_SelectionChanged(sender As Object, e As EventArgs) Handles dgvUser2.SelectionChanged
+        Dim userGUID As String = SelectedUserGUID(dgvUser2)
+        If userGUID <> "" Then dgvTime.DataSource = New TAssetBuilderTimeClock(database, currentUser).GetTable(userGUID, Now.Year, Now.Month)
+    End Sub
+
+    Private Sub btnExportTable_Click(sender As Object, e As EventArgs) Handles btnExportTable.Click
+        Dim dlg As New SaveFileDialog With {.Filter = "Text|*.txt"}
+        If dlg.ShowDialog(Me) = DialogResult.OK Then dgvTimeView.ExportToText(dlg.FileName)
     End Sub
 
     ''' <summary>

@@ -655,7 +655,7 @@ Partial Public Class frmDatabaseManagement
         End If
     End Sub
     '!!Node - Car File Magment
-    Private Sub btnImportCarFiles_Click(sender As Object, e As EventArgs)
+    Private Sub btnImportCarFiles_Click(sender As Object, e As EventArgs) Handles btnCarallonImport.Click
         ImportCarallonFiles()
     End Sub
 
@@ -748,5 +748,149 @@ Partial Public Class frmDatabaseManagement
     End Sub
     Private Sub DGV1_RowPrePaint(sender As Object, e As DataGridViewRowPrePaintEventArgs) Handles DGV1.RowPrePaint
 
+    End Sub
+
+    Private Sub LinedTabSelector1_Load(sender As Object, e As EventArgs) Handles LinedTabSelector1.Load
+        ' The page follows the tab the selector starts on.
+        TabControl1.SelectedIndex = LinedTabSelector1.SelectedIndex
+    End Sub
+
+    '!!Cut and paste: moves assets to another category
+    Private Sub AssetContext_Opening(sender As Object, e As System.ComponentModel.CancelEventArgs) Handles AssetContext.Opening
+        CutToolStripMenuItem.Enabled = DGV1.SelectedRows.Count > 0 AndAlso database.IntToBool(currentUser.EditCategories)
+        PasteToolStripMenuItem.Enabled = list_asset.Count > 0 AndAlso TreeView1.SelectedNode IsNot Nothing
+    End Sub
+
+    Private Sub CutToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles CutToolStripMenuItem.Click
+        list_asset.Clear()
+        For Each dgvRow As DataGridViewRow In DGV1.SelectedRows
+            Dim asset As TDatabaseAsset = DataBaseAction.LoadAsset(database, CType(dgvRow.Tag, DataRow)("LibraryGUID").ToString)
+            If asset IsNot Nothing Then list_asset.Add(asset)
+        Next
+    End Sub
+
+    ''' <summary>
+    ''' Each cut asset is read again, so changes made since the cut are kept, and saved under the
+    ''' selected category.
+    ''' </summary>
+    Private Sub PasteToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles PasteToolStripMenuItem.Click
+        Dim categoryGUID As String = CType(TreeView1.SelectedNode.Tag, DataRow)("GUID").ToString
+        For Each cutAsset As TDatabaseAsset In list_asset
+            Dim asset As TDatabaseAsset = DataBaseAction.LoadAsset(database, cutAsset.LibraryGUID)
+            If asset Is Nothing Then Continue For
+            asset.CategoryGUID = categoryGUID
+            DataBaseAction.SaveAsset(database, asset)
+        Next
+        list_asset.Clear()
+        RefreshCurrentNode()
+    End Sub
+
+    '!!Report
+    ''' <summary>
+    ''' Per user the assets created (creation events) by kind: modules count as fixtures, blocks
+    ''' as models. Per asset type the number of assets in the library.
+    ''' </summary>
+    Private Sub Button1_Click(sender As Object, e As EventArgs) Handles Button1.Click
+        Dim events As DataTable = database.ReadTable("SELECT h.UserIdent, h.EventType, m.AssetType FROM tblAssetHistory AS h JOIN tblAssetLibrary AS m ON m.LibraryGUID=h.LibraryGUID")
+        DGV_Report.Rows.Clear()
+        For Each user As DataRow In DataBaseAction.ReadUserTable(database).Rows
+            ' Initialised here, since a loop-local Dim keeps the value of the last pass.
+            Dim fixtures As Integer = 0, models As Integer = 0, materials As Integer = 0, total As Integer = 0
+            For Each row As DataRow In events.Rows
+                If row("UserIdent").ToString <> user("GUID").ToString OrElse CInt(row("EventType")) <> HistoryEventType.pCreation Then Continue For
+                Select Case AssetManagementTools.GetPackageInfoFromAssetTypeGUID(row("AssetType").ToString)
+                    Case V3D.PackageType.Module : fixtures += 1
+                    Case V3D.PackageType.Block : models += 1
+                    Case V3D.PackageType.MaterialLibrary : materials += 1
+                End Select
+                total += 1
+            Next
+            DGV_Report.Rows.Add(user("Username"), fixtures, models, materials, total)
+        Next
+
+        DGV_Cloud.Rows.Clear()
+        For Each row As DataRow In database.ReadTable("SELECT t.TypeName, COUNT(m.LibraryGUID) AS Assets FROM tblAssetTypes AS t LEFT JOIN tblAssetLibrary AS m ON m.AssetType=t.GUID GROUP BY t.GUID, t.TypeName ORDER BY t.TypeName").Rows
+            DGV_Cloud.Rows.Add(row("TypeName"), row("Assets"))
+        Next
+    End Sub
+
+    '!!Administrator: release
+    ''' <summary>
+    ''' Writes the release dump to the temp folder, uploads it to the server's release folder and
+    ''' records version, date and file name in tblUpdate; each step runs only if the one before
+    ''' succeeded.
+    ''' </summary>
+    Private Sub btnRelease_Click(sender As Object, e As EventArgs) Handles btnRelease.Click
+        Dim version As String = InputBox("Version of the release", , Now.ToString("yyyy.MM.dd"))
+        If version = "" Then Exit Sub
+        Dim releaseDate As Date = Now
+        Dim dump As New FileInfo(Path.Combine(Path.GetTempPath(), "AssetLibrary_" & version & ".db"))
+        If DatabaseDump.CreateSQLDump(database, "", dump.FullName, releaseDate, version) AndAlso
+           DatabaseDump.UploadDumpToServer(database, dump) AndAlso
+           DatabaseDump.WritePublicReleaseDate(database, version, releaseDate, dump.Name) Then
+            MsgBox("Release " & version & " done.")
+        End If
+    End Sub
+
+    Private Const ReleaseItemsSQL As String = "SELECT m.LibraryGUID, m.AssetName, m.LockedFrom, s.EditStateName, t.TypeName FROM tblAssetLibrary AS m LEFT JOIN tblEditStates AS s ON s.GUID=m.EditState LEFT JOIN tblAssetTypes AS t ON t.GUID=m.AssetType"
+
+    ''' <summary>
+    ''' Lists the assets changed since the last release: their last history event is newer than
+    ''' tblUpdate's ReleaseDate, or they have none.
+    ''' </summary>
+    Private Sub btnCheckRelease_Click(sender As Object, e As EventArgs) Handles btnCheckRelease.Click
+        Dim lastRelease As Date = Date.MinValue
+        Dim update As DataTable = database.ReadTable("SELECT ReleaseDate FROM tblUpdate")
+        If update.Rows.Count > 0 AndAlso Not IsDBNull(update.Rows(0)("ReleaseDate")) Then lastRelease = CDate(update.Rows(0)("ReleaseDate"))
+        ShowReleaseItems(ReleaseItemsSQL & " ORDER BY m.AssetName", lastRelease)
+    End Sub
+
+    Private Sub btnShowLocked_Click(sender As Object, e As EventArgs) Handles btnShowLocked.Click
+        ShowReleaseItems(ReleaseItemsSQL & " WHERE m.LockedFrom<>'' ORDER BY m.AssetName", Date.MinValue)
+    End Sub
+
+    ''' <summary>
+    ''' Fills viewReleaseItems (name, state or lock, type, last event, its user's initials) with
+    ''' the assets the query returns whose last event is after changedAfter or missing.
+    ''' </summary>
+    Private Sub ShowReleaseItems(assetsSQL As String, changedAfter As Date)
+        Dim initials As New Dictionary(Of String, String)
+        For Each user As DataRow In DataBaseAction.ReadUserTable(database).Rows
+            initials(user("GUID").ToString) = user("Initials").ToString
+        Next
+        viewReleaseItems.Rows.Clear()
+        For Each row As DataRow In database.ReadTable(assetsSQL).Rows
+            Dim lastEvent As THistoryEvent = DataBaseAction.GetLastHistoryEvent(database, row("LibraryGUID").ToString)
+            Dim eventDate As String = "", userInitials As String = ""
+            If lastEvent IsNot Nothing Then
+                If lastEvent.EventDate <= changedAfter Then Continue For
+                eventDate = lastEvent.EventDate.ToString
+                initials.TryGetValue(lastEvent.UserItent, userInitials)
+            End If
+            Dim state As String = If(row("LockedFrom").ToString <> "", "LOCKED from " & row("LockedFrom").ToString, row("EditStateName").ToString)
+            viewReleaseItems.Rows.Add(row("AssetName"), state, row("TypeName").ToString, eventDate, userInitials)
+        Next
+    End Sub
+
+    ''' <summary>
+    ''' Deletes, after asking, the files in the server's asset folder that no asset names.
+    ''' </summary>
+    Private Sub btnCleanFTP_Click(sender As Object, e As EventArgs) Handles btnCleanFTP.Click
+        Dim files As List(Of String) = AssetManagementTools.GetAllExistingFiles(database)
+        If files Is Nothing Then Exit Sub
+        Dim used As New HashSet(Of String)
+        For Each row As DataRow In database.ReadTable("SELECT Filename FROM tblAssetLibrary").Rows
+            used.Add(row("Filename").ToString)
+        Next
+        Dim unused As List(Of String) = files.Where(Function(f) Not used.Contains(f)).ToList()
+        If unused.Count = 0 Then
+            MsgBox("Every file is in use.")
+        ElseIf MessageBox.Show("Delete " & unused.Count & " files that no asset uses?", "Cleanup FTP", MessageBoxButtons.YesNo) = DialogResult.Yes Then
+            Dim deleted As Integer = 0
+            For Each f As String In unused
+                If AssetManagementTools.DeleteAssetFile(database, f) Then deleted += 1
+            Next
+            MsgBox(deleted & " of " & unused.Count & " files deleted.")
+        End If
     End Sub
 End Class
