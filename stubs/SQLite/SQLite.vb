@@ -1,15 +1,14 @@
 ' Stands in for the System.Data.SQLite ADO.NET provider (SQLiteConnection, SQLiteCommand).
 ' Working replacement: each call is handed on to Mono's Mono.Data.Sqlite, which loads the
-' system's libsqlite3, so the asset library's release dump writes a real SQLite file.
-
-Imports Mono.Data.Sqlite
+' system's libsqlite3, so the asset library's release dump writes a real SQLite file. Mono's
+' types are named in full: VB names are case-insensitive, so SqliteCommand would be this one.
 
 Namespace System.Data.SQLite
 
     Public Class SQLiteConnection
         Implements IDisposable
 
-        Friend ReadOnly Inner As New SqliteConnection()
+        Friend ReadOnly Inner As New Global.Mono.Data.Sqlite.SqliteConnection()
 
         ' "Data Source=<file>"; the file is created on Open when it does not exist.
         Public Property ConnectionString As String
@@ -37,14 +36,14 @@ Namespace System.Data.SQLite
     Public Class SQLiteCommand
         Implements IDisposable
 
-        Private ReadOnly Inner As SqliteCommand
+        Private ReadOnly Inner As Global.Mono.Data.Sqlite.SqliteCommand
 
         Public Sub New(connection As SQLiteConnection)
             Me.New(Nothing, connection)
         End Sub
 
         Public Sub New(commandText As String, connection As SQLiteConnection)
-            Inner = New SqliteCommand(commandText, connection.Inner)
+            Inner = New Global.Mono.Data.Sqlite.SqliteCommand(commandText, connection.Inner)
             Parameters = New SQLiteParameterCollection(Inner)
         End Sub
 
@@ -69,9 +68,9 @@ Namespace System.Data.SQLite
     End Class
 
     Public Class SQLiteParameterCollection
-        Private ReadOnly Command As SqliteCommand
+        Private ReadOnly Command As Global.Mono.Data.Sqlite.SqliteCommand
 
-        Friend Sub New(command As SqliteCommand)
+        Friend Sub New(command As Global.Mono.Data.Sqlite.SqliteCommand)
             Me.Command = command
         End Sub
 
