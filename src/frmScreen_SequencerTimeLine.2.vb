@@ -335,7 +335,11 @@ Partial Public Class frmScreen_SequencerTimeLine
     Using dlg As New SaveFileDialog With {.Filter = settings.GetFileFilter, .DefaultExt = settings.GetFileExt, .FileName = mSequence.Name & settings.GetFileExt}
       If dlg.ShowDialog(Me) <> DialogResult.OK Then Return
       If ShowMsgBox(settings.GetSummery(mSequence.SequenceLenght), MsgBoxStyle.OkCancel Or MsgBoxStyle.Information, btnRenderVideo.Text) <> DialogResult.OK Then Return
-      Core.Session.V3DEngine.RenderSequenceToVideo(mSequence, dlg.FileName, settings)
+      Try
+        Core.Session.V3DEngine.RenderSequenceToVideo(mSequence, dlg.FileName, settings)
+      Catch ex As NotSupportedException
+        ShowMsgBox(ex.Message, MsgBoxStyle.Exclamation, btnRenderVideo.Text)
+      End Try
     End Using
   End Sub
 #End Region

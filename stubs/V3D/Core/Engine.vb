@@ -8,6 +8,11 @@ Namespace V3D
     Partial Public Class TV3DEngine
         Implements IDisposable
 
+        ''' <summary>There is no renderer here: a video cannot be made.</summary>
+        Public Sub RenderSequenceToVideo(sequence As Object, fileName As String, settings As Object)
+            Throw New NotSupportedException("This build has no 3D renderer, so no video can be rendered.")
+        End Sub
+
         ''' <summary>The engine that was created last (the session's engine).</summary>
         Public Shared Property Current As TV3DEngine
 

@@ -222,6 +222,14 @@ Namespace V3D
 
     ''' <summary>The programmer: the selected sub fixtures and the chase of values set on them.</summary>
     Partial Public Class TProgrammerTools
+        ''' <summary>The scene being edited, and what it came from, until the programmer stores it back.</summary>
+        Public Property EditedScene As TScene
+        Public Property EditedSceneOwner As Object
+
+        Public Sub EditScene(scene As TScene, owner As Object)
+            EditedScene = scene
+            EditedSceneOwner = owner
+        End Sub
         Private ReadOnly _chase As New TChase
         Private ReadOnly _selection As New List(Of TSubFixture)
 

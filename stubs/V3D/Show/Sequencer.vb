@@ -51,15 +51,33 @@ Namespace V3D
         Public Property Editor_TimeZoomFactor As Single = 1.0F
         Public Property Editor_TrackZoomFactor As Single = 1.0F
         Public Property EditorResolution As Globals.TimeCodeResolution = Globals.TimeCodeResolution.TC_30
-        Public Property LoopState As Boolean
+        ''' <summary>0 plays once, 1 loops between the locators, 2 loops the whole sequence.</summary>
+        Public Property LoopState As Integer
+        Public Property SyncEnabled As Boolean
         Public Property LeftLocator As Double
         Public Property RightLocator As Double
-        ''' <summary>Nothing plays here, so the sequence is always stopped.</summary>
+        Private _state As SequencePlayStates = SequencePlayStates.stopped
+
+        ''' <summary>Play and Stop set the state; nothing plays here, so the song position stays.</summary>
         Public ReadOnly Property GetState As SequencePlayStates
             Get
-                Return SequencePlayStates.stopped
+                Return _state
             End Get
         End Property
+
+        Public Sub Play()
+            _state = SequencePlayStates.playing
+            TEvent.Raise_Sequence_StateChanged(Me)
+        End Sub
+
+        Public Sub [Stop]()
+            _state = SequencePlayStates.stopped
+            TEvent.Raise_Sequence_StateChanged(Me)
+        End Sub
+
+        ''' <summary>There is no DMX output to compute here.</summary>
+        Public Sub ComputeState()
+        End Sub
 
         ''' <summary>The end of the last block, at least 60 seconds.</summary>
         Public ReadOnly Property SequenceLenght As Double
@@ -636,6 +654,7 @@ Namespace V3D
     End Class
 
     Partial Public Class TBlock_AudioFile
+        Public Property FileName As String = ""
         Public Property FadeTime_In As Double
         Public Property FadeTime_Out As Double
         Public Property TempFadeTime_In As Double
@@ -651,6 +670,7 @@ Namespace V3D
     End Class
 
     Partial Public Class TBlock_VideoFile
+        Public Property FileName As String = ""
         Public Property FadeTime_In As Double
         Public Property FadeTime_Out As Double
         Public Property TempFadeTime_In As Double

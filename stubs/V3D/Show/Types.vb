@@ -364,6 +364,30 @@ Namespace V3D
     Partial Public Class TTrack_Video
         Inherits Global.V3D.TBaseTrack
     End Class
+    Partial Public Class TTrack_Sequence
+        Inherits Global.V3D.TBaseTrack
+    End Class
+    Partial Public Class TTrack_MsgCue
+        Inherits Global.V3D.TBaseTrack
+    End Class
+    Partial Public Class TTrack_Script
+        Inherits Global.V3D.TBaseTrack
+    End Class
+    Partial Public Class TTrack_DMXStream
+        Inherits Global.V3D.TBaseTrack
+    End Class
+    Partial Public Class TTrack_MultimediaStream
+        Inherits Global.V3D.TBaseTrack
+    End Class
+    Partial Public Class TTrack_SpeedMaster
+        Inherits Global.V3D.TBaseTrack
+    End Class
+    Partial Public Class TTrack_IntensityMaster
+        Inherits Global.V3D.TBaseTrack
+    End Class
+    Partial Public Class TTrack_Marker
+        Inherits Global.V3D.TBaseTrack
+    End Class
     Partial Public Class TVirtualMaster
     End Class
 End Namespace
