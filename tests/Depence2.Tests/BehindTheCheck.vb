@@ -1,0 +1,77 @@
+Imports System.IO
+Imports System.Reflection
+Imports System.Runtime.Serialization
+Imports Depence_2
+
+<Assembly: Xunit.CollectionBehavior(DisableTestParallelization:=True)>
+
+' The program's start stops at the licence dongle check in Core.CheckProtection, which calls a
+' Windows library that is not here; nothing passes that check. The tests begin behind it: they
+' build frmMain as its constructor does up to the check, then do what Core.InitCore and frmMain's
+' constructor do after it.
+Friend Module BehindTheCheck
+
+    Private mainForm As frmMain
+
+    ''' <summary>
+    ''' The texts of the modal dialogs that the program opened during the tests; each is closed
+    ''' (answered Cancel) so that no test waits for a user.
+    ''' </summary>
+    Friend ReadOnly Dialogs As New List(Of String)
+    Private watch As Threading.Timer
+
+    Friend Function Start() As frmMain
+        If watch Is Nothing Then watch = New Threading.Timer(AddressOf CloseDialogs, Nothing, 200, 200)
+        If mainForm IsNot Nothing Then Return mainForm
+        Dim form As frmMain = CType(FormatterServices.GetUninitializedObject(GetType(frmMain)), frmMain)
+        Try
+            GetType(frmMain).GetConstructor(Type.EmptyTypes).Invoke(form, Nothing)
+            Throw New InvalidOperationException("The licence check was passed.")
+        Catch ex As TargetInvocationException When TypeOf ex.InnerException Is DllNotFoundException
+            ' The dongle check stopped the constructor, as it stops the program's start.
+        End Try
+
+        ' Core.InitCore after the check.
+        Globals.D2Dng.Init()
+        Rentelin.Shared.TCommand.Init(Globals.Folders.Path_LogFiles, "Depence2.Tests")
+        Globals.ProjectBrowserInfo.LoadLastProjectInfo()
+        Globals.GlobalSettings.Load()
+        Core.GUIAction3D = New TGUIActions3D
+        Core.GUIActionControl = New TGUIActionControl
+        WaitingService.Init()
+
+        ' frmMain's constructor after InitCore.
+        For Each routine In {"SetBuildningVersion", "Init", "InitCoreEvents", "SetCaption"}
+            Invoke(form, routine)
+        Next
+        Invoke(form, "MenueEnabled", False)
+        mainForm = form
+        Return form
+    End Function
+
+    Private Sub CloseDialogs(ByVal state As Object)
+        For Each f As Form In Application.OpenForms.Cast(Of Form)().ToList()
+            If f.Modal AndAlso f.IsHandleCreated Then
+                f.BeginInvoke(New MethodInvoker(
+                    Sub()
+                        If Not f.Visible Then Return
+                        SyncLock Dialogs
+                            Dialogs.Add(f.Text & ": " & String.Join(" ", f.Controls.Cast(Of Control)().Select(Function(c) c.Text)))
+                        End SyncLock
+                        f.DialogResult = DialogResult.Cancel
+                    End Sub))
+            End If
+        Next
+    End Sub
+
+    Friend Function Invoke(ByVal target As Object, ByVal name As String, ParamArray args As Object()) As Object
+        Return target.GetType().GetMethod(name, BindingFlags.Instance Or BindingFlags.Static Or BindingFlags.Public Or BindingFlags.NonPublic).Invoke(target, args)
+    End Function
+
+    Friend Function NewProjectFile() As FileInfo
+        Dim folder As String = Path.Combine(Path.GetTempPath(), "Depence2Tests", Guid.NewGuid().ToString("N"))
+        Directory.CreateDirectory(folder)
+        Return New FileInfo(Path.Combine(folder, "Show.depence"))
+    End Function
+
+End Module
