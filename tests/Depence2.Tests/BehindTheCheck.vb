@@ -18,6 +18,11 @@ Friend Module BehindTheCheck
     ''' (answered Cancel) so that no test waits for a user.
     ''' </summary>
     Friend ReadOnly Dialogs As New List(Of String)
+
+    ''' <summary>
+    ''' A test that expects a dialog answers it here, as a user would; True when it did.
+    ''' </summary>
+    Friend Answer As Func(Of Form, Boolean)
     Private watch As Threading.Timer
 
     Friend Function Start() As frmMain
@@ -55,6 +60,7 @@ Friend Module BehindTheCheck
                 f.BeginInvoke(New MethodInvoker(
                     Sub()
                         If Not f.Visible Then Return
+                        If Answer IsNot Nothing AndAlso Answer(f) Then Return
                         SyncLock Dialogs
                             Dialogs.Add(f.Text & ": " & String.Join(" ", f.Controls.Cast(Of Control)().Select(Function(c) c.Text)))
                         End SyncLock
@@ -63,6 +69,10 @@ Friend Module BehindTheCheck
             End If
         Next
     End Sub
+
+    Friend Function Find(Of T As Control)(ByVal form As Control, ByVal name As String) As T
+        Return CType(form.Controls.Find(name, True)(0), T)
+    End Function
 
     Friend Function Invoke(ByVal target As Object, ByVal name As String, ParamArray args As Object()) As Object
         Return target.GetType().GetMethod(name, BindingFlags.Instance Or BindingFlags.Static Or BindingFlags.Public Or BindingFlags.NonPublic).Invoke(target, args)
