@@ -24,6 +24,11 @@ Partial Public Class ctrPalettenView
         V3D.Translator.TranslateControl(Me)
         ' Core.Session.Project must already be set when this control is created.
         programmerTools = Core.Session.Project.ProgrammerTools
+        AddHandler programmerTools.PaletteButtonFoldersChanged, AddressOf PaletteButtonFoldersChanged
+        AddHandler programmerTools.PaletteButtonFolderAdded, AddressOf PaletteButtonFolderAdded
+        AddHandler programmerTools.PaletteButtonFolderMoved, AddressOf PaletteButtonFolderMoved
+        AddHandler programmerTools.PaletteButtonAdded, AddressOf PaletteButtonAdded
+        AddHandler programmerTools.PaletteButtonRemoved, AddressOf PaletteButtonRemoved
         stateImageList = New ImageList
         stateImageList.ImageSize = New Size(16, 16)
         stateImageList.ColorDepth = ColorDepth.Depth32Bit
