@@ -569,6 +569,119 @@ Namespace V3D
         End Function
 
         Public Property LaserSource As Object
+
+        ' The columns of the fixture manager and the fixture report: the fixture's own values.
+        ' Universes count from 1 here; positions are in the engine's units (metres).
+        Public Property FixtureID As Integer
+            Get
+                Return _fixture.FixtureID
+            End Get
+            Set(value As Integer)
+                _fixture.FixtureID = value
+            End Set
+        End Property
+        Public Property DMXLine As Integer
+            Get
+                Return _fixture.DMXLine + 1
+            End Get
+            Set(value As Integer)
+                _fixture.DMXLine = Math.Max(0, value - 1)
+            End Set
+        End Property
+        Public Property DMXAddress As Integer
+            Get
+                Return _fixture.DMXStartAddr
+            End Get
+            Set(value As Integer)
+                _fixture.DMXStartAddr = value
+            End Set
+        End Property
+        Public Property UserPosition As String
+            Get
+                Return _fixture.UserPosition
+            End Get
+            Set(value As String)
+                _fixture.UserPosition = value
+            End Set
+        End Property
+        Public ReadOnly Property FixtureName As String
+            Get
+                Return _fixture.Name
+            End Get
+        End Property
+        Public ReadOnly Property ShortName As String
+            Get
+                Return _fixture.NameShort
+            End Get
+        End Property
+        Public ReadOnly Property Manufacturer As String
+            Get
+                Return _fixture.Manufacturer
+            End Get
+        End Property
+        Public ReadOnly Property Description As String
+            Get
+                Return _fixture.Description
+            End Get
+        End Property
+        Public ReadOnly Property UsedInProject As Boolean = True
+        Public Property Grid_Circuit As String = ""
+        Public Property SerialNumber As String = ""
+        Public ReadOnly Property Weight As Single
+            Get
+                Return _fixture.Weight
+            End Get
+        End Property
+        Public ReadOnly Property ChannelCount As Integer
+            Get
+                Return _fixture.GetChannelRange
+            End Get
+        End Property
+        Public ReadOnly Property xPos As Single
+            Get
+                Return _fixture.Position_X
+            End Get
+        End Property
+        Public ReadOnly Property yPos As Single
+            Get
+                Return _fixture.Position_Y
+            End Get
+        End Property
+        Public ReadOnly Property zPos As Single
+            Get
+                Return _fixture.Position_Z
+            End Get
+        End Property
+        Public ReadOnly Property xPosMeter As Single
+            Get
+                Return xPos
+            End Get
+        End Property
+        Public ReadOnly Property yPosMeter As Single
+            Get
+                Return yPos
+            End Get
+        End Property
+        Public ReadOnly Property zPosMeter As Single
+            Get
+                Return zPos
+            End Get
+        End Property
+        Public ReadOnly Property xRot As Single
+            Get
+                Return _fixture.Rotation_X
+            End Get
+        End Property
+        Public ReadOnly Property yRot As Single
+            Get
+                Return _fixture.Rotation_Y
+            End Get
+        End Property
+        Public ReadOnly Property zRot As Single
+            Get
+                Return _fixture.Rotation_Z
+            End Get
+        End Property
     End Class
 
     Partial Public Class TFixtureGroupItem
