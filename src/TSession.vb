@@ -161,11 +161,11 @@ Public Class TSession
         GUIActionControl.FreeTempCurrentProject()
 
         Dim ProjectLoaded As Boolean = True
+        CurrentProjectFileTitle = projectFile.Name
 
         If projectFile.Exists Then
             ' Project gefunden, load
 
-            CurrentProjectFileTitle = projectFile.Name
 
             ProjectLoaded = LoadProjectDefault()
         Else
