@@ -161,6 +161,7 @@ Namespace V3D
             If Not IO.File.Exists(file) Then Return
             Dim doc As New Xml.XmlDocument
             doc.Load(file)
+            If doc.DocumentElement.GetAttribute("Type") = "" Then Return
             Dim t As Type = GetType(TBaseShowPlayerHardware).Assembly.GetType(doc.DocumentElement.GetAttribute("Type"))
             If t Is Nothing OrElse Not t.IsSubclassOf(GetType(TBaseShowPlayerHardware)) Then Return
             _device = CType(Activator.CreateInstance(t, _project), TBaseShowPlayerHardware)
