@@ -565,7 +565,7 @@ Public Class TScreenManager
         Dim panelobject As Form = Nothing
 
         For Each Controller As Form In LoockUpScreenList
-            If Controller.Name.ToLower = screenname.ToString.ToLower Then
+            If Controller.Name.ToLower = screenname.ToString.ToLower OrElse ("Depence_2." & Controller.Name).ToLower = screenname.ToString.ToLower Then
                 panelobject = Controller
 
                 ScreenList.Add(Controller)

@@ -29,6 +29,11 @@ Public Class frmScreen_RenderWindow
     End Sub
 
 
+    ' The layout file names the window by its Name, so the CAD View stays apart from this window.
+    Protected Overrides Function GetPersistString() As String
+        Return "Depence_2." & Name
+    End Function
+
     Private Sub AfterChangeLayout(ByVal sender As Object, ByVal e As EventArgs)
 
     End Sub
