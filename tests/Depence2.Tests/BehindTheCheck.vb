@@ -55,7 +55,13 @@ Friend Module BehindTheCheck
     End Function
 
     Private Sub CloseDialogs(ByVal state As Object)
-        For Each f As Form In Application.OpenForms.Cast(Of Form)().ToList()
+        Dim forms As List(Of Form)
+        Try
+            forms = Application.OpenForms.Cast(Of Form)().ToList()
+        Catch ex As InvalidOperationException
+            Return ' forms were opened or closed meanwhile: the next round looks again
+        End Try
+        For Each f As Form In forms
             If f.Modal AndAlso f.IsHandleCreated Then
                 f.BeginInvoke(New MethodInvoker(
                     Sub()
