@@ -50,6 +50,12 @@ Friend Module BehindTheCheck
             Invoke(form, routine)
         Next
         Invoke(form, "MenueEnabled", False)
+        form.WorkSpaceSelector.Items.Clear()
+        For Each mode In {frmMain.CurrentScreen.ConstructionMode, frmMain.CurrentScreen.ShowMode, frmMain.CurrentScreen.AnimationMode, frmMain.CurrentScreen.HardwareMode}
+            form.WorkSpaceSelector.Items.Add(New DControls.LinedTabSelectorItem(mode.ToString, mode))
+        Next
+        form.WorkSpaceSelector.SelectedIndex = 0
+        Invoke(form, "InitBrowser")
         mainForm = form
         Return form
     End Function
