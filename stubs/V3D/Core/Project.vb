@@ -455,7 +455,8 @@ Namespace V3D
 
         ''' <summary>The stand-in has no model importer: it says so and returns no objects.</summary>
         Public Function Import3DModel(ByVal file As FileInfo, ByVal asGroup As Boolean, ByVal center As Boolean, Optional ByVal scale As Single = 1) As List(Of TNullObject)
-            Throw New NotSupportedException("3D model import is not available: the engine stand-in has no model reader.")
+            Global.Rentelin.Shared.TCommand.Do(Global.Rentelin.Shared.TCommand.TCommandTypes.Error, "3D model import is not available: the engine stand-in has no model reader.", file.FullName)
+            Return New List(Of TNullObject)
         End Function
 
         ''' <summary>Writes the object's settings (name, transform) as XML.</summary>
@@ -612,7 +613,7 @@ Namespace V3D
         End Sub
     End Class
 
-    ''' <summary>Writes and reads scene objects as XML elements (projects and packages).</summary>
+    ''' <summary>Writes and reads scene objects as XML elements (projects and packages); a fixture keeps its modes and their sources.</summary>
     Friend Module SceneXml
         Private ReadOnly Inv As CultureInfo = CultureInfo.InvariantCulture
 
@@ -639,6 +640,22 @@ Namespace V3D
                 n.SetAttribute("Manufacturer", f.Manufacturer)
                 n.SetAttribute("IsAggregat", f.IsAggregat.ToString())
                 n.SetAttribute("UserPosition", f.UserPosition)
+                n.SetAttribute("PatchedMode", f.PatchedModeIndex.ToString(Inv))
+                For Each m In f.Modes
+                    Dim mn = DirectCast(n.AppendChild(doc.CreateElement("Mode")), XmlElement)
+                    mn.SetAttribute("Name", m.Name)
+                    mn.SetAttribute("GUID", m.GUID)
+                    For Each src In m.DataSources
+                        Dim sn = DirectCast(mn.AppendChild(doc.CreateElement("Source")), XmlElement)
+                        sn.SetAttribute("Name", src.Name)
+                        sn.SetAttribute("ShortName", src.ShortName)
+                        sn.SetAttribute("Parameter", src.Parameter.ToString())
+                        sn.SetAttribute("Slot1", src.Slot1.ToString(Inv))
+                        sn.SetAttribute("Slot2", src.Slot2.ToString(Inv))
+                        sn.SetAttribute("SlotType", src.SlotType.ToString())
+                        sn.SetAttribute("SubFixtureID", src.SubFixtureID.ToString(Inv))
+                    Next
+                Next
             End If
             Return n
         End Function
@@ -679,6 +696,20 @@ Namespace V3D
                 f.Manufacturer = n.GetAttribute("Manufacturer")
                 f.IsAggregat = Boolean.Parse(n.GetAttribute("IsAggregat"))
                 f.UserPosition = n.GetAttribute("UserPosition")
+                f.Modes.Clear()
+                For Each mn As XmlElement In n.SelectNodes("Mode")
+                    Dim m As New TFeatureMode(f) With {.Name = mn.GetAttribute("Name"), .GUID = mn.GetAttribute("GUID")}
+                    For Each sn As XmlElement In mn.SelectNodes("Source")
+                        m.DataSources.Add(New TSource_DMX With {
+                            .Name = sn.GetAttribute("Name"), .ShortName = sn.GetAttribute("ShortName"),
+                            .Parameter = [Enum].Parse(GetType(Globals.PARAMETER_TYPES), sn.GetAttribute("Parameter")),
+                            .Slot1 = Integer.Parse(sn.GetAttribute("Slot1"), Inv), .Slot2 = Integer.Parse(sn.GetAttribute("Slot2"), Inv),
+                            .SlotType = [Enum].Parse(GetType(TSource_DMX.SlotTypes), sn.GetAttribute("SlotType")),
+                            .SubFixtureID = Integer.Parse(sn.GetAttribute("SubFixtureID"), Inv), .MyFixture = f})
+                    Next
+                    f.Modes.Add(m)
+                Next
+                If n.HasAttribute("PatchedMode") Then f.PatchedModeIndex = Integer.Parse(n.GetAttribute("PatchedMode"), Inv)
             End If
         End Sub
 

@@ -1,0 +1,140 @@
+Imports System.IO
+Imports System.Xml
+Imports Depence_2
+Imports V3D
+Imports V3D.Objects
+Imports Xunit
+
+' File > Import's importers, each run on its small sample file in Data. Each keeps the user's
+' earlier fixture matches in MatchInfo.xml; the tests write them there, as an earlier import would
+' have, and press OK in the match window the importer opens.
+Public Class ImporterTests
+    Implements IDisposable
+
+    Public Sub New()
+        BehindTheCheck.Start()
+        BehindTheCheck.Dialogs.Clear()
+    End Sub
+
+    ''' <summary>A match window a failed test left open goes, so the next test finds its own.</summary>
+    Public Sub Dispose() Implements IDisposable.Dispose
+        For Each match In Application.OpenForms.OfType(Of frmFixtureMatch)().ToList()
+            match.Dispose()
+        Next
+    End Sub
+
+    <Fact>
+    Public Sub MVRAddsItsLayerFocusPointFixturesAndGroup()
+        Core.GUIActionControl.OpenRecentProject(BehindTheCheck.NewProjectFile())
+        MatchTo("Generic@Spot.gdtf;Standard")
+        Assert.True(New MVRImport.TMVRImporter().ImportFromFile(Sample("MVR", "sample.mvr")))
+        PressOK()
+
+        Dim project = Core.Session.Project
+        Assert.Contains(project.AllLayers, Function(l) l.Name = "Stage")
+        Assert.Contains(project.AllObjects, Function(o) o.Name = "Centre")
+        Assert.Equal({"101 1.1", "102 2.1"}, Patches())
+        Assert.Contains(project.SelectionGroups, Function(g) g.Name = "All Spot")
+        Assert.Empty(BehindTheCheck.Dialogs)
+        Core.CloseSession()
+    End Sub
+
+    <Fact>
+    Public Sub GrandMAPatchAddsItsThreeFixtures()
+        Core.GUIActionControl.OpenRecentProject(BehindTheCheck.NewProjectFile())
+        MatchTo("Spot, 2Ch ", "Dimmer, 1Ch ")
+        Assert.True(New TMAPatchImport().ImportPatch(New FileInfo(Sample("grandMA", "patch.xml"))))
+        PressOK()
+
+        Assert.Equal({"101 1.1", "102 2.1", "103 1.20"}, Patches())
+        Assert.Empty(BehindTheCheck.Dialogs)
+        Core.CloseSession()
+    End Sub
+
+    <Fact>
+    Public Sub GlTFPatchAddsItsFixturesAndGroup()
+        Core.GUIActionControl.OpenRecentProject(BehindTheCheck.NewProjectFile())
+        MatchTo("Generic Spot Mode 1 16ch")
+        Assert.True(New CaptureglTFImport.TglTFImport().ImportPatch(Sample("glTF", "patch.gltf")))
+        PressOK()
+
+        Assert.Equal({"1.1", "2.101"}, Core.Session.Project.AllFixtures.Select(Function(f) f.DMXStartAddressText).OrderBy(Function(s) s).ToArray())
+        Assert.NotEmpty(Core.Session.Project.SelectionGroups)
+        Assert.Empty(BehindTheCheck.Dialogs)
+        Core.CloseSession()
+    End Sub
+
+    <Fact>
+    Public Sub Depence1ProjectOpensAsANewSessionWithItsObjectsAndFixtures()
+        Core.GUIActionControl.OpenRecentProject(BehindTheCheck.NewProjectFile())
+        MatchTo("Spot.xml -  Chn: 2")
+        Assert.True(New DepenceOne.OldDepenceImporter().ImportProject(New FileInfo(Sample("Depence1", "ImportD1Sample", "SyncroWorld.xml"))))
+        PressOK()
+
+        Dim project = Core.Session.Project
+        Assert.Contains(project.AllObjects, Function(o) o.Name = "Stage")
+        Assert.Contains(project.AllObjects, Function(o) o.Name = "Truss mount")
+        Assert.Equal({"11 1.1", "12 2.101"}, Patches())
+        Assert.NotEmpty(project.SelectionGroups)
+        Assert.Empty(BehindTheCheck.Dialogs)
+        Core.CloseSession()
+    End Sub
+
+    <Fact>
+    Public Sub Realizzer1ProjectOpensAsANewSessionWithItsObjectsAndFixtures()
+        Core.GUIActionControl.OpenRecentProject(BehindTheCheck.NewProjectFile())
+        MatchTo("Spot, Mode 1")
+        Assert.True(New RealizzerOne.OldRealizzerImporter().ImportProject(New FileInfo(Sample("Realizzer1", "ImportR1Sample", "show.project"))))
+        PressOK()
+
+        Dim project = Core.Session.Project
+        Assert.Contains(project.AllObjects, Function(o) o.Name = "Truss")
+        Assert.Contains(project.AllObjects, Function(o) o.Name = "Motor 1")
+        Assert.Equal({"101 1.1", "102 1.17"}, Patches())
+        Assert.Empty(BehindTheCheck.Dialogs)
+        Core.CloseSession()
+    End Sub
+
+    Private Shared Function Sample(ParamArray parts As String()) As String
+        Dim folder As String = Path.GetDirectoryName(GetType(ImporterTests).Assembly.Location)
+        Return Path.Combine({folder, "Data"}.Concat(parts).ToArray())
+    End Function
+
+    ''' <summary>
+    ''' Matches each key to a library spot of one 16 channel mode, as the user's earlier match.
+    ''' </summary>
+    Private Shared Sub MatchTo(ParamArray keys As String())
+        Dim spot As New TFixture With {.Name = "Spot"}
+        Dim mode As New TFeatureMode(spot) With {.Name = "Mode 1"}
+        For slot As Integer = 1 To 16
+            mode.DataSources.Add(New TSource_DMX With {.Name = "Channel " & slot, .Slot1 = slot})
+        Next
+        spot.Modes.Add(mode)
+        Dim package As String = Path.Combine(Path.GetDirectoryName(BehindTheCheck.NewProjectFile().FullName), "Spot.d2fixture")
+        Call New TPackageFile(Core.Session.V3DEngine).ExportObject(spot, package, True)
+
+        Dim doc As New XmlDocument
+        Dim template = doc.AppendChild(doc.CreateElement("MatchTemplate"))
+        For Each key In keys
+            Dim x = DirectCast(template.AppendChild(doc.CreateElement("x")), XmlElement)
+            x.SetAttribute("OldFixtureName", key)
+            x.SetAttribute("Filename", package)
+            x.SetAttribute("ModeIndex", "0")
+            x.SetAttribute("Name", "Spot")
+            x.SetAttribute("Open", "False")
+            x.SetAttribute("AllowImport", "True")
+        Next
+        doc.Save(Path.Combine(Globals.Folders.Path_ApplicationSettings.FullName, "MatchInfo.xml"))
+    End Sub
+
+    Private Shared Sub PressOK()
+        Dim match = Application.OpenForms.OfType(Of frmFixtureMatch)().Single()
+        BehindTheCheck.Find(Of Button)(match, "Button1").PerformClick()
+    End Sub
+
+    ''' <summary>The fixtures as "ID universe.address", in ID order.</summary>
+    Private Shared Function Patches() As String()
+        Return Core.Session.Project.AllFixtures.OrderBy(Function(f) f.FixtureID).Select(Function(f) f.FixtureID & " " & f.DMXStartAddressText).ToArray()
+    End Function
+
+End Class
