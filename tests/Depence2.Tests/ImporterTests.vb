@@ -25,7 +25,7 @@ Public Class ImporterTests
 
     <Fact>
     Public Sub MVRAddsItsLayerFocusPointFixturesAndGroup()
-        Core.GUIActionControl.OpenRecentProject(BehindTheCheck.NewProjectFile())
+        OpenFreshSession()
         MatchTo("Generic@Spot.gdtf;Standard")
         Assert.True(New MVRImport.TMVRImporter().ImportFromFile(Sample("MVR", "sample.mvr")))
         PressOK()
@@ -41,7 +41,7 @@ Public Class ImporterTests
 
     <Fact>
     Public Sub GrandMAPatchAddsItsThreeFixtures()
-        Core.GUIActionControl.OpenRecentProject(BehindTheCheck.NewProjectFile())
+        OpenFreshSession()
         MatchTo("Spot, 2Ch ", "Dimmer, 1Ch ")
         Assert.True(New TMAPatchImport().ImportPatch(New FileInfo(Sample("grandMA", "patch.xml"))))
         PressOK()
@@ -53,20 +53,20 @@ Public Class ImporterTests
 
     <Fact>
     Public Sub GlTFPatchAddsItsFixturesAndGroup()
-        Core.GUIActionControl.OpenRecentProject(BehindTheCheck.NewProjectFile())
+        OpenFreshSession()
         MatchTo("Generic Spot Mode 1 16ch")
         Assert.True(New CaptureglTFImport.TglTFImport().ImportPatch(Sample("glTF", "patch.gltf")))
         PressOK()
 
         Assert.Equal({"1.1", "2.101"}, Core.Session.Project.AllFixtures.Select(Function(f) f.DMXStartAddressText).OrderBy(Function(s) s).ToArray())
-        Assert.NotEmpty(Core.Session.Project.SelectionGroups)
+        Assert.Contains(Core.Session.Project.SelectionGroups, Function(g) g.Name = "All Spot")
         Assert.Empty(BehindTheCheck.Dialogs)
         Core.CloseSession()
     End Sub
 
     <Fact>
     Public Sub Depence1ProjectOpensAsANewSessionWithItsObjectsAndFixtures()
-        Core.GUIActionControl.OpenRecentProject(BehindTheCheck.NewProjectFile())
+        OpenFreshSession()
         MatchTo("Spot.xml -  Chn: 2")
         Assert.True(New DepenceOne.OldDepenceImporter().ImportProject(New FileInfo(Sample("Depence1", "ImportD1Sample", "SyncroWorld.xml"))))
         PressOK()
@@ -75,14 +75,16 @@ Public Class ImporterTests
         Assert.Contains(project.AllObjects, Function(o) o.Name = "Stage")
         Assert.Contains(project.AllObjects, Function(o) o.Name = "Truss mount")
         Assert.Equal({"11 1.1", "12 2.101"}, Patches())
-        Assert.NotEmpty(project.SelectionGroups)
+        Dim spots = Assert.Single(project.SelectionGroups, Function(g) g.Name = "All Spots")
+        Assert.IsType(Of TGroupFolder)(spots.Parent)
+        Assert.Equal("Stage", spots.Parent.Name)
         Assert.Empty(BehindTheCheck.Dialogs)
         Core.CloseSession()
     End Sub
 
     <Fact>
     Public Sub Realizzer1ProjectOpensAsANewSessionWithItsObjectsAndFixtures()
-        Core.GUIActionControl.OpenRecentProject(BehindTheCheck.NewProjectFile())
+        OpenFreshSession()
         MatchTo("Spot, Mode 1")
         Assert.True(New RealizzerOne.OldRealizzerImporter().ImportProject(New FileInfo(Sample("Realizzer1", "ImportR1Sample", "show.project"))))
         PressOK()
@@ -93,6 +95,15 @@ Public Class ImporterTests
         Assert.Equal({"101 1.1", "102 1.17"}, Patches())
         Assert.Empty(BehindTheCheck.Dialogs)
         Core.CloseSession()
+    End Sub
+
+    ''' <summary>
+    ''' A new session; the first in a fresh settings folder says that the default layout (which an
+    ''' installed program ships) is missing, which is not the importers' concern.
+    ''' </summary>
+    Private Shared Sub OpenFreshSession()
+        Assert.True(Core.GUIActionControl.OpenRecentProject(BehindTheCheck.NewProjectFile()))
+        BehindTheCheck.Dialogs.Clear()
     End Sub
 
     Private Shared Function Sample(ParamArray parts As String()) As String
