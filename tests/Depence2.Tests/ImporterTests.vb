@@ -35,6 +35,9 @@ Public Class ImporterTests
         Assert.Contains(project.AllObjects, Function(o) o.Name = "Centre")
         Assert.Equal({"101 1.1", "102 2.1"}, Patches())
         Assert.Contains(project.SelectionGroups, Function(g) g.Name = "All Spot")
+        Dim tracked = project.AllFixtures.Single(Function(f) f.TrackPosition.HasValue)
+        Assert.Equal(101, tracked.FixtureID)
+        Assert.Equal(300.0F, tracked.TrackPosition.Value.Z, 3)
         Assert.Empty(BehindTheCheck.Dialogs)
         Core.CloseSession()
     End Sub
@@ -47,6 +50,9 @@ Public Class ImporterTests
         PressOK()
 
         Assert.Equal({"101 1.1", "102 2.1", "103 1.20"}, Patches())
+        ' The file's metres become centimetres, its y and z swapped.
+        Dim first = Core.Session.Project.AllFixtures.Single(Function(f) f.FixtureID = 101)
+        Assert.Equal({150.0F, 300.0F, 200.0F}, {first.Position.X, first.Position.Y, first.Position.Z})
         Assert.Empty(BehindTheCheck.Dialogs)
         Core.CloseSession()
     End Sub
@@ -93,6 +99,7 @@ Public Class ImporterTests
         Assert.Contains(project.AllObjects, Function(o) o.Name = "Truss")
         Assert.Contains(project.AllObjects, Function(o) o.Name = "Motor 1")
         Assert.Equal({"101 1.1", "102 1.17"}, Patches())
+        Assert.All(project.AllFixtures, Sub(f) Assert.Equal("Truss", f.ParentObject.Name))
         Assert.Empty(BehindTheCheck.Dialogs)
         Core.CloseSession()
     End Sub
@@ -143,7 +150,7 @@ Public Class ImporterTests
         BehindTheCheck.Find(Of Button)(match, "Button1").PerformClick()
     End Sub
 
-    ''' <summary>The fixtures as "ID universe.address", in ID order.</summary>
+    ''' <summary>The fixtures as "ID universe.address" (universes counted from 1), in ID order.</summary>
     Private Shared Function Patches() As String()
         Return Core.Session.Project.AllFixtures.OrderBy(Function(f) f.FixtureID).Select(Function(f) f.FixtureID & " " & f.DMXStartAddressText).ToArray()
     End Function
