@@ -1,0 +1,158 @@
+Imports System.IO
+Imports System.Xml
+Imports Depence_2
+Imports V3D
+Imports V3D.Objects
+Imports Xunit
+
+' File > Import's importers, each run on its small sample file in Data. Each keeps the user's
+' earlier fixture matches in MatchInfo.xml; the tests write them there, as an earlier import would
+' have, and press OK in the match window the importer opens.
+Public Class ImporterTests
+    Implements IDisposable
+
+    Public Sub New()
+        BehindTheCheck.Start()
+        BehindTheCheck.Dialogs.Clear()
+    End Sub
+
+    ''' <summary>A match window a failed test left open goes, so the next test finds its own.</summary>
+    Public Sub Dispose() Implements IDisposable.Dispose
+        For Each match In Application.OpenForms.OfType(Of frmFixtureMatch)().ToList()
+            match.Dispose()
+        Next
+    End Sub
+
+    <Fact>
+    Public Sub MVRAddsItsLayerFocusPointFixturesAndGroup()
+        OpenFreshSession()
+        MatchTo("Generic@Spot.gdtf;Standard")
+        Assert.True(New MVRImport.TMVRImporter().ImportFromFile(Sample("MVR", "sample.mvr")))
+        PressOK()
+
+        Dim project = Core.Session.Project
+        Assert.Contains(project.AllLayers, Function(l) l.Name = "Stage")
+        Assert.Contains(project.AllObjects, Function(o) o.Name = "Centre")
+        Assert.Equal({"101 1.1", "102 2.1"}, Patches())
+        Assert.Contains(project.SelectionGroups, Function(g) g.Name = "All Spot")
+        Dim tracked = project.AllFixtures.Single(Function(f) f.TrackPosition.HasValue)
+        Assert.Equal(101, tracked.FixtureID)
+        Assert.Equal(300.0F, tracked.TrackPosition.Value.Z, 3)
+        Assert.Empty(BehindTheCheck.Dialogs)
+        Core.CloseSession()
+    End Sub
+
+    <Fact>
+    Public Sub GrandMAPatchAddsItsThreeFixtures()
+        OpenFreshSession()
+        MatchTo("Spot, 2Ch ", "Dimmer, 1Ch ")
+        Assert.True(New TMAPatchImport().ImportPatch(New FileInfo(Sample("grandMA", "patch.xml"))))
+        PressOK()
+
+        Assert.Equal({"101 1.1", "102 2.1", "103 1.20"}, Patches())
+        ' The file's metres become centimetres, its y and z swapped.
+        Dim first = Core.Session.Project.AllFixtures.Single(Function(f) f.FixtureID = 101)
+        Assert.Equal({150.0F, 300.0F, 200.0F}, {first.Position.X, first.Position.Y, first.Position.Z})
+        Assert.Empty(BehindTheCheck.Dialogs)
+        Core.CloseSession()
+    End Sub
+
+    <Fact>
+    Public Sub GlTFPatchAddsItsFixturesAndGroup()
+        OpenFreshSession()
+        MatchTo("Generic Spot Mode 1 16ch")
+        Assert.True(New CaptureglTFImport.TglTFImport().ImportPatch(Sample("glTF", "patch.gltf")))
+        PressOK()
+
+        Assert.Equal({"1.1", "2.101"}, Core.Session.Project.AllFixtures.Select(Function(f) f.DMXStartAddressText).OrderBy(Function(s) s).ToArray())
+        Assert.Contains(Core.Session.Project.SelectionGroups, Function(g) g.Name = "All Spot")
+        Assert.Empty(BehindTheCheck.Dialogs)
+        Core.CloseSession()
+    End Sub
+
+    <Fact>
+    Public Sub Depence1ProjectOpensAsANewSessionWithItsObjectsAndFixtures()
+        OpenFreshSession()
+        MatchTo("Spot.xml -  Chn: 2")
+        Assert.True(New DepenceOne.OldDepenceImporter().ImportProject(New FileInfo(Sample("Depence1", "ImportD1Sample", "SyncroWorld.xml"))))
+        PressOK()
+
+        Dim project = Core.Session.Project
+        Assert.Contains(project.AllObjects, Function(o) o.Name = "Stage")
+        Assert.Contains(project.AllObjects, Function(o) o.Name = "Truss mount")
+        Assert.Equal({"11 1.1", "12 2.101"}, Patches())
+        Dim spots = Assert.Single(project.SelectionGroups, Function(g) g.Name = "All Spots")
+        Assert.IsType(Of TGroupFolder)(spots.Parent)
+        Assert.Equal("Stage", spots.Parent.Name)
+        Assert.Empty(BehindTheCheck.Dialogs)
+        Core.CloseSession()
+    End Sub
+
+    <Fact>
+    Public Sub Realizzer1ProjectOpensAsANewSessionWithItsObjectsAndFixtures()
+        OpenFreshSession()
+        MatchTo("Spot, Mode 1")
+        Assert.True(New RealizzerOne.OldRealizzerImporter().ImportProject(New FileInfo(Sample("Realizzer1", "ImportR1Sample", "show.project"))))
+        PressOK()
+
+        Dim project = Core.Session.Project
+        Assert.Contains(project.AllObjects, Function(o) o.Name = "Truss")
+        Assert.Contains(project.AllObjects, Function(o) o.Name = "Motor 1")
+        Assert.Equal({"101 1.1", "102 1.17"}, Patches())
+        Assert.All(project.AllFixtures, Sub(f) Assert.Equal("Truss", f.ParentObject.Name))
+        Assert.Empty(BehindTheCheck.Dialogs)
+        Core.CloseSession()
+    End Sub
+
+    ''' <summary>
+    ''' A new session; the first in a fresh settings folder says that the default layout (which an
+    ''' installed program ships) is missing, which is not the importers' concern.
+    ''' </summary>
+    Private Shared Sub OpenFreshSession()
+        Assert.True(Core.GUIActionControl.OpenRecentProject(BehindTheCheck.NewProjectFile()))
+        BehindTheCheck.Dialogs.Clear()
+    End Sub
+
+    Private Shared Function Sample(ParamArray parts As String()) As String
+        Dim folder As String = Path.GetDirectoryName(GetType(ImporterTests).Assembly.Location)
+        Return Path.Combine({folder, "Data"}.Concat(parts).ToArray())
+    End Function
+
+    ''' <summary>
+    ''' Matches each key to a library spot of one 16 channel mode, as the user's earlier match.
+    ''' </summary>
+    Private Shared Sub MatchTo(ParamArray keys As String())
+        Dim spot As New TFixture With {.Name = "Spot"}
+        Dim mode As New TFeatureMode(spot) With {.Name = "Mode 1"}
+        For slot As Integer = 1 To 16
+            mode.DataSources.Add(New TSource_DMX With {.Name = "Channel " & slot, .Slot1 = slot})
+        Next
+        spot.Modes.Add(mode)
+        Dim package As String = Path.Combine(Path.GetDirectoryName(BehindTheCheck.NewProjectFile().FullName), "Spot.d2fixture")
+        Call New TPackageFile(Core.Session.V3DEngine).ExportObject(spot, package, True)
+
+        Dim doc As New XmlDocument
+        Dim template = doc.AppendChild(doc.CreateElement("MatchTemplate"))
+        For Each key In keys
+            Dim x = DirectCast(template.AppendChild(doc.CreateElement("x")), XmlElement)
+            x.SetAttribute("OldFixtureName", key)
+            x.SetAttribute("Filename", package)
+            x.SetAttribute("ModeIndex", "0")
+            x.SetAttribute("Name", "Spot")
+            x.SetAttribute("Open", "False")
+            x.SetAttribute("AllowImport", "True")
+        Next
+        doc.Save(Path.Combine(Globals.Folders.Path_ApplicationSettings.FullName, "MatchInfo.xml"))
+    End Sub
+
+    Private Shared Sub PressOK()
+        Dim match = Application.OpenForms.OfType(Of frmFixtureMatch)().Single()
+        BehindTheCheck.Find(Of Button)(match, "Button1").PerformClick()
+    End Sub
+
+    ''' <summary>The fixtures as "ID universe.address" (universes counted from 1), in ID order.</summary>
+    Private Shared Function Patches() As String()
+        Return Core.Session.Project.AllFixtures.OrderBy(Function(f) f.FixtureID).Select(Function(f) f.FixtureID & " " & f.DMXStartAddressText).ToArray()
+    End Function
+
+End Class
