@@ -27,6 +27,9 @@ Friend Module BehindTheCheck
 
     Friend Function Start() As frmMain
         If watch Is Nothing Then watch = New Threading.Timer(AddressOf CloseDialogs, Nothing, 200, 200)
+        SyncLock Dialogs
+            Dialogs.Clear()
+        End SyncLock
         If mainForm IsNot Nothing Then Return mainForm
         Dim form As frmMain = CType(FormatterServices.GetUninitializedObject(GetType(frmMain)), frmMain)
         Try
