@@ -47,6 +47,8 @@ Friend Module BehindTheCheck
         Core.GUIAction3D = New TGUIActions3D
         Core.GUIActionControl = New TGUIActionControl
         WaitingService.Init()
+        ' The tests run no message loop, so the busy watch would take every pause for a hung UI.
+        WaitingService.Enabled = False
 
         ' frmMain's constructor after InitCore.
         For Each routine In {"SetBuildningVersion", "Init", "InitCoreEvents", "SetCaption"}

@@ -21,4 +21,17 @@ Public Class SessionTests
         Core.CloseSession()
     End Sub
 
+    <Fact>
+    Public Sub EachWorkspaceOpensWithItsScreens()
+        Dim main As frmMain = BehindTheCheck.Start()
+        Assert.True(Core.GUIActionControl.OpenRecentProject(BehindTheCheck.NewProjectFile()))
+        Assert.Contains(main.DockPanel1.Contents, Function(c) TypeOf c Is frmScreen_Hierachy)
+        ' The user picks the show control workspace's tab.
+        main.CurrentScreenMode = frmMain.CurrentScreen.ShowMode
+        BehindTheCheck.Invoke(main, "WorkSpaceSelectorOnSelectionChanged", main.WorkSpaceSelector, main.WorkSpaceSelector.SelectedIndex)
+        Assert.Contains(main.DockPanel1.Contents, Function(c) TypeOf c Is frmScreen_Programmer AndAlso Not c.DockHandler.IsHidden)
+        Assert.Empty(BehindTheCheck.Dialogs)
+        Core.CloseSession()
+    End Sub
+
 End Class

@@ -15,10 +15,17 @@ Namespace V3D
             UIForm = form
         End Sub
 
-        ''' <summary>Removes every subscriber of every event (the session is closing).</summary>
+        ''' <summary>
+        ''' Removes the session's subscribers of every event (the session is closing); the main
+        ''' window's, which outlive the session, stay.
+        ''' </summary>
         Public Shared Sub Dispose()
             For Each f In GetType(TEvent).GetFields(Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Static)
-                If GetType([Delegate]).IsAssignableFrom(f.FieldType) Then f.SetValue(Nothing, Nothing)
+                If Not GetType([Delegate]).IsAssignableFrom(f.FieldType) Then Continue For
+                Dim handlers = TryCast(f.GetValue(Nothing), [Delegate])
+                If handlers Is Nothing Then Continue For
+                Dim kept = handlers.GetInvocationList().Where(Function(d) d.Target IsNot Nothing AndAlso d.Target Is EngineCore.MainForm).ToArray()
+                f.SetValue(Nothing, [Delegate].Combine(kept))
             Next
         End Sub
 

@@ -161,9 +161,10 @@ Namespace Globals
             End Get
         End Property
 
+        ''' <summary>The default workspace layouts ship with the program, beside it.</summary>
         Public ReadOnly Property Path_DefaultWorkspace As DirectoryInfo
             Get
-                Return Folder("Workspaces", "Default")
+                Return New DirectoryInfo(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "Workspaces"))
             End Get
         End Property
 

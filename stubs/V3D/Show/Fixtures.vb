@@ -135,7 +135,7 @@ Namespace V3D
         Public Property Source As TSource_DMX
         Public Property Text As String = ""
         Public Property Description As String = ""
-        Public Property FeatureGroup As String = ""
+        Public Property FeatureGroup As Globals.FEATURE_CATEGORYS = Globals.FEATURE_CATEGORYS.Other
         Public Property IdentifyKey As String = ""
         ''' <summary>DMX range of the feature, as raw values 0..1.</summary>
         Public Property Minimum_Value As Single = 0
@@ -243,7 +243,118 @@ Namespace V3D
         End Function
     End Class
 
+    ' The features of the feature library: each is made for a DMX source, as the library makes them.
     Namespace Features
+        Partial Public Class TFeature_Amber
+            Public Sub New()
+                Me.New(Nothing)
+            End Sub
+
+            Public Sub New(source As TSource_DMX)
+                Me.Source = source
+                Text = "Amber"
+                FeatureGroup = Globals.FEATURE_CATEGORYS.Color
+            End Sub
+        End Class
+        Partial Public Class TFeature_Blue
+            Public Sub New()
+                Me.New(Nothing)
+            End Sub
+
+            Public Sub New(source As TSource_DMX)
+                Me.Source = source
+                Text = "Blue"
+                FeatureGroup = Globals.FEATURE_CATEGORYS.Color
+            End Sub
+        End Class
+        Partial Public Class TFeature_Cyan
+            Public Sub New()
+                Me.New(Nothing)
+            End Sub
+
+            Public Sub New(source As TSource_DMX)
+                Me.Source = source
+                Text = "Cyan"
+                FeatureGroup = Globals.FEATURE_CATEGORYS.Color
+            End Sub
+        End Class
+        Partial Public Class TFeature_Green
+            Public Sub New()
+                Me.New(Nothing)
+            End Sub
+
+            Public Sub New(source As TSource_DMX)
+                Me.Source = source
+                Text = "Green"
+                FeatureGroup = Globals.FEATURE_CATEGORYS.Color
+            End Sub
+        End Class
+        Partial Public Class TFeature_Magenta
+            Public Sub New()
+                Me.New(Nothing)
+            End Sub
+
+            Public Sub New(source As TSource_DMX)
+                Me.Source = source
+                Text = "Magenta"
+                FeatureGroup = Globals.FEATURE_CATEGORYS.Color
+            End Sub
+        End Class
+        Partial Public Class TFeature_Red
+            Public Sub New()
+                Me.New(Nothing)
+            End Sub
+
+            Public Sub New(source As TSource_DMX)
+                Me.Source = source
+                Text = "Red"
+                FeatureGroup = Globals.FEATURE_CATEGORYS.Color
+            End Sub
+        End Class
+        Partial Public Class TFeature_White
+            Public Sub New()
+                Me.New(Nothing)
+            End Sub
+
+            Public Sub New(source As TSource_DMX)
+                Me.Source = source
+                Text = "White"
+                FeatureGroup = Globals.FEATURE_CATEGORYS.Color
+            End Sub
+        End Class
+        Partial Public Class TFeature_Yellow
+            Public Sub New()
+                Me.New(Nothing)
+            End Sub
+
+            Public Sub New(source As TSource_DMX)
+                Me.Source = source
+                Text = "Yellow"
+                FeatureGroup = Globals.FEATURE_CATEGORYS.Color
+            End Sub
+        End Class
+        Partial Public Class TFeature_PumpPower
+            Public Sub New()
+                Me.New(Nothing)
+            End Sub
+
+            Public Sub New(source As TSource_DMX)
+                Me.Source = source
+                Text = "PumpPower"
+                FeatureGroup = Globals.FEATURE_CATEGORYS.Fountain
+            End Sub
+        End Class
+        Partial Public Class TFeature_WheelSlotSelect
+            Public Sub New()
+                Me.New(Nothing)
+            End Sub
+
+            Public Sub New(source As TSource_DMX)
+                Me.Source = source
+                Text = "WheelSlotSelect"
+                FeatureGroup = Globals.FEATURE_CATEGORYS.Wheels
+            End Sub
+        End Class
         Partial Public Class TFeature_WheelSlotSelect
             Public Function GetMyFeatureImage(width As Integer, height As Integer) As Image
                 Return GetFeatureImage(Me.GetType, Nothing, width, height)
