@@ -63,6 +63,18 @@ Public Class frmDebuggerControlPropertys
 
     End Sub
 
+    ''' <summary>
+    ''' The network adapter that the DMX input of the protocol listens on, as the network
+    ''' settings hold it.
+    ''' </summary>
+    Private Sub Button4_Click(sender As Object, e As EventArgs) Handles Button4.Click, Button5.Click
+        Dim protocol As String = If(sender Is Button4, "ArtNet", "sACN")
+        PG1.SelectedObject = Nothing
+        If Globals.GlobalSettings.setting_Network.Protocols.ContainsKey(protocol) Then
+            PG1.SelectedObject = Globals.GlobalSettings.setting_Network.Protocols(protocol)
+        End If
+    End Sub
+
     Private Sub Button8_Click(sender As Object, e As EventArgs) Handles Button8.Click
         ' A new TConnectionDebug is created on each click, so no clearing step is needed.
         PG1.SelectedObject = New TConnectionDebug
