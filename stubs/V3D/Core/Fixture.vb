@@ -6,6 +6,7 @@ Imports SlimDX
 Namespace V3D.Objects
     Partial Public Class TFixture
         Public Sub New()
+            Category = "Fixture"
         End Sub
 
         Public Property Manufacturer As String = ""

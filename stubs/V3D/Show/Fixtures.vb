@@ -186,11 +186,11 @@ Namespace V3D
             Return Logical_Min + value * (Logical_Max - Logical_Min)
         End Function
 
-        ''' <summary>The feature classes of this library whose namespace starts with the given text.</summary>
+        ''' <summary>The feature and object classes of this library whose namespace starts with the given text.</summary>
         Public Shared Function GetAssemblys(namespaceStart As String) As List(Of Type)
             Dim res As New List(Of Type)
             For Each t As Type In GetType(TBaseFeature).Assembly.GetTypes()
-                If t.IsSubclassOf(GetType(TBaseFeature)) AndAlso t.Namespace IsNot Nothing AndAlso t.Namespace.StartsWith(namespaceStart) Then res.Add(t)
+                If (t.IsSubclassOf(GetType(TBaseFeature)) OrElse t.IsSubclassOf(GetType(Objects.TDepenceObject))) AndAlso t.Namespace IsNot Nothing AndAlso t.Namespace.StartsWith(namespaceStart) Then res.Add(t)
             Next
             Return res
         End Function

@@ -1,0 +1,154 @@
+Imports System.IO
+Imports Depence_2
+Imports V3D
+Imports V3D.Objects
+Imports Xunit
+
+' The dock screens that the session's screen manager pools, each doing its job in an open session.
+Public Class ScreenTests
+    Implements IDisposable
+
+    Private ReadOnly main As frmMain
+
+    Public Sub New()
+        main = BehindTheCheck.Start()
+        Assert.True(Core.GUIActionControl.OpenRecentProject(BehindTheCheck.NewProjectFile()))
+        BehindTheCheck.Dialogs.Clear()
+    End Sub
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        BehindTheCheck.Answer = Nothing
+        Core.CloseSession()
+    End Sub
+
+    Private Shared Function Screen(Of T As Form)() As T
+        Return Core.Session.ScreenManager.LoockUpScreenList.OfType(Of T)().Single()
+    End Function
+
+    ''' <summary>Answers the next input box with the text, pressing OK.</summary>
+    Private Shared Sub Type(ByVal text As String)
+        BehindTheCheck.Answer = Function(f)
+                                    Dim box = f.Controls.OfType(Of TextBox)().FirstOrDefault()
+                                    If box Is Nothing Then Return False
+                                    box.Text = text
+                                    f.Controls.OfType(Of Button)().First(Function(b) b.Text = "OK").PerformClick()
+                                    Return True
+                                End Function
+    End Sub
+
+    ''' <summary>A fixture of four channels in the project, patched to universe 1 from the address.</summary>
+    Friend Shared Function PatchedFixture(ByVal address As Integer) As TFixture
+        Dim spot As New TFixture With {.Name = "Spot"}
+        Dim mode As New TFeatureMode(spot) With {.Name = "Mode 1"}
+        For slot As Integer = 1 To 4
+            mode.DataSources.Add(New TSource_DMX With {.Name = "Channel " & slot, .Slot1 = slot, .MyFixture = spot})
+        Next
+        spot.Modes.Add(mode)
+        spot.PatchedMode = mode
+        Core.Session.Project.AddObject(spot)
+        spot.DMXLine = 0
+        spot.DMXStartAddr = address
+        Return spot
+    End Function
+
+    <Fact>
+    Public Sub TheControlPanelsPlayAndStopReachTheSequencer()
+        Dim panel = Screen(Of frmScreen_ControlPanel)()
+        Dim pressed As New List(Of String)
+        Dim play As TEvent.Sequence_Editor_Press_PlayEventHandler = Sub(s) pressed.Add("play")
+        Dim [stop] As TEvent.Sequence_Editor_Press_StopEventHandler = Sub(s) pressed.Add("stop")
+        AddHandler TEvent.Sequence_Editor_Press_Play, play
+        AddHandler TEvent.Sequence_Editor_Press_Stop, [stop]
+        Try
+            ' The panel is not on screen, where PerformClick would do nothing: the click itself.
+            BehindTheCheck.Invoke(BehindTheCheck.Find(Of Button)(panel, "btnPlay"), "OnClick", EventArgs.Empty)
+            BehindTheCheck.Invoke(BehindTheCheck.Find(Of Button)(panel, "btnStop"), "OnClick", EventArgs.Empty)
+        Finally
+            RemoveHandler TEvent.Sequence_Editor_Press_Play, play
+            RemoveHandler TEvent.Sequence_Editor_Press_Stop, [stop]
+        End Try
+        Assert.Equal({"play", "stop"}, pressed)
+    End Sub
+
+    <Fact>
+    Public Sub TheLayerScreenAddsANewLayerToTheProjectAndListsIt()
+        Dim layers = Screen(Of frmScreen_Layer)()
+        Type("Rigging")
+        DirectCast(BehindTheCheck.Find(Of ToolStrip)(layers, "ToolStrip1").Items("btnNewLayer"), ToolStripButton).PerformClick()
+        Assert.Contains(Core.Session.Project.AllLayers, Function(l) l.Name = "Rigging")
+        Dim list = BehindTheCheck.Find(Of ListView)(layers, "lvLayers")
+        Assert.Equal(Core.Session.Project.AllLayers.Select(Function(l) l.Name), list.Items.Cast(Of ListViewItem)().Select(Function(i) i.Text))
+    End Sub
+
+    <Fact>
+    Public Sub TheLibraryListsTheFixtureTypesToDragIntoTheScene()
+        Dim library = Screen(Of frmScreen_Library)()
+        Dim list = BehindTheCheck.Find(Of ListBox)(library, "ListBox1")
+        Assert.Contains(list.Items.Cast(Of Object)(), Function(item) item.GetType().GetField("Item_type").GetValue(item) Is GetType(TFixture))
+    End Sub
+
+    <Fact>
+    Public Sub ThePatchingGridShowsAPatchedFixturesChannels()
+        Dim fixture = PatchedFixture(5)
+        fixture.PatchColor = Color.FromArgb(255, 0, 200, 0)
+        Dim grid As DMXPatchingGrid = Screen(Of frmScreen_PatchingGrid)().PatchingGrid
+        grid.Size = New Size(48 * 10 + 30, 16 * 60)
+        Using picture As New Bitmap(grid.Width, grid.Height)
+            grid.DrawToBitmap(picture, New Rectangle(Point.Empty, grid.Size))
+            ' Ten cells a row of 48 by 16: channels 5 to 8 are the row's fifth to eighth cells, filled beside their number.
+            For Each channel In {5, 8}
+                Assert.Equal(fixture.PatchColor.ToArgb(), picture.GetPixel((channel - 1) * 48 + 5, 3).ToArgb())
+            Next
+            Assert.NotEqual(fixture.PatchColor.ToArgb(), picture.GetPixel(8 * 48 + 5, 3).ToArgb())
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub TheToolPaneShowsTheArrangeTool()
+        Dim pane = Screen(Of frmScreen_ToolSettings)()
+        Core.GUIAction3D.ArrangeSelectedObjects()
+        Assert.Single(BehindTheCheck.Find(Of Panel)(pane, "pnlTool").Controls.OfType(Of ArrangeTool)())
+        Assert.Equal("Arrange", BehindTheCheck.Find(Of Label)(pane, "lblTool").Text)
+        Core.GUIAction3D.SelectPivot_Move()
+        Assert.Empty(BehindTheCheck.Find(Of Panel)(pane, "pnlTool").Controls.OfType(Of ArrangeTool)())
+    End Sub
+
+    <Fact>
+    Public Sub TheVideoSourcesScreenAddsAMediaPlayer()
+        Dim window = Screen(Of frmScreen_VideoSources)()
+        Dim sources = window.Controls.Find("GroupedListBox1", True).Cast(Of DControls.GroupedListBox)().Single()
+        Type("Backdrop")
+        Dim strip = BehindTheCheck.Find(Of ToolStrip)(window, "ToolStrip1")
+        DirectCast(strip.Items("ToolStripDropDownButton1"), ToolStripDropDownButton).DropDownItems("AddMediaPlayerToolStripMenuItem").PerformClick()
+        Assert.IsType(Of TMediaPlayerSource)(Core.Session.Project.VideoSources.Single())
+        Assert.Equal("Backdrop", Core.Session.Project.VideoSources.Single().Name)
+        Assert.Equal("Backdrop", sources.Items.Cast(Of DControls.TGroupedListBoxItem)().Single().Text)
+    End Sub
+
+    Private Shared Function LogText() As String
+        Return String.Join("", Globals.Folders.Path_LogFiles.GetFiles("*.log").Select(Function(f) File.ReadAllText(f.FullName)))
+    End Function
+
+    <Fact>
+    Public Sub ACommandTypedInTheCommandWindowIsRunAndLogged()
+        Dim window = Screen(Of frmScreen_CommandWindow)()
+        Dim line = "Fixture 1 At 50 " & Guid.NewGuid().ToString("N")
+        Dim box = BehindTheCheck.Find(Of TextBox)(window, "txtCommand")
+        box.Text = line
+        BehindTheCheck.Invoke(box, "OnKeyDown", New KeyEventArgs(Keys.Enter))
+        Assert.Equal("", box.Text)
+        Assert.Contains("> " & line, BehindTheCheck.Find(Of TextBox)(window, "txtLog").Text)
+        Assert.Contains("cmd" & vbTab & line, LogText())
+    End Sub
+
+    <Fact>
+    Public Sub TheMacroEditorRunsTheWrittenMacro()
+        Dim editor = Screen(Of frmScreen_MacroEditor)()
+        Dim line = "Group 2 Full " & Guid.NewGuid().ToString("N")
+        editor.Controls.Find("CRTB1", True).Single().Text = line
+        Dim strip = editor.Controls.Find("ToolStrip1", True).Cast(Of ToolStrip)().Single()
+        strip.Items("btnStart").PerformClick()
+        Assert.Contains("cmd" & vbTab & line, LogText())
+    End Sub
+
+End Class
