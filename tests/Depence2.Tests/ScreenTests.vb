@@ -2,6 +2,7 @@ Imports System.IO
 Imports Depence_2
 Imports V3D
 Imports V3D.Objects
+Imports V3D.Tools
 Imports Xunit
 
 ' The dock screens that the session's screen manager pools, each doing its job in an open session.
@@ -149,6 +150,66 @@ Public Class ScreenTests
         Dim strip = editor.Controls.Find("ToolStrip1", True).Cast(Of ToolStrip)().Single()
         strip.Items("btnStart").PerformClick()
         Assert.Contains("cmd" & vbTab & line, LogText())
+    End Sub
+
+End Class
+
+' The fixture builder's screens, in the session that New Fixture Asset opens.
+Public Class BuilderScreenTests
+    Implements IDisposable
+
+    Private ReadOnly main As frmMain
+
+    Public Sub New()
+        main = BehindTheCheck.Start()
+        main.NewFixtureAsset(Nothing)
+        Assert.IsType(Of TSession_AssetBuilder)(Core.Session)
+        BehindTheCheck.Dialogs.Clear()
+    End Sub
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        Core.CloseSession()
+    End Sub
+
+    Private Shared Function Screen(Of T As Form)() As T
+        Return Core.Session.ScreenManager.LoockUpScreenList.OfType(Of T)().Single()
+    End Function
+
+    <Fact>
+    Public Sub TheAssetInfoEditsThePackageOfTheFixtureBeingBuilt()
+        Dim info = Screen(Of frmScreen_AssetInfo)()
+        Dim grid = BehindTheCheck.Find(Of PropertyGrid)(info, "pgInfo")
+        Assert.Same(Core.Session.CurrentAssetPackageInfo, grid.SelectedObject)
+        Assert.Equal(PackageType.pFixture, DirectCast(grid.SelectedObject, PackageInfo).PackageType)
+    End Sub
+
+    <Fact>
+    Public Sub TheBuildersToolMenuChecksTheChosenTool()
+        Dim menu = Screen(Of frmScreen_Menu_FixtureBuilder)()
+        Dim strip = BehindTheCheck.Find(Of ToolStrip)(menu, "ToolStrip1")
+        strip.Items("btnRotateTool").PerformClick()
+        Assert.Equal(TToolType.Rotate, Core.Session.V3DEngine.Toolset.CurrentToolType)
+        Assert.Equal({"btnRotateTool"}, strip.Items.OfType(Of ToolStripButton)().Where(Function(b) b.Checked).Select(Function(b) b.Name))
+    End Sub
+
+    <Fact>
+    Public Sub TheDMXSettingsShowTheFixturesModesAndEditTheChosenSource()
+        Dim fixture As TFixture = Core.Session.Project.AllFixtures.Single()
+        Dim mode As New TFeatureMode(fixture) With {.Name = "Standard"}
+        mode.DataSources.Add(New TSource_DMX With {.Name = "Dimmer", .Slot1 = 1, .MyFixture = fixture})
+        fixture.Modes.Add(mode)
+        TEvent.Raise_AssetBuilderFixtureChanged(main)
+
+        Dim settings = Screen(Of screen_DMXSettings)()
+        settings.Show()
+        Dim tree = BehindTheCheck.Find(Of TreeView)(settings, "tvSources")
+        Assert.Same(mode, tree.Nodes.Cast(Of TreeNode)().Single().Tag)
+        Dim sourceNode = tree.Nodes(0).Nodes(0)
+        tree.SelectedNode = sourceNode
+        Dim editor = BehindTheCheck.Find(Of ctrSet_DMXSourceSettings)(settings, "DMXSourceSettings")
+        Assert.True(editor.Visible)
+        Assert.Equal("Dimmer", BehindTheCheck.Find(Of TextBox)(editor, "txtName").Text)
+        settings.Hide()
     End Sub
 
 End Class

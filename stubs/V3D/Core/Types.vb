@@ -233,24 +233,25 @@ Namespace V3D
     End Class
     Partial Public Class TTerrainTool
     End Class
+    ' The tool menus' buttons carry these numbers as their Tag (Move 0 to FixtureHangTool 13).
     Public Enum TToolType
-        BackgroundImage
-        Fixture_Selection
-        FixtureHangTool
-        FrontalMappingTool
-        HotTrack
         Move
-        PlaceCircle
-        PlaceFormulaSpline
-        PlaceRectangle
-        PlaceStar
         Rotate
         Scale
-        SplineTool
-        TerrainMeshPainter
-        TerrainTexturePainter
         TerrainTool
+        TerrainTexturePainter
+        TerrainMeshPainter
+        SplineTool
+        PlaceCircle
+        PlaceRectangle
+        PlaceStar
+        PlaceFormulaSpline
+        HotTrack
         ttSplineTool
+        FixtureHangTool
+        BackgroundImage
+        Fixture_Selection
+        FrontalMappingTool
     End Enum
     Partial Public Class TTranslationTextItem
     End Class
