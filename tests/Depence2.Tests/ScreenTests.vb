@@ -152,6 +152,48 @@ Public Class ScreenTests
         Assert.Contains("cmd" & vbTab & line, LogText())
     End Sub
 
+    <Fact>
+    Public Sub ThePatchingGridRepaintsWhenScrolled()
+        Dim window = Screen(Of frmScreen_PatchingGrid)()
+        window.Show()
+        Dim grid As DMXPatchingGrid = window.PatchingGrid
+        Dim repaints As Integer
+        AddHandler grid.Invalidated, Sub(s, e) repaints += 1
+        BehindTheCheck.Invoke(grid.VS1, "OnScroll", New ScrollEventArgs(ScrollEventType.SmallIncrement, 0, 16))
+        Assert.Equal(1, repaints)
+        BehindTheCheck.Invoke(grid.HS1, "OnScroll", New ScrollEventArgs(ScrollEventType.SmallIncrement, 0, 48))
+        Assert.Equal(2, repaints)
+        window.Hide()
+    End Sub
+
+    <Fact>
+    Public Sub TheProgrammersTabIsMarkedWhileItHoldsChannels()
+        Dim programmer = Screen(Of frmScreen_Programmer)()
+        Dim source = PatchedFixture(1).PatchedMode.DataSources(0)
+        Dim tools = Core.Session.Project.ProgrammerTools
+        tools.Programmer_FadeTo({New TFadeCommand(source, TChaseChannel.FADE_VALUE_TYPES.Modify, 1, 0)})
+        BehindTheCheck.Invoke(programmer, "tiCheckUpdateStatus_Tick", Nothing, EventArgs.Empty)
+        Assert.Equal(programmer.Text & " *", programmer.TabText)
+        tools.Programmer_ClearChannel(source)
+        BehindTheCheck.Invoke(programmer, "tiCheckUpdateStatus_Tick", Nothing, EventArgs.Empty)
+        Assert.Equal(programmer.Text, programmer.TabText)
+    End Sub
+
+    <Fact>
+    Public Sub TheDebuggersButtonsShowTheirObjectInTheGrid()
+        Using debugger As New frmDebuggerControlPropertys
+            debugger.Show()
+            Dim grid = BehindTheCheck.Find(Of DevExpress.XtraVerticalGrid.PropertyGridControl)(debugger, "PG1")
+            BehindTheCheck.Find(Of Button)(debugger, "Button6").PerformClick()
+            Assert.Same(Core.Session.Project.ProjectInfo, grid.SelectedObject)
+            PatchedFixture(1)
+            BehindTheCheck.Find(Of Button)(debugger, "Button1").PerformClick()
+            Assert.Equal(4, CInt(grid.SelectedObject.PatchedChannels))
+            BehindTheCheck.Find(Of Button)(debugger, "Button7").PerformClick()
+            Assert.Null(grid.SelectedObject)
+        End Using
+    End Sub
+
 End Class
 
 ' The fixture builder's screens, in the session that New Fixture Asset opens.
