@@ -52,4 +52,41 @@ Public Class ControlTests
         Assert.Equal(1, changes)
     End Sub
 
+    Private Shared Function Render(ByVal c As Control) As Bitmap
+        Dim picture As New Bitmap(c.Width, c.Height)
+        c.DrawToBitmap(picture, New Rectangle(Point.Empty, c.Size))
+        Return picture
+    End Function
+
+    <Fact>
+    Public Sub TheMirroredWingRunsItsBlocksTheOtherWay()
+        Dim preview As New Depence_2.WingsBlocksPreview With {.Size = New Size(301, 20)}
+        preview.SetWingCount(2)
+        preview.SetBlockCount(3)
+        preview.SetIsSymetricMirror(True)
+        Using picture = Render(preview)
+            ' Three blocks of 50 pixels a wing; a block's shade is its red.
+            Dim shades = {25, 75, 125, 175, 225, 275}.Select(Function(x) CInt(picture.GetPixel(x, 10).R)).ToArray()
+            Assert.True(shades(0) < shades(1) AndAlso shades(1) < shades(2))
+            Assert.Equal({shades(2), shades(1), shades(0)}, shades.Skip(3))
+        End Using
+        preview.SetIsSymetricMirror(False)
+        Using picture = Render(preview)
+            Assert.Equal(picture.GetPixel(25, 10), picture.GetPixel(175, 10))
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub TheProfilePreviewDrawsTheProfileItIsGiven()
+        Dim preview As New ctProfilePreview With {.Size = New Size(101, 51)}
+        Using picture = Render(preview)
+            Assert.NotEqual(Color.Orange.ToArgb(), picture.GetPixel(50, 25).ToArgb())
+        End Using
+        ' A straight profile from 0 to 1 crosses the middle.
+        preview.SetProfile(New V3D.TProfile)
+        Using picture = Render(preview)
+            Assert.Equal(Color.Orange.ToArgb(), picture.GetPixel(50, 25).ToArgb())
+        End Using
+    End Sub
+
 End Class

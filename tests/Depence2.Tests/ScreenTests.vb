@@ -194,6 +194,23 @@ Public Class ScreenTests
         End Using
     End Sub
 
+    <Fact>
+    Public Sub TheProgrammersEffectPageShowsTheEditorOfTheChosenEffect()
+        Dim page As ctrFXContainer = Screen(Of frmScreen_Programmer)().CtrFXContainer1
+        Using host As New Form
+            ' Shown on a window of its own, so that its editors' visibility can be seen.
+            host.Controls.Add(page)
+            host.Show()
+            Dim sources = PatchedFixture(1).PatchedMode.DataSources.Take(1).ToList()
+            page.ShowFX_Color(sources)
+            Assert.IsType(Of ctrFXGradientTool)(page.Controls.Cast(Of Control)().Single(Function(c) c.Visible))
+            page.ShowFX_Forms(sources)
+            Assert.IsType(Of ctrFormsEditor)(page.Controls.Cast(Of Control)().Single(Function(c) c.Visible))
+            page.ShowFX_Wave(sources)
+            Assert.IsType(Of ctrFXWaveTool_R2)(page.Controls.Cast(Of Control)().Single(Function(c) c.Visible))
+        End Using
+    End Sub
+
 End Class
 
 ' The fixture builder's screens, in the session that New Fixture Asset opens.
