@@ -46,6 +46,47 @@ Public Class DialogTests
         End Using
     End Sub
 
+    ''' <summary>Answers the next dialog of the type with the button, as a user would.</summary>
+    Private Shared Sub Press(Of T As Form)(ByVal button As String)
+        BehindTheCheck.Answer = Function(f)
+                                    If Not TypeOf f Is T Then Return False
+                                    BehindTheCheck.Find(Of Button)(f, button).PerformClick()
+                                    Return True
+                                End Function
+    End Sub
+
+    <Fact>
+    Public Sub ClosingAProjectAsksFirstAndCancelKeepsItOpen()
+        Dim main As frmMain = BehindTheCheck.Start()
+        Assert.True(Core.GUIActionControl.OpenRecentProject(BehindTheCheck.NewProjectFile()))
+        Press(Of dlgExitDepence)("btnCancel")
+        BehindTheCheck.Invoke(main, "CloseProjectToolStripMenuItem_Click", Nothing, EventArgs.Empty)
+        Assert.NotNull(Core.Session.Project)
+        Press(Of dlgExitDepence)("btnNo")
+        BehindTheCheck.Invoke(main, "CloseProjectToolStripMenuItem_Click", Nothing, EventArgs.Empty)
+        BehindTheCheck.Answer = Nothing
+        Assert.True(Core.Session Is Nothing OrElse Core.Session.Project Is Nothing)
+        Assert.Empty(BehindTheCheck.Dialogs)
+        Core.CloseSession()
+    End Sub
+
+    <Fact>
+    Public Sub AnUnlicensedTerrainToolNamesTheMissingModuleAndLeavesTheMoveTool()
+        Assert.True(Core.GUIActionControl.OpenRecentProject(BehindTheCheck.NewProjectFile()))
+        Dim modules As String() = Nothing
+        BehindTheCheck.Answer = Function(f)
+                                    If Not TypeOf f Is dlgMissingModule Then Return False
+                                    modules = BehindTheCheck.Find(Of ListBox)(f, "ListBox1").Items.Cast(Of String)().ToArray()
+                                    f.DialogResult = DialogResult.OK
+                                    Return True
+                                End Function
+        Core.GUIAction3D.SelectTerrainTool()
+        BehindTheCheck.Answer = Nothing
+        Assert.Equal({Globals.Modules.Terrains.ToString()}, modules)
+        Assert.Equal(V3D.TToolType.Move, Core.Session.V3DEngine.Toolset.CurrentToolType)
+        Core.CloseSession()
+    End Sub
+
     Private Shared Function CloseIt(ByVal f As Form) As Boolean
         f.DialogResult = DialogResult.OK
         Return True
