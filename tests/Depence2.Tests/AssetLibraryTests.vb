@@ -99,4 +99,18 @@ Public Class AssetLibraryTests
         Assert.Empty(BehindTheCheck.Dialogs)
     End Sub
 
+    <Fact>
+    Public Sub TheDatabaseWindowOpensOnTheCertificatesConnectionWithItsCategoriesAndUsers()
+        Dim user As New TUser(Core.AssetBuilderUser.GUID) With {.Username = "Asset builder", .Administrator = 1, .Active = 1}
+        DataBaseAction.SaveUser(db, user)
+        Dim category As String = "Lasers " & Guid.NewGuid.ToString("N").Substring(0, 6)
+        DataBaseAction.CreateCategory(db, Guid.NewGuid.ToString, "", category)
+        Using window As New frmDatabaseManagement
+            window.Show(BehindTheCheck.Start(), db)
+            Assert.Equal("Asset builder", window.lbUsername.Text)
+            Assert.Contains(window.TreeView1.Nodes.Cast(Of TreeNode)(), Function(n) n.Text = category)
+            Assert.Contains(CType(window.DGV_User.DataSource, DataTable).Rows.Cast(Of DataRow), Function(r) CStr(r("GUID")) = user.GUID)
+        End Using
+    End Sub
+
 End Class
