@@ -290,6 +290,8 @@ Partial Public Class frmMain
 
         If GUIActionControl.SaveProject Then
             SaveAsToolStripMenuItem.Enabled = True
+            ' The first save of a new project names it after the folder the user picked.
+            SetCaption()
         End If
     End Sub
 

@@ -156,17 +156,14 @@ Namespace V3D.Objects
             End Set
         End Property
 
-        ''' <summary>The parent's GUID; the project links the parent object from it (UpdateSceneGraph).</summary>
+        ''' <summary>The parent's GUID; the project links the parent object from it (UpdateSceneGraph),
+        ''' so callers may change it while they walk the old parent's Childs.</summary>
         Public Property ParentObjectGUID As Guid
             Get
                 Return _parentGuid
             End Get
             Set(ByVal value As Guid)
                 _parentGuid = value
-                If _parent IsNot Nothing AndAlso _parent.GUID <> value Then
-                    _parent.Childs.Remove(Me)
-                    _parent = Nothing
-                End If
             End Set
         End Property
 

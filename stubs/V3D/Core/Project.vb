@@ -252,6 +252,7 @@ Namespace V3D
         End Function
 
         Public Sub DeleteObject(ByVal obj As TNullObject)
+            UpdateSceneGraph() ' children given another parent (ungroup) stay
             DeleteObjects(New List(Of TDepenceObject) From {obj}, True)
         End Sub
 
@@ -355,6 +356,7 @@ Namespace V3D
             Next
             For Each o In If(objects, AllObjects).ToList()
                 Dim pg = o.ParentObjectGUID
+                If pg = Guid.Empty Then o.ParentObject = Nothing
                 If pg <> Guid.Empty AndAlso (o.ParentObject Is Nothing OrElse o.ParentObject.GUID <> pg) Then
                     Dim p As TNullObject = Nothing
                     If byGuid.TryGetValue(pg, p) AndAlso p IsNot o Then o.ParentObject = p

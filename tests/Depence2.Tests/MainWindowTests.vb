@@ -1,0 +1,342 @@
+Imports System.IO
+Imports Depence_2
+Imports V3D
+Imports V3D.Objects
+Imports Xunit
+
+' The main window's menus behind the licence check: each test clicks a menu item as the user
+' would (opening its menu first, so the menu sets its items up) and answers the dialog it opens.
+Public Class MainWindowTests
+    Implements IDisposable
+
+    Private ReadOnly main As frmMain
+
+    Public Sub New()
+        main = BehindTheCheck.Start()
+        Core.CloseSession()
+    End Sub
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        BehindTheCheck.Answer = Nothing
+        Globals.TGlobal.IsFixtureBuilder = False
+        Globals.GlobalSettings.setting_Globals.Flag_SavedOnPreSaveFolder = False
+        Core.CloseSession()
+    End Sub
+
+    <Fact>
+    Public Sub FileNewOpensAProjectWhoseFirstSaveAsksForItsFolder()
+        Dim location As String = Path.GetDirectoryName(BehindTheCheck.NewProjectFile().FullName)
+        Click(main.FileToolStripMenuItem, main.NewProjectToolStripMenuItem)
+        Assert.NotNull(Core.Session.Project)
+        Assert.True(main.EditToolStripMenuItem.Available)
+
+        BehindTheCheck.Answer = Function(f)
+                                    If Not TypeOf f Is frmNewProject Then Return False
+                                    BehindTheCheck.Find(Of TextBox)(f, "txtLocation").Text = location
+                                    BehindTheCheck.Find(Of TextBox)(f, "txtName").Text = "Arena"
+                                    BehindTheCheck.Find(Of Button)(f, "btnOK").PerformClick()
+                                    Return True
+                                End Function
+        Click(main.FileToolStripMenuItem, main.SaveToolStripMenuItem)
+        Assert.True(File.Exists(Path.Combine(location, "Arena", "Arena.depence")))
+        Assert.Equal("Arena", main.lblCurrentprojectName.Text)
+    End Sub
+
+    <Fact>
+    Public Sub FileOpenOpensTheSavedProjectTheUserPicks()
+        Dim file = SavedProjectWith("Stage block")
+        BehindTheCheck.Answer = Function(f) PickFile(f, file.FullName)
+        Click(main.FileToolStripMenuItem, main.OpenProjectToolStripMenuItem)
+
+        Assert.Contains(Core.Session.Project.AllObjects, Function(o) o.Name = "Stage block")
+        Assert.True(main.SaveToolStripMenuItem.Enabled)
+    End Sub
+
+    <Fact>
+    Public Sub FileSaveWritesTheProjectWithItsObjects()
+        Dim file = OpenNewProject()
+        Click(main.ObjectsToolStripMenuItem, main.CubeToolStripMenuItem)
+        Core.Session.Project.SelectionManager.SelectedObjects.Values(0).Name = "Stage block"
+        Click(main.FileToolStripMenuItem, main.SaveToolStripMenuItem)
+        Core.CloseSession()
+
+        file.Refresh()
+        Assert.True(Core.GUIActionControl.OpenRecentProject(file))
+        Assert.Contains(Core.Session.Project.AllObjects, Function(o) o.Name = "Stage block")
+    End Sub
+
+    <Fact>
+    Public Sub FileCloseProjectAsksAndLeavesTheStartPage()
+        Dim file = OpenNewProject()
+        BehindTheCheck.Answer = Function(f) Press(f, GetType(dlgExitDepence), "btnYes")
+        Click(main.FileToolStripMenuItem, main.CloseProjectToolStripMenuItem)
+
+        Assert.Null(Core.Session.Project)
+        Assert.False(main.SaveToolStripMenuItem.Enabled)
+        Assert.False(main.EditToolStripMenuItem.Available)
+        file.Refresh()
+        Assert.True(file.Exists, "Yes saves the project before it closes.")
+        Assert.Empty(BehindTheCheck.Dialogs)
+    End Sub
+
+    <Fact>
+    Public Sub EditUndoTakesTheAddedCubeAwayAndRedoBringsItBack()
+        OpenNewProject()
+        Click(main.ObjectsToolStripMenuItem, main.CubeToolStripMenuItem)
+        Assert.Equal(1, Core.Session.Project.AllObjects.OfType(Of T3DCube).Count)
+
+        Click(main.EditToolStripMenuItem, main.UndoToolStripMenuItem)
+        Assert.Equal(0, Core.Session.Project.AllObjects.OfType(Of T3DCube).Count)
+        Click(main.EditToolStripMenuItem, main.RedoToolStripMenuItem)
+        Assert.Equal(1, Core.Session.Project.AllObjects.OfType(Of T3DCube).Count)
+    End Sub
+
+    <Fact>
+    Public Sub ObjectsMenuAddsACubeACameraAndATrackedCamera()
+        OpenNewProject()
+        Click(main.ObjectsToolStripMenuItem, main.CubeToolStripMenuItem)
+        Click(main.ObjectsToolStripMenuItem, main.CameraToolStripMenuItem)
+        Click(main.ObjectsToolStripMenuItem, main.PositionCameraToolStripMenuItem)
+
+        Dim objects = Core.Session.Project.AllObjects
+        Assert.Single(objects.OfType(Of T3DCube))
+        Dim tracked = Assert.Single(objects.OfType(Of TPositionCamera))
+        Assert.True(tracked.NoCameraInterpolation)
+        Assert.Contains(objects, Function(o) o.GetType() Is GetType(TRTSCamera) AndAlso DirectCast(o, TRTSCamera).NoCameraInterpolation)
+        ' The last one added is the one selected.
+        Assert.Same(tracked, Core.Session.Project.SelectionManager.SelectedObjects.Values.Single())
+    End Sub
+
+    <Fact>
+    Public Sub EditGroupPutsTheSelectedObjectsUnderOneGroupAndUngroupFreesThem()
+        OpenNewProject()
+        Dim cubes = {AddCube(), AddCube()}
+        Core.Session.Project.SelectionManager.Selection_Clear(Me, False)
+        Core.Session.Project.SelectionManager.Selection_Add(Me, cubes.Cast(Of TNullObject).ToList(), True)
+        Click(main.EditToolStripMenuItem, main.GroupSelectedToolStripMenuItem)
+
+        Dim group = Core.Session.Project.SelectionManager.SelectedObjects.Values.Single()
+        Assert.Equal("New Group", group.Name)
+        Assert.All(cubes, Sub(c) Assert.Equal(group.GUID, c.ParentObjectGUID))
+
+        Click(main.EditToolStripMenuItem, main.UngroupSelectedToolStripMenuItem)
+        Assert.DoesNotContain(group, Core.Session.Project.AllObjects)
+        Assert.All(cubes, Sub(c) Assert.Contains(c, Core.Session.Project.AllObjects))
+        Assert.All(cubes, Sub(c) Assert.Null(c.ParentObject))
+    End Sub
+
+    <Fact>
+    Public Sub EditAutoPatchPatchesTheSelectedFixturesOneAfterTheOther()
+        OpenNewProject()
+        Dim spots = {NewSpot(), NewSpot()}
+        Core.Session.Project.SelectionManager.Selection_Add(Me, spots.ToList(), True)
+        Click(main.EditToolStripMenuItem, main.AutoPatchToolStripMenuItem)
+
+        Assert.Equal({"101 1.1", "102 1.17"}, spots.Select(Function(f) f.FixtureID & " " & f.DMXStartAddressText).ToArray())
+    End Sub
+
+    <Fact>
+    Public Sub ToolsRotatePicksTheRotateTool()
+        OpenNewProject()
+        Click(main.ToolsToolStripMenuItem, main.RotateToolStripMenuItem)
+        Assert.Equal(TToolType.Rotate, Core.Session.V3DEngine.Toolset.CurrentToolType)
+        Click(main.ToolsToolStripMenuItem, main.ScaleToolStripMenuItem)
+        Assert.Equal(TToolType.Scale, Core.Session.V3DEngine.Toolset.CurrentToolType)
+    End Sub
+
+    <Fact>
+    Public Sub SelectionOddKeepsTheFirstAndThirdObjectAndClearEmptiesTheSelection()
+        OpenNewProject()
+        Dim cubes = {AddCube(), AddCube(), AddCube()}
+        Core.Session.Project.SelectionManager.Selection_Clear(Me, False)
+        Core.Session.Project.SelectionManager.Selection_Add(Me, cubes.Cast(Of TNullObject).ToList(), True)
+        Click(main.SelectionToolStripMenuItem, main.OddToolStripMenuItem)
+        Assert.Equal({cubes(0), cubes(2)}, Core.Session.Project.SelectionManager.SelectedObjects.Values.ToArray())
+
+        Click(main.SelectionToolStripMenuItem, main.ClearSelectionToolStripMenuItem)
+        Assert.Empty(Core.Session.Project.SelectionManager.SelectedObjects.Values)
+    End Sub
+
+    <Fact>
+    Public Sub PatchingMultiPatchManagerListsTheProjectsFixtures()
+        OpenNewProject()
+        Dim spot = NewSpot()
+        Core.Session.Project.FixturePatchManager.AutoPatch({spot}.ToList(), 0, 1, 0, 101, True)
+        Core.Session.Project.FixturePatchManager.UpdateCurrentMultiPatch()
+        Dim rows As String() = Nothing
+        BehindTheCheck.Answer = Function(f)
+                                    If Not TypeOf f Is frmManagedMultiPatch Then Return False
+                                    rows = BehindTheCheck.Find(Of ListView)(f, "ListView1").Items.Cast(Of ListViewItem)().Select(Function(i) String.Join(" ", i.SubItems.Cast(Of ListViewItem.ListViewSubItem)().Select(Function(s) s.Text))).ToArray()
+                                    BehindTheCheck.Find(Of Button)(f, "btnClose").PerformClick()
+                                    f.DialogResult = DialogResult.Cancel
+                                    Return True
+                                End Function
+        Click(main.PatchingToolStripMenuItem, main.ManagedMultipatchToolStripMenuItem)
+
+        Assert.Equal({spot.Name & " 1 1 Yes"}, rows)
+    End Sub
+
+    <Fact>
+    Public Sub RenderingSettingsShowsTheEnginesRenderSettings()
+        OpenNewProject()
+        Dim shown As Object() = Nothing
+        Dim handler As New TEvent.DisplayExternalObjectInSettingsEventHandler(Sub(sender, objects, focus) shown = objects)
+        AddHandler TEvent.DisplayExternalObjectInSettings, handler
+        Try
+            Click(main.RenderingToolStripMenuItem, main.RenderSettingsToolStripMenuItem)
+        Finally
+            RemoveHandler TEvent.DisplayExternalObjectInSettings, handler
+        End Try
+        Assert.Same(Core.Session.V3DEngine.CurrentRenderSettings, Assert.Single(shown))
+    End Sub
+
+    <Fact>
+    Public Sub SettingsApplicationSettingsStoresWhatTheUserChanged()
+        Dim before = Globals.GlobalSettings.setting_Globals.CreateProjectFolderOnFirstSave
+        BehindTheCheck.Answer = Function(f)
+                                    If Not TypeOf f Is frmApplicationSettings Then Return False
+                                    Globals.GlobalSettings.setting_Globals.CreateProjectFolderOnFirstSave = Not before
+                                    BehindTheCheck.Find(Of Button)(f, "btnOK").PerformClick()
+                                    Return True
+                                End Function
+        Try
+            Click(main.SettingsToolStripMenuItem, main.ApplicationSettingsToolStripMenuItem)
+            Globals.GlobalSettings.Load()
+            Assert.Equal(Not before, Globals.GlobalSettings.setting_Globals.CreateProjectFolderOnFirstSave)
+        Finally
+            Globals.GlobalSettings.setting_Globals.CreateProjectFolderOnFirstSave = before
+            Globals.GlobalSettings.Save()
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub WindowsMenuShowsAHiddenScreen()
+        OpenNewProject()
+        Dim hierarchy = main.DockPanel1.Contents.OfType(Of frmScreen_Hierachy)().First()
+        hierarchy.DockHandler.Hide()
+        Assert.True(hierarchy.DockHandler.IsHidden)
+
+        Dim item = OpenMenu(main.WindowsToolStripMenuItem).OfType(Of ToolStripMenuItem)().First(Function(i) i.Tag Is hierarchy)
+        item.PerformClick()
+        Assert.False(hierarchy.DockHandler.IsHidden)
+    End Sub
+
+    <Fact>
+    Public Sub HelpAboutShowsTheVersion()
+        Dim version As String = Nothing
+        BehindTheCheck.Answer = Function(f)
+                                    If Not TypeOf f Is dlgAbout Then Return False
+                                    version = BehindTheCheck.Find(Of Label)(f, "lbVersion").Text
+                                    f.DialogResult = DialogResult.OK
+                                    Return True
+                                End Function
+        Click(main.HelpToolStripMenuItem, main.AboutToolStripMenuItem)
+        Assert.StartsWith("Version: ", version)
+    End Sub
+
+    <Fact>
+    Public Sub AssetFileNewFixtureStartsTheFixtureBuilderWithAnEmptyFixture()
+        Globals.TGlobal.IsFixtureBuilder = True
+        Click(main.FileAssetToolStripMenuItem, main.FixtureAssetToolStripMenuItem)
+
+        Assert.Equal(frmMain.CurrentScreen.BuilderMode, main.CurrentScreenMode)
+        Assert.Same(Core.Session.CurrentFixture, Assert.Single(Core.Session.Project.AllFixtures))
+        Assert.Equal(PackageType.pFixture, Core.Session.CurrentAssetPackageInfo.PackageType)
+    End Sub
+
+    <Fact>
+    Public Sub AssetFileNewModelStartsTheModelBuilder()
+        Globals.TGlobal.IsFixtureBuilder = True
+        Click(main.FileAssetToolStripMenuItem, main.ModelAssetToolStripMenuItem)
+
+        Assert.Equal(frmMain.CurrentScreen.ModelMode, main.CurrentScreenMode)
+        Assert.Equal(PackageType.Model, Core.Session.CurrentAssetPackageInfo.PackageType)
+    End Sub
+
+    <Fact>
+    Public Sub AssetFileNewMaterialStartsTheMaterialBuilderWithAGreyMaterial()
+        Globals.TGlobal.IsFixtureBuilder = True
+        Click(main.FileAssetToolStripMenuItem, main.MaterialAssetToolStripMenuItem)
+
+        Assert.Equal(frmMain.CurrentScreen.MaterialMode, main.CurrentScreenMode)
+        Assert.Equal(PackageType.pMaterial, Core.Session.CurrentAssetPackageInfo.PackageType)
+        Assert.Equal(Color.FromArgb(160, 160, 160).ToArgb(), DirectCast(main.CurrentMaterial, TPBRMaterial).DiffuseColor.ToArgb())
+    End Sub
+
+    ' ---- Helpers ----
+
+    ''' <summary>Opens the menu (and the submenus on the way) and clicks the item, as a user.</summary>
+    Private Shared Sub Click(ByVal menu As ToolStripMenuItem, ByVal item As ToolStripMenuItem)
+        OpenMenu(menu)
+        Dim owner = TryCast(item.OwnerItem, ToolStripMenuItem)
+        If owner IsNot Nothing AndAlso owner IsNot menu Then OpenMenu(owner)
+        Assert.True(item.Enabled, item.Text & " is disabled.")
+        item.PerformClick()
+    End Sub
+
+    Private Shared Function OpenMenu(ByVal menu As ToolStripMenuItem) As ToolStripItemCollection
+        Assert.True(menu.Available, menu.Text & " is not shown.")
+        BehindTheCheck.Invoke(menu, "OnDropDownShow", EventArgs.Empty)
+        Return menu.DropDownItems
+    End Function
+
+    ''' <summary>A project of its own file, not one in the pre-save folder (as File > Open sets).</summary>
+    Private Shared Function OpenNewProject() As FileInfo
+        Dim file = BehindTheCheck.NewProjectFile()
+        Globals.GlobalSettings.setting_Globals.Flag_SavedOnPreSaveFolder = False
+        Assert.True(Core.GUIActionControl.OpenRecentProject(file))
+        BehindTheCheck.Dialogs.Clear()
+        Return file
+    End Function
+
+    Private Function SavedProjectWith(ByVal name As String) As FileInfo
+        Dim file = OpenNewProject()
+        AddCube().Name = name
+        Assert.True(Core.GUIActionControl.SaveProject())
+        Core.CloseSession()
+        file.Refresh()
+        Return file
+    End Function
+
+    Private Shared Function AddCube() As TNullObject
+        Return Core.GUIAction3D.AddSceneObject(GetType(T3DCube), True, True)
+    End Function
+
+    ''' <summary>An unpatched spot of one 16 channel mode in the project.</summary>
+    Private Shared Function NewSpot() As TFixture
+        Dim spot As New TFixture With {.Name = "Spot"}
+        spot.Init(Core.Session.V3DEngine)
+        Dim mode As New TFeatureMode(spot) With {.Name = "Mode 1"}
+        For slot As Integer = 1 To 16
+            mode.DataSources.Add(New TSource_DMX With {.Name = "Channel " & slot, .Slot1 = slot})
+        Next
+        spot.Modes.Add(mode)
+        spot.PatchedMode = mode
+        Core.Session.Project.AddObject(spot)
+        Return spot
+    End Function
+
+    ''' <summary>Presses the named button of a dialog of the given type.</summary>
+    Private Shared Function Press(ByVal f As Form, ByVal type As Type, ByVal button As String) As Boolean
+        If Not type.IsInstanceOfType(f) Then Return False
+        BehindTheCheck.Find(Of Button)(f, button).PerformClick()
+        Return True
+    End Function
+
+    ''' <summary>Types the file name into a file dialog and presses its Open button.</summary>
+    Private Shared Function PickFile(ByVal f As Form, ByVal name As String) As Boolean
+        Dim box = f.Controls.Find("fileNameComboBox", True).OfType(Of ComboBox)().FirstOrDefault()
+        If box Is Nothing Then
+            box = AllControls(f).OfType(Of ComboBox)().FirstOrDefault(Function(c) c.DropDownStyle = ComboBoxStyle.DropDown)
+        End If
+        If box Is Nothing Then Return False
+        box.Text = name
+        AllControls(f).OfType(Of Button)().First(Function(b) b.Text.Replace("&", "") = "Open").PerformClick()
+        Return True
+    End Function
+
+    Private Shared Function AllControls(ByVal c As Control) As IEnumerable(Of Control)
+        Return c.Controls.Cast(Of Control)().SelectMany(Function(x) {x}.Concat(AllControls(x)))
+    End Function
+
+End Class
