@@ -45,7 +45,7 @@ Public Class MainWindowTests
     <Fact>
     Public Sub FileOpenOpensTheSavedProjectTheUserPicks()
         Dim file = SavedProjectWith("Stage block")
-        BehindTheCheck.Answer = Function(f) PickFile(f, file.FullName)
+        BehindTheCheck.Answer = Function(f) PickFile(f, file.FullName, "Open")
         Click(main.FileToolStripMenuItem, main.OpenProjectToolStripMenuItem)
 
         Assert.Contains(Core.Session.Project.AllObjects, Function(o) o.Name = "Stage block")
@@ -126,6 +126,30 @@ Public Class MainWindowTests
     End Sub
 
     <Fact>
+    Public Sub EditDeleteRemovesTheSelectedCubeWhenTheUserSaysYes()
+        OpenNewProject()
+        Dim cube = AddCube()
+        BehindTheCheck.Answer = Function(f) PressText(f, "Yes")
+        Click(main.EditToolStripMenuItem, main.DeleteToolStripMenuItem)
+        Assert.DoesNotContain(cube, Core.Session.Project.AllObjects)
+    End Sub
+
+    <Fact>
+    Public Sub EditDuplicateAddsTheCopiesTheUserAsksForEachMovedFurther()
+        OpenNewProject()
+        AddCube()
+        BehindTheCheck.Answer = Function(f)
+                                    If Not TypeOf f Is frmAddObjects Then Return False
+                                    BehindTheCheck.Find(Of NumericUpDown)(f, "numObjects").Value = 2
+                                    BehindTheCheck.Find(Of DControls.InputLabel)(f, "InputLabel_0").Value = 100
+                                    BehindTheCheck.Find(Of Button)(f, "btnOK").PerformClick()
+                                    Return True
+                                End Function
+        Click(main.EditToolStripMenuItem, main.DuplicateToolStripMenuItem)
+        Assert.Equal({0.0F, 100.0F, 200.0F}, Core.Session.Project.AllObjects.OfType(Of T3DCube).Select(Function(c) c.Position.X).OrderBy(Function(x) x).ToArray())
+    End Sub
+
+    <Fact>
     Public Sub EditAutoPatchPatchesTheSelectedFixturesOneAfterTheOther()
         OpenNewProject()
         Dim spots = {NewSpot(), NewSpot()}
@@ -155,6 +179,32 @@ Public Class MainWindowTests
 
         Click(main.SelectionToolStripMenuItem, main.ClearSelectionToolStripMenuItem)
         Assert.Empty(Core.Session.Project.SelectionManager.SelectedObjects.Values)
+    End Sub
+
+    <Fact>
+    Public Sub SelectionInverseOrderTurnsTheSelectionOrderRound()
+        OpenNewProject()
+        Dim cubes = {AddCube(), AddCube(), AddCube()}
+        Core.Session.Project.SelectionManager.Selection_Clear(Me, False)
+        Core.Session.Project.SelectionManager.Selection_Add(Me, cubes.Cast(Of TNullObject).ToList(), True)
+        Click(main.SelectionToolStripMenuItem, main.InverseOrderToolStripMenuItem)
+        Assert.Equal(cubes.Reverse(), Core.Session.Project.SelectionManager.SelectedObjects.Values)
+        Assert.Equal(cubes.Reverse(), Core.Session.Project.SelectionManager.SelectedObjectsSorted)
+    End Sub
+
+    <Fact>
+    Public Sub ObjectsReflectionProbeNeedsTheRenderModuleTheLicenceDoesNotGive()
+        OpenNewProject()
+        Dim asked As Boolean = False
+        BehindTheCheck.Answer = Function(f)
+                                    If Not TypeOf f Is dlgMissingModule Then Return False
+                                    asked = True
+                                    f.DialogResult = DialogResult.Cancel
+                                    Return True
+                                End Function
+        Click(main.ObjectsToolStripMenuItem, main.ReflectionProbeToolStripMenuItem)
+        Assert.True(asked)
+        Assert.Empty(Core.Session.Project.AllObjects.OfType(Of TReflectionProbe))
     End Sub
 
     <Fact>
@@ -263,6 +313,24 @@ Public Class MainWindowTests
         Assert.Equal(Color.FromArgb(160, 160, 160).ToArgb(), DirectCast(main.CurrentMaterial, TPBRMaterial).DiffuseColor.ToArgb())
     End Sub
 
+    <Fact>
+    Public Sub AssetFileSaveAsWritesTheFixtureAndOpenLoadsItBack()
+        Globals.TGlobal.IsFixtureBuilder = True
+        Click(main.FileAssetToolStripMenuItem, main.FixtureAssetToolStripMenuItem)
+        Core.Session.CurrentFixture.Name = "Spot X"
+        Dim target As String = Path.Combine(Path.GetDirectoryName(BehindTheCheck.NewProjectFile().FullName), "Spot.dfix")
+        BehindTheCheck.Answer = Function(f) PickFile(f, target, "Save")
+        Click(main.FileAssetToolStripMenuItem, main.SaveAsAssetToolStripMenuItem)
+        Assert.True(File.Exists(target))
+
+        Click(main.FileAssetToolStripMenuItem, main.CloseAssetToolStripMenuItem)
+        Assert.Null(Core.Session)
+        BehindTheCheck.Answer = Function(f) PickFile(f, target, "Open")
+        Click(main.FileAssetToolStripMenuItem, main.OpenAssetToolStripMenuItem)
+        Assert.Equal(frmMain.CurrentScreen.BuilderMode, main.CurrentScreenMode)
+        Assert.Contains(Core.Session.Project.AllFixtures, Function(f) f.Name = "Spot X")
+    End Sub
+
     ' ---- Helpers ----
 
     ''' <summary>Opens the menu (and the submenus on the way) and clicks the item, as a user.</summary>
@@ -323,15 +391,19 @@ Public Class MainWindowTests
         Return True
     End Function
 
-    ''' <summary>Types the file name into a file dialog and presses its Open button.</summary>
-    Private Shared Function PickFile(ByVal f As Form, ByVal name As String) As Boolean
-        Dim box = f.Controls.Find("fileNameComboBox", True).OfType(Of ComboBox)().FirstOrDefault()
-        If box Is Nothing Then
-            box = AllControls(f).OfType(Of ComboBox)().FirstOrDefault(Function(c) c.DropDownStyle = ComboBoxStyle.DropDown)
-        End If
+    ''' <summary>Types the file name into a file dialog and presses its Open or Save button.</summary>
+    Private Shared Function PickFile(ByVal f As Form, ByVal name As String, ByVal button As String) As Boolean
+        Dim box = AllControls(f).OfType(Of ComboBox)().FirstOrDefault(Function(c) c.DropDownStyle = ComboBoxStyle.DropDown)
         If box Is Nothing Then Return False
         box.Text = name
-        AllControls(f).OfType(Of Button)().First(Function(b) b.Text.Replace("&", "") = "Open").PerformClick()
+        Return PressText(f, button)
+    End Function
+
+    ''' <summary>Presses the button with the text, as in a message box.</summary>
+    Private Shared Function PressText(ByVal f As Form, ByVal text As String) As Boolean
+        Dim button = AllControls(f).OfType(Of Button)().FirstOrDefault(Function(b) b.Text.Replace("&", "") = text)
+        If button Is Nothing Then Return False
+        button.PerformClick()
         Return True
     End Function
 

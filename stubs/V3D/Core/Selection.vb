@@ -6,9 +6,23 @@ Imports SlimDX
 Imports V3D.Objects
 
 Namespace V3D
+    ''' <summary>The selected objects by GUID in selection order; Reverse turns the order round.</summary>
+    Public Class TSelectedObjects
+        Inherits Dictionary(Of Guid, TNullObject)
+
+        Public Sub Reverse()
+            Dim items = Values.Reverse().ToList()
+            Clear()
+            For i = 0 To items.Count - 1
+                items(i).SelectionIndex = i + 1
+                Add(items(i).GUID, items(i))
+            Next
+        End Sub
+    End Class
+
     Partial Public Class TSelectionManager
         Private ReadOnly _project As TBaseProject
-        Private ReadOnly _selected As New Dictionary(Of Guid, TNullObject)
+        Private ReadOnly _selected As New TSelectedObjects
         Private ReadOnly _preSub As New List(Of TSubFixture)
         Private _postSub As New List(Of TSubFixture)
 
@@ -19,7 +33,7 @@ Namespace V3D
         Public Property LastSelectionIndex As Integer
 
         ''' <summary>The selected objects by GUID, in the order they were selected.</summary>
-        Public ReadOnly Property SelectedObjects As Dictionary(Of Guid, TNullObject)
+        Public ReadOnly Property SelectedObjects As TSelectedObjects
             Get
                 Return _selected
             End Get

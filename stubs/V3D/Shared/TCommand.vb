@@ -64,10 +64,9 @@ Namespace Rentelin.Shared
     End Class
 
     Partial Public Class TError
-        ' Shows a message box; True when the user answered OK or Yes.
-        Public Shared Function ShowMessage(text As String, caption As String, buttons As MessageBoxButtons, icon As MessageBoxIcon) As Boolean
-            Dim r = MessageBox.Show(text, caption, buttons, icon)
-            Return r = DialogResult.OK OrElse r = DialogResult.Yes
+        ' Shows a message box; the callers compare the answer with DialogResult.Yes.
+        Public Shared Function ShowMessage(text As String, caption As String, buttons As MessageBoxButtons, icon As MessageBoxIcon) As DialogResult
+            Return MessageBox.Show(text, caption, buttons, icon)
         End Function
     End Class
 
