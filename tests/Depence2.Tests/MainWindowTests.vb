@@ -169,6 +169,22 @@ Public Class MainWindowTests
     End Sub
 
     <Fact>
+    Public Sub ToolsArrangeShowsTheArrangeToolForTheSelectedObjects()
+        OpenNewProject()
+        Dim cubes = {AddCube(), AddCube()}
+        Core.Session.Project.SelectionManager.Selection_Add(Me, cubes.ToList(), True)
+        Dim shown As Object = Nothing
+        Dim handler As New TEvent.ShowToolSettingEventHandler(Sub(sender, control) shown = control)
+        AddHandler TEvent.ShowToolSetting, handler
+        Try
+            Click(main.ToolsToolStripMenuItem, main.ArrangeObjectsToolStripMenuItem)
+        Finally
+            RemoveHandler TEvent.ShowToolSetting, handler
+        End Try
+        Assert.IsType(Of ArrangeTool)(shown)
+    End Sub
+
+    <Fact>
     Public Sub SelectionOddKeepsTheFirstAndThirdObjectAndClearEmptiesTheSelection()
         OpenNewProject()
         Dim cubes = {AddCube(), AddCube(), AddCube()}
@@ -241,6 +257,21 @@ Public Class MainWindowTests
     End Sub
 
     <Fact>
+    Public Sub RenderingRenderImageNeedsAModuleTheLicenceDoesNotGive()
+        OpenNewProject()
+        Dim asked As Boolean = False
+        BehindTheCheck.Answer = Function(f)
+                                    If Not TypeOf f Is dlgMissingModule Then Return False
+                                    asked = True
+                                    f.DialogResult = DialogResult.Cancel
+                                    Return True
+                                End Function
+        Click(main.RenderingToolStripMenuItem, main.RenderImageToolStripMenuItem)
+        Assert.True(asked)
+        Assert.Empty(Application.OpenForms.OfType(Of dlgScreenshot))
+    End Sub
+
+    <Fact>
     Public Sub SettingsApplicationSettingsStoresWhatTheUserChanged()
         Dim before = Globals.GlobalSettings.setting_Globals.CreateProjectFolderOnFirstSave
         BehindTheCheck.Answer = Function(f)
@@ -269,6 +300,23 @@ Public Class MainWindowTests
         Dim item = OpenMenu(main.WindowsToolStripMenuItem).OfType(Of ToolStripMenuItem)().First(Function(i) i.Tag Is hierarchy)
         item.PerformClick()
         Assert.False(hierarchy.DockHandler.IsHidden)
+    End Sub
+
+    <Fact>
+    Public Sub WindowsWorkspaceSaveKeepsTheLayoutAndResetBringsTheDefaultBack()
+        OpenNewProject()
+        Dim saved As New FileInfo(Path.Combine(Globals.Folders.Path_UserWorkspace.FullName, "ConstructionMode.dws"))
+        Try
+            main.DockPanel1.Contents.OfType(Of frmScreen_Hierachy)().First().DockHandler.Hide()
+            Click(main.WindowsToolStripMenuItem, main.SaveWorkspaceToolStripMenuItem)
+            saved.Refresh()
+            Assert.True(saved.Exists)
+
+            Click(main.WindowsToolStripMenuItem, main.ResetToDefaultToolStripMenuItem)
+            Assert.Contains(main.DockPanel1.Contents, Function(c) TypeOf c Is frmScreen_Hierachy AndAlso Not c.DockHandler.IsHidden)
+        Finally
+            saved.Delete()
+        End Try
     End Sub
 
     <Fact>
