@@ -30,7 +30,11 @@ Friend Module BehindTheCheck
         SyncLock Dialogs
             Dialogs.Clear()
         End SyncLock
-        If mainForm IsNot Nothing Then Return mainForm
+        If mainForm IsNot Nothing Then
+            ' Each test starts in the first workspace, as the program does.
+            mainForm.WorkSpaceSelector.SelectedIndex = 0
+            Return mainForm
+        End If
         Dim form As frmMain = CType(FormatterServices.GetUninitializedObject(GetType(frmMain)), frmMain)
         Try
             GetType(frmMain).GetConstructor(Type.EmptyTypes).Invoke(form, Nothing)
