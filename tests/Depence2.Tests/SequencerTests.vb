@@ -1,0 +1,271 @@
+Imports Depence_2
+Imports V3D
+Imports Xunit
+
+' The show sequencer screen, driven as a user drives it: its menus and buttons, the ruler and the
+' block view under the mouse.
+Public Class SequencerTests
+    Implements IDisposable
+
+    Private ReadOnly screen As frmScreen_SequencerTimeLine
+    Private ReadOnly seq As TSequence
+
+    ' A fresh project with one sequence, opened in the screen as the show repository opens it.
+    Public Sub New()
+        BehindTheCheck.Start()
+        Assert.True(Core.GUIActionControl.OpenRecentProject(BehindTheCheck.NewProjectFile()))
+        seq = New TSequence(Core.Session.Project) With {.Name = "Opening"}
+        Core.Session.Project.AllShowContentObjects.Add(seq)
+        screen = New frmScreen_SequencerTimeLine
+        screen.Show()
+        TEvent.Raise_LoadSequenceInSequencerForm(seq)
+    End Sub
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        HoldCtrl(False)
+        BehindTheCheck.Answer = Nothing
+        screen.Close()
+        Core.CloseSession()
+    End Sub
+
+    ' The block view; it places the tracks and blocks where they are drawn.
+    Private ReadOnly Property Blocks As Control
+        Get
+            Return screen.TimeLine1.pBlock
+        End Get
+    End Property
+
+    Private Sub Repaint()
+        Blocks.Refresh()
+        Application.DoEvents()
+    End Sub
+
+    ' The pixel of a time in the block view; each track row is 40 pixels high.
+    Private Function X(ByVal seconds As Double) As Integer
+        Return screen.TimeLine1.TimeToPixel(seconds - screen.TimeLine1.TimeLeft)
+    End Function
+
+    Private Shared Function Row(ByVal index As Integer) As Integer
+        Return index * 40 + 20
+    End Function
+
+    Private Sub Mouse(ByVal what As String, ByVal button As MouseButtons, ByVal px As Integer, ByVal py As Integer)
+        BehindTheCheck.Invoke(screen.TimeLine1, "pBlock_Mouse" & what, Blocks, New MouseEventArgs(button, If(what = "Move", 0, 1), px, py, 0))
+    End Sub
+
+    ' The pointer comes to the place, the left button is pressed there, dragged and let go.
+    Private Sub Drag(ByVal fromX As Integer, ByVal toX As Integer, ByVal py As Integer)
+        Repaint()
+        Mouse("Move", MouseButtons.None, fromX, py)
+        Mouse("Down", MouseButtons.Left, fromX, py)
+        Mouse("Move", MouseButtons.Left, (fromX + toX) \ 2, py)
+        Mouse("Move", MouseButtons.Left, toX, py)
+        Mouse("Up", MouseButtons.Left, toX, py)
+        Repaint()
+    End Sub
+
+    ' The Ctrl key as the keyboard reports it to Windows Forms under Mono.
+    Private Shared Sub HoldCtrl(ByVal down As Boolean)
+        Dim x11 As Type = GetType(Control).Assembly.GetType("System.Windows.Forms.XplatUIX11")
+        Dim keyboard As Object = x11.GetField("Keyboard", Reflection.BindingFlags.Static Or Reflection.BindingFlags.NonPublic).GetValue(Nothing)
+        If keyboard Is Nothing Then Return
+        Dim keys As Byte() = CType(keyboard.GetType().GetField("key_state_table", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).GetValue(keyboard), Byte())
+        keys(Windows.Forms.Keys.ControlKey) = If(down, CByte(&H80), CByte(0))
+    End Sub
+
+    ' A scene track, dropped from the scene list on the track view.
+    Private Function AddSceneTrack() As TTrack_Scenes
+        Dim scene As New TScene With {.Name = "Intro"}
+        BehindTheCheck.Invoke(screen, "TimeLine1_OnTrackView_DragDrop", screen.TimeLine1.pTrack, DragArgs(New DataObject(GetType(TScene).FullName, scene), 10, Row(0)))
+        Return CType(seq.TracksInHirachy.Last(), TTrack_Scenes)
+    End Function
+
+    Private Shared Function DragArgs(ByVal data As IDataObject, ByVal px As Integer, ByVal py As Integer) As DragEventArgs
+        Return New DragEventArgs(data, 0, px, py, DragDropEffects.Copy Or DragDropEffects.Move, DragDropEffects.None)
+    End Function
+
+    ' A scene block drawn on the first track from one time to another.
+    Private Function DrawBlock(ByVal fromTime As Double, ByVal toTime As Double) As TBaseBlock
+        Drag(X(fromTime), X(toTime), Row(0))
+        Return seq.TracksInHirachy(0).Blocks.Last()
+    End Function
+
+    <Fact>
+    Public Sub OpeningASequenceShowsItInItsOwnTab()
+        Assert.Same(seq, screen.TimeLine1.Sequence)
+        Assert.Equal("Opening", screen.BG1.Items(screen.BG1.SelectedIndex).Text)
+        ' Opened again, it keeps its one tab.
+        TEvent.Raise_LoadSequenceInSequencerForm(seq)
+        Assert.Equal(1, screen.BG1.Items.Count)
+    End Sub
+
+    <Fact>
+    Public Sub TheTrackMenuAddsAnAudioTrack()
+        screen.AudioTrackToolStripMenuItem.PerformClick()
+        Dim track As TBaseTrack = Assert.Single(seq.TracksInHirachy)
+        Assert.IsType(Of TTrack_Audio)(track)
+        Assert.Equal(screen.AudioTrackToolStripMenuItem.Text, track.Name)
+    End Sub
+
+    <Fact>
+    Public Sub DroppingASceneOnTheTrackViewAddsItsSceneTrack()
+        Dim track As TTrack_Scenes = AddSceneTrack()
+        Assert.Equal("Intro", track.Name)
+        Assert.Equal("Intro", track.Scene.Name)
+    End Sub
+
+    <Fact>
+    Public Sub DrawingOnASceneTrackAddsASceneBlock()
+        AddSceneTrack()
+        Dim block As TBaseBlock = DrawBlock(2, 6)
+        Assert.IsType(Of TBlock_Scene)(block)
+        Assert.InRange(block.StartTime, 1.9, 2.1)
+        Assert.InRange(block.LengthTime, 3.9, 4.1)
+        Assert.True(block.Selected)
+    End Sub
+
+    <Fact>
+    Public Sub DroppingAnAudioFileOnTheAudioTrackAddsAnAudioBlock()
+        screen.AudioTrackToolStripMenuItem.PerformClick()
+        Repaint()
+        Dim data As New DataObject(DataFormats.FileDrop, New String() {"/music/intro.wav"})
+        BehindTheCheck.Invoke(screen, "TimeLine1_OnBlockView_DragEnter", Blocks, DragArgs(data, X(3), Row(0)))
+        BehindTheCheck.Invoke(screen, "TimeLine1_OnBlockView_DragOver", Blocks, DragArgs(data, X(3), Row(0)))
+        BehindTheCheck.Invoke(screen, "TimeLine1_OnBlockView_DragDrop", Blocks, DragArgs(data, X(3), Row(0)))
+        Dim block As TBlock_AudioFile = Assert.IsType(Of TBlock_AudioFile)(Assert.Single(seq.TracksInHirachy(0).Blocks))
+        Assert.Equal("/music/intro.wav", block.FileName)
+        Assert.InRange(block.StartTime, 2.9, 3.1)
+    End Sub
+
+    <Fact>
+    Public Sub DraggingASelectedBlockMovesIt()
+        AddSceneTrack()
+        Dim block As TBaseBlock = DrawBlock(2, 6)
+        Drag(X(4), X(7), Row(0))
+        Assert.InRange(block.StartTime, 4.9, 5.1)
+        Assert.InRange(block.LengthTime, 3.9, 4.1)
+    End Sub
+
+    <Fact>
+    Public Sub DraggingTheEndOfABlockResizesIt()
+        AddSceneTrack()
+        Dim block As TBaseBlock = DrawBlock(2, 6)
+        Drag(X(6), X(9), Row(0))
+        Assert.InRange(block.StartTime, 1.9, 2.1)
+        Assert.InRange(block.LengthTime, 6.9, 7.1)
+    End Sub
+
+    <Fact>
+    Public Sub CtrlDraggingABlockClonesIt()
+        AddSceneTrack()
+        Dim block As TBaseBlock = DrawBlock(2, 6)
+        HoldCtrl(True)
+        Drag(X(4), X(12), Row(0))
+        HoldCtrl(False)
+        Dim blocks As List(Of TBaseBlock) = seq.TracksInHirachy(0).Blocks
+        Assert.Equal(2, blocks.Count)
+        Assert.InRange(block.StartTime, 1.9, 2.1)
+        Dim copy As TBaseBlock = blocks.Single(Function(b) b IsNot block)
+        Assert.InRange(copy.StartTime, 9.9, 10.1)
+        Assert.InRange(copy.LengthTime, 3.9, 4.1)
+    End Sub
+
+    <Fact>
+    Public Sub DeletingTheSelectedBlockAfterYesRemovesIt()
+        AddSceneTrack()
+        DrawBlock(2, 6)
+        BehindTheCheck.Answer = Function(f)
+                                    f.DialogResult = DialogResult.Yes
+                                    Return True
+                                End Function
+        screen.DeleteSelectedToolStripMenuItem.PerformClick()
+        Assert.Empty(seq.TracksInHirachy(0).Blocks)
+    End Sub
+
+    <Fact>
+    Public Sub TheRulerMenuSetsTheLeftAndRightLocators()
+        SetLocators(4, 12)
+        Assert.InRange(seq.LeftLocator, 3.9, 4.1)
+        Assert.InRange(seq.RightLocator, 11.9, 12.1)
+        Assert.Equal(seq.LeftLocator, screen.TimeLine1.LeftLocator)
+        Assert.Equal(seq.RightLocator, screen.TimeLine1.RightLocator)
+    End Sub
+
+    ' A right click on the ruler at each time, and the locator menu's item.
+    Private Sub SetLocators(ByVal left As Double, ByVal right As Double)
+        Dim ruler As Control = screen.TimeLine1.pRuler
+        For Each pair In {Tuple.Create(left, screen.SetLeftLocatorToolStripMenuItem), Tuple.Create(right, screen.SetRightLocatorToolStripMenuItem)}
+            Dim e As New MouseEventArgs(MouseButtons.Right, 1, X(pair.Item1), 5, 0)
+            BehindTheCheck.Invoke(screen.TimeLine1, "pRuler_MouseDown", ruler, e)
+            BehindTheCheck.Invoke(screen.TimeLine1, "pRuler_MouseUp", ruler, e)
+            pair.Item2.PerformClick()
+            screen.cmLocators.Close()
+        Next
+    End Sub
+
+    <Fact>
+    Public Sub PlayStopAndJumpToStartDriveTheSequence()
+        screen.btnPlay.PerformClick()
+        Assert.Equal(TSequence.SequencePlayStates.playing, seq.GetState)
+        Assert.True(screen.btnPlay.Checked)
+        screen.btnStop.PerformClick()
+        Assert.Equal(TSequence.SequencePlayStates.stopped, seq.GetState)
+        Assert.True(screen.btnStop.Checked)
+        seq.SetSongPosition(30)
+        screen.TimeLine1.TimeLeft = 25
+        screen.btnJumpStart.PerformClick()
+        Assert.Equal(0.0, seq.GetSongPosition())
+        Assert.Equal(0.0, screen.TimeLine1.TimeLeft)
+    End Sub
+
+    <Fact>
+    Public Sub TheLoopMenuSetsTheSequencesLoopMode()
+        screen.chkLoopRegion.PerformClick()
+        Assert.Equal(1, seq.LoopState)
+        Assert.True(screen.chkLoopRegion.Checked)
+        screen.chkLoopSequence.PerformClick()
+        Assert.Equal(2, seq.LoopState)
+        Assert.False(screen.chkLoopRegion.Checked)
+        screen.chkLoopNone.PerformClick()
+        Assert.Equal(0, seq.LoopState)
+        Assert.Equal(screen.chkLoopNone.Text, screen.btnLoop.Text)
+    End Sub
+
+    <Fact>
+    Public Sub AMovedBlockSnapsToTheEndOfItsNeighbour()
+        AddSceneTrack()
+        Dim first As TBaseBlock = DrawBlock(2, 6)
+        Dim second As TBaseBlock = DrawBlock(10, 12)
+        ' Let go 3 pixels short of the first block's end.
+        Drag(X(11), X(11) - (X(10) - X(6)) + 3, Row(0))
+        Assert.Equal(first.StartTime + first.LengthTime, second.StartTime, 3)
+    End Sub
+
+    <Fact>
+    Public Sub WithSnappingOffABlockMovesWithThePointerOnly()
+        AddSceneTrack()
+        Dim first As TBaseBlock = DrawBlock(2, 6)
+        Dim second As TBaseBlock = DrawBlock(10, 12)
+        screen.btnSnapping.PerformClick()
+        Assert.False(screen.TimeLine1.SnappingEnabled)
+        Drag(X(11), X(11) - (X(10) - X(6)) + 3, Row(0))
+        Assert.True(second.StartTime > first.StartTime + first.LengthTime + 0.01)
+    End Sub
+
+    <Fact>
+    Public Sub TheBeatsBetweenTheLocatorsGiveTheBeatLinesTempo()
+        SetLocators(2, 6)
+        BehindTheCheck.Answer = Function(f)
+                                    Dim box As TextBox = f.Controls.OfType(Of TextBox)().FirstOrDefault()
+                                    If box Is Nothing Then Return False
+                                    box.Text = "8"
+                                    f.DialogResult = DialogResult.OK
+                                    Return True
+                                End Function
+        screen.ComputeBpMBetweenLocatorsToolStripMenuItem.PerformClick()
+        ' 8 beats in 4 seconds.
+        Assert.InRange(seq.BeatLine_BeatsPerMinute, 119.0F, 121.0F)
+        Assert.Equal(seq.LeftLocator, seq.BeatLine_StartTimeOffset)
+    End Sub
+
+End Class
