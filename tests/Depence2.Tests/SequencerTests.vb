@@ -58,7 +58,11 @@ Public Class SequencerTests
         Repaint()
         Mouse("Move", MouseButtons.None, fromX, py)
         Mouse("Down", MouseButtons.Left, fromX, py)
-        Mouse("Move", MouseButtons.Left, (fromX + toX) \ 2, py)
+        ' The pointer passes every fourth pixel on its way, as a hand's drag reports it.
+        Dim stepX As Integer = If(toX >= fromX, 4, -4)
+        For px As Integer = fromX + stepX To toX Step stepX
+            Mouse("Move", MouseButtons.Left, px, py)
+        Next
         Mouse("Move", MouseButtons.Left, toX, py)
         Mouse("Up", MouseButtons.Left, toX, py)
         Repaint()
@@ -88,6 +92,15 @@ Public Class SequencerTests
     Private Function DrawBlock(ByVal fromTime As Double, ByVal toTime As Double) As TBaseBlock
         Drag(X(fromTime), X(toTime), Row(0))
         Return seq.TracksInHirachy(0).Blocks.Last()
+    End Function
+
+    Private Shared Iterator Function AllControls(ByVal c As Control) As IEnumerable(Of Control)
+        For Each child As Control In c.Controls
+            Yield child
+            For Each grand In AllControls(child)
+                Yield grand
+            Next
+        Next
     End Function
 
     <Fact>
@@ -191,16 +204,20 @@ Public Class SequencerTests
         Assert.Equal(seq.RightLocator, screen.TimeLine1.RightLocator)
     End Sub
 
-    ' A right click on the ruler at each time, and the locator menu's item.
+    ' A right click on the ruler at the time opens the locator menu there.
+    Private Sub RightClickRuler(ByVal seconds As Double)
+        Dim e As New MouseEventArgs(MouseButtons.Right, 1, X(seconds), 5, 0)
+        BehindTheCheck.Invoke(screen.TimeLine1, "pRuler_MouseDown", screen.TimeLine1.pRuler, e)
+        BehindTheCheck.Invoke(screen.TimeLine1, "pRuler_MouseUp", screen.TimeLine1.pRuler, e)
+        ' A click on an item closes the menu before the item does its work.
+        screen.cmLocators.Close()
+    End Sub
+
     Private Sub SetLocators(ByVal left As Double, ByVal right As Double)
-        Dim ruler As Control = screen.TimeLine1.pRuler
-        For Each pair In {Tuple.Create(left, screen.SetLeftLocatorToolStripMenuItem), Tuple.Create(right, screen.SetRightLocatorToolStripMenuItem)}
-            Dim e As New MouseEventArgs(MouseButtons.Right, 1, X(pair.Item1), 5, 0)
-            BehindTheCheck.Invoke(screen.TimeLine1, "pRuler_MouseDown", ruler, e)
-            BehindTheCheck.Invoke(screen.TimeLine1, "pRuler_MouseUp", ruler, e)
-            pair.Item2.PerformClick()
-            screen.cmLocators.Close()
-        Next
+        RightClickRuler(left)
+        screen.SetLeftLocatorToolStripMenuItem.PerformClick()
+        RightClickRuler(right)
+        screen.SetRightLocatorToolStripMenuItem.PerformClick()
     End Sub
 
     <Fact>
@@ -256,15 +273,18 @@ Public Class SequencerTests
     Public Sub TheBeatsBetweenTheLocatorsGiveTheBeatLinesTempo()
         SetLocators(2, 6)
         BehindTheCheck.Answer = Function(f)
-                                    Dim box As TextBox = f.Controls.OfType(Of TextBox)().FirstOrDefault()
+                                    Dim box As TextBox = AllControls(f).OfType(Of TextBox)().FirstOrDefault()
                                     If box Is Nothing Then Return False
-                                    box.Text = "8"
+                                    box.Text = "6"
+                                    f.DialogResult = DialogResult.OK
+                                    Return True
                                     f.DialogResult = DialogResult.OK
                                     Return True
                                 End Function
+        RightClickRuler(3)
         screen.ComputeBpMBetweenLocatorsToolStripMenuItem.PerformClick()
-        ' 8 beats in 4 seconds.
-        Assert.InRange(seq.BeatLine_BeatsPerMinute, 119.0F, 121.0F)
+        ' 6 beats in 4 seconds.
+        Assert.InRange(seq.BeatLine_BeatsPerMinute, 89.0F, 91.0F)
         Assert.Equal(seq.LeftLocator, seq.BeatLine_StartTimeOffset)
     End Sub
 
