@@ -36,7 +36,7 @@ Public Class SequencerTests
     End Property
 
     Private Sub Repaint()
-        Blocks.Refresh()
+        screen.TimeLine1.Refresh()
         Application.DoEvents()
     End Sub
 
@@ -55,8 +55,12 @@ Public Class SequencerTests
 
     ' The pointer comes to the place, the left button is pressed there, dragged and let go.
     Private Sub Drag(ByVal fromX As Integer, ByVal toX As Integer, ByVal py As Integer)
+        Drag(fromX, toX, py, py)
+    End Sub
+
+    Private Sub Drag(ByVal fromX As Integer, ByVal toX As Integer, ByVal py As Integer, ByVal hoverY As Integer)
         Repaint()
-        Mouse("Move", MouseButtons.None, fromX, py)
+        Mouse("Move", MouseButtons.None, fromX, hoverY)
         Mouse("Down", MouseButtons.Left, fromX, py)
         ' The pointer passes every fourth pixel on its way, as a hand's drag reports it.
         Dim stepX As Integer = If(toX >= fromX, 4, -4)
@@ -89,9 +93,9 @@ Public Class SequencerTests
     End Function
 
     ' A scene block drawn on the first track from one time to another.
-    Private Function DrawBlock(ByVal fromTime As Double, ByVal toTime As Double) As TBaseBlock
-        Drag(X(fromTime), X(toTime), Row(0))
-        Return seq.TracksInHirachy(0).Blocks.Last()
+    Private Function DrawBlock(ByVal fromTime As Double, ByVal toTime As Double, Optional ByVal track As Integer = 0) As TBaseBlock
+        Drag(X(fromTime), X(toTime), Row(track))
+        Return seq.TracksInHirachy(track).Blocks.Last()
     End Function
 
     Private Shared Iterator Function AllControls(ByVal c As Control) As IEnumerable(Of Control)
@@ -286,6 +290,78 @@ Public Class SequencerTests
         ' 6 beats in 4 seconds.
         Assert.InRange(seq.BeatLine_BeatsPerMinute, 89.0F, 91.0F)
         Assert.Equal(seq.LeftLocator, seq.BeatLine_StartTimeOffset)
+    End Sub
+
+    <Fact>
+    Public Sub DeletingTheSelectedBlockAfterNoKeepsIt()
+        AddSceneTrack()
+        DrawBlock(2, 6)
+        BehindTheCheck.Answer = Function(f)
+                                    f.DialogResult = DialogResult.No
+                                    Return True
+                                End Function
+        screen.DeleteSelectedToolStripMenuItem.PerformClick()
+        Assert.Single(seq.TracksInHirachy(0).Blocks)
+    End Sub
+
+    <Fact>
+    Public Sub UndoPutsAMovedBlockBack()
+        AddSceneTrack()
+        Dim block As TBaseBlock = DrawBlock(2, 6)
+        Drag(X(4), X(7), Row(0))
+        Rentelin.Shared.UndoRedo.UndoManager.Undo()
+        Assert.InRange(block.StartTime, 1.9, 2.1)
+    End Sub
+
+    <Fact>
+    Public Sub AClickOnTheRulerSetsTheSongPosition()
+        Dim e As New MouseEventArgs(MouseButtons.Left, 1, X(7), 5, 0)
+        BehindTheCheck.Invoke(screen.TimeLine1, "pRuler_MouseDown", screen.TimeLine1.pRuler, e)
+        Assert.InRange(seq.GetSongPosition(), 6.9, 7.1)
+    End Sub
+
+    <Fact>
+    Public Sub TheSpaceKeyPlaysAndStops()
+        BehindTheCheck.Invoke(screen, "OnKeyDown", New KeyEventArgs(Keys.Space))
+        Assert.Equal(TSequence.SequencePlayStates.playing, seq.GetState)
+        BehindTheCheck.Invoke(screen, "OnKeyDown", New KeyEventArgs(Keys.Space))
+        Assert.Equal(TSequence.SequencePlayStates.stopped, seq.GetState)
+    End Sub
+
+    <Fact>
+    Public Sub DraggingTheFadeInHandleSetsTheBlocksFadeIn()
+        AddSceneTrack()
+        Dim block As TBlock_Scene = CType(DrawBlock(2, 8), TBlock_Scene)
+        ' The fade handles sit along the block's top edge.
+        Drag(X(2), X(4), Row(0) - 15, Row(0) - 15)
+        Assert.InRange(block.FadeOptions.FadeTime_In, 1.9, 2.1)
+        Assert.InRange(block.StartTime, 1.9, 2.1)
+        Assert.InRange(block.LengthTime, 5.9, 6.1)
+    End Sub
+
+    <Fact>
+    Public Sub AFadeHandleSnapsToTheStartOfABlockOnAnotherTrack()
+        AddSceneTrack()
+        AddSceneTrack()
+        Dim other As TBaseBlock = DrawBlock(10, 12, 0)
+        Dim block As TBlock_Scene = CType(DrawBlock(8, 14, 1), TBlock_Scene)
+        Drag(X(8), X(10) - 3, Row(1) - 15, Row(1) - 15)
+        Assert.Equal(other.StartTime, block.StartTime + block.FadeOptions.FadeTime_In, 3)
+    End Sub
+
+    <Fact>
+    Public Sub ARightClickOnABlockSelectsItAndOpensTheBlockMenu()
+        AddSceneTrack()
+        Dim first As TBaseBlock = DrawBlock(2, 4)
+        Dim second As TBaseBlock = DrawBlock(6, 8)
+        Repaint()
+        Mouse("Down", MouseButtons.Right, X(3), Row(0))
+        Mouse("Up", MouseButtons.Right, X(3), Row(0))
+        Assert.True(first.Selected)
+        Assert.False(second.Selected)
+        Assert.True(screen.cmMenuOnBlockView.Visible)
+        Assert.True(screen.DeleteSelectedToolStripMenuItem.Enabled)
+        screen.cmMenuOnBlockView.Close()
     End Sub
 
 End Class
