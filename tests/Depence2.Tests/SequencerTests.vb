@@ -364,4 +364,11 @@ Public Class SequencerTests
         screen.cmMenuOnBlockView.Close()
     End Sub
 
+    <Fact>
+    Public Sub JumpToTheLeftLocatorPutsTheSongPositionThere()
+        SetLocators(4, 12)
+        screen.btnJumpLeft.PerformClick()
+        Assert.Equal(seq.LeftLocator, seq.GetSongPosition())
+    End Sub
+
 End Class
