@@ -81,7 +81,14 @@ Friend Module BehindTheCheck
                 f.BeginInvoke(New MethodInvoker(
                     Sub()
                         If Not f.Visible Then Return
-                        If Answer IsNot Nothing AndAlso Answer(f) Then Return
+                        Try
+                            If Answer IsNot Nothing AndAlso Answer(f) Then Return
+                        Catch ex As Exception
+                            ' A failing answer must not leave the dialog open: it is cancelled below.
+                            SyncLock Dialogs
+                                Dialogs.Add("Answer failed: " & ex.Message)
+                            End SyncLock
+                        End Try
                         SyncLock Dialogs
                             Dialogs.Add(f.Text & ": " & String.Join(" ", f.Controls.Cast(Of Control)().Select(Function(c) c.Text)))
                         End SyncLock
