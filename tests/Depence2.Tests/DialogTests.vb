@@ -1,5 +1,6 @@
 Imports System.IO
 Imports Depence_2
+Imports V3D
 Imports Xunit
 
 ' Dialogs the program opens, filled as a user would, with what their callers receive.
@@ -84,6 +85,170 @@ Public Class DialogTests
         BehindTheCheck.Answer = Nothing
         Assert.Equal({Globals.Modules.Terrains.ToString()}, modules)
         Assert.Equal(V3D.TToolType.Move, Core.Session.V3DEngine.Toolset.CurrentToolType)
+        Core.CloseSession()
+    End Sub
+
+    ''' <summary>Answers the next dialog of the type: fill fills it as a user would and presses its button.</summary>
+    Private Shared Sub Fill(Of T As Form)(ByVal fill As Action(Of T))
+        BehindTheCheck.Answer = Function(f)
+                                    If Not TypeOf f Is T Then Return False
+                                    fill(DirectCast(f, T))
+                                    Return True
+                                End Function
+    End Sub
+
+    Private Shared Sub Click(ByVal form As Form, ByVal button As String)
+        BehindTheCheck.Find(Of Button)(form, button).PerformClick()
+    End Sub
+
+    <Fact>
+    Public Sub AddingAnAssetPlacesTheChosenNumberOfCopiesAtTheOffsets()
+        Assert.True(Core.GUIActionControl.OpenRecentProject(BehindTheCheck.NewProjectFile()))
+        Dim template As New V3D.Objects.T3DCube With {.Name = "Block"}
+        Fill(Of frmAddObjects)(Sub(f)
+                                   f.numObjects.Value = 4
+                                   f.InputLabel_0.Value = 8
+                                   f.InputLabel_2.Value = -2
+                                   Click(f, "btnOK")
+                               End Sub)
+        Core.GUIAction3D.AddAssetToProject(template, True)
+        BehindTheCheck.Answer = Nothing
+        Dim copies = Core.Session.Project.AllObjects.Where(Function(o) o.Name = "Block").ToList()
+        Assert.Equal({0.0F, 8, 16, 24}, copies.Select(Function(o) o.Position.X).OrderBy(Function(x) x))
+        Assert.All(copies, Sub(o) Assert.Equal(-2.0F * (o.Position.X / 8), o.Position.Z))
+        Assert.Empty(BehindTheCheck.Dialogs)
+        Core.CloseSession()
+    End Sub
+
+    <Fact>
+    Public Sub DuplicatingSpreadsTheCopiesOverTheTotalLength()
+        Assert.True(Core.GUIActionControl.OpenRecentProject(BehindTheCheck.NewProjectFile()))
+        Dim cube As V3D.Objects.TNullObject = Core.GUIAction3D.AddSceneObject(GetType(V3D.Objects.T3DCube), True, True)
+        cube.Name = "Truss"
+        Core.Session.Project.SelectionManager.Selection_Clear(Nothing, False)
+        Core.Session.Project.SelectionManager.Selection_Add(Nothing, New List(Of V3D.Objects.TNullObject) From {cube}, False)
+        Fill(Of frmAddObjects)(Sub(f)
+                                   f.numObjects.Value = 4
+                                   f.InputLabel_1.Value = 8
+                                   f.RadioButton2.Checked = True
+                                   Click(f, "btnOK")
+                               End Sub)
+        Core.GUIAction3D.DuplicateObject(Core.Session.Project.SelectionManager.SelectedObjects.Values.ToList(), True)
+        BehindTheCheck.Answer = Nothing
+        Assert.Equal({0.0F, 2, 4, 6, 8}, Core.Session.Project.AllObjects.Where(Function(o) o.Name = "Truss").Select(Function(o) o.Position.Y - cube.Position.Y).OrderBy(Function(y) y))
+        Core.CloseSession()
+    End Sub
+
+    Private Shared Function FixtureManager() As frmScreen_FixtureManager
+        Return Core.Session.ScreenManager.LoockUpScreenList.OfType(Of frmScreen_FixtureManager)().Single()
+    End Function
+
+    <Fact>
+    Public Sub TheFixtureTableSelectsEveryOtherFixtureFromTheSecond()
+        Assert.True(Core.GUIActionControl.OpenRecentProject(BehindTheCheck.NewProjectFile()))
+        Dim fixtures = Enumerable.Range(0, 6).Select(Function(i) ScreenTests.PatchedFixture(1 + 4 * i)).ToList()
+        Dim table = FixtureManager()
+        TEvent.Raise_DoPatchWasChanged(Nothing)
+        Fill(Of frmSelXfromY)(Sub(f)
+                                  f.ilStartBy.Value = 2
+                                  f.ilSelectCount.Value = 1
+                                  f.ilNotSelectCount.Value = 1
+                                  Click(f, "btnOK")
+                              End Sub)
+        BehindTheCheck.Invoke(table, "CustomSelectionToolStripMenuItem_Click", Nothing, EventArgs.Empty)
+        BehindTheCheck.Answer = Nothing
+        Dim selected = Core.Session.Project.SelectionManager.SelectedObjects.Values.ToList()
+        Assert.Equal({fixtures(1), fixtures(3), fixtures(5)}, fixtures.Where(Function(x) selected.Contains(x)))
+        Assert.Empty(BehindTheCheck.Dialogs)
+        Core.CloseSession()
+    End Sub
+
+    <Fact>
+    Public Sub TheFixtureTableExportsACsvWithTheChosenSeparator()
+        Assert.True(Core.GUIActionControl.OpenRecentProject(BehindTheCheck.NewProjectFile()))
+        ScreenTests.PatchedFixture(1).Name = "Spot A"
+        ScreenTests.PatchedFixture(5).Name = "Spot B"
+        Dim table = FixtureManager()
+        TEvent.Raise_DoPatchWasChanged(Nothing)
+        Dim target As String = Path.Combine(Path.GetDirectoryName(BehindTheCheck.NewProjectFile().FullName), "fixtures.csv")
+        BehindTheCheck.Answer = Function(f)
+                                    If TypeOf f Is dlgExportFormat_CSV Then
+                                        Dim csv = DirectCast(f, dlgExportFormat_CSV)
+                                        csv.TextBox1.Text = "|"
+                                        csv.RadioButton2.Checked = True
+                                        Click(csv, "btnOK")
+                                        Return True
+                                    End If
+                                    Return SaveAs(f, target)
+                                End Function
+        BehindTheCheck.Invoke(table, "OnExportTableClicked", Nothing, EventArgs.Empty)
+        BehindTheCheck.Answer = Nothing
+        Dim lines = File.ReadAllLines(target)
+        Assert.Contains(lines, Function(l) l.Contains("Spot A|"))
+        Assert.Contains(lines, Function(l) l.Contains("Spot B|"))
+        Assert.DoesNotContain(lines, Function(l) l.Contains(";"))
+        Core.CloseSession()
+    End Sub
+
+    ''' <summary>Types the file name into a save file dialog and presses Save.</summary>
+    Private Shared Function SaveAs(ByVal f As Form, ByVal file As String) As Boolean
+        Dim name = AllControls(f).OfType(Of ComboBox)().FirstOrDefault(Function(c) c.DropDownStyle = ComboBoxStyle.DropDown)
+        Dim save = AllControls(f).OfType(Of Button)().FirstOrDefault(Function(b) b.Text.Replace("&", "") = "Save")
+        If name Is Nothing OrElse save Is Nothing Then Return False
+        name.Text = file
+        save.PerformClick()
+        Return True
+    End Function
+
+    Private Shared Function AllControls(ByVal c As Control) As IEnumerable(Of Control)
+        Return c.Controls.Cast(Of Control)().SelectMany(Function(x) {x}.Concat(AllControls(x)))
+    End Function
+
+    <Fact>
+    Public Sub ANewTeamMemberCanLogIn()
+        Assert.True(Core.GUIActionControl.OpenRecentProject(BehindTheCheck.NewProjectFile()))
+        Fill(Of frmTeamManager)(Sub(f)
+                                    f.txtName.Text = "Anna"
+                                    Click(f, "btnAdd")
+                                    Click(f, "btnClose")
+                                End Sub)
+        Core.GUIActionControl.ShowTeamManagerDialog()
+        Dim anna = Core.Session.Project.AllChoreographer.Single(Function(c) c.Name = "Anna")
+        Dim changed As Integer = 0
+        Dim onChange As TEvent.AfterUserChangeEventHandler = Sub(s) changed += 1
+        AddHandler TEvent.AfterUserChange, onChange
+        Fill(Of frmTeamLogin)(Sub(f)
+                                  f.ListBox1.SelectedItem = f.ListBox1.Items.Cast(Of Object)().Single(Function(m) DirectCast(m, TChoreographer).Name = "Anna")
+                                  Click(f, "btnOK")
+                              End Sub)
+        Core.GUIActionControl.ShowTeamLoginDialog()
+        RemoveHandler TEvent.AfterUserChange, onChange
+        BehindTheCheck.Answer = Nothing
+        Assert.Same(anna, Core.Session.Project.CurrentChoreographer)
+        Assert.Equal(1, changed)
+        Assert.Empty(BehindTheCheck.Dialogs)
+        Core.CloseSession()
+    End Sub
+
+    <Fact>
+    Public Sub TheGradientEditorWritesTheStopsIntoTheEffect()
+        Assert.True(Core.GUIActionControl.OpenRecentProject(BehindTheCheck.NewProjectFile()))
+        Dim gradient As New V3D.TFXColorGardient With {.Name = "Sunset"}
+        gradient.InitDefault()
+        ' The programmer's effect page holds the gradient tool.
+        Dim programmer = Core.Session.ScreenManager.LoockUpScreenList.OfType(Of frmScreen_Programmer)().Single()
+        Dim tool = programmer.CtrFXContainer1.Controls.OfType(Of ctrFXGradientTool)().Single()
+        tool.ColorView.Effect = gradient
+        Fill(Of frmGradientEditor)(Sub(f)
+                                       f.lbStops.SelectedIndex = 0
+                                       Click(f, "btnAdd")
+                                       f.nudPosition.Value = 0.25D
+                                       Click(f, "btnOK")
+                                   End Sub)
+        BehindTheCheck.Invoke(tool, "btnFXEdit_Click", Nothing, EventArgs.Empty)
+        BehindTheCheck.Answer = Nothing
+        Assert.Equal({0, 0.25F, 1}, gradient.GetPositions())
+        Assert.Equal({Color.Black.ToArgb(), Color.Black.ToArgb(), Color.White.ToArgb()}, gradient.GetColors.Select(Function(c) c.ToArgb()))
         Core.CloseSession()
     End Sub
 
