@@ -252,6 +252,113 @@ Public Class DialogTests
         Core.CloseSession()
     End Sub
 
+    <Fact>
+    Public Sub TheTrackerWindowAddsANumberedBatchOfSPNetTrackers()
+        Assert.True(Core.GUIActionControl.OpenRecentProject(BehindTheCheck.NewProjectFile()))
+        Using window As New dlgTracker()
+            Fill(Of dlgAddSPNetTracker)(Sub(f)
+                                            f.txtName.Text = "Dancer"
+                                            f.nudID.Value = 10
+                                            f.nudCount.Value = 3
+                                            f.cbOutput.Checked = True
+                                            Click(f, "btnOK")
+                                        End Sub)
+            BehindTheCheck.Invoke(window, "dlgAddSPNet_MenuItem_Click", Nothing, EventArgs.Empty)
+            BehindTheCheck.Answer = Nothing
+            Dim trackers = Core.Session.Project.Tracker.Cast(Of TSPNetPositionTracker)().ToList()
+            Assert.Equal({"Dancer 1", "Dancer 2", "Dancer 3"}, trackers.Select(Function(t) t.Name))
+            Assert.Equal({10, 11, 12}, trackers.Select(Function(t) t.ID))
+            Assert.All(trackers, Sub(t) Assert.True(t.IsOutput))
+            Dim list = BehindTheCheck.Find(Of DControls.GroupedListBox)(window, "GroupedListBox1")
+            Assert.Equal({"Dancer 1", "Dancer 2", "Dancer 3"}, list.Items.Cast(Of DControls.TGroupedListBoxItem)().Select(Function(i) i.Text))
+        End Using
+        Assert.Empty(BehindTheCheck.Dialogs)
+        Core.CloseSession()
+    End Sub
+
+    <Fact>
+    Public Sub TheTrackerWindowAddsAnArteaTrackerWithItsID()
+        Assert.True(Core.GUIActionControl.OpenRecentProject(BehindTheCheck.NewProjectFile()))
+        Using window As New dlgTracker()
+            Fill(Of dlgAddArteaTracker)(Sub(f)
+                                            Assert.Equal("ARTEA Net Tracker 1", f.txtName.Text)
+                                            f.txtName.Text = "Flyer"
+                                            f.nudID.Value = 700
+                                            Click(f, "btnOK")
+                                        End Sub)
+            BehindTheCheck.Invoke(window, "AddARTEATrackerToolStripMenuItem_Click", Nothing, EventArgs.Empty)
+            BehindTheCheck.Answer = Nothing
+        End Using
+        Dim tracker = Assert.IsType(Of TArteaPositionTracker)(Core.Session.Project.Tracker.Single())
+        Assert.Equal("Flyer", tracker.Name)
+        Assert.Equal(700, tracker.ID)
+        Assert.Empty(BehindTheCheck.Dialogs)
+        Core.CloseSession()
+    End Sub
+
+    <Fact>
+    Public Sub AnNdiSourceConnectsToTheNamedSource()
+        Assert.True(Core.GUIActionControl.OpenRecentProject(BehindTheCheck.NewProjectFile()))
+        Using window As New frmVideoSources
+            Core.Session.Project.VideoSources.Add(New TNDISource With {.Name = "Camera"})
+            BehindTheCheck.Invoke(window, "FillSources")
+            Fill(Of dlgAddNDISource)(Sub(f)
+                                         f.cbSources.Text = "STUDIO (Camera 1)"
+                                         Click(f, "btnOK")
+                                     End Sub)
+            BehindTheCheck.Invoke(window, "btnSearch_Click", Nothing, EventArgs.Empty)
+            BehindTheCheck.Answer = Nothing
+            Assert.Equal("STUDIO (Camera 1)", BehindTheCheck.Find(Of Label)(window, "lbNDISourceName").Text)
+        End Using
+        Assert.Equal("STUDIO (Camera 1)", DirectCast(Core.Session.Project.VideoSources.Single(), TNDISource).SourceName)
+        Assert.Empty(BehindTheCheck.Dialogs)
+        Core.CloseSession()
+    End Sub
+
+    <Fact>
+    Public Sub TheChannelSettingsTakeTheChosenProfileForTheChannel()
+        Assert.True(Core.GUIActionControl.OpenRecentProject(BehindTheCheck.NewProjectFile()))
+        Dim spots = {ScreenTests.PatchedFixture(1), ScreenTests.PatchedFixture(5)}
+        For Each spot In spots
+            spot.UpdateSubFixtures(Core.Session.Project)
+        Next
+        Dim soft As New TProfile With {.Name = "Soft"}
+        Core.Session.Project.AllShowContentObjects.Add(New TProfile With {.Name = "Hard"})
+        Core.Session.Project.AllShowContentObjects.Add(soft)
+        Core.Session.Project.SelectionManager.Selection_Add(Nothing, spots.ToList(), False)
+        Dim shown As String = Nothing
+        BehindTheCheck.Answer = Function(f)
+                                    If TypeOf f Is frmChooseProfile Then
+                                        Dim choose = DirectCast(f, frmChooseProfile)
+                                        choose.ListBox1.SelectedItem = soft
+                                        Click(choose, "btnOK")
+                                        Return True
+                                    End If
+                                    If Not TypeOf f Is frmChannelPatch Then Return False
+                                    ' The channel settings stay open under the profile choice: answered once.
+                                    If shown IsNot Nothing Then Return True
+                                    shown = ""
+                                    Dim channels = BehindTheCheck.Find(Of ListBox)(f, "ListBox1")
+                                    If channels.Items.Count > 0 Then channels.SelectedIndex = 0
+                                    Click(f, "btnGetProfile")
+                                    shown = BehindTheCheck.Find(Of TextBox)(f, "txtProfileName").Text
+                                    Click(f, "btnClose")
+                                    Return True
+                                End Function
+        Core.GUIActionControl.ShowChannelSettings(Nothing)
+        BehindTheCheck.Answer = Nothing
+        Assert.Equal("Soft", shown)
+        ' The first channel of both spots uses the profile, the others none.
+        For Each spot In spots
+            Dim channels = spot.PatchedMode.DataSources.Cast(Of TSource_DMX)().ToList()
+            Assert.Same(soft, channels(0).Function.Profile)
+            Assert.Equal(soft.GUID, channels(0).Function.ProfileGUID)
+            Assert.Null(channels(1).Function.Profile)
+        Next
+        Assert.Empty(BehindTheCheck.Dialogs)
+        Core.CloseSession()
+    End Sub
+
     Private Shared Function CloseIt(ByVal f As Form) As Boolean
         f.DialogResult = DialogResult.OK
         Return True

@@ -127,6 +127,8 @@ Namespace V3D.Objects
         ''' collects its members').</summary>
         Public Sub UpdateSubFixtures(Optional ByVal project As Global.V3D.TProject = Nothing)
             Dim own = _subFixtures.Where(Function(s) s.ParentFixture Is Me).ToList()
+            ' A patched fixture has a sub-fixture of its own for each sub-fixture number of its channels.
+            If own.Count = 0 AndAlso PatchedMode IsNot Nothing Then own = PatchedMode.DataSources.Select(Function(s) s.SubFixtureID).Distinct().Select(Function(id) New Global.V3D.TSubFixture With {.ParentFixture = Me, .SubFixID = id}).ToList()
             _subFixtures.Clear()
             _subFixtures.AddRange(own)
             For Each c In Childs
