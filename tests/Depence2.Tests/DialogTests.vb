@@ -359,6 +359,62 @@ Public Class DialogTests
         Core.CloseSession()
     End Sub
 
+    ''' <summary>Changes a setting in the settings window's grid as the grid does for the user.</summary>
+    Private Shared Sub EditSetting(ByVal f As frmApplicationSettings, ByVal name As String, ByVal value As Object)
+        Dim settings = f.PropertyGrid1.SelectedObject
+        System.ComponentModel.TypeDescriptor.GetProperties(settings)(name).SetValue(settings, value)
+        f.PropertyGrid1.Refresh()
+    End Sub
+
+    <Fact>
+    Public Sub TheSettingsWindowKeepsAnEditOnOkAndDropsItOnCancel()
+        Dim main As frmMain = BehindTheCheck.Start()
+        Dim settings = Globals.GlobalSettings.setting_Globals
+        Dim before As Integer = settings.MaxDMXUniverses
+        Try
+            Fill(Of frmApplicationSettings)(Sub(f)
+                                                EditSetting(f, "MaxDMXUniverses", 32)
+                                                Click(f, "btnOK")
+                                            End Sub)
+            BehindTheCheck.Invoke(main, "ApplicationSettingsToolStripMenuItem_Click", Nothing, EventArgs.Empty)
+            settings.MaxDMXUniverses = 7
+            Globals.GlobalSettings.Load()
+            Assert.Equal(32, settings.MaxDMXUniverses)
+
+            Fill(Of frmApplicationSettings)(Sub(f)
+                                                EditSetting(f, "MaxDMXUniverses", 16)
+                                                Click(f, "btnCancel")
+                                            End Sub)
+            BehindTheCheck.Invoke(main, "ApplicationSettingsToolStripMenuItem_Click", Nothing, EventArgs.Empty)
+            BehindTheCheck.Answer = Nothing
+            Assert.Equal(32, settings.MaxDMXUniverses)
+            Assert.Empty(BehindTheCheck.Dialogs)
+        Finally
+            BehindTheCheck.Answer = Nothing
+            settings.MaxDMXUniverses = before
+            Globals.GlobalSettings.Save()
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub MissingShowContentIsListedAndTheUserChoosesWhetherToLoad()
+        Assert.True(Core.GUIActionControl.OpenRecentProject(BehindTheCheck.NewProjectFile()))
+        Core.Session.Project.ListOfMissingShowContentFiles.Add("Audio\Intro.wav")
+        Dim listed As String() = Nothing
+        Fill(Of dlgMissingShowContentFiles)(Sub(f)
+                                                listed = f.ListBox1.Items.Cast(Of String)().ToArray()
+                                                Click(f, "btnOK")
+                                            End Sub)
+        ' The load goes on after Continue, and stops after Abort.
+        Assert.False(CBool(BehindTheCheck.Invoke(Core.Session, "DialogMissingShowContentFiles")))
+        Assert.Equal({"Audio\Intro.wav"}, listed)
+        Press(Of dlgMissingShowContentFiles)("btnCancel")
+        Assert.True(CBool(BehindTheCheck.Invoke(Core.Session, "DialogMissingShowContentFiles")))
+        BehindTheCheck.Answer = Nothing
+        Assert.Empty(BehindTheCheck.Dialogs)
+        Core.CloseSession()
+    End Sub
+
     Private Shared Function CloseIt(ByVal f As Form) As Boolean
         f.DialogResult = DialogResult.OK
         Return True
