@@ -415,6 +415,38 @@ Public Class DialogTests
         Core.CloseSession()
     End Sub
 
+    <Fact>
+    Public Sub TheConditionsOfTheFirstFeatureGoToEverySelectedFeature()
+        Dim first As New TFeature_RAW(New TSource_DMX) With {.Text = "Dimmer"}
+        Dim second As New TFeature_RAW(New TSource_DMX) With {.Text = "Dimmer 2"}
+        second.Conditions.Add(New TCondition)
+        Using settings As New ctrSet_FeatureSettings
+            settings.Current_Features = New List(Of TBaseFeature) From {first, second}
+            ' The warning that the other features' conditions are overwritten: OK.
+            BehindTheCheck.Answer = Function(f)
+                                        Dim ok = f.Controls.OfType(Of Button)().FirstOrDefault(Function(b) b.Text = "OK")
+                                        If ok Is Nothing Then Return False
+                                        ok.PerformClick()
+                                        Return True
+                                    End Function
+            DirectCast(BehindTheCheck.Find(Of ToolStrip)(settings, "ToolStrip1").Items("ToolStripButton2"), ToolStripButton).PerformClick()
+            BehindTheCheck.Answer = Nothing
+            ' The conditions window is not modal: the user edits it and closes it.
+            Dim window = Application.OpenForms.OfType(Of dlgConditions)().Single()
+            Click(window, "btnAddCondition")
+            Click(window, "btnAddRange")
+            window.nudMaximum.Value = 200
+            window.nudMinimum.Value = 100
+            Click(window, "btnClose")
+        End Using
+        Dim range = first.Conditions.Single().Ranges.Single()
+        Assert.Equal({100.0F, 200.0F}, {range.Minimum, range.Maximum})
+        Dim copied = second.Conditions.Single()
+        Assert.Equal({100.0F, 200.0F}, {copied.Ranges.Single().Minimum, copied.Ranges.Single().Maximum})
+        Assert.NotSame(first.Conditions(0), copied)
+        Assert.Empty(BehindTheCheck.Dialogs)
+    End Sub
+
     Private Shared Function CloseIt(ByVal f As Form) As Boolean
         f.DialogResult = DialogResult.OK
         Return True
