@@ -447,6 +447,26 @@ Public Class DialogTests
         Assert.Empty(BehindTheCheck.Dialogs)
     End Sub
 
+    <Fact>
+    Public Sub TheMultiPatchWindowShowsEachFixturesPatchAfterUpdate()
+        Assert.True(Core.GUIActionControl.OpenRecentProject(BehindTheCheck.NewProjectFile()))
+        ScreenTests.PatchedFixture(5).Name = "Spot A"
+        Dim second = ScreenTests.PatchedFixture(21)
+        second.Name = "Spot B"
+        second.DMXLine = 2
+        Dim rows As String() = Nothing
+        Fill(Of frmManagedMultiPatch)(Sub(f)
+                                          Click(f, "btnUpdate")
+                                          rows = f.ListView1.Items.Cast(Of ListViewItem)().Select(Function(r) String.Join(" ", r.SubItems.Cast(Of ListViewItem.ListViewSubItem)().Select(Function(c) c.Text))).ToArray()
+                                          Click(f, "btnClose")
+                                      End Sub)
+        Core.GUIActionControl.ShowMultiPatchManager(Nothing)
+        BehindTheCheck.Answer = Nothing
+        Assert.Equal({"Spot A 1 5 Yes", "Spot B 3 21 Yes"}, rows.OrderBy(Function(r) r))
+        Assert.Empty(BehindTheCheck.Dialogs)
+        Core.CloseSession()
+    End Sub
+
     Private Shared Function CloseIt(ByVal f As Form) As Boolean
         f.DialogResult = DialogResult.OK
         Return True
