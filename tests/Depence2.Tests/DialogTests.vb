@@ -1,6 +1,8 @@
 Imports System.IO
 Imports Depence_2
 Imports V3D
+Imports Rentelin.Shared
+Imports Rentelin.Cloud.AssetLibrary
 Imports Xunit
 
 ' Dialogs the program opens, filled as a user would, with what their callers receive.
@@ -465,6 +467,63 @@ Public Class DialogTests
         Assert.Equal({"Spot A 1 5 Yes", "Spot B 3 21 Yes"}, rows.OrderBy(Function(r) r))
         Assert.Empty(BehindTheCheck.Dialogs)
         Core.CloseSession()
+    End Sub
+
+    ''' <summary>The asset library window on the asset builders' database, showing a new category with one asset.</summary>
+    Private Shared Function AssetLibraryWith(ByVal db As DBEngine, ByVal category As String, ByVal asset As String) As frmDatabaseManagement
+        db.WriteCommand("DELETE FROM tblEditStates")
+        Dim stateNew As String = Guid.NewGuid.ToString
+        db.WriteCommand("INSERT INTO tblEditStates (GUID, EditStateName) VALUES ('" & stateNew & "', 'New'), ('" & Guid.NewGuid.ToString & "', 'Released')")
+        Dim user As New TUser(Guid.NewGuid.ToString) With {.Username = "Builder", .Active = 1}
+        DataBaseAction.SaveUser(db, user)
+        Core.AssetBuilderUser = New AssetBuilderCertificate With {.GUID = user.GUID, .DB_ConnectionString = db.ConnectionString}
+        DataBaseAction.CreateCategory(db, category, "", "Dialog tests")
+        DataBaseAction.SaveAsset(db, New TDatabaseAsset(asset) With {.AssetName = "Spot", .CategoryGUID = category, .EditStateGUID = stateNew, .AssetTypeGUID = "x", .VisibleFor = CInt(AssetVisibleFor.vis_Realizer)})
+        Dim window As New frmDatabaseManagement
+        window.Show(BehindTheCheck.Start(), db)
+        Dim tree = BehindTheCheck.Find(Of TreeView)(window, "TreeView1")
+        ' The user clicks the category in the tree, which shows its assets (the tree reports a
+        ' click once it has its window).
+        Dim handle = tree.Handle
+        tree.SelectedNode = Nodes(tree.Nodes).First(Function(n) CStr(DirectCast(n.Tag, DataRow)("GUID")) = category)
+        SelectFirstAsset(window)
+        Return window
+    End Function
+
+    Private Shared Sub SelectFirstAsset(ByVal window As frmDatabaseManagement)
+        Dim grid = BehindTheCheck.Find(Of DataGridView)(window, "DGV1")
+        grid.ClearSelection()
+        grid.Rows(0).Selected = True
+    End Sub
+
+    Private Shared Function Nodes(ByVal list As TreeNodeCollection) As IEnumerable(Of TreeNode)
+        Return list.Cast(Of TreeNode)().SelectMany(Function(n) {n}.Concat(Nodes(n.Nodes)))
+    End Function
+
+    <Fact>
+    Public Sub TheAssetLibrarySetsTheChosenVisibilityAndEditState()
+        Dim db As New DBEngine With {.ConnectionString = "Server=localhost;Port=3306;User ID=assetlib;Password=assetlib;Database=assetlib"}
+        Dim category As String = Guid.NewGuid.ToString
+        Using window = AssetLibraryWith(db, category, Guid.NewGuid.ToString)
+            Fill(Of dlgAssetVisibleFrom)(Sub(f)
+                                             Assert.True(f.cbRealizzer.Checked)
+                                             f.cbRealizzer.Checked = False
+                                             f.cbShowTime.Checked = True
+                                             Click(f, "btnOK")
+                                         End Sub)
+            BehindTheCheck.Invoke(window, "btnVisibility_Click", Nothing, EventArgs.Empty)
+            SelectFirstAsset(window)
+            Fill(Of dlgGetItemFromComboBox)(Sub(f)
+                                                f.ComboBox1.SelectedItem = "Released"
+                                                Click(f, "btnOK")
+                                            End Sub)
+            BehindTheCheck.Invoke(window, "btnState_Click", Nothing, EventArgs.Empty)
+            BehindTheCheck.Answer = Nothing
+        End Using
+        Dim row = DataBaseAction.ReadAssetTableFromCategory(db, category).Rows(0)
+        Assert.Equal(CInt(AssetVisibleFor.vis_Show), CInt(row("VisibleFor")))
+        Assert.Equal("Released", CStr(row("EditStateName")))
+        Assert.Empty(BehindTheCheck.Dialogs)
     End Sub
 
     Private Shared Function CloseIt(ByVal f As Form) As Boolean
