@@ -1,5 +1,8 @@
 Imports System.IO
 Imports Depence_2
+Imports V3D
+Imports Rentelin.Shared
+Imports Rentelin.Cloud.AssetLibrary
 Imports Xunit
 
 ' Dialogs the program opens, filled as a user would, with what their callers receive.
@@ -85,6 +88,442 @@ Public Class DialogTests
         Assert.Equal({Globals.Modules.Terrains.ToString()}, modules)
         Assert.Equal(V3D.TToolType.Move, Core.Session.V3DEngine.Toolset.CurrentToolType)
         Core.CloseSession()
+    End Sub
+
+    ''' <summary>Answers the next dialog of the type: fill fills it as a user would and presses its button.</summary>
+    Private Shared Sub Fill(Of T As Form)(ByVal fill As Action(Of T))
+        BehindTheCheck.Answer = Function(f)
+                                    If Not TypeOf f Is T Then Return False
+                                    fill(DirectCast(f, T))
+                                    Return True
+                                End Function
+    End Sub
+
+    Private Shared Sub Click(ByVal form As Form, ByVal button As String)
+        BehindTheCheck.Find(Of Button)(form, button).PerformClick()
+    End Sub
+
+    <Fact>
+    Public Sub AddingAnAssetPlacesTheChosenNumberOfCopiesAtTheOffsets()
+        Assert.True(Core.GUIActionControl.OpenRecentProject(BehindTheCheck.NewProjectFile()))
+        Dim template As New V3D.Objects.T3DCube With {.Name = "Block"}
+        Fill(Of frmAddObjects)(Sub(f)
+                                   f.numObjects.Value = 4
+                                   f.InputLabel_0.Value = 8
+                                   f.InputLabel_2.Value = -2
+                                   Click(f, "btnOK")
+                               End Sub)
+        Core.GUIAction3D.AddAssetToProject(template, True)
+        BehindTheCheck.Answer = Nothing
+        Dim copies = Core.Session.Project.AllObjects.Where(Function(o) o.Name = "Block").ToList()
+        Assert.Equal({0.0F, 8, 16, 24}, copies.Select(Function(o) o.Position.X).OrderBy(Function(x) x))
+        Assert.All(copies, Sub(o) Assert.Equal(-2.0F * (o.Position.X / 8), o.Position.Z))
+        Assert.Empty(BehindTheCheck.Dialogs)
+        Core.CloseSession()
+    End Sub
+
+    <Fact>
+    Public Sub DuplicatingSpreadsTheCopiesOverTheTotalLength()
+        Assert.True(Core.GUIActionControl.OpenRecentProject(BehindTheCheck.NewProjectFile()))
+        Dim cube As V3D.Objects.TNullObject = Core.GUIAction3D.AddSceneObject(GetType(V3D.Objects.T3DCube), True, True)
+        cube.Name = "Truss"
+        Core.Session.Project.SelectionManager.Selection_Clear(Nothing, False)
+        Core.Session.Project.SelectionManager.Selection_Add(Nothing, New List(Of V3D.Objects.TNullObject) From {cube}, False)
+        Fill(Of frmAddObjects)(Sub(f)
+                                   f.numObjects.Value = 4
+                                   f.InputLabel_1.Value = 8
+                                   f.RadioButton2.Checked = True
+                                   Click(f, "btnOK")
+                               End Sub)
+        Core.GUIAction3D.DuplicateObject(Core.Session.Project.SelectionManager.SelectedObjects.Values.ToList(), True)
+        BehindTheCheck.Answer = Nothing
+        Assert.Equal({0.0F, 2, 4, 6, 8}, Core.Session.Project.AllObjects.Where(Function(o) o.Name = "Truss").Select(Function(o) o.Position.Y - cube.Position.Y).OrderBy(Function(y) y))
+        Core.CloseSession()
+    End Sub
+
+    Private Shared Function FixtureManager() As frmScreen_FixtureManager
+        Return Core.Session.ScreenManager.LoockUpScreenList.OfType(Of frmScreen_FixtureManager)().Single()
+    End Function
+
+    <Fact>
+    Public Sub TheFixtureTableSelectsEveryOtherFixtureFromTheSecond()
+        Assert.True(Core.GUIActionControl.OpenRecentProject(BehindTheCheck.NewProjectFile()))
+        Dim fixtures = Enumerable.Range(0, 6).Select(Function(i) ScreenTests.PatchedFixture(1 + 4 * i)).ToList()
+        Dim table = FixtureManager()
+        TEvent.Raise_DoPatchWasChanged(Nothing)
+        Fill(Of frmSelXfromY)(Sub(f)
+                                  f.ilStartBy.Value = 2
+                                  f.ilSelectCount.Value = 1
+                                  f.ilNotSelectCount.Value = 1
+                                  Click(f, "btnOK")
+                              End Sub)
+        BehindTheCheck.Invoke(table, "CustomSelectionToolStripMenuItem_Click", Nothing, EventArgs.Empty)
+        BehindTheCheck.Answer = Nothing
+        Dim selected = Core.Session.Project.SelectionManager.SelectedObjects.Values.ToList()
+        Assert.Equal({fixtures(1), fixtures(3), fixtures(5)}, fixtures.Where(Function(x) selected.Contains(x)))
+        Assert.Empty(BehindTheCheck.Dialogs)
+        Core.CloseSession()
+    End Sub
+
+    <Fact>
+    Public Sub TheFixtureTableExportsACsvWithTheChosenSeparator()
+        Assert.True(Core.GUIActionControl.OpenRecentProject(BehindTheCheck.NewProjectFile()))
+        ScreenTests.PatchedFixture(1).Name = "Spot A"
+        ScreenTests.PatchedFixture(5).Name = "Spot B"
+        Dim table = FixtureManager()
+        TEvent.Raise_DoPatchWasChanged(Nothing)
+        Dim target As String = Path.Combine(Path.GetDirectoryName(BehindTheCheck.NewProjectFile().FullName), "fixtures.csv")
+        BehindTheCheck.Answer = Function(f)
+                                    If TypeOf f Is dlgExportFormat_CSV Then
+                                        Dim csv = DirectCast(f, dlgExportFormat_CSV)
+                                        csv.TextBox1.Text = "|"
+                                        csv.RadioButton2.Checked = True
+                                        Click(csv, "btnOK")
+                                        Return True
+                                    End If
+                                    Return SaveAs(f, target)
+                                End Function
+        BehindTheCheck.Invoke(table, "OnExportTableClicked", Nothing, EventArgs.Empty)
+        BehindTheCheck.Answer = Nothing
+        Dim lines = File.ReadAllLines(target)
+        Assert.Contains(lines, Function(l) l.Contains("Spot A|"))
+        Assert.Contains(lines, Function(l) l.Contains("Spot B|"))
+        Assert.DoesNotContain(lines, Function(l) l.Contains(";"))
+        Core.CloseSession()
+    End Sub
+
+    ''' <summary>Types the file name into a save file dialog and presses Save.</summary>
+    Private Shared Function SaveAs(ByVal f As Form, ByVal file As String) As Boolean
+        Dim name = AllControls(f).OfType(Of ComboBox)().FirstOrDefault(Function(c) c.DropDownStyle = ComboBoxStyle.DropDown)
+        Dim save = AllControls(f).OfType(Of Button)().FirstOrDefault(Function(b) b.Text.Replace("&", "") = "Save")
+        If name Is Nothing OrElse save Is Nothing Then Return False
+        name.Text = file
+        save.PerformClick()
+        Return True
+    End Function
+
+    Private Shared Function AllControls(ByVal c As Control) As IEnumerable(Of Control)
+        Return c.Controls.Cast(Of Control)().SelectMany(Function(x) {x}.Concat(AllControls(x)))
+    End Function
+
+    <Fact>
+    Public Sub ANewTeamMemberCanLogIn()
+        Assert.True(Core.GUIActionControl.OpenRecentProject(BehindTheCheck.NewProjectFile()))
+        Fill(Of frmTeamManager)(Sub(f)
+                                    f.txtName.Text = "Anna"
+                                    Click(f, "btnAdd")
+                                    Click(f, "btnClose")
+                                End Sub)
+        Core.GUIActionControl.ShowTeamManagerDialog()
+        Dim anna = Core.Session.Project.AllChoreographer.Single(Function(c) c.Name = "Anna")
+        Dim changed As Integer = 0
+        Dim onChange As TEvent.AfterUserChangeEventHandler = Sub(s) changed += 1
+        AddHandler TEvent.AfterUserChange, onChange
+        Fill(Of frmTeamLogin)(Sub(f)
+                                  f.ListBox1.SelectedItem = f.ListBox1.Items.Cast(Of Object)().Single(Function(m) DirectCast(m, TChoreographer).Name = "Anna")
+                                  Click(f, "btnOK")
+                              End Sub)
+        Core.GUIActionControl.ShowTeamLoginDialog()
+        RemoveHandler TEvent.AfterUserChange, onChange
+        BehindTheCheck.Answer = Nothing
+        Assert.Same(anna, Core.Session.Project.CurrentChoreographer)
+        Assert.Equal(1, changed)
+        Assert.Empty(BehindTheCheck.Dialogs)
+        Core.CloseSession()
+    End Sub
+
+    <Fact>
+    Public Sub TheGradientEditorWritesTheStopsIntoTheEffect()
+        Assert.True(Core.GUIActionControl.OpenRecentProject(BehindTheCheck.NewProjectFile()))
+        Dim gradient As New V3D.TFXColorGardient With {.Name = "Sunset"}
+        gradient.InitDefault()
+        ' The programmer's effect page holds the gradient tool.
+        Dim programmer = Core.Session.ScreenManager.LoockUpScreenList.OfType(Of frmScreen_Programmer)().Single()
+        Dim tool = programmer.CtrFXContainer1.Controls.OfType(Of ctrFXGradientTool)().Single()
+        tool.ColorView.Effect = gradient
+        Fill(Of frmGradientEditor)(Sub(f)
+                                       f.lbStops.SelectedIndex = 0
+                                       Click(f, "btnAdd")
+                                       f.nudPosition.Value = 0.25D
+                                       Click(f, "btnOK")
+                                   End Sub)
+        BehindTheCheck.Invoke(tool, "btnFXEdit_Click", Nothing, EventArgs.Empty)
+        BehindTheCheck.Answer = Nothing
+        Assert.Equal({0, 0.25F, 1}, gradient.GetPositions())
+        Assert.Equal({Color.Black.ToArgb(), Color.Black.ToArgb(), Color.White.ToArgb()}, gradient.GetColors.Select(Function(c) c.ToArgb()))
+        Core.CloseSession()
+    End Sub
+
+    <Fact>
+    Public Sub TheTrackerWindowAddsANumberedBatchOfSPNetTrackers()
+        Assert.True(Core.GUIActionControl.OpenRecentProject(BehindTheCheck.NewProjectFile()))
+        Using window As New dlgTracker()
+            Fill(Of dlgAddSPNetTracker)(Sub(f)
+                                            f.txtName.Text = "Dancer"
+                                            f.nudID.Value = 10
+                                            f.nudCount.Value = 3
+                                            f.cbOutput.Checked = True
+                                            Click(f, "btnOK")
+                                        End Sub)
+            BehindTheCheck.Invoke(window, "dlgAddSPNet_MenuItem_Click", Nothing, EventArgs.Empty)
+            BehindTheCheck.Answer = Nothing
+            Dim trackers = Core.Session.Project.Tracker.Cast(Of TSPNetPositionTracker)().ToList()
+            Assert.Equal({"Dancer 1", "Dancer 2", "Dancer 3"}, trackers.Select(Function(t) t.Name))
+            Assert.Equal({10, 11, 12}, trackers.Select(Function(t) t.ID))
+            Assert.All(trackers, Sub(t) Assert.True(t.IsOutput))
+            Dim list = BehindTheCheck.Find(Of DControls.GroupedListBox)(window, "GroupedListBox1")
+            Assert.Equal({"Dancer 1", "Dancer 2", "Dancer 3"}, list.Items.Cast(Of DControls.TGroupedListBoxItem)().Select(Function(i) i.Text))
+        End Using
+        Assert.Empty(BehindTheCheck.Dialogs)
+        Core.CloseSession()
+    End Sub
+
+    <Fact>
+    Public Sub TheTrackerWindowAddsAnArteaTrackerWithItsID()
+        Assert.True(Core.GUIActionControl.OpenRecentProject(BehindTheCheck.NewProjectFile()))
+        Using window As New dlgTracker()
+            Fill(Of dlgAddArteaTracker)(Sub(f)
+                                            Assert.Equal("ARTEA Net Tracker 1", f.txtName.Text)
+                                            f.txtName.Text = "Flyer"
+                                            f.nudID.Value = 700
+                                            Click(f, "btnOK")
+                                        End Sub)
+            BehindTheCheck.Invoke(window, "AddARTEATrackerToolStripMenuItem_Click", Nothing, EventArgs.Empty)
+            BehindTheCheck.Answer = Nothing
+        End Using
+        Dim tracker = Assert.IsType(Of TArteaPositionTracker)(Core.Session.Project.Tracker.Single())
+        Assert.Equal("Flyer", tracker.Name)
+        Assert.Equal(700, tracker.ID)
+        Assert.Empty(BehindTheCheck.Dialogs)
+        Core.CloseSession()
+    End Sub
+
+    <Fact>
+    Public Sub AnNdiSourceConnectsToTheNamedSource()
+        Assert.True(Core.GUIActionControl.OpenRecentProject(BehindTheCheck.NewProjectFile()))
+        Using window As New frmVideoSources
+            Core.Session.Project.VideoSources.Add(New TNDISource With {.Name = "Camera"})
+            BehindTheCheck.Invoke(window, "FillSources")
+            Fill(Of dlgAddNDISource)(Sub(f)
+                                         f.cbSources.Text = "STUDIO (Camera 1)"
+                                         Click(f, "btnOK")
+                                     End Sub)
+            BehindTheCheck.Invoke(window, "btnSearch_Click", Nothing, EventArgs.Empty)
+            BehindTheCheck.Answer = Nothing
+            Assert.Equal("STUDIO (Camera 1)", BehindTheCheck.Find(Of Label)(window, "lbNDISourceName").Text)
+        End Using
+        Assert.Equal("STUDIO (Camera 1)", DirectCast(Core.Session.Project.VideoSources.Single(), TNDISource).SourceName)
+        Assert.Empty(BehindTheCheck.Dialogs)
+        Core.CloseSession()
+    End Sub
+
+    <Fact>
+    Public Sub TheChannelSettingsTakeTheChosenProfileForTheChannel()
+        Assert.True(Core.GUIActionControl.OpenRecentProject(BehindTheCheck.NewProjectFile()))
+        Dim spots = {ScreenTests.PatchedFixture(1), ScreenTests.PatchedFixture(5)}
+        For Each spot In spots
+            spot.UpdateSubFixtures(Core.Session.Project)
+        Next
+        Dim soft As New TProfile With {.Name = "Soft"}
+        Core.Session.Project.AllShowContentObjects.Add(New TProfile With {.Name = "Hard"})
+        Core.Session.Project.AllShowContentObjects.Add(soft)
+        Core.Session.Project.SelectionManager.Selection_Add(Nothing, spots.ToList(), False)
+        Dim shown As String = Nothing
+        BehindTheCheck.Answer = Function(f)
+                                    If TypeOf f Is frmChooseProfile Then
+                                        Dim choose = DirectCast(f, frmChooseProfile)
+                                        choose.ListBox1.SelectedItem = soft
+                                        Click(choose, "btnOK")
+                                        Return True
+                                    End If
+                                    If Not TypeOf f Is frmChannelPatch Then Return False
+                                    ' The channel settings stay open under the profile choice: answered once.
+                                    If shown IsNot Nothing Then Return True
+                                    shown = ""
+                                    Dim channels = BehindTheCheck.Find(Of ListBox)(f, "ListBox1")
+                                    If channels.Items.Count > 0 Then channels.SelectedIndex = 0
+                                    Click(f, "btnGetProfile")
+                                    shown = BehindTheCheck.Find(Of TextBox)(f, "txtProfileName").Text
+                                    Click(f, "btnClose")
+                                    Return True
+                                End Function
+        Core.GUIActionControl.ShowChannelSettings(Nothing)
+        BehindTheCheck.Answer = Nothing
+        Assert.Equal("Soft", shown)
+        ' The first channel of both spots uses the profile, the others none.
+        For Each spot In spots
+            Dim channels = spot.PatchedMode.DataSources.Cast(Of TSource_DMX)().ToList()
+            Assert.Same(soft, channels(0).Function.Profile)
+            Assert.Equal(soft.GUID, channels(0).Function.ProfileGUID)
+            Assert.Null(channels(1).Function.Profile)
+        Next
+        Assert.Empty(BehindTheCheck.Dialogs)
+        Core.CloseSession()
+    End Sub
+
+    ''' <summary>Changes a setting in the settings window's grid as the grid does for the user.</summary>
+    Private Shared Sub EditSetting(ByVal f As frmApplicationSettings, ByVal name As String, ByVal value As Object)
+        Dim settings = f.PropertyGrid1.SelectedObject
+        System.ComponentModel.TypeDescriptor.GetProperties(settings)(name).SetValue(settings, value)
+        f.PropertyGrid1.Refresh()
+    End Sub
+
+    <Fact>
+    Public Sub TheSettingsWindowKeepsAnEditOnOkAndDropsItOnCancel()
+        Dim main As frmMain = BehindTheCheck.Start()
+        Dim settings = Globals.GlobalSettings.setting_Globals
+        Dim before As Integer = settings.MaxDMXUniverses
+        Try
+            Fill(Of frmApplicationSettings)(Sub(f)
+                                                EditSetting(f, "MaxDMXUniverses", 32)
+                                                Click(f, "btnOK")
+                                            End Sub)
+            BehindTheCheck.Invoke(main, "ApplicationSettingsToolStripMenuItem_Click", Nothing, EventArgs.Empty)
+            settings.MaxDMXUniverses = 7
+            Globals.GlobalSettings.Load()
+            Assert.Equal(32, settings.MaxDMXUniverses)
+
+            Fill(Of frmApplicationSettings)(Sub(f)
+                                                EditSetting(f, "MaxDMXUniverses", 16)
+                                                Click(f, "btnCancel")
+                                            End Sub)
+            BehindTheCheck.Invoke(main, "ApplicationSettingsToolStripMenuItem_Click", Nothing, EventArgs.Empty)
+            BehindTheCheck.Answer = Nothing
+            Assert.Equal(32, settings.MaxDMXUniverses)
+            Assert.Empty(BehindTheCheck.Dialogs)
+        Finally
+            BehindTheCheck.Answer = Nothing
+            settings.MaxDMXUniverses = before
+            Globals.GlobalSettings.Save()
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub MissingShowContentIsListedAndTheUserChoosesWhetherToLoad()
+        Assert.True(Core.GUIActionControl.OpenRecentProject(BehindTheCheck.NewProjectFile()))
+        Core.Session.Project.ListOfMissingShowContentFiles.Add("Audio\Intro.wav")
+        Dim listed As String() = Nothing
+        Fill(Of dlgMissingShowContentFiles)(Sub(f)
+                                                listed = f.ListBox1.Items.Cast(Of String)().ToArray()
+                                                Click(f, "btnOK")
+                                            End Sub)
+        ' The load goes on after Continue, and stops after Abort.
+        Assert.False(CBool(BehindTheCheck.Invoke(Core.Session, "DialogMissingShowContentFiles")))
+        Assert.Equal({"Audio\Intro.wav"}, listed)
+        Press(Of dlgMissingShowContentFiles)("btnCancel")
+        Assert.True(CBool(BehindTheCheck.Invoke(Core.Session, "DialogMissingShowContentFiles")))
+        BehindTheCheck.Answer = Nothing
+        Assert.Empty(BehindTheCheck.Dialogs)
+        Core.CloseSession()
+    End Sub
+
+    <Fact>
+    Public Sub TheConditionsOfTheFirstFeatureGoToEverySelectedFeature()
+        Dim first As New TFeature_RAW(New TSource_DMX) With {.Text = "Dimmer"}
+        Dim second As New TFeature_RAW(New TSource_DMX) With {.Text = "Dimmer 2"}
+        second.Conditions.Add(New TCondition)
+        Using settings As New ctrSet_FeatureSettings
+            settings.Current_Features = New List(Of TBaseFeature) From {first, second}
+            ' The warning that the other features' conditions are overwritten: OK.
+            BehindTheCheck.Answer = Function(f)
+                                        Dim ok = f.Controls.OfType(Of Button)().FirstOrDefault(Function(b) b.Text = "OK")
+                                        If ok Is Nothing Then Return False
+                                        ok.PerformClick()
+                                        Return True
+                                    End Function
+            DirectCast(BehindTheCheck.Find(Of ToolStrip)(settings, "ToolStrip1").Items("ToolStripButton2"), ToolStripButton).PerformClick()
+            BehindTheCheck.Answer = Nothing
+            ' The conditions window is not modal: the user edits it and closes it.
+            Dim window = Application.OpenForms.OfType(Of dlgConditions)().Single()
+            Click(window, "btnAddCondition")
+            Click(window, "btnAddRange")
+            window.nudMaximum.Value = 200
+            window.nudMinimum.Value = 100
+            Click(window, "btnClose")
+        End Using
+        Dim range = first.Conditions.Single().Ranges.Single()
+        Assert.Equal({100.0F, 200.0F}, {range.Minimum, range.Maximum})
+        Dim copied = second.Conditions.Single()
+        Assert.Equal({100.0F, 200.0F}, {copied.Ranges.Single().Minimum, copied.Ranges.Single().Maximum})
+        Assert.NotSame(first.Conditions(0), copied)
+        Assert.Empty(BehindTheCheck.Dialogs)
+    End Sub
+
+    <Fact>
+    Public Sub TheMultiPatchWindowShowsEachFixturesPatchAfterUpdate()
+        Assert.True(Core.GUIActionControl.OpenRecentProject(BehindTheCheck.NewProjectFile()))
+        ScreenTests.PatchedFixture(5).Name = "Spot A"
+        Dim second = ScreenTests.PatchedFixture(21)
+        second.Name = "Spot B"
+        second.DMXLine = 2
+        Dim rows As String() = Nothing
+        Fill(Of frmManagedMultiPatch)(Sub(f)
+                                          Click(f, "btnUpdate")
+                                          rows = f.ListView1.Items.Cast(Of ListViewItem)().Select(Function(r) String.Join(" ", r.SubItems.Cast(Of ListViewItem.ListViewSubItem)().Select(Function(c) c.Text))).ToArray()
+                                          Click(f, "btnClose")
+                                      End Sub)
+        Core.GUIActionControl.ShowMultiPatchManager(Nothing)
+        BehindTheCheck.Answer = Nothing
+        Assert.Equal({"Spot A 1 5 Yes", "Spot B 3 21 Yes"}, rows.OrderBy(Function(r) r))
+        Assert.Empty(BehindTheCheck.Dialogs)
+        Core.CloseSession()
+    End Sub
+
+    ''' <summary>The asset library window on the asset builders' database, showing a new category with one asset.</summary>
+    Private Shared Function AssetLibraryWith(ByVal db As DBEngine, ByVal category As String, ByVal asset As String) As frmDatabaseManagement
+        db.WriteCommand("DELETE FROM tblEditStates")
+        Dim stateNew As String = Guid.NewGuid.ToString
+        db.WriteCommand("INSERT INTO tblEditStates (GUID, EditStateName) VALUES ('" & stateNew & "', 'New'), ('" & Guid.NewGuid.ToString & "', 'Released')")
+        Dim user As New TUser(Guid.NewGuid.ToString) With {.Username = "Builder", .Active = 1}
+        DataBaseAction.SaveUser(db, user)
+        Core.AssetBuilderUser = New AssetBuilderCertificate With {.GUID = user.GUID, .DB_ConnectionString = db.ConnectionString}
+        DataBaseAction.CreateCategory(db, category, "", "Dialog tests")
+        DataBaseAction.SaveAsset(db, New TDatabaseAsset(asset) With {.AssetName = "Spot", .CategoryGUID = category, .EditStateGUID = stateNew, .AssetTypeGUID = "x", .VisibleFor = CInt(AssetVisibleFor.vis_Realizer)})
+        Dim window As New frmDatabaseManagement
+        window.Show(BehindTheCheck.Start(), db)
+        Dim tree = BehindTheCheck.Find(Of TreeView)(window, "TreeView1")
+        ' The user clicks the category in the tree, which shows its assets (the tree reports a
+        ' click once it has its window).
+        Dim handle = tree.Handle
+        tree.SelectedNode = Nodes(tree.Nodes).First(Function(n) CStr(DirectCast(n.Tag, DataRow)("GUID")) = category)
+        SelectFirstAsset(window)
+        Return window
+    End Function
+
+    Private Shared Sub SelectFirstAsset(ByVal window As frmDatabaseManagement)
+        Dim grid = BehindTheCheck.Find(Of DataGridView)(window, "DGV1")
+        grid.ClearSelection()
+        grid.Rows(0).Selected = True
+    End Sub
+
+    Private Shared Function Nodes(ByVal list As TreeNodeCollection) As IEnumerable(Of TreeNode)
+        Return list.Cast(Of TreeNode)().SelectMany(Function(n) {n}.Concat(Nodes(n.Nodes)))
+    End Function
+
+    <Fact>
+    Public Sub TheAssetLibrarySetsTheChosenVisibilityAndEditState()
+        Dim db As New DBEngine With {.ConnectionString = "Server=localhost;Port=3306;User ID=assetlib;Password=assetlib;Database=assetlib"}
+        Dim category As String = Guid.NewGuid.ToString
+        Using window = AssetLibraryWith(db, category, Guid.NewGuid.ToString)
+            Fill(Of dlgAssetVisibleFrom)(Sub(f)
+                                             Assert.True(f.cbRealizzer.Checked)
+                                             f.cbRealizzer.Checked = False
+                                             f.cbShowTime.Checked = True
+                                             Click(f, "btnOK")
+                                         End Sub)
+            BehindTheCheck.Invoke(window, "btnVisibility_Click", Nothing, EventArgs.Empty)
+            SelectFirstAsset(window)
+            Fill(Of dlgGetItemFromComboBox)(Sub(f)
+                                                f.ComboBox1.SelectedItem = "Released"
+                                                Click(f, "btnOK")
+                                            End Sub)
+            BehindTheCheck.Invoke(window, "btnState_Click", Nothing, EventArgs.Empty)
+            BehindTheCheck.Answer = Nothing
+        End Using
+        Dim row = DataBaseAction.ReadAssetTableFromCategory(db, category).Rows(0)
+        Assert.Equal(CInt(AssetVisibleFor.vis_Show), CInt(row("VisibleFor")))
+        Assert.Equal("Released", CStr(row("EditStateName")))
+        Assert.Empty(BehindTheCheck.Dialogs)
     End Sub
 
     Private Shared Function CloseIt(ByVal f As Form) As Boolean
