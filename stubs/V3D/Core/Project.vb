@@ -179,9 +179,10 @@ Namespace V3D
                 Return All3DModels.Where(Function(m) TypeOf m.Material Is TWaterMaterial).ToList()
             End Get
         End Property
+        ' The live list (background objects are kept apart), so a view bound to it sees later additions.
         Public ReadOnly Property AllNullObjectsNoBackground As List(Of TNullObject)
             Get
-                Return New List(Of TNullObject)(AllObjects)
+                Return AllObjects
             End Get
         End Property
 

@@ -216,6 +216,8 @@ Namespace V3D
         Public Function CreatePanorama(ByVal type As Object, ByVal wings As Integer, ByVal blocks As Integer, ByVal count As Integer, ByVal fromStart As Boolean, ByVal invert As Boolean) As List(Of Single)
             Dim result As New List(Of Single)
             If count <= 0 Then Return result
+            ' Without a fan (Mono) every fixture moves by the full amount.
+            If PanoramaTypes.Mono.Equals(type) Then Return Enumerable.Repeat(1.0F, count).ToList()
             Dim blockSize = CInt(Math.Ceiling(count / Math.Max(1, blocks)))
             Dim wingSize = CInt(Math.Ceiling(blockSize / Math.Max(1, wings)))
             For i = 0 To count - 1

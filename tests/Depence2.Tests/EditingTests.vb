@@ -1,0 +1,237 @@
+Imports System.ComponentModel
+Imports System.Reflection
+Imports Depence_2
+Imports V3D
+Imports V3D.Objects
+Imports Xunit
+
+' The screens that show and edit the project's data through the grids, trees, property grids,
+' boxes and faders of the control libraries, each used as a user would in an open session.
+Public Class EditingTests
+    Implements IDisposable
+
+    Private ReadOnly main As frmMain
+
+    Public Sub New()
+        main = BehindTheCheck.Start()
+        Assert.True(Core.GUIActionControl.OpenRecentProject(BehindTheCheck.NewProjectFile()))
+        BehindTheCheck.Dialogs.Clear()
+    End Sub
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        BehindTheCheck.Answer = Nothing
+        Core.CloseSession()
+    End Sub
+
+    Private Shared Function Screen(Of T As Form)() As T
+        Return Core.Session.ScreenManager.LoockUpScreenList.OfType(Of T)().Single()
+    End Function
+
+    Private Shared ReadOnly Property Selection As TSelectionManager
+        Get
+            Return Core.Session.Project.SelectionManager
+        End Get
+    End Property
+
+    Private Shared Sub SelectOnly(ByVal o As TNullObject)
+        Selection.Selection_Clear(Nothing, False)
+        Selection.Selection_Add(Nothing, o, True)
+    End Sub
+
+    ''' <summary>Answers the next input box with the text, pressing OK.</summary>
+    Private Shared Sub Type(ByVal text As String)
+        BehindTheCheck.Answer = Function(f)
+                                    Dim box = f.Controls.OfType(Of TextBox)().FirstOrDefault()
+                                    If box Is Nothing Then Return False
+                                    box.Text = text
+                                    f.Controls.OfType(Of Button)().First(Function(b) b.Text = "OK").PerformClick()
+                                    Return True
+                                End Function
+    End Sub
+
+    Private Shared Function AddCube(ByVal name As String) As T3DCube
+        Dim cube = DirectCast(Core.GUIAction3D.AddSceneObject(GetType(T3DCube), True, True), T3DCube)
+        cube.Name = name
+        Return cube
+    End Function
+
+    ''' <summary>A patched fixture whose first channel has a dimmer feature over its whole range.</summary>
+    Private Shared Function DimmedFixture(ByVal address As Integer) As TFixture
+        Dim fixture = ScreenTests.PatchedFixture(address)
+        Dim source = fixture.PatchedMode.DataSources(0)
+        source.Features.Add(New Features.TFeature_Amber(source) With {.IdentifyKey = "Dimmer", .Text = "Dimmer"})
+        Return fixture
+    End Function
+
+    Private Shared Sub Click(ByVal c As Control, ByVal p As Point, Optional ByVal button As MouseButtons = MouseButtons.Left)
+        BehindTheCheck.Invoke(c, "OnMouseDown", New MouseEventArgs(button, 1, p.X, p.Y, 0))
+        BehindTheCheck.Invoke(c, "OnMouseUp", New MouseEventArgs(button, 1, p.X, p.Y, 0))
+    End Sub
+
+    <Fact>
+    Public Sub TheHierarchyListsAnAddedObjectAndRenamesAndSelectsItThere()
+        Dim window = Screen(Of frmScreen_Hierachy)()
+        window.Show()
+        Try
+            Dim tree = BehindTheCheck.Find(Of DevExpress.XtraTreeList.TreeList)(window, "TreeList")
+            Dim first = AddCube("First")
+            Dim cube = AddCube("Stage block")
+            Dim node = tree.FindNodeByKeyID(cube.GUID)
+            Assert.Same(cube, tree.GetDataRecordByNode(node))
+
+            ' The user edits the node's label.
+            BehindTheCheck.Invoke(tree, "OnAfterLabelEdit", New NodeLabelEditEventArgs(node, "Riser"))
+            Assert.Equal("Riser", cube.Name)
+            Assert.Equal("Riser", node.Text)
+
+            ' A click on the other object's row selects it in the project.
+            Dim other = tree.FindNodeByKeyID(first.GUID)
+            Click(tree, New Point(other.Bounds.Left + 2, other.Bounds.Top + 2))
+            Assert.Same(first, Selection.SelectedObjects.Values.Single())
+        Finally
+            window.Hide()
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub TheObjectSettingsShowTheSelectedObjectAndAChangedValueReachesIt()
+        Dim window = Screen(Of frmScreen_ObjectSettings)()
+        Dim cube = AddCube("Stage block")
+        SelectOnly(cube)
+        Dim grid = window.Controls.Find("SnPropertyGrid1", True).Cast(Of SNPropertyGrid)().Single().Grid
+        Assert.Same(cube, grid.SelectedObject)
+
+        ' The user types a new name into the grid's Name row.
+        Dim inner = grid.Controls.OfType(Of PropertyGrid)().Single()
+        Dim row = inner.SelectedObject
+        Dim nameProperty = TypeDescriptor.GetProperties(row)("Name")
+        Assert.Equal("Stage block", nameProperty.GetValue(row))
+        nameProperty.SetValue(row, "Riser")
+        Assert.Equal("Riser", cube.Name)
+    End Sub
+
+    <Fact>
+    Public Sub TheFixtureManagerListsTheFixturesAndAnEditedPositionReachesTheFixture()
+        Dim window = Screen(Of frmScreen_FixtureManager)()
+        window.Show()
+        Try
+            Dim fixtures = {ScreenTests.PatchedFixture(1), ScreenTests.PatchedFixture(5)}
+            window.ShowAllFixturesToolStripMenuItem.PerformClick()
+
+            Dim grid = window.DataGrid
+            Assert.Equal(2, grid.Rows.Count)
+            Dim column = grid.Columns.Cast(Of DataGridViewColumn)().Single(Function(c) c.DataPropertyName = "UserPosition")
+            grid.CurrentCell = grid.Rows(1).Cells(column.Index)
+            Assert.True(grid.BeginEdit(True))
+            grid.EditingControl.Text = "Truss 2"
+            Assert.True(grid.EndEdit())
+            Assert.Equal("Truss 2", fixtures(1).UserPosition)
+        Finally
+            window.Hide()
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub TheTransformationScreenMovesTheSelectedObject()
+        Dim window = Screen(Of frmScreen_Transformation)()
+        window.Show()
+        Try
+            Dim cube = AddCube("Stage block")
+            SelectOnly(cube)
+            Dim box = BehindTheCheck.Find(Of DControls.MeasureTextbox)(window, "tbPosX")
+            Assert.Equal("0", box.Text)
+            box.Text = "250"
+            BehindTheCheck.Find(Of Button)(window, "btnApply").PerformClick()
+            Assert.Equal(250.0F, cube.Position.X)
+        Finally
+            window.Hide()
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub TheSelectionGroupsScreenMakesAGroupFromTheSelectedFixtures()
+        Dim window = Screen(Of frmScreen_SelectionGroups)()
+        window.Show()
+        Try
+            Dim fixtures = {ScreenTests.PatchedFixture(1), ScreenTests.PatchedFixture(5)}
+            Selection.Selection_Clear(Nothing, False)
+            Selection.Selection_Add(Nothing, fixtures.ToList(), True)
+            Type("Front wash")
+            window.btnGroupSelected.PerformClick()
+            Dim group = Core.Session.Project.SelectionGroups.OfType(Of TSelectionGroup)().Single()
+            Assert.Equal("Front wash", group.Name)
+            Assert.Contains(window.TreeList.GetNodeList(), Function(n) window.TreeList.GetDataRecordByNode(n) Is group)
+        Finally
+            window.Hide()
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub AValueSetWithTheProgrammersFaderShowsInTheDMXOutput()
+        Dim programmer = Screen(Of frmScreen_Programmer)()
+        programmer.Show()
+        Dim output = Screen(Of frmScreen_DMXOutput)()
+        output.Show()
+        Try
+            Dim fixture = DimmedFixture(1)
+            Dim source = fixture.PatchedMode.DataSources(0)
+            SelectOnly(fixture)
+
+            ' The user picks the dimmer column in the programmer's grid.
+            Dim columnChosen = programmer.GetType().GetMethods(BindingFlags.Instance Or BindingFlags.NonPublic).Single(Function(m) m.Name = "Event_ColumnSelectionChanged" AndAlso m.GetParameters().Length = 3)
+            columnChosen.Invoke(programmer, {programmer.ProgrammerGrid1, New List(Of TSource_DMX) From {source}, source.Features.ToList()})
+
+            ' ... and pushes the fader up by half its height.
+            Dim fader = BehindTheCheck.Find(Of DControls.VerticalEndlesMultiValueFader)(programmer, "VF1")
+            Dim h = fader.Height
+            Console.WriteLine("DEBUG h=" & h & " values=" & fader.Values.Count & " count=" & programmer.Controls.Find("VF1", True).Length & " feat=" & String.Join(",", BehindTheCheck.Find(Of DControls.SNButtonGroupVertical)(programmer, "BGV1").Items.Select(Function(i) i.Text)) & " sel=" & BehindTheCheck.Find(Of DControls.SNButtonGroupVertical)(programmer, "BGV1").SelectedIndex)
+            BehindTheCheck.Invoke(fader, "OnMouseDown", New MouseEventArgs(MouseButtons.Left, 1, 5, h - 1, 0))
+            BehindTheCheck.Invoke(fader, "OnMouseMove", New MouseEventArgs(MouseButtons.Left, 0, 5, h - 1 - h \ 2, 0))
+            BehindTheCheck.Invoke(fader, "OnMouseUp", New MouseEventArgs(MouseButtons.Left, 1, 5, h - 1 - h \ 2, 0))
+            Assert.InRange(CInt(DMX_Buffer.GetDMXOutput_ByChannel_Buffer4(0)), 125, 130)
+
+            ' The DMX output shows it: a double click on channel 1 offers its value for editing.
+            Dim grid = BehindTheCheck.Find(Of DMXOutputGrid)(output, "DmxOutputGrid1")
+            grid.Size = New Size(48 * 10 + 30, 32 * 10)
+            BehindTheCheck.Invoke(grid, "OnMouseMove", New MouseEventArgs(MouseButtons.None, 0, 20, 12, 0))
+            Using picture As New Bitmap(grid.Width, grid.Height)
+                grid.DrawToBitmap(picture, New Rectangle(Point.Empty, grid.Size))
+            End Using
+            Dim shown As String = Nothing
+            BehindTheCheck.Answer = Function(f)
+                                        Dim box = f.Controls.OfType(Of TextBox)().FirstOrDefault()
+                                        If box Is Nothing Then Return False
+                                        shown = box.Text
+                                        f.DialogResult = DialogResult.Cancel
+                                        Return True
+                                    End Function
+            BehindTheCheck.Invoke(grid, "OnMouseDoubleClick", New MouseEventArgs(MouseButtons.Left, 2, 20, 12, 0))
+            Assert.Equal(CStr(DMX_Buffer.GetDMXOutput_ByChannel_Buffer4(0)), shown)
+        Finally
+            output.Hide()
+            programmer.Hide()
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub TheChannelPatchDialogEditsAChannelsHomeValue()
+        Dim fixture = DimmedFixture(1)
+        SelectOnly(fixture)
+        BehindTheCheck.Answer = Function(f)
+                                    If Not TypeOf f Is frmChannelPatch Then Return False
+                                    Dim list = BehindTheCheck.Find(Of ListBox)(f, "ListBox1")
+                                    Console.WriteLine("DEBUG items=" & list.Items.Count & " post=" & Selection.PostSelectedFixtures.Count)
+                                    list.SelectedIndex = 0
+                                    Dim home = BehindTheCheck.Find(Of TextBox)(f, "txtHome")
+                                    home.Focus()
+                                    home.Text = "128"
+                                    BehindTheCheck.Find(Of TextBox)(f, "txtBlackOut").Focus()
+                                    BehindTheCheck.Find(Of Button)(f, "btnClose").PerformClick()
+                                    Return True
+                                End Function
+        Core.GUIActionControl.ShowChannelSettings(main)
+        Assert.Empty(BehindTheCheck.Dialogs)
+        Assert.Equal(128, fixture.PatchedMode.DataSources(0).Function.DMXHomeValue)
+    End Sub
+
+End Class
