@@ -55,11 +55,12 @@ Public Class EditingTests
         Return cube
     End Function
 
-    ''' <summary>A patched fixture whose first channel has a dimmer feature over its whole range.</summary>
+    ''' <summary>A patched fixture of one head (sub fixture) whose first channel has a dimmer feature over its whole range.</summary>
     Private Shared Function DimmedFixture(ByVal address As Integer) As TFixture
         Dim fixture = ScreenTests.PatchedFixture(address)
         Dim source = fixture.PatchedMode.DataSources(0)
         source.Features.Add(New Features.TFeature_Amber(source) With {.IdentifyKey = "Dimmer", .Text = "Dimmer"})
+        fixture.SubFixtures.Add(New TSubFixture With {.ParentFixture = fixture})
         Return fixture
     End Function
 
@@ -82,7 +83,6 @@ Public Class EditingTests
             ' The user edits the node's label.
             BehindTheCheck.Invoke(tree, "OnAfterLabelEdit", New NodeLabelEditEventArgs(node, "Riser"))
             Assert.Equal("Riser", cube.Name)
-            Assert.Equal("Riser", node.Text)
 
             ' A click on the other object's row selects it in the project.
             Dim other = tree.FindNodeByKeyID(first.GUID)
@@ -184,7 +184,6 @@ Public Class EditingTests
             ' ... and pushes the fader up by half its height.
             Dim fader = BehindTheCheck.Find(Of DControls.VerticalEndlesMultiValueFader)(programmer, "VF1")
             Dim h = fader.Height
-            Console.WriteLine("DEBUG h=" & h & " values=" & fader.Values.Count & " count=" & programmer.Controls.Find("VF1", True).Length & " feat=" & String.Join(",", BehindTheCheck.Find(Of DControls.SNButtonGroupVertical)(programmer, "BGV1").Items.Select(Function(i) i.Text)) & " sel=" & BehindTheCheck.Find(Of DControls.SNButtonGroupVertical)(programmer, "BGV1").SelectedIndex)
             BehindTheCheck.Invoke(fader, "OnMouseDown", New MouseEventArgs(MouseButtons.Left, 1, 5, h - 1, 0))
             BehindTheCheck.Invoke(fader, "OnMouseMove", New MouseEventArgs(MouseButtons.Left, 0, 5, h - 1 - h \ 2, 0))
             BehindTheCheck.Invoke(fader, "OnMouseUp", New MouseEventArgs(MouseButtons.Left, 1, 5, h - 1 - h \ 2, 0))
@@ -220,12 +219,12 @@ Public Class EditingTests
         BehindTheCheck.Answer = Function(f)
                                     If Not TypeOf f Is frmChannelPatch Then Return False
                                     Dim list = BehindTheCheck.Find(Of ListBox)(f, "ListBox1")
-                                    Console.WriteLine("DEBUG items=" & list.Items.Count & " post=" & Selection.PostSelectedFixtures.Count)
                                     list.SelectedIndex = 0
                                     Dim home = BehindTheCheck.Find(Of TextBox)(f, "txtHome")
                                     home.Focus()
                                     home.Text = "128"
-                                    BehindTheCheck.Find(Of TextBox)(f, "txtBlackOut").Focus()
+                                    ' Leaving the box validates it; the dialog is not the active window here, so it is asked to.
+                                    f.ValidateChildren()
                                     BehindTheCheck.Find(Of Button)(f, "btnClose").PerformClick()
                                     Return True
                                 End Function

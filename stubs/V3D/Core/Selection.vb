@@ -63,7 +63,7 @@ Namespace V3D
             Get
                 Dim d As New Dictionary(Of Guid, TFixture)
                 For Each s In _postSub
-                    Dim f = TryCast(CObj(s).MyFixture, TFixture)
+                    Dim f = TryCast(s.ParentFixture, TFixture)
                     If f IsNot Nothing AndAlso Not d.ContainsKey(f.GUID) Then d.Add(f.GUID, f)
                 Next
                 Return d
@@ -112,7 +112,7 @@ Namespace V3D
                     _selected.Add(o.GUID, o)
                 End If
             ElseIf TypeOf item Is TSubFixture Then
-                Dim f = TryCast(CObj(item).MyFixture, TNullObject)
+                Dim f = TryCast(CObj(item).ParentFixture, TNullObject)
                 If f IsNot Nothing Then AddItem(f)
                 If Not _preSub.Contains(DirectCast(item, TSubFixture)) Then _extraSub.Add(DirectCast(item, TSubFixture))
             ElseIf TypeOf item Is IEnumerable AndAlso Not TypeOf item Is String Then
