@@ -63,7 +63,7 @@ Namespace V3D
             Get
                 Dim d As New Dictionary(Of Guid, TFixture)
                 For Each s In _postSub
-                    Dim f = s.ParentFixture
+                    Dim f = TryCast(s.ParentFixture, TFixture)
                     If f IsNot Nothing AndAlso Not d.ContainsKey(f.GUID) Then d.Add(f.GUID, f)
                 Next
                 Return d
@@ -112,7 +112,7 @@ Namespace V3D
                     _selected.Add(o.GUID, o)
                 End If
             ElseIf TypeOf item Is TSubFixture Then
-                Dim f = DirectCast(item, TSubFixture).ParentFixture
+                Dim f = TryCast(CObj(item).ParentFixture, TNullObject)
                 If f IsNot Nothing Then AddItem(f)
                 If Not _preSub.Contains(DirectCast(item, TSubFixture)) Then _extraSub.Add(DirectCast(item, TSubFixture))
             ElseIf TypeOf item Is IEnumerable AndAlso Not TypeOf item Is String Then
@@ -216,6 +216,8 @@ Namespace V3D
         Public Function CreatePanorama(ByVal type As Object, ByVal wings As Integer, ByVal blocks As Integer, ByVal count As Integer, ByVal fromStart As Boolean, ByVal invert As Boolean) As List(Of Single)
             Dim result As New List(Of Single)
             If count <= 0 Then Return result
+            ' Without a fan (Mono) every fixture moves by the full amount.
+            If PanoramaTypes.Mono.Equals(type) Then Return Enumerable.Repeat(1.0F, count).ToList()
             Dim blockSize = CInt(Math.Ceiling(count / Math.Max(1, blocks)))
             Dim wingSize = CInt(Math.Ceiling(blockSize / Math.Max(1, wings)))
             For i = 0 To count - 1
