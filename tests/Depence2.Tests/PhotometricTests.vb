@@ -1,0 +1,43 @@
+Imports System.IO
+Imports Depence_2
+Imports V3D.Objects
+Imports Xunit
+
+' A light's photometric curve, imported from an IES file in the photometric dialog.
+Public Class PhotometricTests
+
+    <Fact>
+    Public Sub AnIESFileGivesTheLightsCurveItsPeakAndFieldAngle()
+        BehindTheCheck.Start()
+        Assert.True(Core.GUIActionControl.OpenRecentProject(BehindTheCheck.NewProjectFile()))
+        Dim light As TLight = Core.GUIAction3D.AddSceneObject(GetType(V3D.TOmniLight), True, True)
+        Dim file As String = Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "Data", "IES", "spot.ies")
+        Using dlg As New frmPhotometricDialog
+            dlg.Init(New List(Of TLight) From {light})
+            dlg.Show()
+            dlg.btnAdd.PerformClick()
+            BehindTheCheck.Answer = Function(f) PickFile(f, file)
+            dlg.Button1.PerformClick()
+            BehindTheCheck.Answer = Nothing
+        End Using
+        Dim curve = light.Photometric.Entries.Last()
+        ' The peak is 1000 cd; the widest angle still above 1 % of it is 30°, so the cone is 60°.
+        Assert.Equal(1000.0F, curve.PeakCandela)
+        Assert.Equal(60.0F, curve.MaxFieldAngle)
+        Assert.Equal(1.0F, curve.CandelaValues(0), 3)
+        Core.CloseSession()
+    End Sub
+
+    Private Shared Function PickFile(ByVal f As Form, ByVal name As String) As Boolean
+        Dim box = AllControls(f).OfType(Of ComboBox)().FirstOrDefault(Function(c) c.DropDownStyle = ComboBoxStyle.DropDown)
+        If box Is Nothing Then Return False
+        box.Text = name
+        AllControls(f).OfType(Of Button)().First(Function(b) b.Text.Replace("&", "") = "Open").PerformClick()
+        Return True
+    End Function
+
+    Private Shared Function AllControls(ByVal c As Control) As IEnumerable(Of Control)
+        Return c.Controls.Cast(Of Control)().SelectMany(Function(x) {x}.Concat(AllControls(x)))
+    End Function
+
+End Class
