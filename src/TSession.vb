@@ -171,6 +171,7 @@ Public Class TSession
         Else
             ' Project nicht gefunden, neu anlegen
             NewProject()
+            LoadAllShowFiles(projectFile.Directory)
 
             ' A missing project file gets a fresh project that is saved at once, so the archive
             ' exists on disk from the start.

@@ -29,6 +29,7 @@ Partial Public Class ctrPalettenView
         AddHandler programmerTools.PaletteButtonFolderMoved, AddressOf PaletteButtonFolderMoved
         AddHandler programmerTools.PaletteButtonAdded, AddressOf PaletteButtonAdded
         AddHandler programmerTools.PaletteButtonRemoved, AddressOf PaletteButtonRemoved
+        AddHandler TEvent.AfterLoadProject, Sub(p) If Core.Session.Project.CurrentChoreographer IsNot Nothing Then ReloadTree()
         stateImageList = New ImageList
         stateImageList.ImageSize = New Size(16, 16)
         stateImageList.ColorDepth = ColorDepth.Depth32Bit
