@@ -398,7 +398,7 @@ Partial Public Class frmDatabaseManagement
             End If
         Next
 
-        Dim dlgState As New dlgGetItemFromComboBox
+        Dim dlgState As New frmTool_GetFromCombo
         If dlgState.ShowDialog(Me, "Select new State", EditStateCaptions.ToArray(), , primaryState) = Windows.Forms.DialogResult.OK Then
             Dim selectedStateCaption As String = CStr(dlgState.ComboBox1.SelectedItem)
             If selectedStateCaption = "" Then

@@ -513,7 +513,7 @@ Public Class DialogTests
                                          End Sub)
             BehindTheCheck.Invoke(window, "btnVisibility_Click", Nothing, EventArgs.Empty)
             SelectFirstAsset(window)
-            Fill(Of dlgGetItemFromComboBox)(Sub(f)
+            Fill(Of frmTool_GetFromCombo)(Sub(f)
                                                 f.ComboBox1.SelectedItem = "Released"
                                                 Click(f, "btnOK")
                                             End Sub)
