@@ -193,9 +193,9 @@ Public Class DialogTests
     End Sub
 
     ''' <summary>Types the file name into a save file dialog and presses Save.</summary>
-    Private Shared Function SaveAs(ByVal f As Form, ByVal file As String) As Boolean
+    Private Shared Function SaveAs(ByVal f As Form, ByVal file As String, Optional ByVal button As String = "Save") As Boolean
         Dim name = AllControls(f).OfType(Of ComboBox)().FirstOrDefault(Function(c) c.DropDownStyle = ComboBoxStyle.DropDown)
-        Dim save = AllControls(f).OfType(Of Button)().FirstOrDefault(Function(b) b.Text.Replace("&", "") = "Save")
+        Dim save = AllControls(f).OfType(Of Button)().FirstOrDefault(Function(b) b.Text.Replace("&", "") = button)
         If name Is Nothing OrElse save Is Nothing Then Return False
         name.Text = file
         save.PerformClick()
@@ -525,6 +525,210 @@ Public Class DialogTests
         Assert.Equal("Released", CStr(row("EditStateName")))
         Assert.Empty(BehindTheCheck.Dialogs)
     End Sub
+
+    Private Shared Function StartPage() As frmProjectBrowser
+        Dim main = BehindTheCheck.Start()
+        Core.CloseSession()
+        BehindTheCheck.Invoke(main, "InitBrowser")
+        Return main.DockPanel1.Contents.OfType(Of frmProjectBrowser)().Single(Function(b) Not b.IsDisposed)
+    End Function
+
+    <Fact>
+    Public Sub TheStartPagesNewButtonCreatesTheProjectInTheChosenFolder()
+        Dim location As String = Path.GetDirectoryName(BehindTheCheck.NewProjectFile().FullName)
+        Dim page = StartPage()
+        Dim before As Boolean = Globals.GlobalSettings.setting_Globals.CreateProjectFolderOnFirstSave
+        Globals.GlobalSettings.setting_Globals.CreateProjectFolderOnFirstSave = False
+        Try
+            Fill(Of frmNewProject)(Sub(f)
+                                       BehindTheCheck.Find(Of TextBox)(f, "txtLocation").Text = location
+                                       BehindTheCheck.Find(Of TextBox)(f, "txtName").Text = "Hall"
+                                       Click(f, "btnOK")
+                                   End Sub)
+            Click(page, "btnNewProject")
+            BehindTheCheck.Answer = Nothing
+        Finally
+            Globals.GlobalSettings.setting_Globals.CreateProjectFolderOnFirstSave = before
+        End Try
+        Application.DoEvents()
+        Assert.NotNull(Core.Session.Project)
+        Assert.Equal("Hall.depence", Core.CurrentProjectFileTitle)
+        Assert.True(Directory.Exists(Path.Combine(location, "Hall")))
+        Assert.False(page.Visible)
+        Assert.Empty(BehindTheCheck.Dialogs)
+        Core.CloseSession()
+    End Sub
+
+    <Fact>
+    Public Sub TheStartPagesOpenButtonOpensThePickedProject()
+        Dim file = BehindTheCheck.NewProjectFile()
+        Assert.True(Core.GUIActionControl.OpenRecentProject(file))
+        Core.GUIAction3D.AddSceneObject(GetType(V3D.Objects.T3DCube), True, True).Name = "Podium"
+        Assert.True(Core.GUIActionControl.SaveProject())
+        Dim page = StartPage()
+        BehindTheCheck.Answer = Function(f) SaveAs(f, file.FullName, "Open")
+        Click(page, "btnOpenProject")
+        BehindTheCheck.Answer = Nothing
+        Assert.Contains(Core.Session.Project.AllObjects, Function(o) o.Name = "Podium")
+        Assert.Empty(BehindTheCheck.Dialogs)
+        Core.CloseSession()
+    End Sub
+
+    <Fact>
+    Public Sub AboutsCopyrightNotesNameTheComponents()
+        Dim notes As String = Nothing
+        BehindTheCheck.Answer = Function(f)
+                                    If TypeOf f Is dlgCopyright Then
+                                        notes = DirectCast(f, dlgCopyright).TextBox1.Text
+                                        f.DialogResult = DialogResult.OK
+                                        Return True
+                                    End If
+                                    If Not TypeOf f Is dlgAbout Then Return False
+                                    ' The about box stays open under the notes: answered once.
+                                    If notes IsNot Nothing Then Return True
+                                    notes = ""
+                                    BehindTheCheck.Invoke(f, "lbCopyrightNotes_Click", Nothing, EventArgs.Empty)
+                                    f.DialogResult = DialogResult.OK
+                                    Return True
+                                End Function
+        BehindTheCheck.Invoke(BehindTheCheck.Start(), "AboutToolStripMenuItem_Click", Nothing, EventArgs.Empty)
+        BehindTheCheck.Answer = Nothing
+        Assert.Contains("DockPanel Suite", notes)
+        Assert.Contains("Json.NET", notes)
+        Assert.Empty(BehindTheCheck.Dialogs)
+    End Sub
+
+    <Fact>
+    Public Sub TheFixtureUpdateListsTheProjectsFixturesAndReportsTheChangedPatch()
+        Assert.True(Core.GUIActionControl.OpenRecentProject(BehindTheCheck.NewProjectFile()))
+        ScreenTests.PatchedFixture(1).Name = "Wash 1"
+        ScreenTests.PatchedFixture(9).Name = "Wash 2"
+        Dim listed As String() = Nothing
+        Dim reported As Object = Nothing
+        Dim changed As TEvent.DoPatchWasChangedEventHandler = Sub(sender) reported = sender
+        AddHandler TEvent.DoPatchWasChanged, changed
+        Try
+            Fill(Of frmUpdateFixturesFromLibrary)(Sub(f)
+                                                      listed = f.CheckedListBox1.CheckedItems.Cast(Of V3D.Objects.TFixture)().Select(Function(x) x.Name).ToArray()
+                                                      Click(f, "btnUpdate")
+                                                  End Sub)
+            BehindTheCheck.Invoke(BehindTheCheck.Start(), "FixtureProjectUpdateToolStripMenuItem_Click", Nothing, EventArgs.Empty)
+            BehindTheCheck.Answer = Nothing
+        Finally
+            RemoveHandler TEvent.DoPatchWasChanged, changed
+        End Try
+        Assert.Equal({"Wash 1", "Wash 2"}, listed.OrderBy(Function(n) n))
+        Assert.IsType(Of frmUpdateFixturesFromLibrary)(reported)
+        Assert.Empty(BehindTheCheck.Dialogs)
+        Core.CloseSession()
+    End Sub
+
+    <Fact>
+    Public Sub TheDmxOutputWindowDrawsABarAsHighAsTheChannelsValue()
+        Dim main = BehindTheCheck.Start()
+        DMX_Buffer.Write_DMXFromFixBuilder(0, 512 + 255, 255)
+        DMX_Buffer.Write_DMXFromFixBuilder(0, 512 + 100, 128)
+        Try
+            BehindTheCheck.Invoke(main, "DMXChannelDebugToolStripMenuItem1_Click", Nothing, EventArgs.Empty)
+            Using window = Application.OpenForms.OfType(Of frmGraphicDMXOut)().Single()
+                window.nudUniverse.Value = 2
+                Dim box = window.PictureBox1
+                box.Dock = DockStyle.None
+                box.Size = New Size(512, 100)
+                Using picture As New Bitmap(512, 100)
+                    box.DrawToBitmap(picture, New Rectangle(0, 0, 512, 100))
+                    ' Channel 256 of universe 2 at full: a bar over the whole height; channel 101 at half.
+                    Assert.Equal(Color.Orange.ToArgb(), picture.GetPixel(255, 1).ToArgb())
+                    Assert.Equal(Color.Orange.ToArgb(), picture.GetPixel(100, 60).ToArgb())
+                    Assert.NotEqual(Color.Orange.ToArgb(), picture.GetPixel(100, 40).ToArgb())
+                    Assert.NotEqual(Color.Orange.ToArgb(), picture.GetPixel(300, 99).ToArgb())
+                End Using
+            End Using
+        Finally
+            DMX_Buffer.Write_DMXFromFixBuilder(0, 512 + 255, 0)
+            DMX_Buffer.Write_DMXFromFixBuilder(0, 512 + 100, 0)
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub TheLedEditorEditsTheSelectedLight()
+        Dim main = BehindTheCheck.Start()
+        Assert.True(Core.GUIActionControl.OpenRecentProject(BehindTheCheck.NewProjectFile()))
+        Dim light As V3D.Objects.TLight = Core.GUIAction3D.AddSceneObject(GetType(V3D.TOmniLight), True, True)
+        light.Name = "Strip"
+        Core.Session.Project.SelectionManager.Selection_Clear(Nothing, False)
+        Core.Session.Project.SelectionManager.Selection_Add(Nothing, New List(Of V3D.Objects.TNullObject) From {light}, False)
+        main.btnLEDEditor.PerformClick()
+        Using editor = Application.OpenForms.OfType(Of frmLEDEditor)().Single()
+            Assert.EndsWith(" - Strip", editor.Text)
+            Dim grid = BehindTheCheck.Find(Of PropertyGrid)(editor, "PropertyGrid1")
+            Assert.Same(light, grid.SelectedObject)
+            System.ComponentModel.TypeDescriptor.GetProperties(grid.SelectedObject)("Enabled").SetValue(grid.SelectedObject, False)
+            Assert.False(light.Enabled)
+            Click(editor, "btnClose")
+        End Using
+        Assert.Empty(BehindTheCheck.Dialogs)
+        Core.CloseSession()
+    End Sub
+
+    <Fact>
+    Public Sub TheSpaceMouseWindowSaysNoneWasFound()
+        BehindTheCheck.Invoke(BehindTheCheck.Start(), "DConnexionToolStripMenuItem_Click", Nothing, EventArgs.Empty)
+        Using window = Application.OpenForms.OfType(Of dlgSpaceMouse)().Single()
+            Assert.StartsWith("No 3Dconnexion SpaceMouse was found.", window.Label1.Text)
+            Click(window, "btnClose")
+            Assert.False(window.Visible)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub TheMidiMonitorOpensEmptyWithoutADevice()
+        BehindTheCheck.Invoke(BehindTheCheck.Start(), "MIDIMonitorToolStripMenuItem_Click", Nothing, EventArgs.Empty)
+        Using window = Application.OpenForms.OfType(Of frmTool_MidiMonitor)().Single()
+            Assert.True(window.Visible)
+            Application.DoEvents()
+            Assert.Empty(window.lbMessages.Items)
+            window.Close()
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub TheWaitingServiceShowsTheProgressAndClosesIt()
+        Rentelin.Shared.TCommand.CurrentProgress = "Loading textures"
+        Rentelin.Shared.TCommand.CurrentProgressPercent = 40
+        Dim shown As String = Nothing
+        Dim percent As Integer
+        Try
+            Dim dlg = WaitFor(Function() Application.OpenForms.OfType(Of dlgProgressDialog)().FirstOrDefault())
+            Assert.NotNull(dlg)
+            Dim label As Func(Of String) = Function() CStr(dlg.Invoke(New Func(Of String)(Function() dlg.Label1.Text)))
+            shown = WaitFor(Function() If(label() = "Loading textures", label(), Nothing))
+            percent = CInt(dlg.Invoke(New Func(Of Integer)(Function() dlg.ProgressBar1.Value)))
+        Finally
+            Rentelin.Shared.TCommand.CurrentProgressPercent = -1
+            Rentelin.Shared.TCommand.CurrentProgress = ""
+        End Try
+        Assert.Equal("Loading textures", shown)
+        Assert.Equal(40, percent)
+        ' Once the work is done and the interface answers again, the window goes.
+        Assert.Equal("closed", WaitFor(Function() If(Application.OpenForms.OfType(Of dlgProgressDialog)().Any(), Nothing, "closed")))
+    End Sub
+
+    ''' <summary>Runs the message loop until found gives something (up to 10 s); hands it back, or Nothing.</summary>
+    Private Shared Function WaitFor(Of T As Class)(ByVal found As Func(Of T)) As T
+        Dim until = Now.AddSeconds(10)
+        While Now < until
+            Dim result As T = Nothing
+            Try
+                result = found()
+            Catch ex As InvalidOperationException
+            End Try
+            If result IsNot Nothing Then Return result
+            Application.DoEvents()
+            Threading.Thread.Sleep(20)
+        End While
+        Return Nothing
+    End Function
 
     Private Shared Function CloseIt(ByVal f As Form) As Boolean
         f.DialogResult = DialogResult.OK
