@@ -537,6 +537,7 @@ Public Class DialogTests
     Public Sub TheStartPagesNewButtonCreatesTheProjectInTheChosenFolder()
         Dim location As String = Path.GetDirectoryName(BehindTheCheck.NewProjectFile().FullName)
         Dim page = StartPage()
+        Assert.False(page.DockHandler.IsHidden)
         Dim before As Boolean = Globals.GlobalSettings.setting_Globals.CreateProjectFolderOnFirstSave
         Globals.GlobalSettings.setting_Globals.CreateProjectFolderOnFirstSave = False
         Try
@@ -545,7 +546,7 @@ Public Class DialogTests
                                        BehindTheCheck.Find(Of TextBox)(f, "txtName").Text = "Hall"
                                        Click(f, "btnOK")
                                    End Sub)
-            Click(page, "btnNewProject")
+            BehindTheCheck.Invoke(page, "btnNewProject_Click", Nothing, EventArgs.Empty)
             BehindTheCheck.Answer = Nothing
         Finally
             Globals.GlobalSettings.setting_Globals.CreateProjectFolderOnFirstSave = before
@@ -554,7 +555,7 @@ Public Class DialogTests
         Assert.NotNull(Core.Session.Project)
         Assert.Equal("Hall.depence", Core.CurrentProjectFileTitle)
         Assert.True(Directory.Exists(Path.Combine(location, "Hall")))
-        Assert.False(page.Visible)
+        Assert.True(page.DockHandler.IsHidden)
         Assert.Empty(BehindTheCheck.Dialogs)
         Core.CloseSession()
     End Sub
@@ -567,9 +568,11 @@ Public Class DialogTests
         Assert.True(Core.GUIActionControl.SaveProject())
         Dim page = StartPage()
         BehindTheCheck.Answer = Function(f) SaveAs(f, file.FullName, "Open")
-        Click(page, "btnOpenProject")
+        BehindTheCheck.Invoke(page, "btnOpenProject_Click", Nothing, EventArgs.Empty)
         BehindTheCheck.Answer = Nothing
         Assert.Contains(Core.Session.Project.AllObjects, Function(o) o.Name = "Podium")
+        Application.DoEvents()
+        Assert.True(page.DockHandler.IsHidden)
         Assert.Empty(BehindTheCheck.Dialogs)
         Core.CloseSession()
     End Sub
