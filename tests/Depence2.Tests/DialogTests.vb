@@ -733,6 +733,104 @@ Public Class DialogTests
         Return Nothing
     End Function
 
+    Private Shared Function AssetDatabase() As DBEngine
+        Return New DBEngine With {.ConnectionString = "Server=localhost;Port=3306;User ID=assetlib;Password=assetlib;Database=assetlib"}
+    End Function
+
+    <Fact>
+    Public Sub TheAssetEntryEditorSavesTheEditedEntry()
+        Dim db = AssetDatabase()
+        Dim asset As String = Guid.NewGuid.ToString
+        Using window = AssetLibraryWith(db, Guid.NewGuid.ToString, asset)
+            Fill(Of frmEditSingleAssetEntry)(Sub(f)
+                                                 Assert.Equal("Spot", f.txtName.Text)
+                                                 f.txtName.Text = "Profile Spot"
+                                                 f.txtTags.Text = "beam;zoom"
+                                                 f.nudPriority.Value = 3
+                                                 f.cbState.SelectedItem = "Released"
+                                                 Click(f, "btnOK")
+                                             End Sub)
+            BehindTheCheck.Invoke(window, "btnEditAsset_Click", Nothing, EventArgs.Empty)
+            BehindTheCheck.Answer = Nothing
+        End Using
+        Dim saved = DataBaseAction.LoadAsset(db, asset)
+        Assert.Equal("Profile Spot", saved.AssetName)
+        Assert.Equal("beam;zoom", saved.TAGS)
+        Assert.Equal(3, saved.PriorityLevel)
+        Assert.Equal("Released", CStr(DataBaseAction.ReadAssetTableFromCategory(db, saved.CategoryGUID).Rows(0)("EditStateName")))
+        Assert.Empty(BehindTheCheck.Dialogs)
+    End Sub
+
+    <Fact>
+    Public Sub TheAssetHistoryListsTheAssetsEventsWithTheirUser()
+        Dim db = AssetDatabase()
+        Dim asset As String = Guid.NewGuid.ToString
+        Dim rows As String() = Nothing
+        Using window = AssetLibraryWith(db, Guid.NewGuid.ToString, asset)
+            DataBaseAction.AddHistoryEntry(db, asset, New THistoryEvent With {.GUID = Guid.NewGuid.ToString, .EventDate = Date.Now, .UserItent = Core.AssetBuilderUser.GUID, .LibraryGUID = asset, .EventType = HistoryEventType.pEdited, .Description = "New gobo wheel"})
+            Fill(Of frmAssetHistory)(Sub(f)
+                                         rows = f.dgvHistory.Rows.Cast(Of DataGridViewRow)().Where(Function(r) Not r.IsNewRow).Select(Function(r) String.Join(" ", {1, 2, 3}.Select(Function(i) Convert.ToString(r.Cells(i).Value)))).ToArray()
+                                         Click(f, "btnClose")
+                                     End Sub)
+            BehindTheCheck.Invoke(window, "btnHistory_Click", Nothing, EventArgs.Empty)
+            BehindTheCheck.Answer = Nothing
+        End Using
+        Assert.Equal({"Edited Builder New gobo wheel"}, rows)
+        Assert.Empty(BehindTheCheck.Dialogs)
+    End Sub
+
+    <Fact>
+    Public Sub TheCategoryLevelGoesToTheCategory()
+        Dim db = AssetDatabase()
+        Dim category As String = Guid.NewGuid.ToString
+        Using window = AssetLibraryWith(db, category, Guid.NewGuid.ToString)
+            Fill(Of dlgCategoryLevel)(Sub(f)
+                                          f.cbModules.SelectedItem = Globals.Modules.Terrains
+                                          Click(f, "btnOK")
+                                      End Sub)
+            BehindTheCheck.Invoke(window, "SetCategoryLevelRecursive_Click", Nothing, EventArgs.Empty)
+            BehindTheCheck.Answer = Nothing
+        End Using
+        Assert.Equal(CInt(Globals.Modules.Terrains), DataBaseAction.GetCategoryLevel(db, category))
+        Assert.Empty(BehindTheCheck.Dialogs)
+    End Sub
+
+    <Fact>
+    Public Sub TheCarallonImportAsksAgainWhenTheFixtureFolderIsMissing()
+        Dim db = AssetDatabase()
+        Dim missing As String = Path.Combine(Path.GetDirectoryName(BehindTheCheck.NewProjectFile().FullName), "NoFixtures")
+        Dim asked As Integer = 0
+        Dim warned As Boolean = False
+        Dim prefilled As String = Nothing
+        Using window = AssetLibraryWith(db, Guid.NewGuid.ToString, Guid.NewGuid.ToString)
+            BehindTheCheck.Answer = Function(f)
+                                        If TypeOf f Is frmInputCarallonPathes Then
+                                            Dim paths = DirectCast(f, frmInputCarallonPathes)
+                                            asked += 1
+                                            If asked = 1 Then
+                                                paths.txtPathAllFixtures.Text = missing
+                                                paths.txtFileManufacturer.Text = missing & ".xml"
+                                                Click(paths, "btnOK")
+                                            Else
+                                                prefilled = paths.txtPathAllFixtures.Text
+                                                Click(paths, "btnCancel")
+                                            End If
+                                            Return True
+                                        End If
+                                        ' The message that the folder was not found.
+                                        warned = asked = 1
+                                        f.DialogResult = DialogResult.OK
+                                        Return True
+                                    End Function
+            BehindTheCheck.Invoke(window, "btnImportCarFiles_Click", Nothing, EventArgs.Empty)
+            BehindTheCheck.Answer = Nothing
+        End Using
+        Assert.Equal(2, asked)
+        Assert.True(warned)
+        Assert.Equal(missing, prefilled)
+        Assert.Empty(BehindTheCheck.Dialogs)
+    End Sub
+
     Private Shared Function CloseIt(ByVal f As Form) As Boolean
         f.DialogResult = DialogResult.OK
         Return True
