@@ -46,9 +46,15 @@ Public Class dlgImageEditor
         Return ShowDialog(Owner)
     End Function
 
+    ''' <summary>
+    ''' Turns a copy: under Mono a bitmap that was drawn or turned once ignores a later mirror.
+    ''' </summary>
     Private Sub Transform(How As RotateFlipType)
-        Picture.RotateFlip(How)
-        PictureBox1.Image = Picture
+        Dim turned As Bitmap = Picture.Clone(New Rectangle(Point.Empty, Picture.Size), Picture.PixelFormat)
+        turned.RotateFlip(How)
+        PictureBox1.Image = turned
+        Picture.Dispose()
+        Picture = turned
         PictureBox1.Invalidate()
     End Sub
 

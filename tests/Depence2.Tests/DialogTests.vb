@@ -831,6 +831,86 @@ Public Class DialogTests
         Assert.Empty(BehindTheCheck.Dialogs)
     End Sub
 
+    ''' <summary>An object whose texture row uses the property grid's image editor, as the engine's materials do.</summary>
+    Public Class TexturedThing
+        <Globals.UseTextureEditor>
+        Public Property Texture As String = ""
+    End Class
+
+    ''' <summary>The drop-down of a grid row: the user presses the editor's button with the index.</summary>
+    Private Class PressRowButton
+        Implements IServiceProvider, System.Windows.Forms.Design.IWindowsFormsEditorService
+
+        Private ReadOnly index As Integer
+
+        Public Sub New(ByVal index As Integer)
+            Me.index = index
+        End Sub
+
+        Public Function GetService(ByVal serviceType As Type) As Object Implements IServiceProvider.GetService
+            Return Me
+        End Function
+
+        Public Sub DropDownControl(ByVal control As Control) Implements System.Windows.Forms.Design.IWindowsFormsEditorService.DropDownControl
+            AllControls(control).OfType(Of Button)().ElementAt(index).PerformClick()
+        End Sub
+
+        Public Sub CloseDropDown() Implements System.Windows.Forms.Design.IWindowsFormsEditorService.CloseDropDown
+        End Sub
+
+        Public Function ShowDialog(ByVal dialog As Form) As DialogResult Implements System.Windows.Forms.Design.IWindowsFormsEditorService.ShowDialog
+            Return dialog.ShowDialog()
+        End Function
+    End Class
+
+    <Fact>
+    Public Sub TheImageRowsEditorTurnsAndMirrorsTheImageIntoANewFile()
+        Assert.True(Core.GUIActionControl.OpenRecentProject(BehindTheCheck.NewProjectFile()))
+        Dim source As String = Path.Combine(Path.GetDirectoryName(BehindTheCheck.NewProjectFile().FullName), "logo.png")
+        Using picture As New Bitmap(40, 20)
+            picture.SetPixel(0, 0, Color.Red)
+            picture.Save(source, Imaging.ImageFormat.Png)
+        End Using
+        Dim thing As New TexturedThing With {.Texture = source}
+        Using host As New Form, grid As New SNPropertyGrid With {.Dock = DockStyle.Fill}
+            host.Controls.Add(grid)
+            host.Show()
+            grid.Grid.SelectedObject = thing
+            Dim inner = grid.Grid.Controls.OfType(Of PropertyGrid)().Single()
+            Dim root = inner.SelectedGridItem
+            While root.Parent IsNot Nothing
+                root = root.Parent
+            End While
+            Dim row = GridItems(root).First(Function(i) i.Label = "Texture")
+            inner.SelectedGridItem = row
+            BehindTheCheck.Answer = Function(f)
+                                        If TypeOf f Is dlgImageEditor Then
+                                            Click(f, "btnRotateRight")
+                                            Click(f, "btnFlipVertical")
+                                            Click(f, "btnOK")
+                                            Return True
+                                        End If
+                                        Return SaveAs(f, source, "Open")
+                                    End Function
+            Dim editor = DirectCast(row.PropertyDescriptor.GetEditor(GetType(Drawing.Design.UITypeEditor)), Drawing.Design.UITypeEditor)
+            editor.EditValue(Nothing, New PressRowButton(2), source)
+            BehindTheCheck.Answer = Nothing
+        End Using
+        Assert.NotEqual(source, thing.Texture)
+        Using edited As New Bitmap(thing.Texture), original As New Bitmap(source)
+            ' Turned right, the top left corner goes to the top right; mirrored upside down, to the bottom right.
+            Assert.Equal(New Size(20, 40), edited.Size)
+            Assert.Equal(Color.Red.ToArgb(), edited.GetPixel(19, 39).ToArgb())
+            Assert.Equal(Color.Red.ToArgb(), original.GetPixel(0, 0).ToArgb())
+        End Using
+        Assert.Empty(BehindTheCheck.Dialogs)
+        Core.CloseSession()
+    End Sub
+
+    Private Shared Function GridItems(ByVal item As GridItem) As IEnumerable(Of GridItem)
+        Return item.GridItems.Cast(Of GridItem)().SelectMany(Function(x) {x}.Concat(GridItems(x)))
+    End Function
+
     Private Shared Function CloseIt(ByVal f As Form) As Boolean
         f.DialogResult = DialogResult.OK
         Return True
