@@ -695,6 +695,8 @@ Partial Public Class frmDatabaseManagement
         Loop
     End Sub
     Private Sub ImportAndVerifyFixtures(ByVal fixturesFolder As DirectoryInfo, ByVal manufacturersFile As FileInfo)
+        ' Made before the wait window opens, so an importer that cannot start leaves no window open.
+        tcarallonImport_0 = New TCarallonImport(database, fixturesFolder, manufacturersFile)
 
         dlgPleaseWait_0 = New dlgPleaseWait
         dlgPleaseWait_0.lblInfo1.Text = "Import and Verify all Fixtures."
@@ -709,7 +711,6 @@ Partial Public Class frmDatabaseManagement
         dlgPleaseWait_0.Show(Me)
 
         ' StartFixtureImport returns before the import ends; the timer polls its state.
-        tcarallonImport_0 = New TCarallonImport(database, fixturesFolder, manufacturersFile)
         tcarallonImport_0.StartFixtureImport()
 
         ' The timer is enabled only after the importer exists, so a tick never reads a null

@@ -482,7 +482,12 @@ Partial Public Class frmMain
         ' The entered ID is passed on unchecked, including an empty answer.
         Dim whatStillFixtureId As String = AskDepenceMsgDlg("Carallon ID", "", "", False)
         ' Imports into the first fixture, AllFixtures(0), and into the current package info.
-        CarallonImporter.ImportFixture(New Carallon.TImporter(Globals.Folders.Path_Carallon), Session.V3DEngine, whatStillFixtureId, Session.Project.AllFixtures(0), Session.CurrentAssetPackageInfo)
+        Try
+            CarallonImporter.ImportFixture(New Carallon.TImporter(Globals.Folders.Path_Carallon), Session.V3DEngine, whatStillFixtureId, Session.Project.AllFixtures(0), Session.CurrentAssetPackageInfo)
+        Catch ex As NotSupportedException
+            ShowMsgBox(ex.Message, MsgBoxStyle.Exclamation, "Carallon")
+            Return
+        End Try
 
         ' Copied after the import, so the package info carries the imported fixture's name and
         ' manufacturer.

@@ -52,9 +52,10 @@ Namespace Rentelin.Shared
         End Sub
     End Class
 
-    ' The Carallon fixture import into the asset database: not available; it ends at once.
+    ' The Carallon fixture import into the asset database: not available; creating it says so.
     Partial Public Class TCarallonImport
         Public Sub New(database As DBEngine, fixturesFolder As DirectoryInfo, manufacturersFile As FileInfo)
+            Throw New NotSupportedException(CarallonImporter.NotAvailable)
         End Sub
 
         Public Property Cancel As Boolean
@@ -67,10 +68,13 @@ Namespace Rentelin.Shared
     End Class
 
     ' Single-fixture import from the Carallon library and its photometric export: not available;
-    ' the fixture is left as it is and no file is written. (engine, fixture and package info are
-    ' engine objects.)
+    ' the import says so and leaves the fixture as it is, and no file is written. (engine, fixture
+    ' and package info are engine objects.)
     Public Class CarallonImporter
+        Friend Const NotAvailable As String = "The Carallon fixture library is not available in this build, so nothing was imported."
+
         Public Shared Sub ImportFixture(importer As Carallon.TImporter, engine As Object, fixtureId As String, fixture As Object, packageInfo As Object)
+            Throw New NotSupportedException(NotAvailable)
         End Sub
 
         Public Shared Sub PhotometricTestExport(fileName As String)
