@@ -126,8 +126,9 @@ Public Class OutsideLibraryTests
         DataBaseAction.SaveUser(db, New TUser(Core.AssetBuilderUser.GUID) With {.Username = "Asset builder", .Administrator = 1, .Active = 1})
         Dim folder As String = Path.GetDirectoryName(BehindTheCheck.NewProjectFile().FullName)
         Dim manufacturers As String = Path.Combine(folder, "manufacturers.xml")
-        File.WriteAllText(manufacturers, "<Manufacturers><Manufacturer Name=""Acme"" /></Manufacturers>")
-        Dim categories As Integer = db.ReadTable("SELECT * FROM tblCategory").Rows.Count
+        ' A maker of its own name: an import would file its fixtures under a category of that name.
+        Dim maker As String = "Acme " & Guid.NewGuid.ToString("N")
+        File.WriteAllText(manufacturers, "<Manufacturers><Manufacturer Name=""" & maker & """ /></Manufacturers>")
         Using window As New frmDatabaseManagement
             window.Show(main, db)
             BehindTheCheck.Answer = Function(f)
@@ -151,7 +152,7 @@ Public Class OutsideLibraryTests
         End Using
         Assert.Contains("not available", Assert.Single(messages))
         Assert.Empty(Application.OpenForms.OfType(Of dlgPleaseWait)())
-        Assert.Equal(categories, db.ReadTable("SELECT * FROM tblCategory").Rows.Count)
+        Assert.Empty(db.ReadTable("SELECT * FROM tblCategory WHERE Category = '" & maker & "'").Rows)
     End Sub
 
     ''' <summary>Presses the button with the text; a message box's text is kept in messages.</summary>
