@@ -182,7 +182,8 @@ Public Class Core
 
         ' The dock panel stays hidden while sessions are switched; on either failure path below it
         ' is not shown again.
-        If Not Session Is Nothing Then
+        ' The empty session that frmMain leaves after a close has no screens to hide.
+        If Not Session Is Nothing AndAlso Session.ScreenManager IsNot Nothing Then
             Session.ScreenManager.Dockpanel_Hide()
         End If
 

@@ -69,6 +69,8 @@ Public Class DialogTests
         BehindTheCheck.Invoke(main, "CloseProjectToolStripMenuItem_Click", Nothing, EventArgs.Empty)
         BehindTheCheck.Answer = Nothing
         Assert.True(Core.Session Is Nothing OrElse Core.Session.Project Is Nothing)
+        ' The next project opens after the closed one.
+        Assert.True(Core.GUIActionControl.OpenRecentProject(BehindTheCheck.NewProjectFile()))
         Assert.Empty(BehindTheCheck.Dialogs)
         Core.CloseSession()
     End Sub
@@ -481,14 +483,18 @@ Public Class DialogTests
         DataBaseAction.SaveAsset(db, New TDatabaseAsset(asset) With {.AssetName = "Spot", .CategoryGUID = category, .EditStateGUID = stateNew, .AssetTypeGUID = "x", .VisibleFor = CInt(AssetVisibleFor.vis_Realizer)})
         Dim window As New frmDatabaseManagement
         window.Show(BehindTheCheck.Start(), db)
+        ShowCategory(window, category)
+        Return window
+    End Function
+
+    Private Shared Sub ShowCategory(ByVal window As frmDatabaseManagement, ByVal category As String)
         Dim tree = BehindTheCheck.Find(Of TreeView)(window, "TreeView1")
         ' The user clicks the category in the tree, which shows its assets (the tree reports a
         ' click once it has its window).
         Dim handle = tree.Handle
         tree.SelectedNode = Nodes(tree.Nodes).First(Function(n) CStr(DirectCast(n.Tag, DataRow)("GUID")) = category)
         SelectFirstAsset(window)
-        Return window
-    End Function
+    End Sub
 
     Private Shared Sub SelectFirstAsset(ByVal window As frmDatabaseManagement)
         Dim grid = BehindTheCheck.Find(Of DataGridView)(window, "DGV1")
@@ -876,13 +882,6 @@ Public Class DialogTests
             host.Controls.Add(grid)
             host.Show()
             grid.Grid.SelectedObject = thing
-            Dim inner = grid.Grid.Controls.OfType(Of PropertyGrid)().Single()
-            Dim root = inner.SelectedGridItem
-            While root.Parent IsNot Nothing
-                root = root.Parent
-            End While
-            Dim row = GridItems(root).First(Function(i) i.Label = "Texture")
-            inner.SelectedGridItem = row
             BehindTheCheck.Answer = Function(f)
                                         If TypeOf f Is dlgImageEditor Then
                                             Click(f, "btnRotateRight")
@@ -892,8 +891,7 @@ Public Class DialogTests
                                         End If
                                         Return SaveAs(f, source, "Open")
                                     End Function
-            Dim editor = DirectCast(row.PropertyDescriptor.GetEditor(GetType(Drawing.Design.UITypeEditor)), Drawing.Design.UITypeEditor)
-            editor.EditValue(Nothing, New PressRowButton(2), source)
+            PressRow(grid, "Texture", 2)
             BehindTheCheck.Answer = Nothing
         End Using
         Assert.NotEqual(source, thing.Texture)
@@ -906,6 +904,161 @@ Public Class DialogTests
         Assert.Empty(BehindTheCheck.Dialogs)
         Core.CloseSession()
     End Sub
+
+    ''' <summary>An object with a row that points at an object of the first fixture's scene graph.</summary>
+    Public Class AttachedThing
+        <Globals.UseSceneGraphObjectEditor>
+        Public Property Target As Object
+    End Class
+
+    ''' <summary>The user presses the button with the index of the property's row.</summary>
+    Private Shared Sub PressRow(ByVal grid As SNPropertyGrid, ByVal label As String, ByVal button As Integer)
+        Dim inner = grid.Grid.Controls.OfType(Of PropertyGrid)().Single()
+        Dim root = inner.SelectedGridItem
+        While root.Parent IsNot Nothing
+            root = root.Parent
+        End While
+        Dim row = GridItems(root).First(Function(i) i.Label = label)
+        inner.SelectedGridItem = row
+        Dim editor = DirectCast(row.PropertyDescriptor.GetEditor(GetType(Drawing.Design.UITypeEditor)), Drawing.Design.UITypeEditor)
+        editor.EditValue(Nothing, New PressRowButton(button), row.Value)
+    End Sub
+
+    <Fact>
+    Public Sub TheSceneGraphRowTakesTheChildPickedBelowTheFirstFixture()
+        Assert.True(Core.GUIActionControl.OpenRecentProject(BehindTheCheck.NewProjectFile()))
+        Dim fixture = ScreenTests.PatchedFixture(1)
+        Dim head As New V3D.Objects.TNullObject With {.Name = "Head", .ParentObject = fixture}
+        Dim lens As New V3D.Objects.TNullObject With {.Name = "Lens", .ParentObject = head}
+        Dim thing As New AttachedThing
+        Using host As New Form, grid As New SNPropertyGrid With {.Dock = DockStyle.Fill}
+            host.Controls.Add(grid)
+            host.Show()
+            grid.Grid.SelectedObject = thing
+            Dim listed As String() = Nothing
+            BehindTheCheck.Answer = Function(f)
+                                        If Not TypeOf f Is dlgFixtureChildSelector Then Return False
+                                        Dim tree = BehindTheCheck.Find(Of TreeView)(f, "TreeView1")
+                                        listed = {tree.Nodes(0).Text, tree.Nodes(0).Nodes(0).Text}
+                                        tree.SelectedNode = tree.Nodes(0).Nodes(0)
+                                        Click(f, "btnOK")
+                                        Return True
+                                    End Function
+            PressRow(grid, "Target", 0)
+            Assert.Equal({"Head", "Lens"}, listed)
+            Assert.Same(lens, thing.Target)
+            ' The second button clears the row.
+            PressRow(grid, "Target", 1)
+            BehindTheCheck.Answer = Nothing
+        End Using
+        Assert.Null(thing.Target)
+        Assert.Empty(BehindTheCheck.Dialogs)
+        Core.CloseSession()
+    End Sub
+
+    <Fact>
+    Public Sub TheMaterialsDMXMatrixRowOpensItsMatrixInAnEditorAndFreesIt()
+        Assert.True(Core.GUIActionControl.OpenRecentProject(BehindTheCheck.NewProjectFile()))
+        Dim window = Core.Session.ScreenManager.LoockUpScreenList.OfType(Of frmScreen_ObjectSettings)().Single()
+        Dim cube = DirectCast(Core.GUIAction3D.AddSceneObject(GetType(V3D.Objects.T3DCube), True, True), V3D.Objects.T3DCube)
+        Dim material As New TPBRMaterial
+        cube.Material = material
+        window.Show()
+        Try
+            Core.Session.Project.SelectionManager.Selection_Clear(Nothing, False)
+            Core.Session.Project.SelectionManager.Selection_Add(Nothing, cube, True)
+            ' The user turns to the material page.
+            Dim pages = BehindTheCheck.Find(Of DControls.SNButtonGroup)(window, "buttonGroup")
+            BehindTheCheck.Invoke(pages, "OnMouseDown", New MouseEventArgs(MouseButtons.Left, 1, pages.Width * 3 \ 4, 2, 0))
+            Dim grid = window.Controls.Find("SnPropertyGrid1", True).Cast(Of SNPropertyGrid)().Single()
+            PressRow(grid, "DMXMatrix", 1)
+            Dim editor = Application.OpenForms.OfType(Of dlgObjectPropertyEditor)().Single()
+            Assert.Equal("DMX Matrix Texture", editor.Text)
+            Assert.NotNull(material.DMXMatrix)
+            Assert.Same(material.DMXMatrix, BehindTheCheck.Find(Of PropertyGrid)(editor, "PropertyGrid1").SelectedObject)
+            Click(editor, "btnClose")
+            Assert.Empty(Application.OpenForms.OfType(Of dlgObjectPropertyEditor)())
+            ' The first button frees the matrix.
+            PressRow(grid, "DMXMatrix", 0)
+            Assert.Null(material.DMXMatrix)
+        Finally
+            window.Hide()
+        End Try
+        Assert.Empty(BehindTheCheck.Dialogs)
+        Core.CloseSession()
+    End Sub
+
+    <Fact>
+    Public Sub APaletteFolderStoresTheParameterTypeChosenForItAndNothingElseIsConfigured()
+        Dim folder As New TPaletteButtonFolder With {.Name = "Colours"}
+        Dim offered As Object() = Nothing
+        BehindTheCheck.Answer = Function(f)
+                                    If Not TypeOf f Is frmConfigPaletteType Then Return False
+                                    Dim box = BehindTheCheck.Find(Of ComboBox)(f, "cbType")
+                                    offered = box.Items.Cast(Of Object)().ToArray()
+                                    ' OK with nothing chosen leaves the form open.
+                                    Click(f, "btnOK")
+                                    box.SelectedItem = Globals.PARAMETER_TYPES.POSITION_FEATURES
+                                    Click(f, "btnOK")
+                                    Return True
+                                End Function
+        Assert.Equal(DialogResult.OK, New frmConfigPaletteType().ShowDialog(Nothing, folder))
+        ' A choreographer, the tree's top level, is no palette folder: nothing is shown.
+        Assert.Equal(DialogResult.Cancel, New frmConfigPaletteType().ShowDialog(Nothing, New TChoreographer))
+        BehindTheCheck.Answer = Nothing
+        Assert.Contains(CObj(Globals.PARAMETER_TYPES.Color), offered)
+        Assert.Equal(Globals.PARAMETER_TYPES.POSITION_FEATURES, folder.AllowStoreParameterType)
+        Assert.Empty(BehindTheCheck.Dialogs)
+    End Sub
+
+    <Fact>
+    Public Sub AnUploadedAssetIsCheckedOutAgainAndItsEditIsDescribedInItsHistory()
+        Dim db = AssetDatabase()
+        Dim main = BehindTheCheck.Start()
+        Dim category As String = Guid.NewGuid.ToString, asset As String = Guid.NewGuid.ToString
+        AssetLibraryWith(db, category, asset).Close()
+        db.WriteCommand("DELETE FROM tblAccess")
+        db.WriteCommand("INSERT INTO tblAccess (Server, Username, Password) VALUES ('ftp.example', 'assetuser', 'assetpass')")
+        ' The asset builder signed in to this library, and the library started a new fixture for the asset.
+        Globals.TGlobal.IsFixtureBuilder = True
+        main.Database = db
+        ' Each message is answered OK; the builder's test room also says that the engine's panorama map is not here.
+        Dim messages As New List(Of String)
+        BehindTheCheck.Answer = Function(f) Note(messages, f)
+        main.NewAsset(PackageType.pFixture, DataBaseAction.LoadAsset(db, asset))
+        BehindTheCheck.Invoke(main, "UploadCloseAssetToolStripMenuItem_Click", Nothing, EventArgs.Empty)
+        Assert.Contains("Upload Success", messages)
+        Assert.NotEqual("", DataBaseAction.LoadAsset(db, asset).Filename)
+
+        ' The library opened again; the user checks the asset out, edits and uploads it.
+        Dim window = Application.OpenForms.OfType(Of frmDatabaseManagement)().Single()
+        ShowCategory(window, category)
+        BehindTheCheck.Invoke(window, "btnLoad_Click", Nothing, EventArgs.Empty)
+        Assert.Equal(frmMain.CurrentScreen.BuilderMode, main.CurrentScreenMode)
+        Assert.Equal(asset, Core.Session.CurrentAsset.LibraryGUID)
+        BehindTheCheck.Answer = Function(f)
+                                    If Not TypeOf f Is dlgAddAssetHistory Then Return Note(messages, f)
+                                    ' OK without a description does nothing.
+                                    Click(f, "btnOK")
+                                    BehindTheCheck.Find(Of TextBox)(f, "txtDescription").Text = "Rougher surface"
+                                    Click(f, "btnOK")
+                                    Return True
+                                End Function
+        BehindTheCheck.Invoke(main, "UploadCloseAssetToolStripMenuItem_Click", Nothing, EventArgs.Empty)
+        BehindTheCheck.Answer = Nothing
+        Globals.TGlobal.IsFixtureBuilder = False
+        Application.OpenForms.OfType(Of frmDatabaseManagement)().Single().Close()
+        Assert.Equal(2, messages.Where(Function(m) m = "Upload Success").Count)
+        Dim history = DataBaseAction.ReadHistoryTableFromAsset(db, asset).Rows.Cast(Of DataRow)()
+        Assert.Equal({"Initial Creation", "Rougher surface"}, history.Select(Function(r) CStr(r("Description"))).OrderBy(Function(d) d).ToArray())
+        Assert.Empty(BehindTheCheck.Dialogs)
+    End Sub
+
+    Private Shared Function Note(ByVal messages As List(Of String), ByVal f As Form) As Boolean
+        messages.Add(f.Text)
+        f.DialogResult = DialogResult.OK
+        Return True
+    End Function
 
     Private Shared Function GridItems(ByVal item As GridItem) As IEnumerable(Of GridItem)
         Return item.GridItems.Cast(Of GridItem)().SelectMany(Function(x) {x}.Concat(GridItems(x)))

@@ -40,6 +40,7 @@ Namespace V3D
         Public Property UScale As Single = 1
         Public Property VScale As Single = 1
         ''' <summary>Pixel mapping of DMX onto the material (Nothing: none).</summary>
+        <Global.Globals.UseDMXMatrixTextureEditor>
         Public Property DMXMatrix As TMatrixMapping
     End Class
 
