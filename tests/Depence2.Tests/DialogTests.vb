@@ -1060,6 +1060,23 @@ Public Class DialogTests
         Return True
     End Function
 
+    <Fact>
+    Public Sub TheScreenshotWindowSavesAPictureOfTheViewUnderThePointer()
+        Dim target As String = Path.Combine(Path.GetDirectoryName(BehindTheCheck.NewProjectFile().FullName), "view.png")
+        Assert.True(Core.GUIActionControl.OpenRecentProject(BehindTheCheck.NewProjectFile()))
+        Dim render = Core.Session.ScreenManager.LoockUpScreenList.OfType(Of frmScreen_RenderWindow)().First()
+        BehindTheCheck.Invoke(AllControls(render).OfType(Of TRenderViewControl)().First(), "RenderPanel_MouseEnter", Nothing, EventArgs.Empty)
+        ' Opened as SaveScreenShot opens it behind the Terrains module check.
+        Using dlg As New dlgScreenshot
+            dlg.Show(Core.MainForm)
+            BehindTheCheck.Find(Of TextBox)(dlg, "txtFile").Text = target
+            Click(dlg, "btnSave")
+        End Using
+        Assert.True(File.Exists(target))
+        Assert.Empty(BehindTheCheck.Dialogs)
+        Core.CloseSession()
+    End Sub
+
     Private Shared Function GridItems(ByVal item As GridItem) As IEnumerable(Of GridItem)
         Return item.GridItems.Cast(Of GridItem)().SelectMany(Function(x) {x}.Concat(GridItems(x)))
     End Function
