@@ -1056,8 +1056,7 @@ Public Class DialogTests
 
     Private Shared Function Note(ByVal messages As List(Of String), ByVal f As Form) As Boolean
         messages.Add(f.Text)
-        f.DialogResult = DialogResult.OK
-        Return True
+        Return CloseIt(f)
     End Function
 
     <Fact>
