@@ -27,6 +27,10 @@ Friend Module BehindTheCheck
 
     Friend Function Start() As frmMain
         If watch Is Nothing Then watch = New Threading.Timer(AddressOf CloseDialogs, Nothing, 200, 200)
+        ' The last test's drawing objects are finalized before this one draws: Mono's GDI+ library
+        ' can corrupt its heap when a finalizer frees one while the UI thread draws.
+        GC.Collect()
+        GC.WaitForPendingFinalizers()
         SyncLock Dialogs
             Dialogs.Clear()
         End SyncLock
@@ -70,13 +74,7 @@ Friend Module BehindTheCheck
     End Function
 
     Private Sub CloseDialogs(ByVal state As Object)
-        Dim forms As List(Of Form)
-        Try
-            forms = Application.OpenForms.Cast(Of Form)().ToList()
-        Catch ex As InvalidOperationException
-            Return ' forms were opened or closed meanwhile: the next round looks again
-        End Try
-        For Each f As Form In forms
+        For Each f As Form In OpenForms()
             If f.Modal AndAlso f.IsHandleCreated Then
                 f.BeginInvoke(New MethodInvoker(
                     Sub()
@@ -97,6 +95,19 @@ Friend Module BehindTheCheck
             End If
         Next
     End Sub
+
+    ''' <summary>
+    ''' A copy of the open forms. The progress window opens and closes on a thread of its own, so
+    ''' the list may change while it is copied; it is then copied again.
+    ''' </summary>
+    Friend Function OpenForms() As List(Of Form)
+        Do
+            Try
+                Return Application.OpenForms.Cast(Of Form)().ToList()
+            Catch ex As InvalidOperationException
+            End Try
+        Loop
+    End Function
 
     Friend Function Find(Of T As Control)(ByVal form As Control, ByVal name As String) As T
         Return CType(form.Controls.Find(name, True)(0), T)

@@ -18,7 +18,7 @@ Public Class ImporterTests
 
     ''' <summary>A match window a failed test left open goes, so the next test finds its own.</summary>
     Public Sub Dispose() Implements IDisposable.Dispose
-        For Each match In Application.OpenForms.OfType(Of frmFixtureMatch)().ToList()
+        For Each match In BehindTheCheck.OpenForms().OfType(Of frmFixtureMatch)()
             match.Dispose()
         Next
     End Sub
@@ -146,7 +146,7 @@ Public Class ImporterTests
     End Sub
 
     Private Shared Sub PressOK()
-        Dim match = Application.OpenForms.OfType(Of frmFixtureMatch)().Single()
+        Dim match = BehindTheCheck.OpenForms().OfType(Of frmFixtureMatch)().Single()
         BehindTheCheck.Find(Of Button)(match, "Button1").PerformClick()
     End Sub
 
