@@ -240,10 +240,11 @@ Namespace V3D.Objects
             Return New Vector3(m.M41, m.M42, m.M43)
         End Function
 
-        ''' <summary>Changes the local transform so the object stays where it is in the world when
-        ''' its parent space becomes the given matrix.</summary>
-        Public Sub BringInMatrix(ByVal parentSpace As Matrix)
-            SetLocalFromMatrix(WorldMatrix * Matrix.Invert(parentSpace))
+        ''' <summary>Follows the local transform by the given matrix: the inverse of the new parent's
+        ''' world matrix takes the object in under that parent (a world point (5,1,0) under a parent at
+        ''' (2,0,0) becomes (3,1,0)), the old parent's world matrix takes it out to the world.</summary>
+        Public Sub BringInMatrix(ByVal m As Matrix)
+            SetLocalFromMatrix(LocalMatrix * m)
         End Sub
 
         ''' <summary>Splits a matrix without shear into scale, rotation and position.</summary>
