@@ -46,8 +46,10 @@ Namespace V3D
             Return New List(Of TVirtualMaster)
         End Function
 
-        ''' <summary>Nothing to recompute: world matrices are computed when read.</summary>
+        ''' <summary>World matrices are computed from the parents when read: this links each object to
+        ''' the parent its ParentObjectGUID names now (an undo may have set it back).</summary>
         Public Sub UpdateAllWorldMatrix()
+            DirectCast(Me, TProject).UpdateSceneGraph()
         End Sub
     End Class
 
