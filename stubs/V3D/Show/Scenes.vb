@@ -226,6 +226,7 @@ Namespace V3D
                     g._items.Add(New TFixtureGroupItem With {.Fixture = fixtures(n), .FixtureGUID = id, .SelectionIndex = n})
                 Next
             End If
+            g.UpdateSubFixtures()
             Return g
         End Function
     End Class
