@@ -11,7 +11,7 @@ Namespace V3D
 
     ''' <summary>What every material holds.</summary>
     Public MustInherit Class TBaseMaterial
-        Implements IMaterial
+        Implements IMaterial, IComparable
 
         Public Property Name As String = "Material" Implements IMaterial.Name
         Public Property MyEngine As TV3DEngine
@@ -19,6 +19,12 @@ Namespace V3D
         Public Sub Init(ByVal engine As TV3DEngine) Implements IMaterial.Init
             MyEngine = engine
         End Sub
+
+        ''' <summary>1 when obj is this material (models that share it), else 0: the mesh settings
+        ''' select the models whose material compares as 1 to the selected model's.</summary>
+        Public Function CompareTo(ByVal obj As Object) As Integer Implements IComparable.CompareTo
+            Return If(obj Is Me, 1, 0)
+        End Function
 
         Public Overrides Function ToString() As String
             Return Name

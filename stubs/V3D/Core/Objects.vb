@@ -348,10 +348,10 @@ Namespace V3D.Objects
         End Property
     End Class
 
-    ''' <summary>A mesh object with a material.</summary>
+    ''' <summary>A mesh object with a material (a PBR material until another is given).</summary>
     Partial Public Class T3DModel
         Public Property Mesh As Global.V3D.Meshes.TBaseMesh
-        Public Property Material As IMaterial
+        Public Property Material As IMaterial = New TPBRMaterial()
         Public Property BackfaceCulling As Boolean = True
     End Class
 
