@@ -1,0 +1,162 @@
+Imports Depence_2
+Imports DevExpress.XtraTreeList
+Imports DevExpress.XtraTreeList.Nodes
+Imports SlimDX
+Imports V3D
+Imports V3D.Objects
+Imports Xunit
+
+' Jobs that move objects in the scene's hierarchy or build on the objects and fixtures chosen
+' there: grouping, dragging in the hierarchy and their undo, a fixture track made from the
+' selected fixtures, and the meshes that share a material.
+Public Class HierarchyTests
+    Implements IDisposable
+
+    Private ReadOnly main As frmMain
+
+    Public Sub New()
+        main = BehindTheCheck.Start()
+        Assert.True(Core.GUIActionControl.OpenRecentProject(BehindTheCheck.NewProjectFile()))
+        BehindTheCheck.Dialogs.Clear()
+    End Sub
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        BehindTheCheck.Answer = Nothing
+        Core.CloseSession()
+    End Sub
+
+    Private Shared ReadOnly Property Selection As TSelectionManager
+        Get
+            Return Core.Session.Project.SelectionManager
+        End Get
+    End Property
+
+    Private Shared Sub SelectOnly(ParamArray objects As TNullObject())
+        Selection.Selection_Clear(Nothing, False)
+        Selection.Selection_Add(Nothing, objects.ToList(), True)
+    End Sub
+
+    Private Shared Function AddCube(ByVal x As Single, ByVal y As Single, ByVal z As Single) As T3DCube
+        Dim cube = DirectCast(Core.GUIAction3D.AddSceneObject(GetType(T3DCube), True, True), T3DCube)
+        cube.Position = New Vector3(x, y, z)
+        Return cube
+    End Function
+
+    Private Shared Sub AssertAt(ByVal o As TNullObject, ByVal x As Single, ByVal y As Single, ByVal z As Single)
+        Dim p = o.GetWorldSpacePosition()
+        Assert.True((p - New Vector3(x, y, z)).Length() < 0.01, $"{o.Name} is at ({p.X}, {p.Y}, {p.Z}), not ({x}, {y}, {z}).")
+    End Sub
+
+    ' A menu item of the main window, clicked after its menu opened.
+    Private Sub Click(ByVal menu As ToolStripMenuItem, ByVal item As ToolStripMenuItem)
+        BehindTheCheck.Invoke(menu, "OnDropDownShow", EventArgs.Empty)
+        Assert.True(item.Enabled, item.Text & " is disabled.")
+        item.PerformClick()
+    End Sub
+
+    <Fact>
+    Public Sub GroupAndUngroupKeepTheObjectsWhereTheyAreAndUndoOfTheGroupFreesThem()
+        Dim a = AddCube(100, 0, 0)
+        Dim b = AddCube(300, 0, 40)
+        SelectOnly(a, b)
+        Click(main.EditToolStripMenuItem, main.GroupSelectedToolStripMenuItem)
+        Dim group = Selection.SelectedObjects.Values.Single()
+        Assert.Same(group, a.ParentObject)
+        AssertAt(a, 100, 0, 0)
+        AssertAt(b, 300, 0, 40)
+
+        Click(main.EditToolStripMenuItem, main.UndoToolStripMenuItem)
+        Assert.DoesNotContain(group, Core.Session.Project.AllObjects)
+        Assert.Null(a.ParentObject)
+        AssertAt(a, 100, 0, 0)
+        AssertAt(b, 300, 0, 40)
+
+        SelectOnly(a, b)
+        Click(main.EditToolStripMenuItem, main.GroupSelectedToolStripMenuItem)
+        Click(main.EditToolStripMenuItem, main.UngroupSelectedToolStripMenuItem)
+        Assert.Null(b.ParentObject)
+        AssertAt(a, 100, 0, 0)
+        AssertAt(b, 300, 0, 40)
+    End Sub
+
+    <Fact>
+    Public Sub AnObjectDraggedOntoAnotherInTheHierarchyStaysWhereItIsAndUndoTakesItBack()
+        Dim window = Core.Session.ScreenManager.LoockUpScreenList.OfType(Of frmScreen_Hierachy)().Single()
+        window.Show()
+        Try
+            Dim a = AddCube(100, 0, 0)
+            Dim b = AddCube(300, 0, 40)
+            Dim tree = BehindTheCheck.Find(Of TreeList)(window, "TreeList")
+            Dim node = tree.FindNodeByKeyID(a.GUID)
+            Dim target = tree.FindNodeByKeyID(b.GUID)
+
+            ' The tree's drag of the node, let go over the other object's row.
+            BehindTheCheck.Invoke(window, "TreeList_BeforeDragNode", tree, New BeforeDragNodeEventArgs(node))
+            GetType(TreeList).GetField("_dragNodes", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).SetValue(tree, New List(Of TreeListNode) From {node})
+            Dim p = tree.PointToScreen(New Point(target.Bounds.Left + 2, target.Bounds.Top + 2))
+            BehindTheCheck.Invoke(tree, "OnDragDrop", New DragEventArgs(New DataObject(node), 0, p.X, p.Y, DragDropEffects.Move, DragDropEffects.Move))
+            BehindTheCheck.Invoke(window, "TreeList_AfterDragNode", tree, New AfterDragNodeEventArgs(node))
+            Assert.Same(b, a.ParentObject)
+            AssertAt(a, 100, 0, 0)
+
+            Click(main.EditToolStripMenuItem, main.UndoToolStripMenuItem)
+            Assert.Null(a.ParentObject)
+            AssertAt(a, 100, 0, 0)
+        Finally
+            window.Hide()
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub AFixtureTrackMadeFromTheSelectedFixturesHoldsThemAndTakesABlock()
+        Dim seq As New TSequence(Core.Session.Project) With {.Name = "Opening"}
+        Core.Session.Project.AllShowContentObjects.Add(seq)
+        Using screen As New frmScreen_SequencerTimeLine
+            screen.Show()
+            TEvent.Raise_LoadSequenceInSequencerForm(seq)
+            Dim fixtures = {ScreenTests.PatchedFixture(1), ScreenTests.PatchedFixture(5)}
+            For Each f In fixtures
+                f.SubFixtures.Add(New TSubFixture With {.ParentFixture = f})
+                Core.Session.Project.ProgrammerTools.Programmer_FadeTo({New TFadeCommand(f.PatchedMode.DataSources(0), TChaseChannel.FADE_VALUE_TYPES.FADE_VALUE_BY_DMX, 128, 0)})
+            Next
+            SelectOnly(fixtures)
+            BehindTheCheck.Answer = Function(f)
+                                        Dim box = f.Controls.OfType(Of TextBox)().FirstOrDefault()
+                                        If box Is Nothing Then Return False
+                                        box.Text = "Front"
+                                        f.DialogResult = DialogResult.OK
+                                        Return True
+                                    End Function
+            screen.NewFixtureTrackFromSelectedFixturesToolStripMenuItem.PerformClick()
+            Dim track = Assert.IsType(Of TTrack_FixtureGroup)(seq.TracksInHirachy.Single())
+            Assert.Equal(2, FixtureTools.GetFixturesFromSelectionGroup(track.FixtureGroup).Count)
+
+            ' A block drawn on the track from 2 to 6 seconds.
+            Dim timeLine = screen.TimeLine1
+            timeLine.Refresh()
+            Application.DoEvents()
+            For Each step_ In {("Move", MouseButtons.None, 2.0), ("Down", MouseButtons.Left, 2.0), ("Move", MouseButtons.Left, 4.0), ("Move", MouseButtons.Left, 6.0), ("Up", MouseButtons.Left, 6.0)}
+                Dim px = timeLine.TimeToPixel(step_.Item3 - timeLine.TimeLeft)
+                BehindTheCheck.Invoke(timeLine, "pBlock_Mouse" & step_.Item1, timeLine.pBlock, New MouseEventArgs(step_.Item2, If(step_.Item1 = "Move", 0, 1), px, 20, 0))
+            Next
+            Dim block = Assert.IsType(Of TBlock_WithScene)(Assert.Single(track.Blocks))
+            Assert.Equal(2, block.Scene.GetUsedFixtures().Count)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub SelectMeshesWithTheSameMaterialSelectsTheModelsThatShareIt()
+        Dim window = Core.Session.ScreenManager.LoockUpScreenList.OfType(Of frmScreen_ObjectSettings)().Single()
+        Dim a = AddCube(0, 0, 0)
+        Dim b = AddCube(200, 0, 0)
+        Dim c = AddCube(400, 0, 0)
+        ' b shares a's material, as the meshes of an imported model share their file's material;
+        ' c keeps the one it was made with.
+        b.Material = a.Material
+        SelectOnly(a)
+        Dim settings = window.Controls.Find("cContainer", True).Single().Controls.OfType(Of MeshObjectsControl)().Single()
+        settings.SelectAllMeshesWithSameMaterialToolStripMenuItem.PerformClick()
+        Assert.Equal({a.Name, b.Name}, Selection.SelectedObjects.Values.Select(Function(o) o.Name).OrderBy(Function(n) n).ToArray())
+    End Sub
+
+End Class
