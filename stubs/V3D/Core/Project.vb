@@ -26,7 +26,7 @@ Namespace V3D
         Public ReadOnly Property SelectionGroups As New List(Of TBaseGroup)
         Public Property ChaseManager As TChaseManager = New TChaseManager()
         Public Property FadeMath As TFadeMath = New TFadeMath()
-        Public Property ProgrammerTools As TProgrammerTools = New TProgrammerTools()
+        Public Property ProgrammerTools As TProgrammerTools = New TProgrammerTools(Me)
         Public Property ProjectInfo As New TProjectInfo()
 
         ''' <summary>Show-control managers (patch, channels, schematic, multi-patch), made with the project.</summary>

@@ -222,6 +222,12 @@ Namespace V3D
 
     ''' <summary>The programmer: the selected sub fixtures and the chase of values set on them.</summary>
     Partial Public Class TProgrammerTools
+        Private ReadOnly _project As TBaseProject
+
+        Public Sub New(project As TBaseProject)
+            _project = project
+        End Sub
+
         ''' <summary>The scene being edited, and what it came from, until the programmer stores it back.</summary>
         Public Property EditedScene As TScene
         Public Property EditedSceneOwner As Object
@@ -253,8 +259,10 @@ Namespace V3D
             If subFixtures IsNot Nothing Then _selection.AddRange(subFixtures)
         End Sub
 
+        ''' <summary>The sub fixtures of the project's current selection (its post-selection). The
+        ''' flags change nothing here: the programmer grid combines modules itself.</summary>
         Public Function GetSelectedSubFixtures(combine As Boolean, useFixture As Boolean) As List(Of TSubFixture)
-            Return New List(Of TSubFixture)(_selection)
+            Return _project.SelectionManager.PostSelectedSubFixtures.Values.ToList()
         End Function
 
         ''' <summary>The parameters of the sub fixtures' sources, one entry per parameter type.</summary>
