@@ -108,11 +108,14 @@ Namespace V3D.Objects
         End Property
 
         ' Parts
-        Private ReadOnly _subFixtures As New List(Of TSubFixture)
+        Private _subFixtures As New List(Of TSubFixture)
 
+        ''' <summary>The fixture's own sub-fixtures, then its children's, read when asked for: a
+        ''' module's children are moved in after its UpdateSubFixtures.</summary>
         Public Overrides ReadOnly Property SubFixtures As List(Of TSubFixture)
             Get
-                Return _subFixtures
+                If Childs.Count = 0 Then Return _subFixtures
+                Return _subFixtures.Concat(MyBase.SubFixtures).ToList()
             End Get
         End Property
 
@@ -123,17 +126,19 @@ Namespace V3D.Objects
             End Get
         End Property
 
-        ''' <summary>Rebuilds SubFixtures from the sub-fixtures of the children (an aggregate
-        ''' collects its members').</summary>
+        ''' <summary>Rebuilds the fixture's own sub-fixtures and links each channel of the patched
+        ''' mode to its sub-fixture; the children's are added when SubFixtures is read.</summary>
         Public Sub UpdateSubFixtures(Optional ByVal project As Global.V3D.TProject = Nothing)
             Dim own = _subFixtures.Where(Function(s) s.ParentFixture Is Me).ToList()
             ' A patched fixture has a sub-fixture of its own for each sub-fixture number of its channels.
             If own.Count = 0 AndAlso PatchedMode IsNot Nothing Then own = PatchedMode.DataSources.Select(Function(s) s.SubFixtureID).Distinct().Select(Function(id) New Global.V3D.TSubFixture With {.ParentFixture = Me, .SubFixID = id}).ToList()
-            _subFixtures.Clear()
-            _subFixtures.AddRange(own)
-            For Each c In Childs
-                _subFixtures.AddRange(c.SubFixtures)
-            Next
+            If PatchedMode IsNot Nothing Then
+                For Each s In PatchedMode.DataSources
+                    s.SubFixture = own.FirstOrDefault(Function(o) o.SubFixID = s.SubFixtureID)
+                Next
+            End If
+            ' A new list: a copy of a fixture holds the same list as its original until here.
+            _subFixtures = own
         End Sub
 
         ''' <summary>Sets every function of every mode back to its default (late-bound on the modes).</summary>
