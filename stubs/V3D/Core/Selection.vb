@@ -115,6 +115,11 @@ Namespace V3D
                 Dim f = TryCast(CObj(item).ParentFixture, TNullObject)
                 If f IsNot Nothing Then AddItem(f)
                 If Not _preSub.Contains(DirectCast(item, TSubFixture)) Then _extraSub.Add(DirectCast(item, TSubFixture))
+            ElseIf TypeOf item Is TSelectionGroup Then
+                ' A selection group selects its items' fixtures.
+                For Each i In DirectCast(item, TSelectionGroup).Items
+                    AddItem(i.Fixture)
+                Next
             ElseIf TypeOf item Is IEnumerable AndAlso Not TypeOf item Is String Then
                 For Each i In DirectCast(item, IEnumerable)
                     AddItem(i)

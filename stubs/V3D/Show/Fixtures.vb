@@ -799,6 +799,25 @@ Namespace V3D
         Public Property Fixture As TFixture
         Public Property FixtureGUID As Guid
         Public Property SelectionIndex As Integer
+
+        ' The group edit dialog's columns, from the item's fixture.
+        Public ReadOnly Property FixtureID As Integer
+            Get
+                Return If(Fixture Is Nothing, 0, Fixture.FixtureID)
+            End Get
+        End Property
+
+        Public ReadOnly Property FixtureName As String
+            Get
+                Return If(Fixture Is Nothing, "", Fixture.Name)
+            End Get
+        End Property
+
+        Public ReadOnly Property PositionOnStage As String
+            Get
+                Return If(Fixture Is Nothing, "", Fixture.UserPosition)
+            End Get
+        End Property
     End Class
 
     ''' <summary>Lists of fixtures, parameters and sources gathered over the patched modes of fixtures.</summary>
