@@ -1,0 +1,193 @@
+Imports Depence_2
+Imports V3D
+Imports V3D.Objects
+Imports Xunit
+
+' Show control in an open session with patched fixtures: the programmer, its wave effect, the
+' selection groups and fixture modules, each used from its screen or menu as a user would.
+Public Class ShowControlTests
+    Implements IDisposable
+
+    Public Sub New()
+        BehindTheCheck.Start()
+        Assert.True(Core.GUIActionControl.OpenRecentProject(BehindTheCheck.NewProjectFile()))
+        BehindTheCheck.Dialogs.Clear()
+    End Sub
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        BehindTheCheck.Answer = Nothing
+        Core.CloseSession()
+    End Sub
+
+    Private Shared Function Screen(Of T As Form)() As T
+        Return Core.Session.ScreenManager.LoockUpScreenList.OfType(Of T)().Single()
+    End Function
+
+    Private Shared ReadOnly Property Selection As TSelectionManager
+        Get
+            Return Core.Session.Project.SelectionManager
+        End Get
+    End Property
+
+    Private Shared Sub SelectOnly(ByVal ParamArray objects As TNullObject())
+        Selection.Selection_Clear(Nothing, False)
+        Selection.Selection_Add(Nothing, objects.ToList(), True)
+    End Sub
+
+    ''' <summary>
+    ''' A fixture of six channels patched from the address, its first channel a dimmer; its sub
+    ''' fixture made as the program makes it when it adds a fixture (TGUIActions3D.Add_AddObject).
+    ''' </summary>
+    Private Shared Function Fixture(ByVal id As Integer, ByVal address As Integer) As TFixture
+        Dim spot As New TFixture With {.Name = "Spot " & id, .FixtureID = id, .UserPosition = "Truss " & id}
+        Dim mode As New TFeatureMode(spot) With {.Name = "6 channel"}
+        For slot As Integer = 1 To 6
+            mode.DataSources.Add(New TSource_DMX With {.Name = "Channel " & slot, .Slot1 = slot, .MyFixture = spot})
+        Next
+        Dim dimmer = mode.DataSources(0)
+        dimmer.Features.Add(New Features.TFeature_Amber(dimmer) With {.IdentifyKey = "Dimmer", .Text = "Dimmer"})
+        spot.Modes.Add(mode)
+        spot.PatchedMode = mode
+        Core.Session.Project.AddObject(spot)
+        spot.DMXLine = 0
+        spot.DMXStartAddr = address
+        spot.UpdateSubFixtures(Core.Session.Project)
+        Return spot
+    End Function
+
+    Private Shared Function FourFixtures() As TFixture()
+        Return {Fixture(101, 1), Fixture(102, 7), Fixture(103, 13), Fixture(104, 19)}
+    End Function
+
+    ''' <summary>The user clicks the header of the programmer grid's first channel column.</summary>
+    Private Shared Sub PickFirstColumn(ByVal programmer As frmScreen_Programmer)
+        Dim grid = programmer.ProgrammerGrid1
+        grid.Size = New Size(800, 300)
+        Using picture As New Bitmap(grid.Width, grid.Height)
+            grid.DrawToBitmap(picture, New Rectangle(Point.Empty, grid.Size))
+        End Using
+        Dim canvas = BehindTheCheck.Find(Of Control)(grid, "pDraw")
+        Dim header As New Point(ProgrammerGrid.ROW_HEADER_WIDTH + 5, ProgrammerGrid.ROW_HEADER_HEIGHT + 5)
+        BehindTheCheck.Invoke(canvas, "OnMouseDown", New MouseEventArgs(MouseButtons.Left, 1, header.X, header.Y, 0))
+        BehindTheCheck.Invoke(canvas, "OnMouseUp", New MouseEventArgs(MouseButtons.Left, 1, header.X, header.Y, 0))
+    End Sub
+
+    <Fact>
+    Public Sub SelectingTwoFixturesListsTheirChannelsAndTheFaderSetsBoth()
+        Dim programmer = Screen(Of frmScreen_Programmer)()
+        programmer.Show()
+        Try
+            Dim fixtures = FourFixtures()
+            SelectOnly(fixtures(0), fixtures(2))
+            Dim rows = programmer.ProgrammerGrid1.list_Row
+            Assert.Equal({fixtures(0), fixtures(2)}, rows.Select(Function(r) r.SubFixture.ParentFixture))
+            Assert.All(rows, Sub(r) Assert.Equal(6, r.Cells.Count))
+
+            ' The dimmer column for both, and the fader up by half its height.
+            PickFirstColumn(programmer)
+            Dim fader = BehindTheCheck.Find(Of DControls.VerticalEndlesMultiValueFader)(programmer, "VF1")
+            Dim h = fader.Height
+            BehindTheCheck.Invoke(fader, "OnMouseDown", New MouseEventArgs(MouseButtons.Left, 1, 5, h - 1, 0))
+            BehindTheCheck.Invoke(fader, "OnMouseMove", New MouseEventArgs(MouseButtons.Left, 0, 5, h - 1 - h \ 2, 0))
+            BehindTheCheck.Invoke(fader, "OnMouseUp", New MouseEventArgs(MouseButtons.Left, 1, 5, h - 1 - h \ 2, 0))
+            ' Channel 1 and channel 13 move; channel 7, of the fixture left out, stays.
+            Assert.InRange(CInt(DMX_Buffer.GetDMXOutput_ByChannel_Buffer4(0)), 125, 130)
+            Assert.InRange(CInt(DMX_Buffer.GetDMXOutput_ByChannel_Buffer4(12)), 125, 130)
+            Assert.Equal(0, CInt(DMX_Buffer.GetDMXOutput_ByChannel_Buffer4(6)))
+        Finally
+            programmer.Hide()
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub TheWaveToolsNewButtonPutsADefaultWaveOnTheChosenChannels()
+        Dim programmer = Screen(Of frmScreen_Programmer)()
+        programmer.Show()
+        Try
+            Dim fixtures = FourFixtures()
+            SelectOnly(fixtures(0), fixtures(1))
+            PickFirstColumn(programmer)
+            Dim wave = programmer.CtrFXContainer1.Controls.OfType(Of ctrFXWaveTool_R2)().Single()
+            wave.btnClearSettings.PerformClick()
+
+            Dim chase = Core.Session.Project.ProgrammerTools.GetProgrammerChase()
+            Assert.All(fixtures.Take(2), Sub(f) Assert.IsType(Of TFXWave)(chase.GetEffect(f.PatchedMode.DataSources(0))))
+            Assert.True(wave.TableLayoutPanel1.Enabled)
+            ' The wave editor opened on the new effect (and was closed here).
+            Assert.Single(BehindTheCheck.Dialogs)
+        Finally
+            programmer.Hide()
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub ClickingASelectionGroupSelectsItsFixturesAndItsEditorListsThem()
+        Dim window = Screen(Of frmScreen_SelectionGroups)()
+        window.Show()
+        Try
+            Dim fixtures = FourFixtures()
+            SelectOnly(fixtures(1), fixtures(3))
+            BehindTheCheck.Answer = Function(f)
+                                        Dim box = f.Controls.OfType(Of TextBox)().FirstOrDefault()
+                                        If box Is Nothing Then Return False
+                                        box.Text = "Side"
+                                        f.Controls.OfType(Of Button)().First(Function(b) b.Text = "OK").PerformClick()
+                                        Return True
+                                    End Function
+            window.btnGroupSelected.PerformClick()
+            Dim group = Core.Session.Project.SelectionGroups.OfType(Of TSelectionGroup)().Single()
+            Selection.Selection_Clear(Nothing, True)
+
+            Dim tree = window.TreeList
+            Dim node = window.TreeList.GetNodeList().Single(Function(n) tree.GetDataRecordByNode(n) Is group)
+            Dim p As New Point(node.Bounds.Left + 2, node.Bounds.Top + 2)
+            BehindTheCheck.Invoke(tree, "OnMouseDown", New MouseEventArgs(MouseButtons.Left, 1, p.X, p.Y, 0))
+            BehindTheCheck.Invoke(tree, "OnMouseUp", New MouseEventArgs(MouseButtons.Left, 1, p.X, p.Y, 0))
+            Assert.Equal({fixtures(1), fixtures(3)}, Selection.SelectedObjectsSorted)
+
+            ' Edit from the group's context menu: the dialog lists each fixture's ID, name and position.
+            Dim rows As String()() = Nothing
+            BehindTheCheck.Answer = Function(f)
+                                        If Not TypeOf f Is dlgEditSelectionGroup Then Return False
+                                        Dim grid = BehindTheCheck.Find(Of DataGridView)(f, "DataGrid")
+                                        Dim columns = {"FixtureID", "FixtureName", "PositionOnStage"}.Select(Function(n) grid.Columns.Cast(Of DataGridViewColumn)().Single(Function(c) c.DataPropertyName = n).Index).ToArray()
+                                        rows = grid.Rows.Cast(Of DataGridViewRow)().Select(Function(r) columns.Select(Function(c) CStr(r.Cells(c).FormattedValue)).ToArray()).ToArray()
+                                        f.DialogResult = DialogResult.Cancel
+                                        Return True
+                                    End Function
+            BehindTheCheck.Invoke(tree, "OnMouseDown", New MouseEventArgs(MouseButtons.Right, 1, p.X, p.Y, 0))
+            BehindTheCheck.Invoke(tree, "OnMouseUp", New MouseEventArgs(MouseButtons.Right, 1, p.X, p.Y, 0))
+            window.cmOnGroup.Close()
+            window.EditToolStripMenuItem.PerformClick()
+            Assert.Equal({New String() {"102", "Spot 102", "Truss 102"}, New String() {"104", "Spot 104", "Truss 104"}}, rows)
+        Finally
+            window.Hide()
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub ACombinedFixtureModuleHoldsItsFixturesSubFixtures()
+        Dim programmer = Screen(Of frmScreen_Programmer)()
+        programmer.Show()
+        Try
+            Dim fixtures = FourFixtures()
+            SelectOnly(fixtures(0), fixtures(1))
+            Dim render = Core.Session.ScreenManager.LoockUpScreenList.OfType(Of frmScreen_RenderWindow)().First()
+            Dim view = AllControls(render).OfType(Of TRenderViewControl)().First()
+            view.CreateFixtureModuleToolStripMenuItem.PerformClick()
+
+            Dim [module] = Assert.IsType(Of TFixture)(Selection.SelectedObjects.Values.Single())
+            Assert.True([module].IsAggregat)
+            Assert.Equal(fixtures(0).SubFixtures.Concat(fixtures(1).SubFixtures), [module].SubFixtures)
+            ' The selected module's channels are in the programmer.
+            Assert.Equal(2, programmer.ProgrammerGrid1.list_Row.Count)
+        Finally
+            programmer.Hide()
+        End Try
+    End Sub
+
+    Private Shared Function AllControls(ByVal c As Control) As IEnumerable(Of Control)
+        Return c.Controls.Cast(Of Control)().SelectMany(Function(x) {x}.Concat(AllControls(x)))
+    End Function
+
+End Class
