@@ -178,11 +178,11 @@ Partial Public Class frmMain
 #End Region ' Constructor
 
     ''' <summary>
-    ''' Sets which program this build is: the asset builder when the core was started in one of
-    ''' the builders' modes, else the project version.
+    ''' Sets which program this build is: the asset builder when the program was started with the
+    ''' switch /assetbuilder, else the project version.
     ''' </summary>
     Private Sub SetBuildningVersion()
-        TGlobal.IsFixtureBuilder = Core.SessionStartMode <> Core.SessionStartModes.Depence2
+        TGlobal.IsFixtureBuilder = My.Application.CommandLineArgs.Contains("/assetbuilder", StringComparer.OrdinalIgnoreCase)
     End Sub
 
 #Region " Properties "

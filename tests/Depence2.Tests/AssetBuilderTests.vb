@@ -1,0 +1,69 @@
+Imports System.Collections.ObjectModel
+Imports System.IO
+Imports System.Reflection
+Imports Depence_2
+Imports Rentelin.Shared
+Imports V3D
+Imports V3D.Objects
+Imports Xunit
+
+' The asset builder version, started with the README's switch: its sign-in to the asset library,
+' and the builders that the library and the File(Asset) menu open.
+Public Class AssetBuilderTests
+    Implements IDisposable
+
+    Private ReadOnly main As frmMain
+    Private ReadOnly db As New DBEngine With {.ConnectionString = "Server=localhost;Port=3306;User ID=assetlib;Password=assetlib;Database=assetlib"}
+    Private ReadOnly human As String = Path.Combine(Globals.Folders.Path_EngineResources.FullName, "male.dmod")
+
+    Public Sub New()
+        main = BehindTheCheck.Start()
+        Core.CloseSession()
+        StartedWith("/assetbuilder")
+        ' The asset builder starts in the first workspace.
+        main.CurrentScreenMode = frmMain.CurrentScreen.ConstructionMode
+        Dim user As New TUser(Guid.NewGuid.ToString) With {.Username = "Builder", .Active = 1}
+        DataBaseAction.SaveUser(db, user)
+        Core.AssetBuilderUser = New AssetBuilderCertificate With {.GUID = user.GUID, .DB_ConnectionString = db.ConnectionString}
+    End Sub
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        Core.CloseSession()
+        For Each window In BehindTheCheck.OpenForms().OfType(Of frmDatabaseManagement)()
+            window.Close()
+        Next
+        For Each certificate In Globals.Folders.Path_Certificates.GetFiles()
+            certificate.Delete()
+        Next
+        File.Delete(human)
+        ' The other tests' program is the project version.
+        StartedWith()
+    End Sub
+
+    ''' <summary>The program's command line, read as frmMain's constructor reads it after the check.</summary>
+    Private Sub StartedWith(ParamArray args As String())
+        GetType(ApplicationServices.ConsoleApplicationBase).GetProperty("InternalCommandLine", BindingFlags.NonPublic Or BindingFlags.Instance).SetValue(Global.Depence_2.My.MyProject.Application, New ReadOnlyCollection(Of String)(args))
+        BehindTheCheck.Invoke(main, "SetBuildningVersion")
+    End Sub
+
+    Private Sub Click(ByVal item As ToolStripMenuItem)
+        BehindTheCheck.Invoke(main.FileAssetToolStripMenuItem, "OnDropDownShow", EventArgs.Empty)
+        item.PerformClick()
+    End Sub
+
+    <Fact>
+    Public Sub TheStartSignsInWithTheCertificateAndOpensTheDatabaseWindow()
+        Core.AssetBuilderUser.ToFile(Path.Combine(Globals.Folders.Path_Certificates.FullName, "Builder.abc"))
+        Core.AssetBuilderUser = Nothing
+        ' frmMain's constructor after the check, in the asset builder version.
+        Assert.True(Globals.TGlobal.IsFixtureBuilder)
+        Rentelin.Cloud.AssetLibrary.AssetLibrary.Init(Globals.Folders.Path_FactoryLibrary, Globals.Folders.Path_FactoryLibrary_Files)
+        If CBool(BehindTheCheck.Invoke(main, "GetCurrentAssetBuilderUser")) Then
+            main.Database = New DBEngine With {.ConnectionString = Core.AssetBuilderUser.DB_ConnectionString}
+            Core.AssetBuilderUser.User = DataBaseAction.LoadUser(main.Database, Core.AssetBuilderUser.GUID)
+            If main.Database.IntToBool(Core.AssetBuilderUser.User.Active) Then Call New frmDatabaseManagement().Show(main, main.Database)
+        End If
+        Assert.Equal("Builder", BehindTheCheck.OpenForms().OfType(Of frmDatabaseManagement)().Single().lbUsername.Text)
+    End Sub
+
+End Class
