@@ -464,6 +464,8 @@ Partial Public Class frmMain
         TCommand.CurrentProgress = "Create new Asset..."
         CurrentProjectPath = ""
         SetWaitDirectory()
+        ' The mode is set before the session opens, whose AfterOpenSession restores its layout.
+        Me.CurrentScreenMode = CurrentScreen.BuilderMode
         If Core.OpenSession(New IO.FileInfo(IO.Path.Combine(m_LatestOutputPath, "project.depence")), Core.SessionStartModes.FixtureBuilder) Then
             Dim l_Fixture As New TFixture
             l_Fixture.DMXLine = 0
@@ -481,7 +483,6 @@ Partial Public Class frmMain
             ' The load and selection events run before the builder UI is switched.
             TEvent.Raise_AfterLoadProject(Session.Project)
             TEvent.Raise_AfterSelectionChange(Me)
-            Me.CurrentScreenMode = CurrentScreen.BuilderMode
             CreateRibbonMenu_Fixturebuilder()
             BarPanel_FixBuilder.Visible = True
             BarPanel_FixBuilder.BringToFront()
@@ -709,6 +710,7 @@ Partial Public Class frmMain
 
         SetWaitDirectory()
 
+        Me.CurrentScreenMode = CurrentScreen.MaterialMode
         If Core.OpenSession(New IO.FileInfo(IO.Path.Combine(m_LatestOutputPath, "project.depence")), Core.SessionStartModes.MaterialBuilder) Then
             CurrentMaterial = New TPBRMaterial
             CurrentMaterial.Init(Session.V3DEngine)
@@ -725,7 +727,6 @@ Partial Public Class frmMain
             Session.CurrentAsset = DatabaseAsset
             TEvent.Raise_AfterLoadProject(Session.Project)
             TEvent.Raise_AfterSelectionChange(Me)
-            Me.CurrentScreenMode = CurrentScreen.MaterialMode
             BarPanel_FixBuilder.Visible = False
             BarPanel_Main.Visible = False
             BarPanel_MaterialBuilder.Visible = True

@@ -27,6 +27,7 @@ Partial Public Class frmMain
         SetWaitDirectory()
 
 
+        CurrentScreenMode = CurrentScreen.ModelMode
         If OpenSession(New IO.FileInfo(IO.Path.Combine(m_LatestOutputPath, "project.depence")), Core.SessionStartModes.ModelBuilder) Then
             Core.Session.CurrentAssetPackageInfo = New V3D.PackageInfo
             Core.Session.CurrentAssetPackageInfo.PackageType = V3D.PackageType.Model
@@ -39,9 +40,7 @@ Partial Public Class frmMain
             ' builder.
             TEvent.Raise_AfterLoadProject(Core.Session.Project)
             TEvent.Raise_AfterSelectionChange(Me)
-            CurrentScreenMode = CurrentScreen.ModelMode
 
-            swf_RestoreLayout()
             BarPanel_FixBuilder.Visible = False
             BarPanel_Main.Visible = False
             BarPanel_MaterialBuilder.Visible = False

@@ -66,4 +66,13 @@ Public Class AssetBuilderTests
         Assert.Equal("Builder", BehindTheCheck.OpenForms().OfType(Of frmDatabaseManagement)().Single().lbUsername.Text)
     End Sub
 
+    <Fact>
+    Public Sub NewFixtureAndMaterialAssetsOpenInTheirBuildersLayouts()
+        Click(main.FixtureAssetToolStripMenuItem)
+        Assert.Contains("frmScreen_Menu_FixtureBuilder", Core.Session.ScreenManager.ScreenList.Select(Function(s) s.Name))
+        Click(main.MaterialAssetToolStripMenuItem)
+        Assert.Contains("frmScreen_Library", Core.Session.ScreenManager.ScreenList.Select(Function(s) s.Name))
+        Assert.DoesNotContain(BehindTheCheck.Dialogs, Function(d) d.Contains("Form not found"))
+    End Sub
+
 End Class
