@@ -829,6 +829,8 @@ Partial Public Class frmMain
 #Region " AfterCloseSession "
     Private Sub Event_AfterCloseSession(ByVal sender As Object)
         TCommand.Do(TCommand.TCommandTypes.cmd, "frmMain.Event_AfterCloseSession")
+        ' The test human belonged to the closed session's project.
+        m_HumanTest = Nothing
     End Sub
 
 #End Region ' AfterCloseSession

@@ -702,6 +702,18 @@ Partial Public Class frmMain
         TestAtmosphere.HardInvisible = True
     End Sub
 
+    ''' <summary>
+    ''' The model builder's test scene: the test room and, as in the material builder, the test
+    ''' human, hidden until Scale Human shows it.
+    ''' </summary>
+    Private Sub ModelBuilder_Init()
+        InitModelTest()
+        m_HumanTest = Add3DModelAsObject(New IO.FileInfo(IO.Path.Combine(Folders.Path_EngineResources.FullName, "male.dmod")))
+        If Not m_HumanTest Is Nothing Then
+            m_HumanTest.HardInvisible = True
+        End If
+    End Sub
+
     Public Sub NewMaterialAsset(DatabaseAsset As TDatabaseAsset)
 
         TCommand.CurrentProgress = "Create new Asset..."

@@ -35,7 +35,7 @@ Partial Public Class frmMain
                 Core.Session.CurrentAssetPackageInfo.AssetName = DatabaseAsset.AssetName
             End If
             Core.Session.CurrentAsset = DatabaseAsset
-            InitModelTest()
+            ModelBuilder_Init()
             ' Listeners are notified only after ModelBuilder_Init, so they see the initialised
             ' builder.
             TEvent.Raise_AfterLoadProject(Core.Session.Project)
@@ -132,7 +132,7 @@ Partial Public Class frmMain
         ' Model mode initialises the builder first and then loads the file. Fixture mode loads
         ' first and then initialises.
         If CurrentScreenMode = CurrentScreen.ModelMode Then
-            InitModelTest()
+            ModelBuilder_Init()
             GUIAction3D.FixtureBuilder_LoadFixture(fi)
             CurrentProjectPath = fi.FullName
         End If

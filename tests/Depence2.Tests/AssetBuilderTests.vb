@@ -75,4 +75,18 @@ Public Class AssetBuilderTests
         Assert.DoesNotContain(BehindTheCheck.Dialogs, Function(d) d.Contains("Form not found"))
     End Sub
 
+    <Fact>
+    Public Sub ScaleHumanShowsTheTestHumanInTheModelBuilder()
+        ' The engine's test human, as a package the stand-in reads.
+        Call New TPackageFile(Nothing).ExportObject(New T3DModel With {.Name = "Test human"}, human, False)
+        Click(main.ModelAssetToolStripMenuItem)
+        main.btnTestHuman.PerformClick()
+        Dim shown = Core.Session.Project.BackgroundObjects.OfType(Of T3DModel)().Single(Function(m) m.Name = "Test human")
+        Assert.False(shown.HardInvisible)
+        ' Once the asset is closed, its human is not touched again.
+        Click(main.CloseAssetToolStripMenuItem)
+        main.btnTestHuman.PerformClick()
+        Assert.False(shown.HardInvisible)
+    End Sub
+
 End Class
