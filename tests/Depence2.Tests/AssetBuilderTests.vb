@@ -89,4 +89,34 @@ Public Class AssetBuilderTests
         Assert.False(shown.HardInvisible)
     End Sub
 
+    <Fact>
+    Public Sub LoadOfALibraryAssetWithoutAFileStartsItsBuilder()
+        Dim category As String = Guid.NewGuid.ToString, asset As String = Guid.NewGuid.ToString
+        DataBaseAction.CreateCategory(db, category, "", "Builder tests")
+        DataBaseAction.SaveAsset(db, New TDatabaseAsset(asset) With {.AssetName = "Spot", .CategoryGUID = category, .AssetTypeGUID = "54269a6c-aea5-4a8e-bcb3-63a12965a4c8"})
+        Dim window As New frmDatabaseManagement
+        window.Show(main, db)
+        ' The user picks the category (the tree reports it once it has its window), the asset, Load.
+        Dim handle = window.TreeView1.Handle
+        window.TreeView1.SelectedNode = window.TreeView1.Nodes.Cast(Of TreeNode)().First(Function(n) CStr(DirectCast(n.Tag, DataRow)("GUID")) = category)
+        window.DGV1.Rows(0).Selected = True
+        BehindTheCheck.Invoke(window, "btnLoad_Click", Nothing, EventArgs.Empty)
+
+        Assert.Equal(frmMain.CurrentScreen.BuilderMode, main.CurrentScreenMode)
+        Assert.Equal("Spot", Core.Session.CurrentFixture.Name)
+        Assert.Equal(asset, Core.Session.CurrentAsset.LibraryGUID)
+        Assert.False(window.Visible)
+    End Sub
+
+    <Fact>
+    Public Sub TheFixtureBuildersFileImportsIntoTheLibraryAsAFixture()
+        db.WriteCommand("DELETE FROM tblAccess")
+        db.WriteCommand("INSERT INTO tblAccess (Server, Username, Password) VALUES ('ftp.example', 'assetuser', 'assetpass')")
+        Dim asset As New TDatabaseAsset(Guid.NewGuid.ToString) With {.AssetName = "Wash " & Guid.NewGuid.ToString("N")}
+        main.NewAsset(PackageType.pFixture, asset)
+        Click(main.SaveAssetToolStripMenuItem)
+        AssetManagementTools.ImportAssetFromFile(db, New FileInfo(Path.Combine(Globals.Folders.Path_CurrentOpenAssets.FullName, asset.AssetName & ".dfix")), "", False, True)
+        Assert.Equal("54269a6c-aea5-4a8e-bcb3-63a12965a4c8", DataBaseAction.LoadAsset(db, asset.LibraryGUID).AssetTypeGUID)
+    End Sub
+
 End Class

@@ -75,18 +75,20 @@ Namespace V3D
     End Class
     Partial Public Class PackageInfo
     End Class
+    ' The names of one kind share its value: a fixture (Asset, Module, pFixture), a model (Block,
+    ' Model, p3dModel), a material (Material, MaterialLibrary, PBRMaterial, pMaterial).
     Public Enum PackageType
         [Object]
         Asset
         Block
         Material
-        MaterialLibrary
-        Model
-        [Module]
-        p3dModel
-        PBRMaterial
-        pFixture
-        pMaterial
+        MaterialLibrary = Material
+        Model = Block
+        [Module] = Asset
+        p3dModel = Block
+        PBRMaterial = Material
+        pFixture = Asset
+        pMaterial = Material
         Thumbnail
     End Enum
     Partial Public Class ProjectRessourceUsage
