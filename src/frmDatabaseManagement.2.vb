@@ -68,12 +68,17 @@ Partial Public Class frmDatabaseManagement
     End Sub
 
     ''' <summary>
-    ''' Lists the users in the user page and in the time record page.
+    ''' Lists the users in the columns of the user page and of the time record page; each row's Tag
+    ''' keeps its DataRow.
     ''' </summary>
     Private Sub Show_Users()
         Dim users As DataTable = DataBaseAction.ReadUserTable(database)
-        DGV_User.DataSource = users
-        dgvUser2.DataSource = users
+        For Each grid As DataGridView In {DGV_User, dgvUser2}
+            grid.Rows.Clear()
+            For Each user As DataRow In users.Rows
+                grid.Rows(grid.Rows.Add(user("Username"), user("Initials"), CBool(user("Active")), CBool(user("R_Administrator")))).Tag = user
+            Next
+        Next
     End Sub
 
     ''' <summary>
@@ -97,8 +102,8 @@ Partial Public Class frmDatabaseManagement
     ''' The GUID of the user in the grid's current row, "" when there is none.
     ''' </summary>
     Private Function SelectedUserGUID(grid As DataGridView) As String
-        If grid.CurrentRow Is Nothing OrElse grid.CurrentRow.DataBoundItem Is Nothing Then Return ""
-        Return CType(grid.CurrentRow.DataBoundItem, DataRowView)("GUID").ToString
+        If grid.CurrentRow Is Nothing OrElse grid.CurrentRow.Tag Is Nothing Then Return ""
+        Return CType(grid.CurrentRow.Tag, DataRow)("GUID").ToString
     End Function
 
     Private Sub btnAddUser_Click(sender As Object, e As EventArgs) Handles btnAddUser.Click

@@ -101,7 +101,7 @@ Public Class AssetLibraryTests
 
     <Fact>
     Public Sub TheDatabaseWindowOpensOnTheCertificatesConnectionWithItsCategoriesAndUsers()
-        Dim user As New TUser(Core.AssetBuilderUser.GUID) With {.Username = "Asset builder", .Administrator = 1, .Active = 1}
+        Dim user As New TUser(Core.AssetBuilderUser.GUID) With {.Username = "Asset builder", .Initials = "AB", .Administrator = 1, .Active = 1}
         DataBaseAction.SaveUser(db, user)
         Dim category As String = "Lasers " & Guid.NewGuid.ToString("N").Substring(0, 6)
         DataBaseAction.CreateCategory(db, Guid.NewGuid.ToString, "", category)
@@ -109,7 +109,11 @@ Public Class AssetLibraryTests
             window.Show(BehindTheCheck.Start(), db)
             Assert.Equal("Asset builder", window.lbUsername.Text)
             Assert.Contains(window.TreeView1.Nodes.Cast(Of TreeNode)(), Function(n) n.Text = category)
-            Assert.Contains(CType(window.DGV_User.DataSource, DataTable).Rows.Cast(Of DataRow), Function(r) CStr(r("GUID")) = user.GUID)
+            ' The user page and the time record page list the user in their columns.
+            For Each grid In {window.DGV_User, window.dgvUser2}
+                Dim row = grid.Rows.Cast(Of DataGridViewRow)().Single(Function(r) CStr(CType(r.Tag, DataRow)("GUID")) = user.GUID)
+                Assert.Equal({"Asset builder", "AB", "True", "True"}, row.Cells.Cast(Of DataGridViewCell)().Select(Function(c) CStr(c.FormattedValue)))
+            Next
         End Using
     End Sub
 
