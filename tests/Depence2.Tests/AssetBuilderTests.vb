@@ -55,7 +55,11 @@ Public Class AssetBuilderTests
     Public Sub TheStartSignsInWithTheCertificateAndOpensTheDatabaseWindow()
         Core.AssetBuilderUser.ToFile(Path.Combine(Globals.Folders.Path_Certificates.FullName, "Builder.abc"))
         Core.AssetBuilderUser = Nothing
+        ' Without the switch the program is the project version.
+        StartedWith()
+        Assert.False(Globals.TGlobal.IsFixtureBuilder)
         ' frmMain's constructor after the check, in the asset builder version.
+        StartedWith("/assetbuilder")
         Assert.True(Globals.TGlobal.IsFixtureBuilder)
         Rentelin.Cloud.AssetLibrary.AssetLibrary.Init(Globals.Folders.Path_FactoryLibrary, Globals.Folders.Path_FactoryLibrary_Files)
         If CBool(BehindTheCheck.Invoke(main, "GetCurrentAssetBuilderUser")) Then
