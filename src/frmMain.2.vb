@@ -178,11 +178,11 @@ Partial Public Class frmMain
 #End Region ' Constructor
 
     ''' <summary>
-    ''' Sets which program this build is: the asset builder when the core was started in one of
-    ''' the builders' modes, else the project version.
+    ''' Sets which program this build is: the asset builder when the program was started with the
+    ''' switch /assetbuilder, else the project version.
     ''' </summary>
     Private Sub SetBuildningVersion()
-        TGlobal.IsFixtureBuilder = Core.SessionStartMode <> Core.SessionStartModes.Depence2
+        TGlobal.IsFixtureBuilder = My.Application.CommandLineArgs.Contains("/assetbuilder", StringComparer.OrdinalIgnoreCase)
     End Sub
 
 #Region " Properties "
@@ -829,6 +829,8 @@ Partial Public Class frmMain
 #Region " AfterCloseSession "
     Private Sub Event_AfterCloseSession(ByVal sender As Object)
         TCommand.Do(TCommand.TCommandTypes.cmd, "frmMain.Event_AfterCloseSession")
+        ' The test human belonged to the closed session's project.
+        m_HumanTest = Nothing
     End Sub
 
 #End Region ' AfterCloseSession

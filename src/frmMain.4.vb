@@ -27,6 +27,7 @@ Partial Public Class frmMain
         SetWaitDirectory()
 
 
+        CurrentScreenMode = CurrentScreen.ModelMode
         If OpenSession(New IO.FileInfo(IO.Path.Combine(m_LatestOutputPath, "project.depence")), Core.SessionStartModes.ModelBuilder) Then
             Core.Session.CurrentAssetPackageInfo = New V3D.PackageInfo
             Core.Session.CurrentAssetPackageInfo.PackageType = V3D.PackageType.Model
@@ -34,14 +35,12 @@ Partial Public Class frmMain
                 Core.Session.CurrentAssetPackageInfo.AssetName = DatabaseAsset.AssetName
             End If
             Core.Session.CurrentAsset = DatabaseAsset
-            InitModelTest()
+            ModelBuilder_Init()
             ' Listeners are notified only after ModelBuilder_Init, so they see the initialised
             ' builder.
             TEvent.Raise_AfterLoadProject(Core.Session.Project)
             TEvent.Raise_AfterSelectionChange(Me)
-            CurrentScreenMode = CurrentScreen.ModelMode
 
-            swf_RestoreLayout()
             BarPanel_FixBuilder.Visible = False
             BarPanel_Main.Visible = False
             BarPanel_MaterialBuilder.Visible = False
@@ -133,7 +132,7 @@ Partial Public Class frmMain
         ' Model mode initialises the builder first and then loads the file. Fixture mode loads
         ' first and then initialises.
         If CurrentScreenMode = CurrentScreen.ModelMode Then
-            InitModelTest()
+            ModelBuilder_Init()
             GUIAction3D.FixtureBuilder_LoadFixture(fi)
             CurrentProjectPath = fi.FullName
         End If
