@@ -26,6 +26,8 @@ Partial Class frmProjectBrowser
         Me.lblInfo = New System.Windows.Forms.Label()
         Me.btnNewProject = New System.Windows.Forms.Button()
         Me.btnOpenProject = New System.Windows.Forms.Button()
+        Me.lblRecentProjects = New System.Windows.Forms.Label()
+        Me.lstRecentProjects = New System.Windows.Forms.ListBox()
         Me.SuspendLayout()
         '
         'lblInfo
@@ -55,9 +57,28 @@ Partial Class frmProjectBrowser
         Me.btnOpenProject.Text = "Open Project..."
         Me.btnOpenProject.UseVisualStyleBackColor = True
         '
+        'lblRecentProjects
+        '
+        Me.lblRecentProjects.AutoSize = True
+        Me.lblRecentProjects.Location = New System.Drawing.Point(20, 120)
+        Me.lblRecentProjects.Name = "lblRecentProjects"
+        Me.lblRecentProjects.Size = New System.Drawing.Size(90, 13)
+        Me.lblRecentProjects.TabIndex = 3
+        Me.lblRecentProjects.Text = "Recent projects:"
+        '
+        'lstRecentProjects
+        '
+        Me.lstRecentProjects.DisplayMember = "FullName"
+        Me.lstRecentProjects.Location = New System.Drawing.Point(23, 140)
+        Me.lstRecentProjects.Name = "lstRecentProjects"
+        Me.lstRecentProjects.Size = New System.Drawing.Size(450, 134)
+        Me.lstRecentProjects.TabIndex = 4
+        '
         'frmProjectBrowser
         '
         Me.ClientSize = New System.Drawing.Size(500, 300)
+        Me.Controls.Add(Me.lstRecentProjects)
+        Me.Controls.Add(Me.lblRecentProjects)
         Me.Controls.Add(Me.btnOpenProject)
         Me.Controls.Add(Me.btnNewProject)
         Me.Controls.Add(Me.lblInfo)
@@ -71,4 +92,6 @@ Partial Class frmProjectBrowser
     Friend WithEvents lblInfo As Label
     Friend WithEvents btnNewProject As Button
     Friend WithEvents btnOpenProject As Button
+    Friend WithEvents lblRecentProjects As Label
+    Friend WithEvents lstRecentProjects As ListBox
 End Class

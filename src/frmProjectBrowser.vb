@@ -2,7 +2,8 @@
 
 ''' <summary>
 ''' The start page docked in the main window while no project is open: it creates a new project
-''' or opens one through the program's own actions. It hides itself once a project is loaded;
+''' or opens one through the program's own actions, or opens one of the projects used last
+''' (newest first). It hides itself once a project is loaded;
 ''' the main window closes it when it shows a new one.
 ''' </summary>
 Public Class frmProjectBrowser
@@ -10,6 +11,7 @@ Public Class frmProjectBrowser
     Public Sub New()
         InitializeComponent()
         V3D.Translator.TranslateForm(Me)
+        lstRecentProjects.Items.AddRange(Globals.ProjectBrowserInfo.LastProjects.ToArray())
 
         AddHandler TEvent.AfterLoadProject, AddressOf AfterLoadProject
     End Sub
@@ -39,6 +41,17 @@ Public Class frmProjectBrowser
 
     Private Sub btnOpenProject_Click(sender As Object, e As EventArgs) Handles btnOpenProject.Click
         Core.GUIActionControl.OpenProjectFromDialog()
+    End Sub
+
+    ''' <summary>
+    ''' Opens the picked project as File > Open does with the file the user chose.
+    ''' </summary>
+    Private Sub lstRecentProjects_DoubleClick(sender As Object, e As EventArgs) Handles lstRecentProjects.DoubleClick
+        Dim projectFile = TryCast(lstRecentProjects.SelectedItem, IO.FileInfo)
+        If projectFile Is Nothing Then Exit Sub
+        Globals.GlobalSettings.setting_Globals.Flag_SavedOnPreSaveFolder = False
+        Globals.ProjectBrowserInfo.AddLastUsedProject(projectFile)
+        Core.GUIActionControl.OpenRecentProject(projectFile)
     End Sub
 
 End Class

@@ -80,6 +80,26 @@ Public Class MainWindowTests
     End Sub
 
     <Fact>
+    Public Sub TheStartPageListsTheProjectsOpenedLastAndOpensThePickedOne()
+        Dim first = SavedProjectWith("Stage block")
+        Dim second = SavedProjectWith("Truss")
+        For Each file In {first, second}
+            BehindTheCheck.Answer = Function(f) PickFile(f, file.FullName, "Open") OrElse PressText(f, "Yes")
+            Click(main.FileToolStripMenuItem, main.OpenProjectToolStripMenuItem)
+        Next
+        BehindTheCheck.Answer = Function(f) Press(f, GetType(dlgExitDepence), "btnNo")
+        Click(main.FileToolStripMenuItem, main.CloseProjectToolStripMenuItem)
+
+        Dim page = main.DockPanel1.Contents.OfType(Of frmProjectBrowser)().Single(Function(b) Not b.IsDisposed)
+        Dim list = BehindTheCheck.Find(Of ListBox)(page, "lstRecentProjects")
+        Assert.Equal({second.FullName, first.FullName}, list.Items.Cast(Of Object)().Take(2).Select(Function(i) list.GetItemText(i)))
+        list.SelectedIndex = 1
+        BehindTheCheck.Invoke(page, "lstRecentProjects_DoubleClick", list, EventArgs.Empty)
+        Assert.Contains(Core.Session.Project.AllObjects, Function(o) o.Name = "Stage block")
+        Assert.Empty(BehindTheCheck.Dialogs)
+    End Sub
+
+    <Fact>
     Public Sub EditUndoTakesTheAddedCubeAwayAndRedoBringsItBack()
         OpenNewProject()
         Click(main.ObjectsToolStripMenuItem, main.CubeToolStripMenuItem)
