@@ -53,6 +53,26 @@ Public Class MainWindowTests
     End Sub
 
     <Fact>
+    Public Sub FileOpenOnADamagedFileSaysSoAndFileNewWorksAfterIt()
+        Dim broken As String = Path.Combine(Path.GetDirectoryName(BehindTheCheck.NewProjectFile().FullName), "Broken.depence")
+        File.WriteAllText(broken, "not a project")
+        Dim messages As New List(Of String)
+        BehindTheCheck.Answer = Function(f)
+                                    ' Mono's message box keeps its text in this field.
+                                    Dim text = f.GetType().GetField("msgbox_text", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
+                                    If text IsNot Nothing Then messages.Add(f.Text & ": " & CStr(text.GetValue(f)))
+                                    Return PickFile(f, broken, "Open") OrElse PressText(f, "OK")
+                                End Function
+        Click(main.FileToolStripMenuItem, main.OpenProjectToolStripMenuItem)
+        Assert.Equal({"Error: Cannot read project file. This file seems to be damaged."}, messages)
+        Assert.Null(Core.Session)
+
+        Click(main.FileToolStripMenuItem, main.NewProjectToolStripMenuItem)
+        Assert.NotNull(Core.Session.Project)
+        Assert.Empty(BehindTheCheck.Dialogs)
+    End Sub
+
+    <Fact>
     Public Sub FileSaveWritesTheProjectWithItsObjects()
         Dim file = OpenNewProject()
         Click(main.ObjectsToolStripMenuItem, main.CubeToolStripMenuItem)

@@ -68,11 +68,18 @@ Namespace V3D
             Zip.CreateFromDirectory(folder.FullName, zipFileName)
         End Sub
 
-        ''' <summary>Unpacks the archive into the folder, replacing files that are there.</summary>
+        ''' <summary>Unpacks the archive into the folder, replacing files that are there. A file that is
+        ''' not a zip archive unpacks nothing: the caller finds no project in the folder and says so.</summary>
         Public Shared Sub UnZip(ByVal zipFileName As String, ByVal folder As DirectoryInfo)
             folder.Create()
             Dim root = folder.FullName.TrimEnd(Path.DirectorySeparatorChar) & Path.DirectorySeparatorChar
-            Using archive As IDisposable = Zip.OpenRead(zipFileName)
+            Dim archive As IDisposable
+            Try
+                archive = Zip.OpenRead(zipFileName)
+            Catch ex As InvalidDataException
+                Return
+            End Try
+            Using archive
                 For Each entry As Object In CObj(archive).Entries
                     Dim target = Path.GetFullPath(Path.Combine(root, CStr(entry.FullName)))
                     If Not target.StartsWith(root, StringComparison.OrdinalIgnoreCase) Then Continue For
