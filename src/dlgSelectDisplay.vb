@@ -66,7 +66,7 @@ Public Class dlgSelectDisplay
 
     Private Sub dlgSelectDisplay_FormClosing(sender As Object, e As FormClosingEventArgs) Handles Me.FormClosing
         ' Closing via the title bar reports Abort, like the Abort button.
-        If e.CloseReason = CloseReason.UserClosing Then
+        If e.CloseReason = CloseReason.UserClosing AndAlso MyForm IsNot Nothing Then
             MyForm.Dispose()
             MyForm = Nothing
 

@@ -360,6 +360,26 @@ Public Class MainWindowTests
     End Sub
 
     <Fact>
+    Public Sub WindowsFullscreenOKOpensTheViewAtTheChosenSizeAndAbortOpensNone()
+        OpenNewProject()
+        Dim button As String = "OK"
+        BehindTheCheck.Answer = Function(f)
+                                    If Not TypeOf f Is dlgSelectDisplay Then Return False
+                                    BehindTheCheck.Find(Of ComboBox)(f, "cbResolution").SelectedIndex = 1
+                                    Return PressText(f, button)
+                                End Function
+        Click(main.WindowsToolStripMenuItem, main.FullscreenToolStripMenuItem)
+        Assert.Equal(0.75F, Core.Session.ScreenManager.FullScreenWindow.ScalingFactor)
+
+        ' The item closes the open view; the next click asks again.
+        Click(main.WindowsToolStripMenuItem, main.FullscreenToolStripMenuItem)
+        button = "Abort"
+        Click(main.WindowsToolStripMenuItem, main.FullscreenToolStripMenuItem)
+        Assert.Null(Core.Session.ScreenManager.FullScreenWindow)
+        Assert.Empty(BehindTheCheck.Dialogs)
+    End Sub
+
+    <Fact>
     Public Sub HelpAboutShowsTheVersion()
         Dim version As String = Nothing
         BehindTheCheck.Answer = Function(f)
