@@ -53,6 +53,26 @@ Public Class MainWindowTests
     End Sub
 
     <Fact>
+    Public Sub FileOpenOnADamagedFileSaysSoAndFileNewWorksAfterIt()
+        Dim broken As String = Path.Combine(Path.GetDirectoryName(BehindTheCheck.NewProjectFile().FullName), "Broken.depence")
+        File.WriteAllText(broken, "not a project")
+        Dim messages As New List(Of String)
+        BehindTheCheck.Answer = Function(f)
+                                    ' Mono's message box keeps its text in this field.
+                                    Dim text = f.GetType().GetField("msgbox_text", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
+                                    If text IsNot Nothing Then messages.Add(f.Text & ": " & CStr(text.GetValue(f)))
+                                    Return PickFile(f, broken, "Open") OrElse PressText(f, "OK")
+                                End Function
+        Click(main.FileToolStripMenuItem, main.OpenProjectToolStripMenuItem)
+        Assert.Equal({"Error: Cannot read project file. This file seems to be damaged."}, messages)
+        Assert.Null(Core.Session)
+
+        Click(main.FileToolStripMenuItem, main.NewProjectToolStripMenuItem)
+        Assert.NotNull(Core.Session.Project)
+        Assert.Empty(BehindTheCheck.Dialogs)
+    End Sub
+
+    <Fact>
     Public Sub FileSaveWritesTheProjectWithItsObjects()
         Dim file = OpenNewProject()
         Click(main.ObjectsToolStripMenuItem, main.CubeToolStripMenuItem)
@@ -76,6 +96,26 @@ Public Class MainWindowTests
         Assert.False(main.EditToolStripMenuItem.Available)
         file.Refresh()
         Assert.True(file.Exists, "Yes saves the project before it closes.")
+        Assert.Empty(BehindTheCheck.Dialogs)
+    End Sub
+
+    <Fact>
+    Public Sub TheStartPageListsTheProjectsOpenedLastAndOpensThePickedOne()
+        Dim first = SavedProjectWith("Stage block")
+        Dim second = SavedProjectWith("Truss")
+        For Each file In {first, second}
+            BehindTheCheck.Answer = Function(f) PickFile(f, file.FullName, "Open") OrElse PressText(f, "Yes")
+            Click(main.FileToolStripMenuItem, main.OpenProjectToolStripMenuItem)
+        Next
+        BehindTheCheck.Answer = Function(f) Press(f, GetType(dlgExitDepence), "btnNo")
+        Click(main.FileToolStripMenuItem, main.CloseProjectToolStripMenuItem)
+
+        Dim page = main.DockPanel1.Contents.OfType(Of frmProjectBrowser)().Single(Function(b) Not b.IsDisposed)
+        Dim list = BehindTheCheck.Find(Of ListBox)(page, "lstRecentProjects")
+        Assert.Equal({second.FullName, first.FullName}, list.Items.Cast(Of Object)().Take(2).Select(Function(i) list.GetItemText(i)))
+        list.SelectedIndex = 1
+        BehindTheCheck.Invoke(page, "lstRecentProjects_DoubleClick", list, EventArgs.Empty)
+        Assert.Contains(Core.Session.Project.AllObjects, Function(o) o.Name = "Stage block")
         Assert.Empty(BehindTheCheck.Dialogs)
     End Sub
 
@@ -317,6 +357,26 @@ Public Class MainWindowTests
         Finally
             saved.Delete()
         End Try
+    End Sub
+
+    <Fact>
+    Public Sub WindowsFullscreenOKOpensTheViewAtTheChosenSizeAndAbortOpensNone()
+        OpenNewProject()
+        Dim button As String = "OK"
+        BehindTheCheck.Answer = Function(f)
+                                    If Not TypeOf f Is dlgSelectDisplay Then Return False
+                                    BehindTheCheck.Find(Of ComboBox)(f, "cbResolution").SelectedIndex = 1
+                                    Return PressText(f, button)
+                                End Function
+        Click(main.WindowsToolStripMenuItem, main.FullscreenToolStripMenuItem)
+        Assert.Equal(0.75F, Core.Session.ScreenManager.FullScreenWindow.ScalingFactor)
+
+        ' The item closes the open view; the next click asks again.
+        Click(main.WindowsToolStripMenuItem, main.FullscreenToolStripMenuItem)
+        button = "Abort"
+        Click(main.WindowsToolStripMenuItem, main.FullscreenToolStripMenuItem)
+        Assert.Null(Core.Session.ScreenManager.FullScreenWindow)
+        Assert.Empty(BehindTheCheck.Dialogs)
     End Sub
 
     <Fact>
