@@ -95,10 +95,11 @@ Public Class DMXOutputGrid
 
     VS1.Left = Width - VS1.Width
     VS1.Top = 0
-    VS1.Height = Height - HS1.Height
+    ' Each size is set once a paint: under Mono every change paints again.
+    VS1.Height = If(useHScroll, Height - HS1.Height, Height)
     HS1.Top = Height - HS1.Height
     HS1.Left = 0
-    HS1.Width = Width - VS1.Width
+    HS1.Width = If(useVscroll, Width - VS1.Width, Width)
 
     VS1.Visible = useVscroll
     HS1.Visible = useHScroll
@@ -108,9 +109,6 @@ Public Class DMXOutputGrid
     ' The extra 2 pixels keep cells clear of the bar.
     If useVscroll Then W1 = Width - VS1.Width - 2
     If useHScroll Then H1 = Height - HS1.Height - 2
-
-    If useHScroll = False Then VS1.Height = Height
-    If useVscroll = False Then HS1.Width = Width
 
     MyCols = CInt(Int(W1 / BtW))
     MyRows = CInt(Int(H1 / btH))

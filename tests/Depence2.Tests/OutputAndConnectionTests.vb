@@ -1,0 +1,65 @@
+Imports Depence_2
+Imports V3D
+Imports V3D.Objects
+Imports Xunit
+
+' The DMX output screen, the distributors and connections between fixtures, and the Fixture
+' Manager's fixture IDs, each in a new project with patched fixtures, used as a user would.
+Public Class OutputAndConnectionTests
+    Implements IDisposable
+
+    Private ReadOnly main As frmMain
+    Private ReadOnly fixtures As TFixture()
+
+    Public Sub New()
+        main = BehindTheCheck.Start()
+        Assert.True(Core.GUIActionControl.OpenRecentProject(BehindTheCheck.NewProjectFile()))
+        BehindTheCheck.Dialogs.Clear()
+        fixtures = {ScreenTests.PatchedFixture(1), ScreenTests.PatchedFixture(5), ScreenTests.PatchedFixture(9), ScreenTests.PatchedFixture(13)}
+        For i = 0 To 3
+            fixtures(i).FixtureID = i + 1
+            fixtures(i).PatchColor = Color.FromArgb(255, 0, 200, 0)
+        Next
+    End Sub
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        BehindTheCheck.Answer = Nothing
+        Core.CloseSession()
+    End Sub
+
+    <Fact>
+    Public Sub TheDMXViewOpensFromTheWindowsMenuAndShowsThePatchedChannels()
+        BehindTheCheck.Invoke(main.WindowsToolStripMenuItem, "OnDropDownShow", EventArgs.Empty)
+        Dim item = main.WindowsToolStripMenuItem.DropDownItems.OfType(Of ToolStripMenuItem)().First(Function(i) i.Text = "DMX View")
+        Dim window = DirectCast(item.Tag, frmScreen_DMXOutput)
+        Dim grid = BehindTheCheck.Find(Of DMXOutputGrid)(window, "DmxOutputGrid1")
+        Dim paints As Integer = 0
+        ' Paints that go on by themselves never let the program idle: past a bound the window is
+        ' hidden, which ends them, and the test fails below.
+        AddHandler grid.Paint, Sub()
+                                   paints += 1
+                                   If paints = 300 Then window.Hide()
+                               End Sub
+        item.PerformClick()
+        Try
+            Dim until = Now.AddSeconds(1)
+            While Now < until
+                Application.DoEvents()
+            End While
+            Assert.InRange(paints, 1, 60)
+            ' Cells of 48 by 32 fill the rows beside the scroll bar; the four fixtures' channels 1
+            ' to 16 have their patch colour under the value, channel 17 none.
+            Dim columns = (grid.Width - BehindTheCheck.Find(Of VScrollBar)(grid, "VS1").Width - 2) \ 48
+            Using picture As New Bitmap(grid.Width, grid.Height)
+                grid.DrawToBitmap(picture, New Rectangle(Point.Empty, grid.Size))
+                For Each channel In {1, 16, 17}
+                    Dim bar = picture.GetPixel(((channel - 1) Mod columns) * 48 + 10, ((channel - 1) \ columns) * 32 + 28)
+                    Assert.Equal(channel < 17, bar.ToArgb() = fixtures(0).PatchColor.ToArgb())
+                Next
+            End Using
+        Finally
+            window.Hide()
+        End Try
+    End Sub
+
+End Class
