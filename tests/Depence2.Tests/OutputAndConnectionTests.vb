@@ -27,6 +27,33 @@ Public Class OutputAndConnectionTests
         Core.CloseSession()
     End Sub
 
+    Private Shared Function AllControls(ByVal c As Control) As IEnumerable(Of Control)
+        Return c.Controls.Cast(Of Control)().SelectMany(Function(x) {x}.Concat(AllControls(x)))
+    End Function
+
+    ''' <summary>Adds a distributor from the viewport's object menu, as the user's right click opens it.</summary>
+    Private Shared Function AddDistributor(ByVal item As Func(Of TRenderViewControl, ToolStripMenuItem)) As TFixture
+        Dim render = Core.Session.ScreenManager.LoockUpScreenList.OfType(Of frmScreen_RenderWindow)().First()
+        Dim view = AllControls(render).OfType(Of TRenderViewControl)().First()
+        Dim before = Core.Session.Project.AllFixtures.ToList()
+        BehindTheCheck.Invoke(view.ContextMenu_Object, "OnOpening", New ComponentModel.CancelEventArgs())
+        item(view).PerformClick()
+        Return Core.Session.Project.AllFixtures.Except(before).Single()
+    End Function
+
+    <Fact>
+    Public Sub AddDistributorMakesADistributorOfEachKindInTheProject()
+        Dim water = AddDistributor(Function(v) v.WaterDistributorToolStripMenuItem)
+        Dim power = AddDistributor(Function(v) v.PowerDistributorToolStripMenuItem)
+        Dim light = AddDistributor(Function(v) v.LightDistributorToolStripMenuItem)
+        Assert.Equal({"Water Distributor", "Power Distributor", "Light Distributor"}, {water.Name, power.Name, light.Name})
+        ' One input feeds its outputs, each a connector of its kind.
+        Assert.All(water.Connectors, Sub(c) Assert.IsType(Of TWaterConnector)(c))
+        Assert.All(light.Connectors, Sub(c) Assert.IsType(Of TLightConnector)(c))
+        Assert.Equal(1, power.GetInputCount())
+        Assert.True(power.GetOutputCount() > 1)
+    End Sub
+
     <Fact>
     Public Sub TheDMXViewOpensFromTheWindowsMenuAndShowsThePatchedChannels()
         BehindTheCheck.Invoke(main.WindowsToolStripMenuItem, "OnDropDownShow", EventArgs.Empty)

@@ -243,11 +243,17 @@ Namespace V3D
             If obj.MyEngine Is Nothing Then obj.MyEngine = Engine
         End Sub
 
-        ''' <summary>A new distributor of the given type at position.</summary>
-        Public Function AddDistributor(ByVal type As Type, ByVal position As Vector3) As TNullObject
-            Dim d = DirectCast(Activator.CreateInstance(type), TNullObject)
-            d.Position = position
-            d.Name = GetNameForNewObject(d)
+        ''' <summary>A new distributor at position: a fixture with one input and four outputs of the
+        ''' connector type (power, water or light), named after it ("Water Distributor").</summary>
+        Public Function AddDistributor(ByVal connectorType As Type, ByVal position As Vector3) As TFixture
+            Dim d As New TFixture With {.Position = position}
+            For i = 0 To 4
+                Dim c = DirectCast(Activator.CreateInstance(connectorType), Global.V3D.TBaseConnector)
+                c.ConnectorType = If(i = 0, Global.V3D.Objects.ConnectorType.InputConnector, Global.V3D.Objects.ConnectorType.OutputConnector)
+                c.MyFixture = d
+                d.Connectors.Add(c)
+            Next
+            d.Name = connectorType.Name.Substring(1).Replace("Connector", " Distributor")
             AddObject(d)
             Return d
         End Function
