@@ -27,6 +27,11 @@ Public Class OutputAndConnectionTests
         Core.CloseSession()
     End Sub
 
+    Private Shared Sub Click(ByVal menu As ToolStripDropDownItem, ByVal item As ToolStripItem)
+        BehindTheCheck.Invoke(menu, "OnDropDownShow", EventArgs.Empty)
+        item.PerformClick()
+    End Sub
+
     Private Shared Function AllControls(ByVal c As Control) As IEnumerable(Of Control)
         Return c.Controls.Cast(Of Control)().SelectMany(Function(x) {x}.Concat(AllControls(x)))
     End Function
@@ -52,6 +57,26 @@ Public Class OutputAndConnectionTests
         Assert.All(light.Connectors, Sub(c) Assert.IsType(Of TLightConnector)(c))
         Assert.Equal(1, power.GetInputCount())
         Assert.True(power.GetOutputCount() > 1)
+    End Sub
+
+    <Fact>
+    Public Sub DisconnectDependenciesLetsGoOfBothSides()
+        Dim distributor = AddDistributor(Function(v) v.PowerDistributorToolStripMenuItem)
+        Dim input As New TPowerConnector With {.ConnectorType = ConnectorType.InputConnector, .MyFixture = fixtures(0)}
+        fixtures(0).Connectors.Add(input)
+        Dim selection = Core.Session.Project.SelectionManager
+        selection.Selection_Clear(Nothing, False)
+        selection.Selection_Add(Nothing, New List(Of TFixture) From {distributor, fixtures(0)}, True)
+        Click(main.EditToolStripMenuItem, main.AutoConnectDependenciesToolStripMenuItem)
+        Assert.Same(distributor, input.ConnectedTo.MyFixture)
+        Assert.Same(input, input.ConnectedTo.ConnectedTo)
+
+        ' The distributor alone is let go of: the fixture it fed no longer points at it.
+        selection.Selection_Clear(Nothing, False)
+        selection.Selection_Add(Nothing, distributor, True)
+        Click(main.EditToolStripMenuItem, main.DisconnectDependenciesToolStripMenuItem)
+        Assert.All(distributor.Connectors, Sub(c) Assert.Null(c.ConnectedTo))
+        Assert.Null(input.ConnectedTo)
     End Sub
 
     <Fact>

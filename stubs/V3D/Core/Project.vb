@@ -431,6 +431,7 @@ Namespace V3D
         Public Sub DisconnectSelectedFixtures(ByVal all As Boolean)
             For Each f In SelectionManager.SelectedFixtures.Values
                 For Each c In f.Connectors
+                    If c.ConnectedTo IsNot Nothing Then c.ConnectedTo.ConnectedTo = Nothing
                     c.ConnectedTo = Nothing
                 Next
             Next
