@@ -84,6 +84,9 @@ Namespace DevExpress.XtraGrid
 
         ''' <summary>Reads the data source again after it was changed in place.</summary>
         Public Sub RefreshDataSource()
+            ' An open editor is closed, not committed again: the rows' reset would write its text
+            ' back over the value the data source now holds (one corrected in CellValueChanged).
+            If IsCurrentCellInEditMode Then CancelEdit()
             Updating = True
             _binding.ResetBindings(False)
             Updating = False

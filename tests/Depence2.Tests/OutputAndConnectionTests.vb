@@ -80,6 +80,26 @@ Public Class OutputAndConnectionTests
     End Sub
 
     <Fact>
+    Public Sub TheFixtureManagerReplacesATypedFixtureIDThatAnotherFixtureHas()
+        Dim window = Core.Session.ScreenManager.LoockUpScreenList.OfType(Of frmScreen_FixtureManager)().Single()
+        window.Show()
+        Try
+            window.ShowAllFixturesToolStripMenuItem.PerformClick()
+            Dim grid = window.DataGrid
+            Dim column = grid.Columns.Cast(Of DataGridViewColumn)().Single(Function(c) c.DataPropertyName = "FixtureID")
+            grid.CurrentCell = grid.Rows(0).Cells(column.Index)
+            Assert.True(grid.BeginEdit(True))
+            grid.EditingControl.Text = "3"
+            Assert.True(grid.EndEdit())
+            ' The third fixture has 3: the first takes the next free ID from 3 on, and shows it.
+            Assert.Equal({5, 2, 3, 4}, fixtures.Select(Function(f) f.FixtureID))
+            Assert.Equal("5", grid.Rows(0).Cells(column.Index).FormattedValue)
+        Finally
+            window.Hide()
+        End Try
+    End Sub
+
+    <Fact>
     Public Sub TheDMXViewOpensFromTheWindowsMenuAndShowsThePatchedChannels()
         BehindTheCheck.Invoke(main.WindowsToolStripMenuItem, "OnDropDownShow", EventArgs.Empty)
         Dim item = main.WindowsToolStripMenuItem.DropDownItems.OfType(Of ToolStripMenuItem)().First(Function(i) i.Text = "DMX View")
