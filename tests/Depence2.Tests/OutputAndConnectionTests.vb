@@ -1,0 +1,137 @@
+Imports Depence_2
+Imports V3D
+Imports V3D.Objects
+Imports Xunit
+
+' The DMX output screen, the distributors and connections between fixtures, and the Fixture
+' Manager's fixture IDs, each in a new project with patched fixtures, used as a user would.
+Public Class OutputAndConnectionTests
+    Implements IDisposable
+
+    Private ReadOnly main As frmMain
+    Private ReadOnly fixtures As TFixture()
+
+    Public Sub New()
+        main = BehindTheCheck.Start()
+        Assert.True(Core.GUIActionControl.OpenRecentProject(BehindTheCheck.NewProjectFile()))
+        BehindTheCheck.Dialogs.Clear()
+        fixtures = {ScreenTests.PatchedFixture(1), ScreenTests.PatchedFixture(5), ScreenTests.PatchedFixture(9), ScreenTests.PatchedFixture(13)}
+        For i = 0 To 3
+            fixtures(i).FixtureID = i + 1
+            fixtures(i).PatchColor = Color.FromArgb(255, 0, 200, 0)
+        Next
+    End Sub
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        BehindTheCheck.Answer = Nothing
+        Core.CloseSession()
+    End Sub
+
+    Private Shared Sub Click(ByVal menu As ToolStripDropDownItem, ByVal item As ToolStripItem)
+        BehindTheCheck.Invoke(menu, "OnDropDownShow", EventArgs.Empty)
+        item.PerformClick()
+    End Sub
+
+    Private Shared Function AllControls(ByVal c As Control) As IEnumerable(Of Control)
+        Return c.Controls.Cast(Of Control)().SelectMany(Function(x) {x}.Concat(AllControls(x)))
+    End Function
+
+    ''' <summary>Adds a distributor from the viewport's object menu, as the user's right click opens it.</summary>
+    Private Shared Function AddDistributor(ByVal item As Func(Of TRenderViewControl, ToolStripMenuItem)) As TFixture
+        Dim render = Core.Session.ScreenManager.LoockUpScreenList.OfType(Of frmScreen_RenderWindow)().First()
+        Dim view = AllControls(render).OfType(Of TRenderViewControl)().First()
+        Dim before = Core.Session.Project.AllFixtures.ToList()
+        BehindTheCheck.Invoke(view.ContextMenu_Object, "OnOpening", New ComponentModel.CancelEventArgs())
+        item(view).PerformClick()
+        Return Core.Session.Project.AllFixtures.Except(before).Single()
+    End Function
+
+    <Fact>
+    Public Sub AddDistributorMakesADistributorOfEachKindInTheProject()
+        Dim water = AddDistributor(Function(v) v.WaterDistributorToolStripMenuItem)
+        Dim power = AddDistributor(Function(v) v.PowerDistributorToolStripMenuItem)
+        Dim light = AddDistributor(Function(v) v.LightDistributorToolStripMenuItem)
+        Assert.Equal({"Water Distributor", "Power Distributor", "Light Distributor"}, {water.Name, power.Name, light.Name})
+        ' One input feeds its outputs, each a connector of its kind.
+        Assert.All(water.Connectors, Sub(c) Assert.IsType(Of TWaterConnector)(c))
+        Assert.All(light.Connectors, Sub(c) Assert.IsType(Of TLightConnector)(c))
+        Assert.Equal(1, power.GetInputCount())
+        Assert.True(power.GetOutputCount() > 1)
+    End Sub
+
+    <Fact>
+    Public Sub DisconnectDependenciesLetsGoOfBothSides()
+        Dim distributor = AddDistributor(Function(v) v.PowerDistributorToolStripMenuItem)
+        Dim input As New TPowerConnector With {.ConnectorType = ConnectorType.InputConnector, .MyFixture = fixtures(0)}
+        fixtures(0).Connectors.Add(input)
+        Dim selection = Core.Session.Project.SelectionManager
+        selection.Selection_Clear(Nothing, False)
+        selection.Selection_Add(Nothing, New List(Of TFixture) From {distributor, fixtures(0)}, True)
+        Click(main.EditToolStripMenuItem, main.AutoConnectDependenciesToolStripMenuItem)
+        Assert.Same(distributor, input.ConnectedTo.MyFixture)
+        Assert.Same(input, input.ConnectedTo.ConnectedTo)
+
+        ' The distributor alone is let go of: the fixture it fed no longer points at it.
+        selection.Selection_Clear(Nothing, False)
+        selection.Selection_Add(Nothing, distributor, True)
+        Click(main.EditToolStripMenuItem, main.DisconnectDependenciesToolStripMenuItem)
+        Assert.All(distributor.Connectors, Sub(c) Assert.Null(c.ConnectedTo))
+        Assert.Null(input.ConnectedTo)
+    End Sub
+
+    <Fact>
+    Public Sub TheFixtureManagerReplacesATypedFixtureIDThatAnotherFixtureHas()
+        Dim window = Core.Session.ScreenManager.LoockUpScreenList.OfType(Of frmScreen_FixtureManager)().Single()
+        window.Show()
+        Try
+            window.ShowAllFixturesToolStripMenuItem.PerformClick()
+            Dim grid = window.DataGrid
+            Dim column = grid.Columns.Cast(Of DataGridViewColumn)().Single(Function(c) c.DataPropertyName = "FixtureID")
+            grid.CurrentCell = grid.Rows(0).Cells(column.Index)
+            Assert.True(grid.BeginEdit(True))
+            grid.EditingControl.Text = "3"
+            Assert.True(grid.EndEdit())
+            ' The third fixture has 3: the first takes the next free ID from 3 on, and shows it.
+            Assert.Equal({5, 2, 3, 4}, fixtures.Select(Function(f) f.FixtureID))
+            Assert.Equal("5", grid.Rows(0).Cells(column.Index).FormattedValue)
+        Finally
+            window.Hide()
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub TheDMXViewOpensFromTheWindowsMenuAndShowsThePatchedChannels()
+        BehindTheCheck.Invoke(main.WindowsToolStripMenuItem, "OnDropDownShow", EventArgs.Empty)
+        Dim item = main.WindowsToolStripMenuItem.DropDownItems.OfType(Of ToolStripMenuItem)().First(Function(i) i.Text = "DMX View")
+        Dim window = DirectCast(item.Tag, frmScreen_DMXOutput)
+        Dim grid = BehindTheCheck.Find(Of DMXOutputGrid)(window, "DmxOutputGrid1")
+        Dim paints As Integer = 0
+        ' Paints that go on by themselves never let the program idle: past a bound the window is
+        ' hidden, which ends them, and the test fails below.
+        AddHandler grid.Paint, Sub()
+                                   paints += 1
+                                   If paints = 300 Then window.Hide()
+                               End Sub
+        item.PerformClick()
+        Try
+            Dim until = Now.AddSeconds(1)
+            While Now < until
+                Application.DoEvents()
+            End While
+            Assert.InRange(paints, 1, 60)
+            ' Cells of 48 by 32 fill the rows beside the scroll bar; the four fixtures' channels 1
+            ' to 16 have their patch colour under the value, channel 17 none.
+            Dim columns = (grid.Width - BehindTheCheck.Find(Of VScrollBar)(grid, "VS1").Width - 2) \ 48
+            Using picture As New Bitmap(grid.Width, grid.Height)
+                grid.DrawToBitmap(picture, New Rectangle(Point.Empty, grid.Size))
+                For Each channel In {1, 16, 17}
+                    Dim bar = picture.GetPixel(((channel - 1) Mod columns) * 48 + 10, ((channel - 1) \ columns) * 32 + 28)
+                    Assert.Equal(channel < 17, bar.ToArgb() = fixtures(0).PatchColor.ToArgb())
+                Next
+            End Using
+        Finally
+            window.Hide()
+        End Try
+    End Sub
+
+End Class
