@@ -9,13 +9,14 @@ Public Class SequencerTests
 
     Private ReadOnly screen As frmScreen_SequencerTimeLine
     Private ReadOnly seq As TSequence
+    Private ReadOnly main As frmMain
+    Private ReadOnly file As IO.FileInfo = BehindTheCheck.NewProjectFile()
 
-    ' A fresh project with one sequence, opened in the screen as the show repository opens it.
+    ' A fresh project with its one sequence, opened in the screen as the show repository opens it.
     Public Sub New()
-        BehindTheCheck.Start()
-        Assert.True(Core.GUIActionControl.OpenRecentProject(BehindTheCheck.NewProjectFile()))
-        seq = New TSequence(Core.Session.Project) With {.Name = "Opening"}
-        Core.Session.Project.AllShowContentObjects.Add(seq)
+        main = BehindTheCheck.Start()
+        Assert.True(Core.GUIActionControl.OpenRecentProject(file))
+        seq = Core.Session.Project.GetAllSequences().Single()
         screen = New frmScreen_SequencerTimeLine
         screen.Show()
         TEvent.Raise_LoadSequenceInSequencerForm(seq)
@@ -110,10 +111,35 @@ Public Class SequencerTests
     <Fact>
     Public Sub OpeningASequenceShowsItInItsOwnTab()
         Assert.Same(seq, screen.TimeLine1.Sequence)
-        Assert.Equal("Opening", screen.BG1.Items(screen.BG1.SelectedIndex).Text)
+        Assert.Equal("Sequence", screen.BG1.Items(screen.BG1.SelectedIndex).Text)
         ' Opened again, it keeps its one tab.
         TEvent.Raise_LoadSequenceInSequencerForm(seq)
         Assert.Equal(1, screen.BG1.Items.Count)
+    End Sub
+
+    ' Windows > Show Sequencer, as the user opens it: floating, at its default size.
+    Private Function ShowSequencer() As frmScreen_SequencerTimeLine
+        BehindTheCheck.Invoke(main.WindowsToolStripMenuItem, "OnDropDownShow", EventArgs.Empty)
+        Dim item = main.WindowsToolStripMenuItem.DropDownItems.OfType(Of ToolStripMenuItem)().Single(Function(i) TypeOf i.Tag Is frmScreen_SequencerTimeLine)
+        item.PerformClick()
+        Return CType(item.Tag, frmScreen_SequencerTimeLine)
+    End Function
+
+    <Fact>
+    Public Sub ShowSequencerShowsTheProjectsSequenceKeptThroughSaveAndOpen()
+        Assert.Same(seq, ShowSequencer().TimeLine1.Sequence)
+        AddSceneTrack()
+        DrawBlock(2, 6)
+        Assert.True(Core.GUIActionControl.SaveProject())
+        file.Refresh()
+        Assert.True(Core.GUIActionControl.OpenRecentProject(file))
+
+        Dim track As TBaseTrack = Assert.Single(ShowSequencer().TimeLine1.Sequence.TracksInHirachy)
+        Assert.IsType(Of TTrack_Scenes)(track)
+        Assert.Equal("Intro", track.Name)
+        Dim block As TBaseBlock = Assert.IsType(Of TBlock_Scene)(Assert.Single(track.Blocks))
+        Assert.InRange(block.StartTime, 1.9, 2.1)
+        Assert.InRange(block.LengthTime, 3.9, 4.1)
     End Sub
 
     <Fact>

@@ -27,6 +27,13 @@ Namespace V3D
             CurrentRenderSettings = New TRenderSettings()
             ParticleSystem = New TWaterParticles(Me)
             ParticleSystem_FX = New TEffectParticles(Me)
+            AddHandler TEvent.AfterLoadProject, AddressOf HandFirstSequenceToSequencer
+        End Sub
+
+        ''' <summary>A project created or opened: its first sequence goes to the sequencer.</summary>
+        Private Sub HandFirstSequenceToSequencer(ByVal project As TBaseProject)
+            Dim p = TryCast(project, TProject)
+            If p IsNot Nothing Then TEvent.Raise_LoadSequenceInSequencerForm(p.GetAllSequences().FirstOrDefault())
         End Sub
 
         ''' <summary>Starts the engine. The stand-in has no device to open, so this always succeeds.</summary>

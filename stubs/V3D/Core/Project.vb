@@ -69,6 +69,8 @@ Namespace V3D
             Me.IsPreview = isPreview
             HardwareManager = New THardwareManager(Me)
             ClearDefaultDataBeforeLoad()
+            ' A new project holds one sequence for the sequencer.
+            AllShowContentObjects.Add(New TSequence(Me))
         End Sub
 
         Public ReadOnly Property ContentPath As Object
@@ -492,9 +494,10 @@ Namespace V3D
             FixturePatchManager.UpdateCurrentMultiPatch()
         End Sub
 
-        ''' <summary>An empty project: one layer, one render setting, no objects.</summary>
+        ''' <summary>An empty project: one layer, one render setting, no objects, no show content.</summary>
         Public Sub ClearDefaultDataBeforeLoad()
             AllObjects.Clear()
+            AllShowContentObjects.Clear()
             TFixture.PatchVersion += 1
             BackgroundObjects.Clear()
             AllLayers.Clear()
