@@ -120,6 +120,8 @@ Public Class ctlEventOverviewScrollBar
             List = _Sequence.GetAllTracks
         End If
 
+        ' A bar without area (in a narrow window) draws nothing.
+        If Me.Width <= 0 OrElse Me.Height <= 0 Then Return
         DrawThreadIsRunning = True
         pb_DrawImage = New Bitmap(Me.Width, Me.Height)
 

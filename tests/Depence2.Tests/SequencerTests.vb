@@ -143,6 +143,18 @@ Public Class SequencerTests
     End Sub
 
     <Fact>
+    Public Sub TheNarrowFloatingSequencerShowsASequenceDroppedOnIt()
+        Dim shown As frmScreen_SequencerTimeLine = ShowSequencer()
+        Assert.Equal(0, shown.TimeLine1.HScrollBar1.Width)
+        Dim data As New DataObject(GetType(TSequence).FullName, seq)
+        BehindTheCheck.Invoke(shown, "BG1_DragDrop", shown.BG1, DragArgs(data, 5, 5))
+        ' The overview bar draws on a thread of its own.
+        Threading.Thread.Sleep(500)
+        Application.DoEvents()
+        Assert.Same(seq, shown.TimeLine1.Sequence)
+    End Sub
+
+    <Fact>
     Public Sub TheTrackMenuAddsAnAudioTrack()
         screen.AudioTrackToolStripMenuItem.PerformClick()
         Dim track As TBaseTrack = Assert.Single(seq.TracksInHirachy)
