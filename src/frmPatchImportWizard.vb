@@ -112,7 +112,7 @@ Public Class TMAPatchImport
         Dim imp As New MAImportFixture
         imp.PositionInfo = pPositionInfo
 
-        Dim ns As String = "100"
+        Dim ns As String = ""
         GetAttribute(FixtureNode, "fixture_id", ns)
         ' A value that isn't numeric leaves Fixture_id at -1, so a generated ID is used later.
         If IsNumeric(ns) Then
@@ -140,8 +140,8 @@ Public Class TMAPatchImport
                     ' The absolute address is split into a universe index and an address within
                     ' it. For example, 1025 gives universe 2 and address 1, and 513 gives universe
                     ' 1 and address 1.
-                    Dim Adr As Integer = Int(CDbl(saddress) / 512)
-                    Dim Line As Integer = CDbl(saddress) Mod 512
+                    Dim Adr As Integer = Int((CDbl(saddress) - 1) / 512)
+                    Dim Line As Integer = (CDbl(saddress) - 1) Mod 512 + 1
                     imp.Address = Line
                     imp.Universe = Adr
                 End If

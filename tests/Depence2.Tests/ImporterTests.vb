@@ -49,7 +49,8 @@ Public Class ImporterTests
         Assert.True(New TMAPatchImport().ImportPatch(New FileInfo(Sample("grandMA", "patch.xml"))))
         PressOK()
 
-        Assert.Equal({"101 1.1", "102 2.1", "103 1.20"}, Patches())
+        ' 512 ends the first universe; the dimmer has no fixture_id and gets the next free ID.
+        Assert.Equal({"101 1.1", "102 2.1", "103 1.512"}, Patches())
         ' The file's metres become centimetres, its y and z swapped.
         Dim first = Core.Session.Project.AllFixtures.Single(Function(f) f.FixtureID = 101)
         Assert.Equal({150.0F, 300.0F, 200.0F}, {first.Position.X, first.Position.Y, first.Position.Z})
