@@ -140,6 +140,7 @@ Public Class OldDepenceImporter
                 Return False
             Finally
                 doc = Nothing
+                XMLIO.MyCulture = System.Globalization.CultureInfo.InvariantCulture ' A refused or failed file leaves no German number format behind.
             End Try
         End If
     End Function

@@ -72,10 +72,6 @@ Namespace RealizzerOne
                 Return False
             End If
 
-            ' The old file is read with German number formatting. The culture has to be set back
-            ' to invariant once reading is done, before anything else goes through XMLIO.
-            XMLIO.MyCulture = New Globalization.CultureInfo("de-DE")
-
             Dim MyDoc As New Xml.XmlDocument
             MyDoc.Load(AFilename.FullName)
 
@@ -84,6 +80,10 @@ Namespace RealizzerOne
             If Eacon_Project_File Is Nothing Then
                 Return False
             End If
+
+            ' The old file is read with German number formatting. The culture has to be set back
+            ' to invariant once reading is done, before anything else goes through XMLIO.
+            XMLIO.MyCulture = New Globalization.CultureInfo("de-DE")
 
             Dim AllObjects = XMLIO.GetNode(XMLIO.GetNode(Eacon_Project_File, "patch"), "AllObjects")
 

@@ -105,6 +105,22 @@ Public Class ImporterTests
         Core.CloseSession()
     End Sub
 
+    <Fact>
+    Public Sub RefusedLegacyImportsLeaveLaterFilesReadWithDecimalPoints()
+        OpenFreshSession()
+        ' A file of another kind: both legacy importers refuse it.
+        Dim patch As New FileInfo(Sample("grandMA", "patch.xml"))
+        Assert.False(New DepenceOne.OldDepenceImporter().ImportProject(patch))
+        Assert.False(New RealizzerOne.OldRealizzerImporter().ImportProject(patch))
+
+        MatchTo("Spot, 2Ch ", "Dimmer, 1Ch ")
+        Assert.True(New TMAPatchImport().ImportPatch(patch))
+        PressOK()
+        ' The file's 1.5 m.
+        Assert.Equal(150.0F, Core.Session.Project.AllFixtures.Single(Function(f) f.FixtureID = 101).Position.X)
+        Core.CloseSession()
+    End Sub
+
     ''' <summary>
     ''' A new session; the first in a fresh settings folder says that the default layout (which an
     ''' installed program ships) is missing, which is not the importers' concern.
