@@ -49,7 +49,8 @@ Public Class ImporterTests
         Assert.True(New TMAPatchImport().ImportPatch(New FileInfo(Sample("grandMA", "patch.xml"))))
         PressOK()
 
-        Assert.Equal({"101 1.1", "102 2.1", "103 1.20"}, Patches())
+        ' 512 ends the first universe; the dimmer has no fixture_id and gets the next free ID.
+        Assert.Equal({"101 1.1", "102 2.1", "103 1.512"}, Patches())
         ' The file's metres become centimetres, its y and z swapped.
         Dim first = Core.Session.Project.AllFixtures.Single(Function(f) f.FixtureID = 101)
         Assert.Equal({150.0F, 300.0F, 200.0F}, {first.Position.X, first.Position.Y, first.Position.Z})
@@ -101,6 +102,22 @@ Public Class ImporterTests
         Assert.Equal({"101 1.1", "102 1.17"}, Patches())
         Assert.All(project.AllFixtures, Sub(f) Assert.Equal("Truss", f.ParentObject.Name))
         Assert.Empty(BehindTheCheck.Dialogs)
+        Core.CloseSession()
+    End Sub
+
+    <Fact>
+    Public Sub RefusedLegacyImportsLeaveLaterFilesReadWithDecimalPoints()
+        OpenFreshSession()
+        ' A file of another kind: both legacy importers refuse it.
+        Dim patch As New FileInfo(Sample("grandMA", "patch.xml"))
+        Assert.False(New DepenceOne.OldDepenceImporter().ImportProject(patch))
+        Assert.False(New RealizzerOne.OldRealizzerImporter().ImportProject(patch))
+
+        MatchTo("Spot, 2Ch ", "Dimmer, 1Ch ")
+        Assert.True(New TMAPatchImport().ImportPatch(patch))
+        PressOK()
+        ' The file's 1.5 m.
+        Assert.Equal(150.0F, Core.Session.Project.AllFixtures.Single(Function(f) f.FixtureID = 101).Position.X)
         Core.CloseSession()
     End Sub
 
