@@ -33,21 +33,23 @@ Namespace V3D.Defines
             Y
             Z
     End Enum
+    ' The view menu's items carry these numbers as their Tag (Perspective 0 to Isometric 8); the
+    ' files spell the perspective view both ways.
     Public Enum TViewMode
-        Back
-        Bottom
-        Front
-        ISO
-        Isometric
+        Perspective
+        Perspektive = Perspective
+        Parallel
         Left
+        Right
+        Front
+        Back
+        Top
+        Bottom
+        Isometric
+        ISO
         LT
         OT
-        Parallel
-        Perspective
-        Perspektive
-        Right
         RT
-        Top
         TopLeft
         Untitled
     End Enum
@@ -233,7 +235,7 @@ Namespace V3D
     End Class
     Partial Public Class TTerrainTool
     End Class
-    ' The tool menus' buttons carry these numbers as their Tag (Move 0 to FixtureHangTool 13).
+    ' The tool menus' items carry these numbers as their Tag (Move 0 to FrontalMappingTool 14).
     Public Enum TToolType
         Move
         Rotate
@@ -249,9 +251,9 @@ Namespace V3D
         HotTrack
         ttSplineTool
         FixtureHangTool
+        FrontalMappingTool
         BackgroundImage
         Fixture_Selection
-        FrontalMappingTool
     End Enum
     Partial Public Class TTranslationTextItem
     End Class

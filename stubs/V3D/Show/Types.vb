@@ -8,8 +8,10 @@ Namespace V3D
         ArrangeBySubFixture
         Preset
     End Enum
+    ' The selection tool's arrange buttons stand for these numbers in order: by selection 0, by
+    ' patch 1, then the graphic arrangements.
     Public Enum GraphicArrangeTypes
-        Patch
+        Patch = 1
     End Enum
     Partial Public Interface IHardwareEditorControl
     End Interface
@@ -19,16 +21,17 @@ Namespace V3D
     End Interface
     Partial Public Class NDI
     End Class
+    ' The selection tool's panorama buttons stand for the first five numbers in order.
     Public Enum PanoramaTypes
+        Never
+        Right_Left
+        Left_Right
+        Middle_Out
+        Out_Middle
         Absolut
         Blocke_In
         Bock_Out
-        Left_Right
-        Middle_Out
         Mono
-        Never
-        Out_Middle
-        Right_Left
         Wings_Decrease
         Wings_Increase
     End Enum
