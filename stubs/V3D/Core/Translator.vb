@@ -81,7 +81,7 @@ Namespace V3D.Translator
             Return Interaction.MsgBox(GetTranslation(prompt), style, If(title Is Nothing, Nothing, GetTranslation(CStr(title))))
         End Function
 
-        ''' <summary>Asks for a text; returns the default when the user cancels.</summary>
+        ''' <summary>Asks for a text; returns "" when the user cancels.</summary>
         Public Function InputBox(ByVal prompt As String, ByVal title As String, ByVal defaultText As Object, ByVal password As Boolean) As String
             Using dlg As New Form(), lbl As New Label(), box As New TextBox(), ok As New Button(), cancel As New Button()
                 dlg.Text = GetTranslation(title)
@@ -96,7 +96,7 @@ Namespace V3D.Translator
                 dlg.Controls.AddRange(New Control() {lbl, box, ok, cancel})
                 dlg.AcceptButton = ok : dlg.CancelButton = cancel
                 If dlg.ShowDialog() = DialogResult.OK Then Return box.Text
-                Return CStr(defaultText)
+                Return ""
             End Using
         End Function
 
