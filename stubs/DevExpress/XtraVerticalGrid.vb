@@ -135,6 +135,7 @@ Namespace DevExpress.XtraVerticalGrid
         Private _pendingValue As Object
         Private _hasPending As Boolean
         Private _expandOnShow As Boolean
+        Private _editingRow As BaseRow
 
         Public Sub New()
             Controls.Add(_grid)
@@ -187,8 +188,10 @@ Namespace DevExpress.XtraVerticalGrid
             End Get
         End Property
 
+        ''' <summary>The row whose editor is open, else the row selected in the grid.</summary>
         Public ReadOnly Property FocusedRow As BaseRow
             Get
+                If _editingRow IsNot Nothing Then Return _editingRow
                 Dim item = _grid.SelectedGridItem
                 Dim rd = If(item Is Nothing, Nothing, TryCast(item.PropertyDescriptor, RowDescriptor))
                 Return If(rd Is Nothing, Nothing, rd.Row)
@@ -372,6 +375,7 @@ Namespace DevExpress.XtraVerticalGrid
 
         ''' <summary>Opens the row's repository item below the cell. Changes are written here, and the row's current value is returned.</summary>
         Friend Function EditRow(row As BaseRow, svc As IWindowsFormsEditorService, value As Object) As Object
+            _editingRow = row
             Try
                 If TypeOf row.Item Is RepositoryItemAnyControl Then
                     EditWithControl(row, CType(row.Item, RepositoryItemAnyControl), svc, value)
@@ -385,6 +389,7 @@ Namespace DevExpress.XtraVerticalGrid
                 PostEditor()
             Finally
                 _ActiveEditor = Nothing
+                _editingRow = Nothing
             End Try
             Return GetRowValue(row)
         End Function

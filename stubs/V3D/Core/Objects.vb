@@ -423,6 +423,7 @@ Namespace V3D.Objects
         Public Property Enabled As Boolean = True
         Public Property LightType As TLightType
         Public Property Pass1Needed As Boolean
+        <System.ComponentModel.Description("The light's IES photometric data.")>
         Public Property Photometric As Global.V3D.Photometrics.TPhotometricList = New Global.V3D.Photometrics.TPhotometricList()
         Public Property AllowPhotometricSelection As Boolean = True
         Public Property CurrentPhotometricSelector As Integer
@@ -433,11 +434,28 @@ Namespace V3D.Objects
     End Class
 
     Partial Public Class TVideoProjector
+        Implements IUVMappable
         Public Property VideoSource As TBaseVideoSource
         Public Property AspectRatio As Single = 16.0F / 9.0F
+        <Global.Globals.UseGeoCorrectionEditor>
         Public Property GeoCorrection As TGeoCorrection = New TGeoCorrection()
+        <Global.Globals.UseUVMapper>
         Public Property UVMapping As Matrix = Matrix.Identity
         Public Property IntensityFactor As Single = 1
+
+        Public Function GetUVMatrix() As Matrix Implements IUVMappable.GetUVMatrix
+            Return UVMapping
+        End Function
+
+        Public Sub SetUVMatrix(ByVal uv As Matrix) Implements IUVMappable.SetUVMatrix
+            UVMapping = uv
+        End Sub
+
+        ''' <summary>A projector has no mesh: its box is its position in world space.</summary>
+        Public Function GetWSBoundingBoxForMapping() As BoundingBox Implements IUVMappable.GetWSBoundingBoxForMapping
+            Dim p = GetWorldSpacePosition()
+            Return New BoundingBox(p, p)
+        End Function
     End Class
 
     ''' <summary>Keystone corners and soft edges of a projection.</summary>
@@ -522,6 +540,7 @@ Namespace V3D.Objects
         End Sub
 
         Public Property WheelType As WheelType
+        <Global.Globals.UseWheelEditor>
         Public ReadOnly Property Slots As TWheelSlotList
 
         ''' <summary>Would redraw the wheel's texture; the stand-in draws nothing.</summary>
@@ -604,6 +623,7 @@ Namespace V3D.Objects
 
     Partial Public Class TFountainObject
         Inherits TNullObject
+        <Global.Globals.UseNozzleCharacteristicEditor>
         Public Property Characteristic As TNozzleCharacteristic = New TNozzleCharacteristic()
         Public Property FountainHeight As Single = 1000
     End Class
