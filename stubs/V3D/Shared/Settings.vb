@@ -60,7 +60,8 @@ Namespace Globals
                 {"Sequencer", setting_Sequencer}}
         End Function
 
-        ' Reads the settings file; settings it lacks keep their defaults.
+        ' Puts every setting back to its default, then reads the settings file; settings it lacks
+        ' keep their defaults.
         Public Sub Load()
             Dim adapters As NetworkInterface() = {}
             Try
@@ -73,6 +74,13 @@ Namespace Globals
                     setting_Network.Protocols(name) = adapters(0)
                 Next
             End If
+
+            For Each g In Groups()
+                Dim defaults = Activator.CreateInstance(g.Value.GetType())
+                For Each p In SimpleProperties(g.Value)
+                    p.SetValue(g.Value, p.GetValue(defaults, Nothing), Nothing)
+                Next
+            Next
 
             Dim f = SettingsFile
             If Not f.Exists Then Return
