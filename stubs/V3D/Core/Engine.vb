@@ -37,7 +37,18 @@ Namespace V3D
         End Property
 
         Public Property MyProject As TProject
+        ''' <summary>The project's chosen render preset: its first one until another of its presets is
+        ''' chosen; without a project, the settings set here.</summary>
         Public Property CurrentRenderSettings As TRenderSettings
+            Get
+                If MyProject IsNot Nothing AndAlso MyProject.RenderSettings.Count > 0 AndAlso Not MyProject.RenderSettings.Contains(_currentRenderSettings) Then Return MyProject.RenderSettings(0)
+                Return _currentRenderSettings
+            End Get
+            Set(value As TRenderSettings)
+                _currentRenderSettings = value
+            End Set
+        End Property
+        Private _currentRenderSettings As TRenderSettings
         Public ReadOnly Property Toolset As TToolset
         Public ReadOnly Property TexturePool As TTexturePool
         Public ReadOnly Property GeometryGenerator As TGeometryGenerator
