@@ -211,8 +211,9 @@ Namespace V3D
         Public Sub Init(ByVal engine As TV3DEngine, ByVal flipNormals As Boolean, ByVal optimize As Boolean)
         End Sub
 
+        ''' <summary>Logs that no animation can be read; the target is left as it is.</summary>
         Public Sub ImportAnimationFromFile(ByVal fileName As String, ByVal target As TBoneAnimation)
-            Throw New NotSupportedException("Animation import is not available: the engine stand-in has no model reader.")
+            Global.Rentelin.Shared.TCommand.Do(Global.Rentelin.Shared.TCommand.TCommandTypes.Error, "Animation import is not available: the engine stand-in has no model reader.", fileName)
         End Sub
     End Class
 End Namespace
