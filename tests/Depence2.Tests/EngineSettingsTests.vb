@@ -1,0 +1,237 @@
+Imports System.IO
+Imports Depence_2
+Imports V3D
+Imports V3D.Defines
+Imports V3D.Objects
+Imports Xunit
+
+' Jobs that rest on the engine's types and settings and on the control stand-ins: the view menu,
+' input boxes, the property grid's editors, the program's and the render settings, animation import.
+Public Class EngineSettingsTests
+    Implements IDisposable
+
+    Private ReadOnly main As frmMain
+    Private ReadOnly projectFile As FileInfo = BehindTheCheck.NewProjectFile()
+
+    Public Sub New()
+        main = BehindTheCheck.Start()
+        Globals.GlobalSettings.setting_Globals.Flag_SavedOnPreSaveFolder = False
+        Assert.True(Core.GUIActionControl.OpenRecentProject(projectFile))
+        BehindTheCheck.Dialogs.Clear()
+    End Sub
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        BehindTheCheck.Answer = Nothing
+        Core.CloseSession()
+    End Sub
+
+    Private Shared Function Screen(Of T As Form)() As T
+        Return Core.Session.ScreenManager.LoockUpScreenList.OfType(Of T)().Single()
+    End Function
+
+    Private Shared Function AllControls(ByVal c As Control) As IEnumerable(Of Control)
+        Return c.Controls.Cast(Of Control)().SelectMany(Function(x) {x}.Concat(AllControls(x)))
+    End Function
+
+    ''' <summary>The user clicks button index of the button group.</summary>
+    Private Shared Sub Press(ByVal group As DControls.SNButtonGroup, ByVal index As Integer)
+        Dim r = DirectCast(BehindTheCheck.Invoke(group, "ButtonBounds", index), Rectangle)
+        BehindTheCheck.Invoke(group, "OnMouseDown", New MouseEventArgs(MouseButtons.Left, 1, r.X + r.Width \ 2, r.Y + r.Height \ 2, 0))
+    End Sub
+
+    <Fact>
+    Public Sub EachViewItemShowsItsViewAndTheSelectionToolKeepsThePanoramaPicked()
+        Dim view = AllControls(Core.Session.ScreenManager.LoockUpScreenList.OfType(Of frmScreen_RenderWindow)().First()).OfType(Of TRenderViewControl)().First()
+        Dim items = {view.LeftToolStripMenuItem, view.IsometricToolStripMenuItem, view.PerspectiveToolStripMenuItem}
+        Dim modes = {TViewMode.Left, TViewMode.Isometric, TViewMode.Perspective}
+        For i As Integer = 0 To items.Length - 1
+            items(i).PerformClick()
+            Assert.Equal(modes(i), view.View.ViewMode)
+            BehindTheCheck.Invoke(view.CameraToolStripMenuItem, "OnDropDownShow", EventArgs.Empty)
+            Assert.Equal({items(i)}, items.Where(Function(m) m.Checked))
+        Next
+
+        ' The selection tool's third panorama button is left to right.
+        Core.GUIActionControl.ShowFixtureSelectionTool()
+        Dim tool = AllControls(Screen(Of frmScreen_ToolSettings)()).OfType(Of FixtureSelectionTool)().Single()
+        Press(BehindTheCheck.Find(Of DControls.SNButtonGroup)(tool, "SnButtonGroup2"), 2)
+        Assert.Equal(PanoramaTypes.Left_Right, Core.Session.V3DEngine.Toolset.FixtureSelectionTool.PanoramaType)
+    End Sub
+
+    <Fact>
+    Public Sub CancelOnAddPageAddsNoSchematicPage()
+        Dim schematic = Screen(Of frmScreen_SchematicView)()
+        Dim pages = Core.Session.Project.SchematicView.Pages
+        Dim before As Integer = pages.Count
+        BehindTheCheck.Answer = Function(f)
+                                    If f.Controls.OfType(Of TextBox)().FirstOrDefault() Is Nothing Then Return False
+                                    f.Controls.OfType(Of Button)().First(Function(b) b.Text = "Cancel").PerformClick()
+                                    Return True
+                                End Function
+        DirectCast(BehindTheCheck.Find(Of ToolStrip)(schematic, "ToolStrip2").Items("btnAddPage"), ToolStripButton).PerformClick()
+        Assert.Equal(before, pages.Count)
+        Assert.Empty(BehindTheCheck.Dialogs)
+    End Sub
+
+    ''' <summary>The user opens a row's editor: a drop-down is kept, a panel of buttons has the first pressed.</summary>
+    Private Class OpenRowEditor
+        Implements IServiceProvider, System.Windows.Forms.Design.IWindowsFormsEditorService
+
+        Friend DroppedDown As Control
+
+        Public Function GetService(ByVal serviceType As Type) As Object Implements IServiceProvider.GetService
+            Return Me
+        End Function
+
+        Public Sub DropDownControl(ByVal control As Control) Implements System.Windows.Forms.Design.IWindowsFormsEditorService.DropDownControl
+            DroppedDown = control
+            Dim button = AllControls(control).OfType(Of Button)().FirstOrDefault()
+            If button IsNot Nothing Then button.PerformClick()
+        End Sub
+
+        Public Sub CloseDropDown() Implements System.Windows.Forms.Design.IWindowsFormsEditorService.CloseDropDown
+        End Sub
+
+        Public Function ShowDialog(ByVal dialog As Form) As DialogResult Implements System.Windows.Forms.Design.IWindowsFormsEditorService.ShowDialog
+            Return dialog.ShowDialog()
+        End Function
+    End Class
+
+    ''' <summary>Opens the editor of the row with the label in the grid, as the user does.</summary>
+    Private Shared Function OpenRow(ByVal grid As SNPropertyGrid, ByVal label As String) As OpenRowEditor
+        Dim inner = grid.Grid.Controls.OfType(Of PropertyGrid)().Single()
+        Dim root = inner.SelectedGridItem
+        While root.Parent IsNot Nothing
+            root = root.Parent
+        End While
+        Dim row = Items(root).First(Function(i) i.Label = label)
+        inner.SelectedGridItem = row
+        Dim editor = DirectCast(row.PropertyDescriptor.GetEditor(GetType(Drawing.Design.UITypeEditor)), Drawing.Design.UITypeEditor)
+        Assert.True(editor IsNot Nothing, label & " has no editor.")
+        Dim service As New OpenRowEditor
+        editor.EditValue(Nothing, service, row.Value)
+        Return service
+    End Function
+
+    Private Shared Function Items(ByVal item As GridItem) As IEnumerable(Of GridItem)
+        Return item.GridItems.Cast(Of GridItem)().SelectMany(Function(x) {x}.Concat(Items(x)))
+    End Function
+
+    <Fact>
+    Public Sub TheObjectSettingsOfferTheEditorsOfLightsNozzlesProjectorsAndWheels()
+        Dim window = Screen(Of frmScreen_ObjectSettings)()
+        Dim opened As New List(Of String)
+        BehindTheCheck.Answer = Function(f)
+                                    opened.Add(f.GetType().Name)
+                                    f.DialogResult = DialogResult.Cancel
+                                    Return True
+                                End Function
+        window.Show()
+        Try
+            Dim rows = {"Photometric", "Characteristic", "GeoCorrection", "UVMapping", "Slots"}
+            Dim types = {GetType(TLight), GetType(TFountainObject), GetType(TVideoProjector), GetType(TVideoProjector), GetType(TWheelObject)}
+            Dim dropped As Control = Nothing
+            For i As Integer = 0 To rows.Length - 1
+                Core.GUIAction3D.AddSceneObject(types(i), True, True)
+                Dim grid = window.Controls.Find("SnPropertyGrid1", True).Cast(Of SNPropertyGrid)().Single()
+                dropped = OpenRow(grid, rows(i)).DroppedDown
+            Next
+            Assert.Equal({"frmPhotometricDialog", "dlgNozzleCharacteristics", "dlgGeometricCorrection"}, opened)
+            Dim mapper = Application.OpenForms.OfType(Of dlgUVMapper)().Single()
+            Assert.IsType(Of TVideoProjector)(mapper.ListBox1.Items.Cast(Of Object)().Single())
+            mapper.Close()
+            Assert.Same(DirectCast(Core.Session.Project.SelectionManager.SelectedObjects.Values(0), TWheelObject).Slots, Assert.IsType(Of TPGEdit_Wheel)(dropped).WheelEdit.SlotList)
+        Finally
+            window.Hide()
+        End Try
+    End Sub
+
+    ''' <summary>An object whose second row points at an object of the first fixture's scene graph.</summary>
+    Public Class AttachedPart
+        Public Property Caption As String = "Bracket"
+        <Globals.UseSceneGraphObjectEditor>
+        Public Property Target As Object
+    End Class
+
+    <Fact>
+    Public Sub AChildPickedInTheRowsDialogGoesToThatRow()
+        Dim fixture = ScreenTests.PatchedFixture(1)
+        Dim lens As New TNullObject With {.Name = "Lens", .ParentObject = fixture}
+        Dim part As New AttachedPart
+        Using host As New Form, grid As New SNPropertyGrid With {.Dock = DockStyle.Fill}
+            host.Controls.Add(grid)
+            host.Show()
+            grid.Grid.SelectedObject = part
+            BehindTheCheck.Answer = Function(f)
+                                        If Not TypeOf f Is dlgFixtureChildSelector Then Return False
+                                        Dim tree = BehindTheCheck.Find(Of TreeView)(f, "TreeView1")
+                                        tree.SelectedNode = tree.Nodes(0)
+                                        BehindTheCheck.Find(Of Button)(f, "btnOK").PerformClick()
+                                        Return True
+                                    End Function
+            OpenRow(grid, "Target")
+        End Using
+        Assert.Same(lens, part.Target)
+        Assert.Equal("Bracket", part.Caption)
+        Assert.Empty(BehindTheCheck.Dialogs)
+    End Sub
+
+    <Fact>
+    Public Sub CancelInTheSettingsWindowBringsBackTheDefaultsWhenNoneWereSaved()
+        Dim file As New FileInfo(Path.Combine(Globals.Folders.Path_ApplicationSettings.FullName, "GlobalSettings.xml"))
+        Dim kept As New FileInfo(file.FullName & ".kept")
+        If file.Exists Then file.MoveTo(kept.FullName)
+        Try
+            BehindTheCheck.Answer = Function(f)
+                                        If Not TypeOf f Is frmApplicationSettings Then Return False
+                                        Globals.GlobalSettings.setting_Globals.MaxDMXUniverses = 16
+                                        BehindTheCheck.Find(Of Button)(f, "btnCancel").PerformClick()
+                                        Return True
+                                    End Function
+            BehindTheCheck.Invoke(main, "ApplicationSettingsToolStripMenuItem_Click", Nothing, EventArgs.Empty)
+            Assert.Equal(64, Globals.GlobalSettings.setting_Globals.MaxDMXUniverses)
+        Finally
+            kept.Refresh()
+            If kept.Exists Then kept.MoveTo(file.FullName)
+            Globals.GlobalSettings.Load()
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub AnEditOfTheRenderSettingsShownIsSavedWithTheProject()
+        BehindTheCheck.Invoke(main, "RenderSettingsToolStripMenuItem_Click", Nothing, EventArgs.Empty)
+        Dim control = AllControls(Screen(Of frmScreen_ObjectSettings)()).OfType(Of RenderSettingsControl)().Single()
+        Press(BehindTheCheck.Find(Of DControls.SNButtonGroup)(control, "buttonGroup"), 4)
+        Dim inner = control.SnPropertyGrid1.Grid.Controls.OfType(Of PropertyGrid)().Single()
+        Dim root = inner.SelectedGridItem
+        While root.Parent IsNot Nothing
+            root = root.Parent
+        End While
+        Items(root).First(Function(i) i.Label = "Exposure").PropertyDescriptor.SetValue(Nothing, 2.5F)
+        Assert.True(Core.GUIActionControl.SaveProject())
+        Core.CloseSession()
+        projectFile.Refresh()
+        Assert.True(Core.GUIActionControl.OpenRecentProject(projectFile))
+        Assert.Equal(2.5F, Core.Session.V3DEngine.CurrentRenderSettings.PostFX.Exposure)
+    End Sub
+
+    <Fact>
+    Public Sub ImportAnimationLogsThatNoFileIsReadAndLeavesTheAnimation()
+        Dim animation = DirectCast(Core.GUIAction3D.AddSceneObject(GetType(TBoneAnimation), True, True), TBoneAnimation)
+        Dim file = Path.Combine(projectFile.DirectoryName, "walk" & Guid.NewGuid().ToString("N") & ".fbx")
+        IO.File.WriteAllText(file, "")
+        BehindTheCheck.Answer = Function(f)
+                                    Dim name = AllControls(f).OfType(Of ComboBox)().FirstOrDefault(Function(c) c.DropDownStyle = ComboBoxStyle.DropDown)
+                                    If name Is Nothing Then Return False
+                                    name.Text = file
+                                    AllControls(f).OfType(Of Button)().First(Function(b) b.Text.Replace("&", "") = "Open").PerformClick()
+                                    Return True
+                                End Function
+        Screen(Of frmScreen_Hierachy)().ImportAnimationToolStripMenuItem.PerformClick()
+        Assert.Null(animation.AnimationFile)
+        Dim log = String.Join("", Globals.Folders.Path_LogFiles.GetFiles("*.log").Select(Function(f) IO.File.ReadAllText(f.FullName)))
+        Assert.Contains("Animation import is not available: the engine stand-in has no model reader." & vbTab & file, log)
+        Assert.Empty(BehindTheCheck.Dialogs)
+    End Sub
+
+End Class
