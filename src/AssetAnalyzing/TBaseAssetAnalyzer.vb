@@ -70,10 +70,10 @@ Namespace AssetAnalyzing
             Dim parent = GetType(TBaseAssetAnalyzer)
             Dim assm = AppDomain.CurrentDomain.GetAssemblies
             For Each ass As Assembly In assm
-                ' Only the assembly whose first module is Rentelin.V3D.UI.dll is searched. Each
+                ' Only the assembly that holds TBaseAssetAnalyzer (this program) is searched. Each
                 ' concrete subclass there needs a public parameterless constructor for
                 ' Activator.CreateInstance.
-                If ass.Modules(0).Name = "Rentelin.V3D.UI.dll" Then
+                If ass Is parent.Assembly Then
                     For Each t In ass.GetTypes
                         If ((t.IsInterface = False) And (t.IsAbstract = False) AndAlso (parent.IsAssignableFrom(t))) Then
                             Dim o = CType(Activator.CreateInstance(t), TBaseAssetAnalyzer)
