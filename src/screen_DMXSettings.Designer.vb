@@ -52,6 +52,7 @@ Partial Class screen_DMXSettings
         '
         'tvSources
         '
+        Me.tvSources.AllowDrop = True
         Me.tvSources.Dock = System.Windows.Forms.DockStyle.Fill
         Me.tvSources.HideSelection = False
         Me.tvSources.Location = New System.Drawing.Point(0, 0)

@@ -102,6 +102,44 @@ Public Class screen_DMXSettings
     End Sub
 
     ''' <summary>
+    ''' A feature dragged from the feature library (a TBaseFeature in the drag data) can be dropped
+    ''' on a source node only.
+    ''' </summary>
+    Private Sub tvSources_DragOver(sender As Object, e As DragEventArgs) Handles tvSources.DragOver
+        Dim Node As TreeNode = tvSources.GetNodeAt(tvSources.PointToClient(New Point(e.X, e.Y)))
+        If Node IsNot Nothing AndAlso TypeOf Node.Tag Is TSource_DMX AndAlso DroppedFeature(e) IsNot Nothing Then
+            e.Effect = DragDropEffects.Move
+        Else
+            e.Effect = DragDropEffects.None
+        End If
+    End Sub
+
+    ''' <summary>
+    ''' The library's tile keeps its instance, so the source gets a new feature of the dropped type.
+    ''' </summary>
+    Private Sub tvSources_DragDrop(sender As Object, e As DragEventArgs) Handles tvSources.DragDrop
+        Dim Node As TreeNode = tvSources.GetNodeAt(tvSources.PointToClient(New Point(e.X, e.Y)))
+        Dim Dropped As TBaseFeature = DroppedFeature(e)
+        If Node Is Nothing OrElse Not TypeOf Node.Tag Is TSource_DMX OrElse Dropped Is Nothing Then Return
+        Dim Source As TSource_DMX = DirectCast(Node.Tag, TSource_DMX)
+        Dim Feature As TBaseFeature = DirectCast(Activator.CreateInstance(Dropped.GetType), TBaseFeature)
+        Feature.Source = Source
+        Source.Features.Add(Feature)
+        Node.Nodes.Add(Feature.ToString).Tag = Feature
+        Node.Expand()
+    End Sub
+
+    ''' <summary>
+    ''' The drag data is stored under the feature's own type name, so each format is tried.
+    ''' </summary>
+    Private Function DroppedFeature(ByVal e As DragEventArgs) As TBaseFeature
+        For Each Format As String In e.Data.GetFormats
+            If TypeOf e.Data.GetData(Format) Is TBaseFeature Then Return DirectCast(e.Data.GetData(Format), TBaseFeature)
+        Next
+        Return Nothing
+    End Function
+
+    ''' <summary>
     ''' The engine's events are shared, so a disposed window (the layout reset makes new ones)
     ''' must stop listening.
     ''' </summary>
