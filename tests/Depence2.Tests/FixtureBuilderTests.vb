@@ -13,6 +13,8 @@ Public Class FixtureBuilderTests
     Implements IDisposable
 
     Private ReadOnly main As frmMain
+    ''' <summary>The texts of the message boxes answered by Press.</summary>
+    Private ReadOnly messages As New List(Of String)
 
     Public Sub New()
         main = BehindTheCheck.Start()
@@ -27,6 +29,47 @@ Public Class FixtureBuilderTests
         BehindTheCheck.Answer = Nothing
         Globals.TGlobal.IsFixtureBuilder = False
         Core.CloseSession()
+    End Sub
+
+    <Fact>
+    Public Sub AFeatureDroppedOnAChannelIsSavedAndOpenedAgainWithTheConnectorsAndWeight()
+        Dim fixture As TFixture = Core.Session.CurrentFixture
+        Dim mode As New TFeatureMode(fixture) With {.Name = "Standard"}
+        mode.DataSources.Add(New TSource_DMX With {.Name = "Red", .Slot1 = 1, .MyFixture = fixture})
+        fixture.Modes.Add(mode)
+        TEvent.Raise_AssetBuilderFixtureChanged(main)
+        fixture.Weight = 12.5F
+        Screen(Of screen_BuildConnectors)().btnInputElectrical.PerformClick()
+        Screen(Of screen_BuildConnectors)().btnOutputLight.PerformClick()
+
+        ' The user drags the library's Red tile onto the channel. Mono runs no real drag, so the
+        ' drop handler is given the data the library's drag puts together.
+        Dim tile = Screen(Of screen_FeatureLibrary)().ListView1.Items.Cast(Of ListViewItem)().Single(Function(i) i.Text = "Red")
+        Dim settings = Screen(Of screen_DMXSettings)()
+        settings.Show()
+        Dim channel = settings.tvSources.Nodes(0).Nodes(0)
+        Dim point = settings.tvSources.PointToScreen(channel.Bounds.Location + New Size(2, 2))
+        Dim drag As New DragEventArgs(New DataObject(tile.Tag), 0, point.X, point.Y, DragDropEffects.Move, DragDropEffects.None)
+        BehindTheCheck.Invoke(settings, "tvSources_DragOver", settings.tvSources, drag)
+        Assert.Equal(DragDropEffects.Move, drag.Effect)
+        BehindTheCheck.Invoke(settings, "tvSources_DragDrop", settings.tvSources, drag)
+        Assert.Equal("Red", Assert.Single(channel.Nodes.Cast(Of TreeNode)()).Text)
+        settings.Hide()
+
+        Dim target As String = Path.Combine(Path.GetDirectoryName(BehindTheCheck.NewProjectFile().FullName), "Spot.dfix")
+        BehindTheCheck.Answer = Function(f) PickFile(f, target, "Save")
+        Click(main.FileAssetToolStripMenuItem, main.SaveAsAssetToolStripMenuItem)
+        Click(main.FileAssetToolStripMenuItem, main.CloseAssetToolStripMenuItem)
+        BehindTheCheck.Answer = Function(f) PickFile(f, target, "Open")
+        Click(main.FileAssetToolStripMenuItem, main.OpenAssetToolStripMenuItem)
+
+        Dim source = Core.Session.CurrentFixture.Modes.Single().DataSources.Single()
+        Assert.Same(source, Assert.IsType(Of Features.TFeature_Red)(source.Features.Single()).Source)
+        Assert.Equal("Red", Screen(Of screen_DMXSettings)().tvSources.Nodes(0).Nodes(0).Nodes(0).Text)
+        Dim connectors = Screen(Of screen_BuildConnectors)()
+        Assert.Equal("Power 1", connectors.lvInput.Items.Cast(Of ListViewItem)().Single().Text)
+        Assert.Equal("Data 1", connectors.lvOutput.Items.Cast(Of ListViewItem)().Single().Text)
+        Assert.Equal(12.5F, Core.Session.CurrentFixture.Weight)
     End Sub
 
     <Fact>
@@ -60,5 +103,26 @@ Public Class FixtureBuilderTests
         Assert.True(item.Enabled, item.Text & " is disabled.")
         item.PerformClick()
     End Sub
+
+    Private Function PickFile(ByVal f As Form, ByVal name As String, ByVal button As String) As Boolean
+        Dim box = AllControls(f).OfType(Of ComboBox)().FirstOrDefault(Function(c) c.DropDownStyle = ComboBoxStyle.DropDown)
+        If box Is Nothing OrElse Not AllControls(f).OfType(Of Button)().Any(Function(b) b.Text.Replace("&", "") = button) Then Return False
+        box.Text = name
+        Return Press(f, button)
+    End Function
+
+    ''' <summary>Presses the button with the text; a message box's text is kept in messages.</summary>
+    Private Function Press(ByVal f As Form, ByVal text As String) As Boolean
+        Dim button = AllControls(f).OfType(Of Button)().FirstOrDefault(Function(b) b.Text.Replace("&", "") = text)
+        If button Is Nothing Then Return False
+        Dim message = f.GetType().GetField("msgbox_text", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic)
+        If message IsNot Nothing Then messages.Add(CStr(message.GetValue(f)))
+        button.PerformClick()
+        Return True
+    End Function
+
+    Private Shared Function AllControls(ByVal c As Control) As IEnumerable(Of Control)
+        Return c.Controls.Cast(Of Control)().SelectMany(Function(x) {x}.Concat(AllControls(x)))
+    End Function
 
 End Class

@@ -616,7 +616,7 @@ Namespace V3D
         End Sub
     End Class
 
-    ''' <summary>Writes and reads scene objects as XML elements (projects and packages); a fixture keeps its modes and their sources.</summary>
+    ''' <summary>Writes and reads scene objects as XML elements (projects and packages); a fixture keeps its modes, their sources with the sources' features, its connectors and its weight.</summary>
     Friend Module SceneXml
         Private ReadOnly Inv As CultureInfo = CultureInfo.InvariantCulture
 
@@ -644,6 +644,7 @@ Namespace V3D
                 n.SetAttribute("IsAggregat", f.IsAggregat.ToString())
                 n.SetAttribute("UserPosition", f.UserPosition)
                 n.SetAttribute("PatchedMode", f.PatchedModeIndex.ToString(Inv))
+                n.SetAttribute("Weight", f.Weight.ToString("R", Inv))
                 For Each m In f.Modes
                     Dim mn = DirectCast(n.AppendChild(doc.CreateElement("Mode")), XmlElement)
                     mn.SetAttribute("Name", m.Name)
@@ -657,7 +658,19 @@ Namespace V3D
                         sn.SetAttribute("Slot2", src.Slot2.ToString(Inv))
                         sn.SetAttribute("SlotType", src.SlotType.ToString())
                         sn.SetAttribute("SubFixtureID", src.SubFixtureID.ToString(Inv))
+                        For Each ft In src.Features
+                            Dim fn = DirectCast(sn.AppendChild(doc.CreateElement("Feature")), XmlElement)
+                            fn.SetAttribute("Type", ft.GetType().AssemblyQualifiedName)
+                            fn.SetAttribute("Text", ft.Text)
+                            fn.SetAttribute("Range", Vec(ft.Minimum_Value, ft.Maximum_Value, ft.Default_Value))
+                        Next
                     Next
+                Next
+                For Each c In f.Connectors
+                    Dim cn = DirectCast(n.AppendChild(doc.CreateElement("Connector")), XmlElement)
+                    cn.SetAttribute("Type", c.GetType().AssemblyQualifiedName)
+                    cn.SetAttribute("Name", c.Name)
+                    cn.SetAttribute("ConnectorType", c.ConnectorType.ToString())
                 Next
             End If
             Return n
@@ -703,15 +716,35 @@ Namespace V3D
                 For Each mn As XmlElement In n.SelectNodes("Mode")
                     Dim m As New TFeatureMode(f) With {.Name = mn.GetAttribute("Name"), .GUID = mn.GetAttribute("GUID")}
                     For Each sn As XmlElement In mn.SelectNodes("Source")
-                        m.DataSources.Add(New TSource_DMX With {
+                        Dim src As New TSource_DMX With {
                             .Name = sn.GetAttribute("Name"), .ShortName = sn.GetAttribute("ShortName"),
                             .Parameter = [Enum].Parse(GetType(Globals.PARAMETER_TYPES), sn.GetAttribute("Parameter")),
                             .Slot1 = Integer.Parse(sn.GetAttribute("Slot1"), Inv), .Slot2 = Integer.Parse(sn.GetAttribute("Slot2"), Inv),
                             .SlotType = [Enum].Parse(GetType(TSource_DMX.SlotTypes), sn.GetAttribute("SlotType")),
-                            .SubFixtureID = Integer.Parse(sn.GetAttribute("SubFixtureID"), Inv), .MyFixture = f})
+                            .SubFixtureID = Integer.Parse(sn.GetAttribute("SubFixtureID"), Inv), .MyFixture = f}
+                        For Each fn As XmlElement In sn.SelectNodes("Feature")
+                            Dim feature = DirectCast(Activator.CreateInstance(Type.GetType(fn.GetAttribute("Type"))), TBaseFeature)
+                            Dim range = Nums(fn.GetAttribute("Range"))
+                            feature.Source = src
+                            feature.Text = fn.GetAttribute("Text")
+                            feature.Minimum_Value = range(0)
+                            feature.Maximum_Value = range(1)
+                            feature.Default_Value = range(2)
+                            src.Features.Add(feature)
+                        Next
+                        m.DataSources.Add(src)
                     Next
                     f.Modes.Add(m)
                 Next
+                f.Connectors.Clear()
+                For Each cn As XmlElement In n.SelectNodes("Connector")
+                    Dim c = DirectCast(Activator.CreateInstance(Type.GetType(cn.GetAttribute("Type"))), TBaseConnector)
+                    c.Name = cn.GetAttribute("Name")
+                    c.ConnectorType = [Enum].Parse(GetType(ConnectorType), cn.GetAttribute("ConnectorType"))
+                    c.MyFixture = f
+                    f.Connectors.Add(c)
+                Next
+                If n.HasAttribute("Weight") Then f.Weight = Single.Parse(n.GetAttribute("Weight"), Inv)
                 If n.HasAttribute("PatchedMode") Then f.PatchedModeIndex = Integer.Parse(n.GetAttribute("PatchedMode"), Inv)
             End If
         End Sub
