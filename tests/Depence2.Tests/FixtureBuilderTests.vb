@@ -89,6 +89,28 @@ Public Class FixtureBuilderTests
         Assert.Contains(" | Spot X | Fixture Weight is 0 kg", texts)
     End Sub
 
+    <Fact>
+    Public Sub TemplatesAndThePhotometricExportSayThisBuildCantDoThemAndChangeNothing()
+        Dim folder As String = Path.GetDirectoryName(BehindTheCheck.NewProjectFile().FullName)
+        Dim model As String = Path.Combine(folder, "Head.3ds")
+        File.WriteAllText(model, "")
+        Dim export As String = Path.Combine(folder, "Photometric.csv")
+        BehindTheCheck.Answer = Function(f) PickFile(f, model, "Open") OrElse PickFile(f, export, "Save") OrElse Press(f, "OK")
+
+        For Each item In {main.ImportMovingHead3DTemplateToolStripMenuItem, main.ImportScanner3DTemplateToolStripMenuItem, main.ImportSpot3DTemplateToolStripMenuItem}
+            BehindTheCheck.Invoke(main.ToolStripDropDownButton1, "OnDropDownShow", EventArgs.Empty)
+            item.PerformClick()
+        Next
+        BehindTheCheck.Find(Of ToolStrip)(main, "ToolStrip2").Items("btnFixtureToMovingHead").PerformClick()
+        Click(main.FileAssetToolStripMenuItem, main.PhotometricTestExportToolStripMenuItem)
+
+        Assert.Equal(5, messages.Count)
+        Assert.All(messages, Sub(m) Assert.Contains("not available in this build", m))
+        Assert.Empty(Assert.Single(Core.Session.Project.AllFixtures).Childs)
+        Assert.False(File.Exists(export))
+        Assert.Empty(BehindTheCheck.Dialogs)
+    End Sub
+
     ' ---- Helpers ----
 
     Private Shared Function Screen(Of T As Form)() As T

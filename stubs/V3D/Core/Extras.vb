@@ -247,22 +247,25 @@ Namespace Rentelin.V3D
     End Class
 
     ''' <summary>Builds fixture templates (moving head, scanner, spot) from model files. The
-    ''' engine's model reader is needed for that, which the stand-in does not have.</summary>
+    ''' engine's model reader is needed for that, which the stand-in does not have: each call says
+    ''' so to the user and leaves the fixture as it is (its callers handle no error).</summary>
     Partial Public Class TTemplateGenerator
+        Private Const NotAvailable As String = "Fixture templates are not available in this build: the engine's template generator is not here, so the fixture was left as it is."
+
         Public Shared Sub CreateMovingHeadTemplate(ByVal fixture As Global.V3D.Objects.TFixture, ByVal project As Global.V3D.TProject)
-            Throw New NotSupportedException("Fixture templates are not available: the engine stand-in has no template generator.")
+            MessageBox.Show(NotAvailable, "Fixture Templates", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
         End Sub
 
         Public Shared Sub ImportMovingHeadFromFile(ByVal fixture As Global.V3D.Objects.TFixture, ByVal project As Global.V3D.TProject, ByVal file As FileInfo, ByVal scale As Single)
-            Throw New NotSupportedException("Fixture templates are not available: the engine stand-in has no model reader.")
+            MessageBox.Show(NotAvailable, "Fixture Templates", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
         End Sub
 
         Public Shared Sub ImportScannerFromFile(ByVal fixture As Global.V3D.Objects.TFixture, ByVal project As Global.V3D.TProject, ByVal file As FileInfo, ByVal scale As Single)
-            Throw New NotSupportedException("Fixture templates are not available: the engine stand-in has no model reader.")
+            MessageBox.Show(NotAvailable, "Fixture Templates", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
         End Sub
 
         Public Shared Sub ImportSpotFromFile(ByVal fixture As Global.V3D.Objects.TFixture, ByVal project As Global.V3D.TProject, ByVal file As FileInfo, ByVal scale As Single)
-            Throw New NotSupportedException("Fixture templates are not available: the engine stand-in has no model reader.")
+            MessageBox.Show(NotAvailable, "Fixture Templates", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
         End Sub
     End Class
 End Namespace

@@ -68,8 +68,9 @@ Namespace Rentelin.Shared
     End Class
 
     ' Single-fixture import from the Carallon library and its photometric export: not available;
-    ' the import says so and leaves the fixture as it is, and no file is written. (engine, fixture
-    ' and package info are engine objects.)
+    ' the import says so (its caller shows the message) and leaves the fixture as it is; the export
+    ' tells the user itself (its caller handles no error) and writes no file. (engine, fixture and
+    ' package info are engine objects.)
     Public Class CarallonImporter
         Friend Const NotAvailable As String = "The Carallon fixture library is not available in this build, so nothing was imported."
 
@@ -78,6 +79,7 @@ Namespace Rentelin.Shared
         End Sub
 
         Public Shared Sub PhotometricTestExport(fileName As String)
+            MessageBox.Show("The Carallon fixture library is not available in this build, so nothing was exported.", "Carallon", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
         End Sub
     End Class
 
