@@ -75,14 +75,15 @@ Public Class FixtureBuilderTests
     <Fact>
     Public Sub TheAnalyzerListsTheFaultsOfTheFixtureBeingBuilt()
         Core.Session.CurrentFixture.Position = New Vector3(2, 0, 0)
-        Dim grid = Screen(Of screen_AssetAnalyzerResult)().dgv1
-        ' The analyzer checks every 5 seconds, and its window reads the findings every 2.
+        Dim results = Screen(Of screen_AssetAnalyzerResult)()
+        ' The analyzer checks every 5 seconds on a thread of its own; its window's timer reads the
+        ' findings (ticked here, without pumping the other windows' messages meanwhile).
         Dim texts As New List(Of String)
         Dim until As Date = Date.Now.AddSeconds(20)
         Do While Not texts.Contains(" | Fixture | Fixture is not centered") AndAlso Date.Now < until
-            Application.DoEvents()
-            Threading.Thread.Sleep(50)
-            texts = grid.Rows.Cast(Of DataGridViewRow)().Select(Function(r) CStr(r.Cells(2).Value)).ToList()
+            Threading.Thread.Sleep(100)
+            BehindTheCheck.Invoke(results, "Timer1_Tick", results.Timer1, EventArgs.Empty)
+            texts = results.dgv1.Rows.Cast(Of DataGridViewRow)().Select(Function(r) CStr(r.Cells(2).Value)).ToList()
         Loop
         Assert.Contains(" | Fixture | Fixture is not centered", texts)
         Assert.Contains(" | Spot X | No Manufacturer Name", texts)
