@@ -141,6 +141,18 @@ Namespace V3D.Objects
             _subFixtures = own
         End Sub
 
+        ''' <summary>A copy with its own modes, channels and connectors, patched in the same mode.</summary>
+        Public Overrides Function Clone(ByVal deep As Boolean) As TNullObject
+            Dim c = DirectCast(MyBase.Clone(deep), TFixture)
+            c._Modes = Modes.Select(Function(m) New TFeatureMode(c) With {.Name = m.Name, .GUID = m.GUID}).ToList()
+            For i = 0 To Modes.Count - 1
+                c.Modes(i).DataSources.AddRange(Modes(i).DataSources.Select(Function(s) s.CopyFor(c)))
+            Next
+            c._Connectors = Connectors.Select(Function(x) x.CopyFor(c)).ToList()
+            c.PatchedModeIndex = PatchedModeIndex
+            Return c
+        End Function
+
         ''' <summary>Sets every function of every mode back to its default (late-bound on the modes).</summary>
         Public Sub Initialize_FunctionDefaultSettings()
             For Each m In Modes

@@ -841,6 +841,14 @@ Namespace V3D
         ''' <summary>The connector this one is plugged into.</summary>
         Public Property ConnectedTo As TBaseConnector
 
+        ''' <summary>The same connector on a copy of its fixture, plugged into nothing.</summary>
+        Friend Function CopyFor(ByVal fixture As Global.V3D.Objects.TFixture) As TBaseConnector
+            Dim c = DirectCast(MemberwiseClone(), TBaseConnector)
+            c.MyFixture = fixture
+            c.ConnectedTo = Nothing
+            Return c
+        End Function
+
         Public Overrides Function ToString() As String
             Return Name
         End Function

@@ -79,6 +79,19 @@ Namespace V3D
             End Get
         End Property
 
+        ''' <summary>The source on a copy of its fixture: its own features, function settings and
+        ''' virtual masters, no sub fixture yet.</summary>
+        Friend Function CopyFor(fixture As TFixture) As TSource_DMX
+            Dim c As TSource_DMX = DirectCast(MemberwiseClone(), TSource_DMX)
+            c.MyFixture = fixture
+            c.SubFixture = Nothing
+            c.IdentifyGUID = Guid.NewGuid
+            c._features = _features.ConvertAll(Function(f) f.CopyFor(c))
+            c._masters = New List(Of TVirtualMaster)(_masters)
+            c._function = _function.CopyFor(c)
+            Return c
+        End Function
+
         Private Function FixtureStart() As Integer
             If MyFixture Is Nothing Then Return 1
             Return Math.Max(0, MyFixture.DMXLine) * 512 + Math.Max(1, MyFixture.DMXStartAddr)
@@ -170,6 +183,16 @@ Namespace V3D
                 Return _linkedGuids
             End Get
         End Property
+
+        ''' <summary>The feature on a copy of its source, with its own lists.</summary>
+        Friend Function CopyFor(source As TSource_DMX) As TBaseFeature
+            Dim c As TBaseFeature = DirectCast(MemberwiseClone(), TBaseFeature)
+            c.Source = source
+            c._conditions = _conditions.ConvertAll(Function(x) x.Clone())
+            c._linked = New List(Of Object)(_linked)
+            c._linkedGuids = New List(Of Guid)(_linkedGuids)
+            Return c
+        End Function
 
         ''' <summary>Raw channel value (0..1) to the feature's own value (0..1 within its range).</summary>
         Public Function Conv_RAW_To_FeatureValue(raw As Single) As Single
@@ -412,6 +435,13 @@ Namespace V3D
         Public Property ChannelOffset As Single
         Public Property ChannelDelay As Single
         Public Property ArrangerValue As Single = 1
+
+        ''' <summary>The same settings for a copy of the source.</summary>
+        Friend Function CopyFor(source As TSource_DMX) As TFixtureFunction
+            Dim c As TFixtureFunction = DirectCast(MemberwiseClone(), TFixtureFunction)
+            c.Source = source
+            Return c
+        End Function
 
         ''' <summary>The home value as a raw value 0..1.</summary>
         Public ReadOnly Property HomeValue As Single

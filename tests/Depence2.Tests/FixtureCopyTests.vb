@@ -1,0 +1,89 @@
+Imports System.IO
+Imports System.Xml
+Imports Depence_2
+Imports V3D
+Imports V3D.Objects
+Imports Xunit
+
+' Fixtures as the program makes them: copies of a library fixture added to a new project, fixtures
+' an importer brings in, and the connections the old project importer makes between fixtures.
+Public Class FixtureCopyTests
+    Implements IDisposable
+
+    Public Sub New()
+        BehindTheCheck.Start()
+        Assert.True(Core.GUIActionControl.OpenRecentProject(BehindTheCheck.NewProjectFile()))
+        BehindTheCheck.Dialogs.Clear()
+    End Sub
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        BehindTheCheck.Answer = Nothing
+        Core.CloseSession()
+    End Sub
+
+    Private Shared Function Programmer() As frmScreen_Programmer
+        Return Core.Session.ScreenManager.LoockUpScreenList.OfType(Of frmScreen_Programmer)().Single()
+    End Function
+
+    ''' <summary>A library spot of six channels, its first a dimmer, as the asset library hands it over.</summary>
+    Private Shared Function LibrarySpot() As TFixture
+        Dim spot As New TFixture With {.Name = "Spot"}
+        Dim mode As New TFeatureMode(spot) With {.Name = "6 channel"}
+        For slot As Integer = 1 To 6
+            mode.DataSources.Add(New TSource_DMX With {.Name = "Channel " & slot, .Slot1 = slot, .MyFixture = spot})
+        Next
+        mode.DataSources(0).Features.Add(New Features.TFeature_Amber(mode.DataSources(0)) With {.IdentifyKey = "Dimmer", .Text = "Dimmer"})
+        spot.Modes.Add(mode)
+        spot.PatchedMode = mode
+        Return spot
+    End Function
+
+    ''' <summary>Selects the fixture alone, picks the programmer's first channel and moves its fader up by half.</summary>
+    Private Shared Sub FaderUpOn(ByVal fixture As TFixture)
+        Dim selection = Core.Session.Project.SelectionManager
+        selection.Selection_Clear(Nothing, False)
+        selection.Selection_Add(Nothing, New List(Of TNullObject) From {fixture}, True)
+        Dim grid = Programmer().ProgrammerGrid1
+        grid.Size = New Size(800, 300)
+        Using picture As New Bitmap(grid.Width, grid.Height)
+            grid.DrawToBitmap(picture, New Rectangle(Point.Empty, grid.Size))
+        End Using
+        Dim canvas = BehindTheCheck.Find(Of Control)(grid, "pDraw")
+        Dim header As New MouseEventArgs(MouseButtons.Left, 1, ProgrammerGrid.ROW_HEADER_WIDTH + 5, ProgrammerGrid.ROW_HEADER_HEIGHT + 5, 0)
+        BehindTheCheck.Invoke(canvas, "OnMouseDown", header)
+        BehindTheCheck.Invoke(canvas, "OnMouseUp", header)
+        Dim fader = BehindTheCheck.Find(Of DControls.VerticalEndlesMultiValueFader)(Programmer(), "VF1")
+        Dim h = fader.Height
+        BehindTheCheck.Invoke(fader, "OnMouseDown", New MouseEventArgs(MouseButtons.Left, 1, 5, h - 1, 0))
+        BehindTheCheck.Invoke(fader, "OnMouseMove", New MouseEventArgs(MouseButtons.Left, 0, 5, h - 1 - h \ 2, 0))
+        BehindTheCheck.Invoke(fader, "OnMouseUp", New MouseEventArgs(MouseButtons.Left, 1, 5, h - 1 - h \ 2, 0))
+    End Sub
+
+    <Fact>
+    Public Sub EachAddedCopyOfALibraryFixtureSendsOnItsOwnChannels()
+        Programmer().Show()
+        Try
+            BehindTheCheck.Answer = Function(f)
+                                        If Not TypeOf f Is frmAddObjects Then Return False
+                                        DirectCast(f, frmAddObjects).numObjects.Value = 3
+                                        BehindTheCheck.Find(Of Button)(f, "btnOK").PerformClick()
+                                        Return True
+                                    End Function
+            Core.GUIAction3D.AddAssetToProject(LibrarySpot(), True)
+            Dim copies = Core.Session.Project.AllFixtures.OrderBy(Function(f) f.DMXStartAddr).ToList()
+            Assert.Equal({"1.1", "1.7", "1.13"}, copies.Select(Function(f) f.DMXStartAddressText))
+
+            ' The output earlier sessions left is cleared, as the DMX console's reset does.
+            DMX_Buffer.ResetBuffers(False)
+            FaderUpOn(copies(1))
+            Assert.Equal(copies(1), Programmer().ProgrammerGrid1.list_Row.Single().SubFixture.ParentFixture)
+            ' The second copy's dimmer (channel 7) moves; the first and third copies' stay.
+            Assert.InRange(CInt(DMX_Buffer.GetDMXOutput_ByChannel_Buffer4(6)), 125, 130)
+            Assert.Equal(0, CInt(DMX_Buffer.GetDMXOutput_ByChannel_Buffer4(0)))
+            Assert.Equal(0, CInt(DMX_Buffer.GetDMXOutput_ByChannel_Buffer4(12)))
+        Finally
+            Programmer().Hide()
+        End Try
+    End Sub
+
+End Class
