@@ -1,5 +1,4 @@
 Imports System.IO
-Imports System.Xml
 Imports Depence_2
 Imports V3D
 Imports V3D.Objects
@@ -81,6 +80,25 @@ Public Class FixtureCopyTests
             Assert.InRange(CInt(DMX_Buffer.GetDMXOutput_ByChannel_Buffer4(6)), 125, 130)
             Assert.Equal(0, CInt(DMX_Buffer.GetDMXOutput_ByChannel_Buffer4(0)))
             Assert.Equal(0, CInt(DMX_Buffer.GetDMXOutput_ByChannel_Buffer4(12)))
+        Finally
+            Programmer().Hide()
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub AnImportedPatchedFixtureListsItsChannelsInTheProgrammer()
+        Programmer().Show()
+        Try
+            ImporterTests.MatchTo("Spot, 2Ch ", "Dimmer, 1Ch ")
+            Assert.True(New TMAPatchImport().ImportPatch(New FileInfo(ImporterTests.Sample("grandMA", "patch.xml"))))
+            ImporterTests.PressOK()
+            Dim spot = Core.Session.Project.AllFixtures.Single(Function(f) f.FixtureID = 101)
+            Dim selection = Core.Session.Project.SelectionManager
+            selection.Selection_Clear(Nothing, False)
+            selection.Selection_Add(Nothing, New List(Of TNullObject) From {spot}, True)
+            Dim row = Programmer().ProgrammerGrid1.list_Row.Single()
+            Assert.Same(spot, row.SubFixture.ParentFixture)
+            Assert.Equal(16, row.Cells.Count)
         Finally
             Programmer().Hide()
         End Try

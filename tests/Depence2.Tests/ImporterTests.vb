@@ -130,7 +130,7 @@ Public Class ImporterTests
         BehindTheCheck.Dialogs.Clear()
     End Sub
 
-    Private Shared Function Sample(ParamArray parts As String()) As String
+    Friend Shared Function Sample(ParamArray parts As String()) As String
         Dim folder As String = Path.GetDirectoryName(GetType(ImporterTests).Assembly.Location)
         Return Path.Combine({folder, "Data"}.Concat(parts).ToArray())
     End Function
@@ -138,7 +138,7 @@ Public Class ImporterTests
     ''' <summary>
     ''' Matches each key to a library spot of one 16 channel mode, as the user's earlier match.
     ''' </summary>
-    Private Shared Sub MatchTo(ParamArray keys As String())
+    Friend Shared Sub MatchTo(ParamArray keys As String())
         Dim spot As New TFixture With {.Name = "Spot"}
         Dim mode As New TFeatureMode(spot) With {.Name = "Mode 1"}
         For slot As Integer = 1 To 16
@@ -162,7 +162,7 @@ Public Class ImporterTests
         doc.Save(Path.Combine(Globals.Folders.Path_ApplicationSettings.FullName, "MatchInfo.xml"))
     End Sub
 
-    Private Shared Sub PressOK()
+    Friend Shared Sub PressOK()
         Dim match = BehindTheCheck.OpenForms().OfType(Of frmFixtureMatch)().Single()
         BehindTheCheck.Find(Of Button)(match, "Button1").PerformClick()
     End Sub

@@ -87,6 +87,8 @@ Namespace V3D.Objects
             Set(ByVal value As TFeatureMode)
                 _patchedMode = value
                 PatchVersion += 1
+                ' A fixture patched in a mode has a sub-fixture for each sub-fixture number of its channels.
+                UpdateSubFixtures()
             End Set
         End Property
 
