@@ -104,4 +104,42 @@ Public Class FixtureCopyTests
         End Try
     End Sub
 
+    ''' <summary>
+    ''' Imports the old project. The stand-in's packages keep no connectors: in the import's new
+    ''' session each spot gets a power input and output as it is added, as a library spot has them.
+    ''' </summary>
+    Private Shared Sub ImportOldProject(ByVal file As String)
+        ImporterTests.MatchTo("Spot.xml -  Chn: 2")
+        Assert.True(New DepenceOne.OldDepenceImporter().ImportProject(New FileInfo(file)))
+        Dim plugs As TEvent.AfterAddObjectEventHandler = Sub(p, objects)
+                                                             For Each f In objects.OfType(Of TFixture)().Where(Function(x) x.Connectors.Count = 0)
+                                                                 f.Connectors.Add(New TPowerConnector With {.ConnectorType = ConnectorType.InputConnector, .MyFixture = f})
+                                                                 f.Connectors.Add(New TPowerConnector With {.ConnectorType = ConnectorType.OutputConnector, .MyFixture = f})
+                                                             Next
+                                                         End Sub
+        AddHandler TEvent.AfterAddObject, plugs
+        Try
+            ImporterTests.PressOK()
+        Finally
+            RemoveHandler TEvent.AfterAddObject, plugs
+        End Try
+    End Sub
+
+    ''' <summary>What plugs into the fixture's input.</summary>
+    Private Shared Function Feed(ByVal fixture As TFixture) As TBaseConnector
+        Return fixture.Connectors.Single(Function(c) c.ConnectorType = ConnectorType.InputConnector).ConnectedTo
+    End Function
+
+    Private Shared Function Spot(ByVal id As Integer) As TFixture
+        Return Core.Session.Project.AllFixtures.Single(Function(f) f.FixtureID = id)
+    End Function
+
+    <Fact>
+    Public Sub AnImportedOldProjectPlugsTheFeedingFixtureIntoTheOneThatDependsOnIt()
+        ImportOldProject(ImporterTests.Sample("Depence1", "ImportD1Sample", "SyncroWorld.xml"))
+        ' Spot 2 (ID 12) depends on Spot 1's pan (ID 11): Spot 1's output feeds Spot 2's input.
+        Assert.Same(Spot(11), Feed(Spot(12)).MyFixture)
+        Assert.Equal(ConnectorType.OutputConnector, Feed(Spot(12)).ConnectorType)
+    End Sub
+
 End Class

@@ -428,7 +428,7 @@ Namespace V3D
         Public Sub AutoConnectFixtures(ByVal sameType As Boolean)
             Dim fixtures = SelectionManager.SelectedFixtures.Values.ToList()
             For i = 0 To fixtures.Count - 2
-                SingleConnect(fixtures(i), fixtures(i + 1), sameType, False)
+                SingleConnect(fixtures(i + 1), fixtures(i), sameType, False)
             Next
         End Sub
 
@@ -441,8 +441,9 @@ Namespace V3D
             Next
         End Sub
 
-        ''' <summary>Plugs the first free output of source into the first free input of target.</summary>
-        Public Sub SingleConnect(ByVal source As TFixture, ByVal target As TFixture, ByVal sameType As Boolean, ByVal force As Boolean)
+        ''' <summary>Plugs the first free output of source into the first free input of target (the
+        ''' fixture it feeds, named first as the importer's calls name it).</summary>
+        Public Sub SingleConnect(ByVal target As TFixture, ByVal source As TFixture, ByVal sameType As Boolean, ByVal force As Boolean)
             For Each o In source.Connectors.Where(Function(c) c.ConnectorType = Global.V3D.Objects.ConnectorType.OutputConnector AndAlso (force OrElse c.ConnectedTo Is Nothing))
                 Dim i = target.Connectors.FirstOrDefault(Function(c) c.ConnectorType <> Global.V3D.Objects.ConnectorType.OutputConnector AndAlso c.GetType() Is o.GetType() AndAlso (force OrElse c.ConnectedTo Is Nothing))
                 If i IsNot Nothing Then
