@@ -142,4 +142,28 @@ Public Class FixtureCopyTests
         Assert.Equal(ConnectorType.OutputConnector, Feed(Spot(12)).ConnectorType)
     End Sub
 
+    <Fact>
+    Public Sub AnImportedOldProjectFeedsTwoDependentFixturesThroughADistributor()
+        ' The sample with a third spot (ID 13) that, like Spot 2, depends on Spot 1's pan.
+        Dim sample = ImporterTests.Sample("Depence1", "ImportD1Sample", "SyncroWorld.xml")
+        Dim file = Path.Combine(Path.GetDirectoryName(BehindTheCheck.NewProjectFile().FullName), "SyncroWorld.xml")
+        IO.File.Copy(Path.Combine(Path.GetDirectoryName(sample), "SyncroWorld3D.xml"), Path.Combine(Path.GetDirectoryName(file), "SyncroWorld3D.xml"))
+        Dim doc As New Xml.XmlDocument
+        doc.Load(sample)
+        Dim spot3 = DirectCast(doc.SelectSingleNode("//fixture[@PatchID='12']").CloneNode(True), Xml.XmlElement)
+        spot3.SetAttribute("FixGUID", Guid.NewGuid().ToString())
+        spot3.SetAttribute("PatchID", "13")
+        doc.SelectSingleNode("//objects").AppendChild(spot3)
+        doc.Save(file)
+        ImportOldProject(file)
+
+        ' Spot 1 feeds the distributor, which feeds each of the others from an output of its own.
+        Dim distributor = Core.Session.Project.AllFixtures.Single(Function(f) f.Name = "Power Distributor")
+        Assert.Same(Spot(11), Feed(distributor).MyFixture)
+        Assert.Same(distributor, Feed(Spot(12)).MyFixture)
+        Assert.Same(distributor, Feed(Spot(13)).MyFixture)
+        Assert.NotSame(Feed(Spot(12)), Feed(Spot(13)))
+        Assert.Same(Spot(12), Feed(Spot(12)).ConnectedTo.MyFixture)
+    End Sub
+
 End Class

@@ -442,10 +442,11 @@ Namespace V3D
         End Sub
 
         ''' <summary>Plugs the first free output of source into the first free input of target (the
-        ''' fixture it feeds, named first as the importer's calls name it).</summary>
+        ''' fixture it feeds, named first as the importer's calls name it). With force, a plugged
+        ''' connector is taken only when no free one is left.</summary>
         Public Sub SingleConnect(ByVal target As TFixture, ByVal source As TFixture, ByVal sameType As Boolean, ByVal force As Boolean)
-            For Each o In source.Connectors.Where(Function(c) c.ConnectorType = Global.V3D.Objects.ConnectorType.OutputConnector AndAlso (force OrElse c.ConnectedTo Is Nothing))
-                Dim i = target.Connectors.FirstOrDefault(Function(c) c.ConnectorType <> Global.V3D.Objects.ConnectorType.OutputConnector AndAlso c.GetType() Is o.GetType() AndAlso (force OrElse c.ConnectedTo Is Nothing))
+            For Each o In source.Connectors.Where(Function(c) c.ConnectorType = Global.V3D.Objects.ConnectorType.OutputConnector AndAlso (force OrElse c.ConnectedTo Is Nothing)).OrderBy(Function(c) c.ConnectedTo IsNot Nothing)
+                Dim i = target.Connectors.Where(Function(c) c.ConnectorType <> Global.V3D.Objects.ConnectorType.OutputConnector AndAlso c.GetType() Is o.GetType() AndAlso (force OrElse c.ConnectedTo Is Nothing)).OrderBy(Function(c) c.ConnectedTo IsNot Nothing).FirstOrDefault()
                 If i IsNot Nothing Then
                     o.ConnectedTo = i
                     i.ConnectedTo = o
