@@ -37,11 +37,15 @@ Public Class FixtureCopyTests
         Return spot
     End Function
 
-    ''' <summary>Selects the fixture alone, picks the programmer's first channel and moves its fader up by half.</summary>
-    Private Shared Sub FaderUpOn(ByVal fixture As TFixture)
+    Private Shared Sub SelectOnly(ByVal fixture As TFixture)
         Dim selection = Core.Session.Project.SelectionManager
         selection.Selection_Clear(Nothing, False)
         selection.Selection_Add(Nothing, New List(Of TNullObject) From {fixture}, True)
+    End Sub
+
+    ''' <summary>Selects the fixture alone, picks the programmer's first channel and moves its fader up by half.</summary>
+    Private Shared Sub FaderUpOn(ByVal fixture As TFixture)
+        SelectOnly(fixture)
         Dim grid = Programmer().ProgrammerGrid1
         grid.Size = New Size(800, 300)
         Using picture As New Bitmap(grid.Width, grid.Height)
@@ -92,12 +96,9 @@ Public Class FixtureCopyTests
             ImporterTests.MatchTo("Spot, 2Ch ", "Dimmer, 1Ch ")
             Assert.True(New TMAPatchImport().ImportPatch(New FileInfo(ImporterTests.Sample("grandMA", "patch.xml"))))
             ImporterTests.PressOK()
-            Dim spot = Core.Session.Project.AllFixtures.Single(Function(f) f.FixtureID = 101)
-            Dim selection = Core.Session.Project.SelectionManager
-            selection.Selection_Clear(Nothing, False)
-            selection.Selection_Add(Nothing, New List(Of TNullObject) From {spot}, True)
+            SelectOnly(Spot(101))
             Dim row = Programmer().ProgrammerGrid1.list_Row.Single()
-            Assert.Same(spot, row.SubFixture.ParentFixture)
+            Assert.Same(Spot(101), row.SubFixture.ParentFixture)
             Assert.Equal(16, row.Cells.Count)
         Finally
             Programmer().Hide()

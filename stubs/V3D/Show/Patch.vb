@@ -171,7 +171,7 @@ Namespace V3D
             _channels.Clear()
             For Each f As TFixture In _project.AllFixtures
                 If Not f.IsPatched OrElse f.PatchedMode Is Nothing Then Continue For
-                ' The addresses come from this fixture (copies of a fixture may share its modes).
+                ' The addresses come from this fixture.
                 Dim start As Integer = f.DMXLine * 512 + f.DMXStartAddr - 1
                 For Each s As TSource_DMX In f.PatchedMode.DataSources
                     Add(start + s.Slot1, s)
