@@ -87,6 +87,8 @@ Namespace V3D.Objects
             Set(ByVal value As TFeatureMode)
                 _patchedMode = value
                 PatchVersion += 1
+                ' A fixture patched in a mode has a sub-fixture for each sub-fixture number of its channels.
+                UpdateSubFixtures()
             End Set
         End Property
 
@@ -140,6 +142,18 @@ Namespace V3D.Objects
             ' A new list: a copy of a fixture holds the same list as its original until here.
             _subFixtures = own
         End Sub
+
+        ''' <summary>A copy with its own modes, channels and connectors, patched in the same mode.</summary>
+        Public Overrides Function Clone(ByVal deep As Boolean) As TNullObject
+            Dim c = DirectCast(MyBase.Clone(deep), TFixture)
+            c._Modes = Modes.Select(Function(m) New TFeatureMode(c) With {.Name = m.Name, .GUID = m.GUID}).ToList()
+            For i = 0 To Modes.Count - 1
+                c.Modes(i).DataSources.AddRange(Modes(i).DataSources.Select(Function(s) s.CopyFor(c)))
+            Next
+            c._Connectors = Connectors.Select(Function(x) x.CopyFor(c)).ToList()
+            c.PatchedModeIndex = PatchedModeIndex
+            Return c
+        End Function
 
         ''' <summary>Sets every function of every mode back to its default (late-bound on the modes).</summary>
         Public Sub Initialize_FunctionDefaultSettings()
