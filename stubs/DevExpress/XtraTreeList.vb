@@ -722,10 +722,14 @@ Namespace DevExpress.XtraTreeList
                     Dim pd = If(node.Record Is Nothing, Nothing, TypeDescriptor.GetProperties(node.Record).Find(ParentFieldName, True))
                     If pd IsNot Nothing AndAlso Not pd.IsReadOnly Then pd.SetValue(node.Record, If(target Is Nothing, RootValue, target.Key))
                     _quiet = True
+                    ' Moved and expanded inside an update: Mono's expand of a shown tree scrolls its
+                    ' window and then waits for the X server's answer, which now and then never comes.
+                    BeginUpdate()
                     node.Remove()
                     If target Is Nothing Then MyBase.Nodes.Add(node) Else DirectCast(target, TreeNode).Nodes.Add(node)
                     _quiet = False
                     If target IsNot Nothing Then target.Expand()
+                    EndUpdate()
                     RaiseEvent AfterDropNode(Me, New AfterDropNodeEventArgs(node, target, True))
                 Next
                 RaiseEvent DragObjectDrop(Me, New DragObjectDropEventArgs)
