@@ -702,25 +702,28 @@ Public Class DialogTests
     End Sub
 
     <Fact>
-    Public Sub TheWaitingServiceShowsTheProgressAndClosesIt()
+    Public Sub TheWaitingServiceShowsTheProgressWhileTheInterfaceIsBusyAndClosesIt()
         Rentelin.Shared.TCommand.CurrentProgress = "Loading textures"
         Rentelin.Shared.TCommand.CurrentProgressPercent = 40
-        Dim shown As String = Nothing
-        Dim percent As Integer
+        Dim dlg As dlgProgressDialog = Nothing
+        WaitingService.Enabled = True
         Try
-            Dim dlg = WaitFor(Function() Application.OpenForms.OfType(Of dlgProgressDialog)().FirstOrDefault())
+            ' The interface thread is busy: it runs no message loop for more than 2 s.
+            Dim until = Now.AddSeconds(10)
+            While dlg Is Nothing AndAlso Now < until
+                Threading.Thread.Sleep(100)
+                dlg = BehindTheCheck.OpenForms().OfType(Of dlgProgressDialog)().FirstOrDefault()
+            End While
             Assert.NotNull(dlg)
-            Dim label As Func(Of String) = Function() CStr(dlg.Invoke(New Func(Of String)(Function() dlg.Label1.Text)))
-            shown = WaitFor(Function() If(label() = "Loading textures", label(), Nothing))
-            percent = CInt(dlg.Invoke(New Func(Of Integer)(Function() dlg.ProgressBar1.Value)))
+            Assert.Equal("Loading textures", CStr(dlg.Invoke(New Func(Of String)(Function() dlg.Label1.Text))))
+            Assert.Equal(40, CInt(dlg.Invoke(New Func(Of Integer)(Function() dlg.ProgressBar1.Value))))
+            ' Once the interface answers again, the window goes.
+            Assert.Equal("closed", WaitFor(Function() If(BehindTheCheck.OpenForms().OfType(Of dlgProgressDialog)().Any(), Nothing, "closed")))
         Finally
+            WaitingService.Enabled = False
             Rentelin.Shared.TCommand.CurrentProgressPercent = -1
             Rentelin.Shared.TCommand.CurrentProgress = ""
         End Try
-        Assert.Equal("Loading textures", shown)
-        Assert.Equal(40, percent)
-        ' Once the work is done and the interface answers again, the window goes.
-        Assert.Equal("closed", WaitFor(Function() If(Application.OpenForms.OfType(Of dlgProgressDialog)().Any(), Nothing, "closed")))
     End Sub
 
     ''' <summary>Runs the message loop until found gives something (up to 10 s); hands it back, or Nothing.</summary>

@@ -25,12 +25,15 @@ Namespace Rentelin.Shared
         ' The text of the running job, shown by the progress dialog.
         Public Shared Property CurrentProgress As String = ""
 
-        ' Percent done of the running job; -1 when no job is running.
+        ' Percent done of the running job; below 0 when it is not known.
         Public Shared Property CurrentProgressPercent As Integer = -1
 
+        ' True while a job of the engine's own forces the progress dialog. The program's jobs set
+        ' only the text and percent above (and leave them set when they end): they are shown while
+        ' the interface is busy. The stand-in runs no jobs of its own.
         Public Shared ReadOnly Property CurrentProgressShow As Boolean
             Get
-                Return CurrentProgressPercent >= 0
+                Return False
             End Get
         End Property
 
