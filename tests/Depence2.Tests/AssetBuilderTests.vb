@@ -46,11 +46,6 @@ Public Class AssetBuilderTests
         BehindTheCheck.Invoke(main, "SetBuildningVersion")
     End Sub
 
-    Private Sub Click(ByVal item As ToolStripMenuItem)
-        BehindTheCheck.Invoke(main.FileAssetToolStripMenuItem, "OnDropDownShow", EventArgs.Empty)
-        item.PerformClick()
-    End Sub
-
     <Fact>
     Public Sub TheStartSignsInWithTheCertificateAndOpensTheDatabaseWindow()
         Core.AssetBuilderUser.ToFile(Path.Combine(Globals.Folders.Path_Certificates.FullName, "Builder.abc"))
@@ -72,9 +67,9 @@ Public Class AssetBuilderTests
 
     <Fact>
     Public Sub NewFixtureAndMaterialAssetsOpenInTheirBuildersLayouts()
-        Click(main.FixtureAssetToolStripMenuItem)
+        Click(main.FileAssetToolStripMenuItem, main.FixtureAssetToolStripMenuItem)
         Assert.Contains("frmScreen_Menu_FixtureBuilder", Core.Session.ScreenManager.ScreenList.Select(Function(s) s.Name))
-        Click(main.MaterialAssetToolStripMenuItem)
+        Click(main.FileAssetToolStripMenuItem, main.MaterialAssetToolStripMenuItem)
         Assert.Contains("frmScreen_Library", Core.Session.ScreenManager.ScreenList.Select(Function(s) s.Name))
         Assert.DoesNotContain(BehindTheCheck.Dialogs, Function(d) d.Contains("Form not found"))
     End Sub
@@ -83,12 +78,12 @@ Public Class AssetBuilderTests
     Public Sub ScaleHumanShowsTheTestHumanInTheModelBuilder()
         ' The engine's test human, as a package the stand-in reads.
         Call New TPackageFile(Nothing).ExportObject(New T3DModel With {.Name = "Test human"}, human, False)
-        Click(main.ModelAssetToolStripMenuItem)
+        Click(main.FileAssetToolStripMenuItem, main.ModelAssetToolStripMenuItem)
         main.btnTestHuman.PerformClick()
         Dim shown = Core.Session.Project.BackgroundObjects.OfType(Of T3DModel)().Single(Function(m) m.Name = "Test human")
         Assert.False(shown.HardInvisible)
         ' Once the asset is closed, its human is not touched again.
-        Click(main.CloseAssetToolStripMenuItem)
+        Click(main.FileAssetToolStripMenuItem, main.CloseAssetToolStripMenuItem)
         main.btnTestHuman.PerformClick()
         Assert.False(shown.HardInvisible)
     End Sub
@@ -118,7 +113,7 @@ Public Class AssetBuilderTests
         db.WriteCommand("INSERT INTO tblAccess (Server, Username, Password) VALUES ('ftp.example', 'assetuser', 'assetpass')")
         Dim asset As New TDatabaseAsset(Guid.NewGuid.ToString) With {.AssetName = "Wash " & Guid.NewGuid.ToString("N")}
         main.NewAsset(PackageType.pFixture, asset)
-        Click(main.SaveAssetToolStripMenuItem)
+        Click(main.FileAssetToolStripMenuItem, main.SaveAssetToolStripMenuItem)
         AssetManagementTools.ImportAssetFromFile(db, New FileInfo(Path.Combine(Globals.Folders.Path_CurrentOpenAssets.FullName, asset.AssetName & ".dfix")), "", False, True)
         Assert.Equal("54269a6c-aea5-4a8e-bcb3-63a12965a4c8", DataBaseAction.LoadAsset(db, asset.LibraryGUID).AssetTypeGUID)
     End Sub

@@ -2,6 +2,9 @@ Imports System.IO
 Imports System.Reflection
 Imports System.Runtime.Serialization
 Imports Depence_2
+Imports V3D
+Imports V3D.Objects
+Imports Xunit
 
 <Assembly: Xunit.CollectionBehavior(DisableTestParallelization:=True)>
 
@@ -123,4 +126,163 @@ Friend Module BehindTheCheck
         Return New FileInfo(Path.Combine(folder, "Show.depence"))
     End Function
 
+    ' ---- What the test classes do as a user in the program ----
+
+    ''' <summary>The session's screen of the type, as its screen manager pools it.</summary>
+    Friend Function Screen(Of T As Form)() As T
+        Return Core.Session.ScreenManager.LoockUpScreenList.OfType(Of T)().Single()
+    End Function
+
+    ''' <summary>The view of the first render window.</summary>
+    Friend Function RenderView() As TRenderViewControl
+        Dim render = Core.Session.ScreenManager.LoockUpScreenList.OfType(Of frmScreen_RenderWindow)().First()
+        Return AllControls(render).OfType(Of TRenderViewControl)().First()
+    End Function
+
+    Friend ReadOnly Property Selection As TSelectionManager
+        Get
+            Return Core.Session.Project.SelectionManager
+        End Get
+    End Property
+
+    Friend Sub SelectOnly(ParamArray objects As TNullObject())
+        Selection.Selection_Clear(Nothing, False)
+        Selection.Selection_Add(Nothing, objects.ToList(), True)
+    End Sub
+
+    Friend Function AllControls(ByVal c As Control) As IEnumerable(Of Control)
+        Return c.Controls.Cast(Of Control)().SelectMany(Function(x) {x}.Concat(AllControls(x)))
+    End Function
+
+    ''' <summary>A click of the mouse button at the point of the control.</summary>
+    Friend Sub Click(ByVal c As Control, ByVal p As Point, Optional ByVal button As MouseButtons = MouseButtons.Left)
+        Invoke(c, "OnMouseDown", New MouseEventArgs(button, 1, p.X, p.Y, 0))
+        Invoke(c, "OnMouseUp", New MouseEventArgs(button, 1, p.X, p.Y, 0))
+    End Sub
+
+    ''' <summary>Opens the menu (and the submenus on the way) and clicks the item, as a user.</summary>
+    Friend Sub Click(ByVal menu As ToolStripMenuItem, ByVal item As ToolStripMenuItem)
+        OpenMenu(menu)
+        Dim owner = TryCast(item.OwnerItem, ToolStripMenuItem)
+        If owner IsNot Nothing AndAlso owner IsNot menu Then OpenMenu(owner)
+        Assert.True(item.Enabled, item.Text & " is disabled.")
+        item.PerformClick()
+    End Sub
+
+    Friend Function OpenMenu(ByVal menu As ToolStripMenuItem) As ToolStripItemCollection
+        Assert.True(menu.Available, menu.Text & " is not shown.")
+        Invoke(menu, "OnDropDownShow", EventArgs.Empty)
+        Return menu.DropDownItems
+    End Function
+
+    ''' <summary>Answers the next input box with the text, pressing OK.</summary>
+    Friend Sub TypeIn(ByVal text As String)
+        Answer = Function(f)
+                     Dim box = f.Controls.OfType(Of TextBox)().FirstOrDefault()
+                     If box Is Nothing Then Return False
+                     box.Text = text
+                     f.Controls.OfType(Of Button)().First(Function(b) b.Text = "OK").PerformClick()
+                     Return True
+                 End Function
+    End Sub
+
+    ''' <summary>Answers the next dialog of the type with the named button, as a user would.</summary>
+    Friend Sub Press(Of T As Form)(ByVal button As String)
+        Answer = Function(f)
+                     If Not TypeOf f Is T Then Return False
+                     Find(Of Button)(f, button).PerformClick()
+                     Return True
+                 End Function
+    End Sub
+
+    ''' <summary>Presses the button with the text, as in a message box; a message box's text is kept in messages.</summary>
+    Friend Function PressText(ByVal f As Form, ByVal text As String, Optional ByVal messages As List(Of String) = Nothing) As Boolean
+        Dim button = AllControls(f).OfType(Of Button)().FirstOrDefault(Function(b) b.Text.Replace("&", "") = text)
+        If button Is Nothing Then Return False
+        Dim message = f.GetType().GetField("msgbox_text", BindingFlags.Instance Or BindingFlags.NonPublic)
+        If messages IsNot Nothing AndAlso message IsNot Nothing Then messages.Add(CStr(message.GetValue(f)))
+        button.PerformClick()
+        Return True
+    End Function
+
+    ''' <summary>Types the file name into a file dialog and presses its Open or Save button.</summary>
+    Friend Function PickFile(ByVal f As Form, ByVal name As String, ByVal button As String) As Boolean
+        Dim box = AllControls(f).OfType(Of ComboBox)().FirstOrDefault(Function(c) c.DropDownStyle = ComboBoxStyle.DropDown)
+        If box Is Nothing OrElse Not AllControls(f).OfType(Of Button)().Any(Function(b) b.Text.Replace("&", "") = button) Then Return False
+        box.Text = name
+        Return PressText(f, button)
+    End Function
+
+    ''' <summary>
+    ''' Opens the editor of the row with the label in the grid, as the user does: a drop-down is
+    ''' kept, a panel of buttons has the button with the index pressed.
+    ''' </summary>
+    Friend Function OpenRow(ByVal grid As SNPropertyGrid, ByVal label As String, Optional ByVal button As Integer = 0) As RowEditor
+        Dim inner = grid.Grid.Controls.OfType(Of PropertyGrid)().Single()
+        Dim row = GridRow(grid, label)
+        inner.SelectedGridItem = row
+        Dim editor = DirectCast(row.PropertyDescriptor.GetEditor(GetType(Drawing.Design.UITypeEditor)), Drawing.Design.UITypeEditor)
+        Assert.True(editor IsNot Nothing, label & " has no editor.")
+        Dim service As New RowEditor With {.Index = button}
+        editor.EditValue(Nothing, service, row.Value)
+        Return service
+    End Function
+
+    ''' <summary>The row with the label in the grid.</summary>
+    Friend Function GridRow(ByVal grid As SNPropertyGrid, ByVal label As String) As GridItem
+        Dim root = grid.Grid.Controls.OfType(Of PropertyGrid)().Single().SelectedGridItem
+        While root.Parent IsNot Nothing
+            root = root.Parent
+        End While
+        Return GridItems(root).First(Function(i) i.Label = label)
+    End Function
+
+    Private Function GridItems(ByVal item As GridItem) As IEnumerable(Of GridItem)
+        Return item.GridItems.Cast(Of GridItem)().SelectMany(Function(x) {x}.Concat(GridItems(x)))
+    End Function
+
+    ''' <summary>The editor service of a row that OpenRow opened.</summary>
+    Friend Class RowEditor
+        Implements IServiceProvider, System.Windows.Forms.Design.IWindowsFormsEditorService
+
+        Friend Index As Integer
+        Friend DroppedDown As Control
+
+        Public Function GetService(ByVal serviceType As Type) As Object Implements IServiceProvider.GetService
+            Return Me
+        End Function
+
+        Public Sub DropDownControl(ByVal control As Control) Implements System.Windows.Forms.Design.IWindowsFormsEditorService.DropDownControl
+            DroppedDown = control
+            Dim buttons = AllControls(control).OfType(Of Button)().ToList()
+            If buttons.Count > 0 Then buttons(Index).PerformClick()
+        End Sub
+
+        Public Sub CloseDropDown() Implements System.Windows.Forms.Design.IWindowsFormsEditorService.CloseDropDown
+        End Sub
+
+        Public Function ShowDialog(ByVal dialog As Form) As DialogResult Implements System.Windows.Forms.Design.IWindowsFormsEditorService.ShowDialog
+            Return dialog.ShowDialog()
+        End Function
+    End Class
+
 End Module
+
+''' <summary>A test class whose every test runs in a new project of its own, opened as a recent project.</summary>
+Public MustInherit Class OpenProjectTests
+    Implements IDisposable
+
+    Protected ReadOnly main As frmMain
+
+    Protected Sub New()
+        main = BehindTheCheck.Start()
+        Assert.True(Core.GUIActionControl.OpenRecentProject(BehindTheCheck.NewProjectFile()))
+        BehindTheCheck.Dialogs.Clear()
+    End Sub
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        BehindTheCheck.Answer = Nothing
+        Core.CloseSession()
+    End Sub
+
+End Class

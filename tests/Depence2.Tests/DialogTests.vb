@@ -49,15 +49,6 @@ Public Class DialogTests
         End Using
     End Sub
 
-    ''' <summary>Answers the next dialog of the type with the button, as a user would.</summary>
-    Private Shared Sub Press(Of T As Form)(ByVal button As String)
-        BehindTheCheck.Answer = Function(f)
-                                    If Not TypeOf f Is T Then Return False
-                                    BehindTheCheck.Find(Of Button)(f, button).PerformClick()
-                                    Return True
-                                End Function
-    End Sub
-
     <Fact>
     Public Sub ClosingAProjectAsksFirstAndCancelKeepsItOpen()
         Dim main As frmMain = BehindTheCheck.Start()
@@ -143,15 +134,11 @@ Public Class DialogTests
         Core.CloseSession()
     End Sub
 
-    Private Shared Function FixtureManager() As frmScreen_FixtureManager
-        Return Core.Session.ScreenManager.LoockUpScreenList.OfType(Of frmScreen_FixtureManager)().Single()
-    End Function
-
     <Fact>
     Public Sub TheFixtureTableSelectsEveryOtherFixtureFromTheSecond()
         Assert.True(Core.GUIActionControl.OpenRecentProject(BehindTheCheck.NewProjectFile()))
         Dim fixtures = Enumerable.Range(0, 6).Select(Function(i) ScreenTests.PatchedFixture(1 + 4 * i)).ToList()
-        Dim table = FixtureManager()
+        Dim table = Screen(Of frmScreen_FixtureManager)()
         TEvent.Raise_DoPatchWasChanged(Nothing)
         Fill(Of frmSelXfromY)(Sub(f)
                                   f.ilStartBy.Value = 2
@@ -172,7 +159,7 @@ Public Class DialogTests
         Assert.True(Core.GUIActionControl.OpenRecentProject(BehindTheCheck.NewProjectFile()))
         ScreenTests.PatchedFixture(1).Name = "Spot A"
         ScreenTests.PatchedFixture(5).Name = "Spot B"
-        Dim table = FixtureManager()
+        Dim table = Screen(Of frmScreen_FixtureManager)()
         TEvent.Raise_DoPatchWasChanged(Nothing)
         Dim target As String = Path.Combine(Path.GetDirectoryName(BehindTheCheck.NewProjectFile().FullName), "fixtures.csv")
         BehindTheCheck.Answer = Function(f)
@@ -183,7 +170,7 @@ Public Class DialogTests
                                         Click(csv, "btnOK")
                                         Return True
                                     End If
-                                    Return SaveAs(f, target)
+                                    Return PickFile(f, target, "Save")
                                 End Function
         BehindTheCheck.Invoke(table, "OnExportTableClicked", Nothing, EventArgs.Empty)
         BehindTheCheck.Answer = Nothing
@@ -193,20 +180,6 @@ Public Class DialogTests
         Assert.DoesNotContain(lines, Function(l) l.Contains(";"))
         Core.CloseSession()
     End Sub
-
-    ''' <summary>Types the file name into a save file dialog and presses Save.</summary>
-    Private Shared Function SaveAs(ByVal f As Form, ByVal file As String, Optional ByVal button As String = "Save") As Boolean
-        Dim name = AllControls(f).OfType(Of ComboBox)().FirstOrDefault(Function(c) c.DropDownStyle = ComboBoxStyle.DropDown)
-        Dim save = AllControls(f).OfType(Of Button)().FirstOrDefault(Function(b) b.Text.Replace("&", "") = button)
-        If name Is Nothing OrElse save Is Nothing Then Return False
-        name.Text = file
-        save.PerformClick()
-        Return True
-    End Function
-
-    Private Shared Function AllControls(ByVal c As Control) As IEnumerable(Of Control)
-        Return c.Controls.Cast(Of Control)().SelectMany(Function(x) {x}.Concat(AllControls(x)))
-    End Function
 
     <Fact>
     Public Sub ANewTeamMemberCanLogIn()
@@ -240,7 +213,7 @@ Public Class DialogTests
         Dim gradient As New V3D.TFXColorGardient With {.Name = "Sunset"}
         gradient.InitDefault()
         ' The programmer's effect page holds the gradient tool.
-        Dim programmer = Core.Session.ScreenManager.LoockUpScreenList.OfType(Of frmScreen_Programmer)().Single()
+        Dim programmer = Screen(Of frmScreen_Programmer)()
         Dim tool = programmer.CtrFXContainer1.Controls.OfType(Of ctrFXGradientTool)().Single()
         tool.ColorView.Effect = gradient
         Fill(Of frmGradientEditor)(Sub(f)
@@ -573,7 +546,7 @@ Public Class DialogTests
         Core.GUIAction3D.AddSceneObject(GetType(V3D.Objects.T3DCube), True, True).Name = "Podium"
         Assert.True(Core.GUIActionControl.SaveProject())
         Dim page = StartPage()
-        BehindTheCheck.Answer = Function(f) SaveAs(f, file.FullName, "Open")
+        BehindTheCheck.Answer = Function(f) PickFile(f, file.FullName, "Open")
         BehindTheCheck.Invoke(page, "btnOpenProject_Click", Nothing, EventArgs.Empty)
         BehindTheCheck.Answer = Nothing
         Assert.Contains(Core.Session.Project.AllObjects, Function(o) o.Name = "Podium")
@@ -846,32 +819,6 @@ Public Class DialogTests
         Public Property Texture As String = ""
     End Class
 
-    ''' <summary>The drop-down of a grid row: the user presses the editor's button with the index.</summary>
-    Private Class PressRowButton
-        Implements IServiceProvider, System.Windows.Forms.Design.IWindowsFormsEditorService
-
-        Private ReadOnly index As Integer
-
-        Public Sub New(ByVal index As Integer)
-            Me.index = index
-        End Sub
-
-        Public Function GetService(ByVal serviceType As Type) As Object Implements IServiceProvider.GetService
-            Return Me
-        End Function
-
-        Public Sub DropDownControl(ByVal control As Control) Implements System.Windows.Forms.Design.IWindowsFormsEditorService.DropDownControl
-            AllControls(control).OfType(Of Button)().ElementAt(index).PerformClick()
-        End Sub
-
-        Public Sub CloseDropDown() Implements System.Windows.Forms.Design.IWindowsFormsEditorService.CloseDropDown
-        End Sub
-
-        Public Function ShowDialog(ByVal dialog As Form) As DialogResult Implements System.Windows.Forms.Design.IWindowsFormsEditorService.ShowDialog
-            Return dialog.ShowDialog()
-        End Function
-    End Class
-
     <Fact>
     Public Sub TheImageRowsEditorTurnsAndMirrorsTheImageIntoANewFile()
         Assert.True(Core.GUIActionControl.OpenRecentProject(BehindTheCheck.NewProjectFile()))
@@ -892,9 +839,9 @@ Public Class DialogTests
                                             Click(f, "btnOK")
                                             Return True
                                         End If
-                                        Return SaveAs(f, source, "Open")
+                                        Return PickFile(f, source, "Open")
                                     End Function
-            PressRow(grid, "Texture", 2)
+            OpenRow(grid, "Texture", 2)
             BehindTheCheck.Answer = Nothing
         End Using
         Assert.NotEqual(source, thing.Texture)
@@ -913,19 +860,6 @@ Public Class DialogTests
         <Globals.UseSceneGraphObjectEditor>
         Public Property Target As Object
     End Class
-
-    ''' <summary>The user presses the button with the index of the property's row.</summary>
-    Private Shared Sub PressRow(ByVal grid As SNPropertyGrid, ByVal label As String, ByVal button As Integer)
-        Dim inner = grid.Grid.Controls.OfType(Of PropertyGrid)().Single()
-        Dim root = inner.SelectedGridItem
-        While root.Parent IsNot Nothing
-            root = root.Parent
-        End While
-        Dim row = GridItems(root).First(Function(i) i.Label = label)
-        inner.SelectedGridItem = row
-        Dim editor = DirectCast(row.PropertyDescriptor.GetEditor(GetType(Drawing.Design.UITypeEditor)), Drawing.Design.UITypeEditor)
-        editor.EditValue(Nothing, New PressRowButton(button), row.Value)
-    End Sub
 
     <Fact>
     Public Sub TheSceneGraphRowTakesTheChildPickedBelowTheFirstFixture()
@@ -947,11 +881,11 @@ Public Class DialogTests
                                         Click(f, "btnOK")
                                         Return True
                                     End Function
-            PressRow(grid, "Target", 0)
+            OpenRow(grid, "Target", 0)
             Assert.Equal({"Head", "Lens"}, listed)
             Assert.Same(lens, thing.Target)
             ' The second button clears the row.
-            PressRow(grid, "Target", 1)
+            OpenRow(grid, "Target", 1)
             BehindTheCheck.Answer = Nothing
         End Using
         Assert.Null(thing.Target)
@@ -962,19 +896,18 @@ Public Class DialogTests
     <Fact>
     Public Sub TheMaterialsDMXMatrixRowOpensItsMatrixInAnEditorAndFreesIt()
         Assert.True(Core.GUIActionControl.OpenRecentProject(BehindTheCheck.NewProjectFile()))
-        Dim window = Core.Session.ScreenManager.LoockUpScreenList.OfType(Of frmScreen_ObjectSettings)().Single()
+        Dim window = Screen(Of frmScreen_ObjectSettings)()
         Dim cube = DirectCast(Core.GUIAction3D.AddSceneObject(GetType(V3D.Objects.T3DCube), True, True), V3D.Objects.T3DCube)
         Dim material As New TPBRMaterial
         cube.Material = material
         window.Show()
         Try
-            Core.Session.Project.SelectionManager.Selection_Clear(Nothing, False)
-            Core.Session.Project.SelectionManager.Selection_Add(Nothing, cube, True)
+            SelectOnly(cube)
             ' The user turns to the material page.
             Dim pages = BehindTheCheck.Find(Of DControls.SNButtonGroup)(window, "buttonGroup")
             BehindTheCheck.Invoke(pages, "OnMouseDown", New MouseEventArgs(MouseButtons.Left, 1, pages.Width * 3 \ 4, 2, 0))
             Dim grid = window.Controls.Find("SnPropertyGrid1", True).Cast(Of SNPropertyGrid)().Single()
-            PressRow(grid, "DMXMatrix", 1)
+            OpenRow(grid, "DMXMatrix", 1)
             Dim editor = Application.OpenForms.OfType(Of dlgObjectPropertyEditor)().Single()
             Assert.Equal("DMX Matrix Texture", editor.Text)
             Assert.NotNull(material.DMXMatrix)
@@ -982,7 +915,7 @@ Public Class DialogTests
             Click(editor, "btnClose")
             Assert.Empty(Application.OpenForms.OfType(Of dlgObjectPropertyEditor)())
             ' The first button frees the matrix.
-            PressRow(grid, "DMXMatrix", 0)
+            OpenRow(grid, "DMXMatrix", 0)
             Assert.Null(material.DMXMatrix)
         Finally
             window.Hide()
@@ -1066,8 +999,7 @@ Public Class DialogTests
     Public Sub TheScreenshotWindowSavesAPictureOfTheViewUnderThePointer()
         Dim target As String = Path.Combine(Path.GetDirectoryName(BehindTheCheck.NewProjectFile().FullName), "view.png")
         Assert.True(Core.GUIActionControl.OpenRecentProject(BehindTheCheck.NewProjectFile()))
-        Dim render = Core.Session.ScreenManager.LoockUpScreenList.OfType(Of frmScreen_RenderWindow)().First()
-        BehindTheCheck.Invoke(AllControls(render).OfType(Of TRenderViewControl)().First(), "RenderPanel_MouseEnter", Nothing, EventArgs.Empty)
+        BehindTheCheck.Invoke(RenderView(), "RenderPanel_MouseEnter", Nothing, EventArgs.Empty)
         ' Opened as SaveScreenShot opens it behind the Terrains module check.
         Using dlg As New dlgScreenshot
             dlg.Show(Core.MainForm)
@@ -1078,10 +1010,6 @@ Public Class DialogTests
         Assert.Empty(BehindTheCheck.Dialogs)
         Core.CloseSession()
     End Sub
-
-    Private Shared Function GridItems(ByVal item As GridItem) As IEnumerable(Of GridItem)
-        Return item.GridItems.Cast(Of GridItem)().SelectMany(Function(x) {x}.Concat(GridItems(x)))
-    End Function
 
     Private Shared Function CloseIt(ByVal f As Form) As Boolean
         f.DialogResult = DialogResult.OK

@@ -18,7 +18,7 @@ Public Class DisplayTests
                                 End Function
         Core.Session.ScreenManager.Create3DFullScreenWindow()
         BehindTheCheck.Answer = Nothing
-        Assert.Equal(Screen.AllScreens.Select(Function(s) s.DeviceName), offered)
+        Assert.Equal(Windows.Forms.Screen.AllScreens.Select(Function(s) s.DeviceName), offered)
         Assert.Null(Core.Session.ScreenManager.FullScreenWindow)
         Core.CloseSession()
     End Sub

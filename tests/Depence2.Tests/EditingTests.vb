@@ -8,46 +8,7 @@ Imports Xunit
 ' The screens that show and edit the project's data through the grids, trees, property grids,
 ' boxes and faders of the control libraries, each used as a user would in an open session.
 Public Class EditingTests
-    Implements IDisposable
-
-    Private ReadOnly main As frmMain
-
-    Public Sub New()
-        main = BehindTheCheck.Start()
-        Assert.True(Core.GUIActionControl.OpenRecentProject(BehindTheCheck.NewProjectFile()))
-        BehindTheCheck.Dialogs.Clear()
-    End Sub
-
-    Public Sub Dispose() Implements IDisposable.Dispose
-        BehindTheCheck.Answer = Nothing
-        Core.CloseSession()
-    End Sub
-
-    Private Shared Function Screen(Of T As Form)() As T
-        Return Core.Session.ScreenManager.LoockUpScreenList.OfType(Of T)().Single()
-    End Function
-
-    Private Shared ReadOnly Property Selection As TSelectionManager
-        Get
-            Return Core.Session.Project.SelectionManager
-        End Get
-    End Property
-
-    Private Shared Sub SelectOnly(ByVal o As TNullObject)
-        Selection.Selection_Clear(Nothing, False)
-        Selection.Selection_Add(Nothing, o, True)
-    End Sub
-
-    ''' <summary>Answers the next input box with the text, pressing OK.</summary>
-    Private Shared Sub Type(ByVal text As String)
-        BehindTheCheck.Answer = Function(f)
-                                    Dim box = f.Controls.OfType(Of TextBox)().FirstOrDefault()
-                                    If box Is Nothing Then Return False
-                                    box.Text = text
-                                    f.Controls.OfType(Of Button)().First(Function(b) b.Text = "OK").PerformClick()
-                                    Return True
-                                End Function
-    End Sub
+    Inherits OpenProjectTests
 
     Private Shared Function AddCube(ByVal name As String) As T3DCube
         Dim cube = DirectCast(Core.GUIAction3D.AddSceneObject(GetType(T3DCube), True, True), T3DCube)
@@ -63,11 +24,6 @@ Public Class EditingTests
         fixture.SubFixtures.Add(New TSubFixture With {.ParentFixture = fixture})
         Return fixture
     End Function
-
-    Private Shared Sub Click(ByVal c As Control, ByVal p As Point, Optional ByVal button As MouseButtons = MouseButtons.Left)
-        BehindTheCheck.Invoke(c, "OnMouseDown", New MouseEventArgs(button, 1, p.X, p.Y, 0))
-        BehindTheCheck.Invoke(c, "OnMouseUp", New MouseEventArgs(button, 1, p.X, p.Y, 0))
-    End Sub
 
     <Fact>
     Public Sub TheHierarchyListsAnAddedObjectAndRenamesAndSelectsItThere()
@@ -154,9 +110,8 @@ Public Class EditingTests
         window.Show()
         Try
             Dim fixtures = {ScreenTests.PatchedFixture(1), ScreenTests.PatchedFixture(5)}
-            Selection.Selection_Clear(Nothing, False)
-            Selection.Selection_Add(Nothing, fixtures.ToList(), True)
-            Type("Front wash")
+            SelectOnly(fixtures)
+            TypeIn("Front wash")
             window.btnGroupSelected.PerformClick()
             Dim group = Core.Session.Project.SelectionGroups.OfType(Of TSelectionGroup)().Single()
             Assert.Equal("Front wash", group.Name)
@@ -182,11 +137,7 @@ Public Class EditingTests
             columnChosen.Invoke(programmer, {programmer.ProgrammerGrid1, New List(Of TSource_DMX) From {source}, source.Features.ToList()})
 
             ' ... and pushes the fader up by half its height.
-            Dim fader = BehindTheCheck.Find(Of DControls.VerticalEndlesMultiValueFader)(programmer, "VF1")
-            Dim h = fader.Height
-            BehindTheCheck.Invoke(fader, "OnMouseDown", New MouseEventArgs(MouseButtons.Left, 1, 5, h - 1, 0))
-            BehindTheCheck.Invoke(fader, "OnMouseMove", New MouseEventArgs(MouseButtons.Left, 0, 5, h - 1 - h \ 2, 0))
-            BehindTheCheck.Invoke(fader, "OnMouseUp", New MouseEventArgs(MouseButtons.Left, 1, 5, h - 1 - h \ 2, 0))
+            ShowControlTests.FaderUp(programmer)
             Assert.InRange(CInt(DMX_Buffer.GetDMXOutput_ByChannel_Buffer4(0)), 125, 130)
 
             ' The DMX output shows it: a double click on channel 1 offers its value for editing.

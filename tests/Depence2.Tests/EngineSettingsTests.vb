@@ -25,14 +25,6 @@ Public Class EngineSettingsTests
         Core.CloseSession()
     End Sub
 
-    Private Shared Function Screen(Of T As Form)() As T
-        Return Core.Session.ScreenManager.LoockUpScreenList.OfType(Of T)().Single()
-    End Function
-
-    Private Shared Function AllControls(ByVal c As Control) As IEnumerable(Of Control)
-        Return c.Controls.Cast(Of Control)().SelectMany(Function(x) {x}.Concat(AllControls(x)))
-    End Function
-
     ''' <summary>The user clicks button index of the button group.</summary>
     Private Shared Sub Press(ByVal group As DControls.SNButtonGroup, ByVal index As Integer)
         Dim r = DirectCast(BehindTheCheck.Invoke(group, "ButtonBounds", index), Rectangle)
@@ -41,7 +33,7 @@ Public Class EngineSettingsTests
 
     <Fact>
     Public Sub EachViewItemShowsItsViewAndTheSelectionToolKeepsThePanoramaPicked()
-        Dim view = AllControls(Core.Session.ScreenManager.LoockUpScreenList.OfType(Of frmScreen_RenderWindow)().First()).OfType(Of TRenderViewControl)().First()
+        Dim view = RenderView()
         Dim items = {view.LeftToolStripMenuItem, view.IsometricToolStripMenuItem, view.PerspectiveToolStripMenuItem}
         Dim modes = {TViewMode.Left, TViewMode.Isometric, TViewMode.Perspective}
         For i As Integer = 0 To items.Length - 1
@@ -72,50 +64,6 @@ Public Class EngineSettingsTests
         Assert.Equal(before, pages.Count)
         Assert.Empty(BehindTheCheck.Dialogs)
     End Sub
-
-    ''' <summary>The user opens a row's editor: a drop-down is kept, a panel of buttons has the first pressed.</summary>
-    Private Class OpenRowEditor
-        Implements IServiceProvider, System.Windows.Forms.Design.IWindowsFormsEditorService
-
-        Friend DroppedDown As Control
-
-        Public Function GetService(ByVal serviceType As Type) As Object Implements IServiceProvider.GetService
-            Return Me
-        End Function
-
-        Public Sub DropDownControl(ByVal control As Control) Implements System.Windows.Forms.Design.IWindowsFormsEditorService.DropDownControl
-            DroppedDown = control
-            Dim button = AllControls(control).OfType(Of Button)().FirstOrDefault()
-            If button IsNot Nothing Then button.PerformClick()
-        End Sub
-
-        Public Sub CloseDropDown() Implements System.Windows.Forms.Design.IWindowsFormsEditorService.CloseDropDown
-        End Sub
-
-        Public Function ShowDialog(ByVal dialog As Form) As DialogResult Implements System.Windows.Forms.Design.IWindowsFormsEditorService.ShowDialog
-            Return dialog.ShowDialog()
-        End Function
-    End Class
-
-    ''' <summary>Opens the editor of the row with the label in the grid, as the user does.</summary>
-    Private Shared Function OpenRow(ByVal grid As SNPropertyGrid, ByVal label As String) As OpenRowEditor
-        Dim inner = grid.Grid.Controls.OfType(Of PropertyGrid)().Single()
-        Dim root = inner.SelectedGridItem
-        While root.Parent IsNot Nothing
-            root = root.Parent
-        End While
-        Dim row = Items(root).First(Function(i) i.Label = label)
-        inner.SelectedGridItem = row
-        Dim editor = DirectCast(row.PropertyDescriptor.GetEditor(GetType(Drawing.Design.UITypeEditor)), Drawing.Design.UITypeEditor)
-        Assert.True(editor IsNot Nothing, label & " has no editor.")
-        Dim service As New OpenRowEditor
-        editor.EditValue(Nothing, service, row.Value)
-        Return service
-    End Function
-
-    Private Shared Function Items(ByVal item As GridItem) As IEnumerable(Of GridItem)
-        Return item.GridItems.Cast(Of GridItem)().SelectMany(Function(x) {x}.Concat(Items(x)))
-    End Function
 
     <Fact>
     Public Sub TheObjectSettingsOfferTheEditorsOfLightsNozzlesProjectorsAndWheels()
@@ -202,12 +150,7 @@ Public Class EngineSettingsTests
         BehindTheCheck.Invoke(main, "RenderSettingsToolStripMenuItem_Click", Nothing, EventArgs.Empty)
         Dim control = AllControls(Screen(Of frmScreen_ObjectSettings)()).OfType(Of RenderSettingsControl)().Single()
         Press(BehindTheCheck.Find(Of DControls.SNButtonGroup)(control, "buttonGroup"), 4)
-        Dim inner = control.SnPropertyGrid1.Grid.Controls.OfType(Of PropertyGrid)().Single()
-        Dim root = inner.SelectedGridItem
-        While root.Parent IsNot Nothing
-            root = root.Parent
-        End While
-        Items(root).First(Function(i) i.Label = "Exposure").PropertyDescriptor.SetValue(Nothing, 2.5F)
+        GridRow(control.SnPropertyGrid1, "Exposure").PropertyDescriptor.SetValue(Nothing, 2.5F)
         Assert.True(Core.GUIActionControl.SaveProject())
         Core.CloseSession()
         projectFile.Refresh()
@@ -220,17 +163,10 @@ Public Class EngineSettingsTests
         Dim animation = DirectCast(Core.GUIAction3D.AddSceneObject(GetType(TBoneAnimation), True, True), TBoneAnimation)
         Dim file = Path.Combine(projectFile.DirectoryName, "walk" & Guid.NewGuid().ToString("N") & ".fbx")
         IO.File.WriteAllText(file, "")
-        BehindTheCheck.Answer = Function(f)
-                                    Dim name = AllControls(f).OfType(Of ComboBox)().FirstOrDefault(Function(c) c.DropDownStyle = ComboBoxStyle.DropDown)
-                                    If name Is Nothing Then Return False
-                                    name.Text = file
-                                    AllControls(f).OfType(Of Button)().First(Function(b) b.Text.Replace("&", "") = "Open").PerformClick()
-                                    Return True
-                                End Function
+        BehindTheCheck.Answer = Function(f) PickFile(f, file, "Open")
         Screen(Of frmScreen_Hierachy)().ImportAnimationToolStripMenuItem.PerformClick()
         Assert.Null(animation.AnimationFile)
-        Dim log = String.Join("", Globals.Folders.Path_LogFiles.GetFiles("*.log").Select(Function(f) IO.File.ReadAllText(f.FullName)))
-        Assert.Contains("Animation import is not available: the engine stand-in has no model reader." & vbTab & file, log)
+        Assert.Contains("Animation import is not available: the engine stand-in has no model reader." & vbTab & file, ScreenTests.LogText())
         Assert.Empty(BehindTheCheck.Dialogs)
     End Sub
 

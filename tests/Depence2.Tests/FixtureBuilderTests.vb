@@ -13,7 +13,7 @@ Public Class FixtureBuilderTests
     Implements IDisposable
 
     Private ReadOnly main As frmMain
-    ''' <summary>The texts of the message boxes answered by Press.</summary>
+    ''' <summary>The texts of the message boxes answered by PressText.</summary>
     Private ReadOnly messages As New List(Of String)
 
     Public Sub New()
@@ -96,7 +96,7 @@ Public Class FixtureBuilderTests
         Dim model As String = Path.Combine(folder, "Head.3ds")
         File.WriteAllText(model, "")
         Dim export As String = Path.Combine(folder, "Photometric.csv")
-        BehindTheCheck.Answer = Function(f) PickFile(f, model, "Open") OrElse PickFile(f, export, "Save") OrElse Press(f, "OK")
+        BehindTheCheck.Answer = Function(f) PickFile(f, model, "Open") OrElse PickFile(f, export, "Save") OrElse PressText(f, "OK", messages)
 
         For Each item In {main.ImportMovingHead3DTemplateToolStripMenuItem, main.ImportScanner3DTemplateToolStripMenuItem, main.ImportSpot3DTemplateToolStripMenuItem}
             BehindTheCheck.Invoke(main.ToolStripDropDownButton1, "OnDropDownShow", EventArgs.Empty)
@@ -111,41 +111,5 @@ Public Class FixtureBuilderTests
         Assert.False(File.Exists(export))
         Assert.Empty(BehindTheCheck.Dialogs)
     End Sub
-
-    ' ---- Helpers ----
-
-    Private Shared Function Screen(Of T As Form)() As T
-        Return Core.Session.ScreenManager.LoockUpScreenList.OfType(Of T)().Single()
-    End Function
-
-    ''' <summary>Opens the menu (and the submenu on the way) and clicks the item, as a user.</summary>
-    Private Shared Sub Click(ByVal menu As ToolStripMenuItem, ByVal item As ToolStripMenuItem)
-        BehindTheCheck.Invoke(menu, "OnDropDownShow", EventArgs.Empty)
-        Dim owner = TryCast(item.OwnerItem, ToolStripMenuItem)
-        If owner IsNot Nothing AndAlso owner IsNot menu Then BehindTheCheck.Invoke(owner, "OnDropDownShow", EventArgs.Empty)
-        Assert.True(item.Enabled, item.Text & " is disabled.")
-        item.PerformClick()
-    End Sub
-
-    Private Function PickFile(ByVal f As Form, ByVal name As String, ByVal button As String) As Boolean
-        Dim box = AllControls(f).OfType(Of ComboBox)().FirstOrDefault(Function(c) c.DropDownStyle = ComboBoxStyle.DropDown)
-        If box Is Nothing OrElse Not AllControls(f).OfType(Of Button)().Any(Function(b) b.Text.Replace("&", "") = button) Then Return False
-        box.Text = name
-        Return Press(f, button)
-    End Function
-
-    ''' <summary>Presses the button with the text; a message box's text is kept in messages.</summary>
-    Private Function Press(ByVal f As Form, ByVal text As String) As Boolean
-        Dim button = AllControls(f).OfType(Of Button)().FirstOrDefault(Function(b) b.Text.Replace("&", "") = text)
-        If button Is Nothing Then Return False
-        Dim message = f.GetType().GetField("msgbox_text", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic)
-        If message IsNot Nothing Then messages.Add(CStr(message.GetValue(f)))
-        button.PerformClick()
-        Return True
-    End Function
-
-    Private Shared Function AllControls(ByVal c As Control) As IEnumerable(Of Control)
-        Return c.Controls.Cast(Of Control)().SelectMany(Function(x) {x}.Concat(AllControls(x)))
-    End Function
 
 End Class

@@ -7,21 +7,10 @@ Imports Xunit
 ' Fixtures as the program makes them: copies of a library fixture added to a new project, fixtures
 ' an importer brings in, and the connections the old project importer makes between fixtures.
 Public Class FixtureCopyTests
-    Implements IDisposable
-
-    Public Sub New()
-        BehindTheCheck.Start()
-        Assert.True(Core.GUIActionControl.OpenRecentProject(BehindTheCheck.NewProjectFile()))
-        BehindTheCheck.Dialogs.Clear()
-    End Sub
-
-    Public Sub Dispose() Implements IDisposable.Dispose
-        BehindTheCheck.Answer = Nothing
-        Core.CloseSession()
-    End Sub
+    Inherits OpenProjectTests
 
     Private Shared Function Programmer() As frmScreen_Programmer
-        Return Core.Session.ScreenManager.LoockUpScreenList.OfType(Of frmScreen_Programmer)().Single()
+        Return Screen(Of frmScreen_Programmer)()
     End Function
 
     ''' <summary>A library spot of six channels, its first a dimmer, as the asset library hands it over.</summary>
@@ -37,29 +26,11 @@ Public Class FixtureCopyTests
         Return spot
     End Function
 
-    Private Shared Sub SelectOnly(ByVal fixture As TFixture)
-        Dim selection = Core.Session.Project.SelectionManager
-        selection.Selection_Clear(Nothing, False)
-        selection.Selection_Add(Nothing, New List(Of TNullObject) From {fixture}, True)
-    End Sub
-
     ''' <summary>Selects the fixture alone, picks the programmer's first channel and moves its fader up by half.</summary>
     Private Shared Sub FaderUpOn(ByVal fixture As TFixture)
         SelectOnly(fixture)
-        Dim grid = Programmer().ProgrammerGrid1
-        grid.Size = New Size(800, 300)
-        Using picture As New Bitmap(grid.Width, grid.Height)
-            grid.DrawToBitmap(picture, New Rectangle(Point.Empty, grid.Size))
-        End Using
-        Dim canvas = BehindTheCheck.Find(Of Control)(grid, "pDraw")
-        Dim header As New MouseEventArgs(MouseButtons.Left, 1, ProgrammerGrid.ROW_HEADER_WIDTH + 5, ProgrammerGrid.ROW_HEADER_HEIGHT + 5, 0)
-        BehindTheCheck.Invoke(canvas, "OnMouseDown", header)
-        BehindTheCheck.Invoke(canvas, "OnMouseUp", header)
-        Dim fader = BehindTheCheck.Find(Of DControls.VerticalEndlesMultiValueFader)(Programmer(), "VF1")
-        Dim h = fader.Height
-        BehindTheCheck.Invoke(fader, "OnMouseDown", New MouseEventArgs(MouseButtons.Left, 1, 5, h - 1, 0))
-        BehindTheCheck.Invoke(fader, "OnMouseMove", New MouseEventArgs(MouseButtons.Left, 0, 5, h - 1 - h \ 2, 0))
-        BehindTheCheck.Invoke(fader, "OnMouseUp", New MouseEventArgs(MouseButtons.Left, 1, 5, h - 1 - h \ 2, 0))
+        ShowControlTests.PickFirstColumn(Programmer())
+        ShowControlTests.FaderUp(Programmer())
     End Sub
 
     <Fact>

@@ -10,31 +10,7 @@ Imports Xunit
 ' there: grouping, dragging in the hierarchy and their undo, a fixture track made from the
 ' selected fixtures, and the meshes that share a material.
 Public Class HierarchyTests
-    Implements IDisposable
-
-    Private ReadOnly main As frmMain
-
-    Public Sub New()
-        main = BehindTheCheck.Start()
-        Assert.True(Core.GUIActionControl.OpenRecentProject(BehindTheCheck.NewProjectFile()))
-        BehindTheCheck.Dialogs.Clear()
-    End Sub
-
-    Public Sub Dispose() Implements IDisposable.Dispose
-        BehindTheCheck.Answer = Nothing
-        Core.CloseSession()
-    End Sub
-
-    Private Shared ReadOnly Property Selection As TSelectionManager
-        Get
-            Return Core.Session.Project.SelectionManager
-        End Get
-    End Property
-
-    Private Shared Sub SelectOnly(ParamArray objects As TNullObject())
-        Selection.Selection_Clear(Nothing, False)
-        Selection.Selection_Add(Nothing, objects.ToList(), True)
-    End Sub
+    Inherits OpenProjectTests
 
     Private Shared Function AddCube(ByVal x As Single, ByVal y As Single, ByVal z As Single) As T3DCube
         Dim cube = DirectCast(Core.GUIAction3D.AddSceneObject(GetType(T3DCube), True, True), T3DCube)
@@ -45,13 +21,6 @@ Public Class HierarchyTests
     Private Shared Sub AssertAt(ByVal o As TNullObject, ByVal x As Single, ByVal y As Single, ByVal z As Single)
         Dim p = o.GetWorldSpacePosition()
         Assert.True((p - New Vector3(x, y, z)).Length() < 0.01, $"{o.Name} is at ({p.X}, {p.Y}, {p.Z}), not ({x}, {y}, {z}).")
-    End Sub
-
-    ' A menu item of the main window, clicked after its menu opened.
-    Private Sub Click(ByVal menu As ToolStripMenuItem, ByVal item As ToolStripMenuItem)
-        BehindTheCheck.Invoke(menu, "OnDropDownShow", EventArgs.Empty)
-        Assert.True(item.Enabled, item.Text & " is disabled.")
-        item.PerformClick()
     End Sub
 
     <Fact>
@@ -81,7 +50,7 @@ Public Class HierarchyTests
 
     <Fact>
     Public Sub AnObjectDraggedOntoAnotherInTheHierarchyStaysWhereItIsAndUndoTakesItBack()
-        Dim window = Core.Session.ScreenManager.LoockUpScreenList.OfType(Of frmScreen_Hierachy)().Single()
+        Dim window = Screen(Of frmScreen_Hierachy)()
         window.Show()
         Try
             Dim a = AddCube(100, 0, 0)
@@ -146,7 +115,7 @@ Public Class HierarchyTests
 
     <Fact>
     Public Sub SelectMeshesWithTheSameMaterialSelectsTheModelsThatShareIt()
-        Dim window = Core.Session.ScreenManager.LoockUpScreenList.OfType(Of frmScreen_ObjectSettings)().Single()
+        Dim window = Screen(Of frmScreen_ObjectSettings)()
         Dim a = AddCube(0, 0, 0)
         Dim b = AddCube(200, 0, 0)
         Dim c = AddCube(400, 0, 0)

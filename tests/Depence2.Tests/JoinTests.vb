@@ -21,7 +21,7 @@ Public Class JoinTests
     <Fact>
     Public Sub TheRepositoryPageShowsTheCurrentChoreographerAsTheRootOfItsPaletteFolders()
         Assert.True(Core.GUIActionControl.OpenRecentProject(BehindTheCheck.NewProjectFile()))
-        Dim page = Core.Session.ScreenManager.LoockUpScreenList.OfType(Of frmScreen_RepositoryPage)().Single()
+        Dim page = Screen(Of frmScreen_RepositoryPage)()
         Dim tree = BehindTheCheck.Find(Of HiraGrid)(page, "HiraGrid1").TreeList
         Dim current = Core.Session.Project.CurrentChoreographer
         Assert.Equal("Public Workspace", current.Name)

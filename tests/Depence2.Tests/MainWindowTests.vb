@@ -88,7 +88,7 @@ Public Class MainWindowTests
     <Fact>
     Public Sub FileCloseProjectAsksAndLeavesTheStartPage()
         Dim file = OpenNewProject()
-        BehindTheCheck.Answer = Function(f) Press(f, GetType(dlgExitDepence), "btnYes")
+        Press(Of dlgExitDepence)("btnYes")
         Click(main.FileToolStripMenuItem, main.CloseProjectToolStripMenuItem)
 
         Assert.Null(Core.Session.Project)
@@ -107,7 +107,7 @@ Public Class MainWindowTests
             BehindTheCheck.Answer = Function(f) PickFile(f, file.FullName, "Open") OrElse PressText(f, "Yes")
             Click(main.FileToolStripMenuItem, main.OpenProjectToolStripMenuItem)
         Next
-        BehindTheCheck.Answer = Function(f) Press(f, GetType(dlgExitDepence), "btnNo")
+        Press(Of dlgExitDepence)("btnNo")
         Click(main.FileToolStripMenuItem, main.CloseProjectToolStripMenuItem)
 
         Dim page = main.DockPanel1.Contents.OfType(Of frmProjectBrowser)().Single(Function(b) Not b.IsDisposed)
@@ -441,21 +441,6 @@ Public Class MainWindowTests
 
     ' ---- Helpers ----
 
-    ''' <summary>Opens the menu (and the submenus on the way) and clicks the item, as a user.</summary>
-    Private Shared Sub Click(ByVal menu As ToolStripMenuItem, ByVal item As ToolStripMenuItem)
-        OpenMenu(menu)
-        Dim owner = TryCast(item.OwnerItem, ToolStripMenuItem)
-        If owner IsNot Nothing AndAlso owner IsNot menu Then OpenMenu(owner)
-        Assert.True(item.Enabled, item.Text & " is disabled.")
-        item.PerformClick()
-    End Sub
-
-    Private Shared Function OpenMenu(ByVal menu As ToolStripMenuItem) As ToolStripItemCollection
-        Assert.True(menu.Available, menu.Text & " is not shown.")
-        BehindTheCheck.Invoke(menu, "OnDropDownShow", EventArgs.Empty)
-        Return menu.DropDownItems
-    End Function
-
     ''' <summary>A project of its own file, not one in the pre-save folder (as File > Open sets).</summary>
     Private Shared Function OpenNewProject() As FileInfo
         Dim file = BehindTheCheck.NewProjectFile()
@@ -490,33 +475,6 @@ Public Class MainWindowTests
         spot.PatchedMode = mode
         Core.Session.Project.AddObject(spot)
         Return spot
-    End Function
-
-    ''' <summary>Presses the named button of a dialog of the given type.</summary>
-    Private Shared Function Press(ByVal f As Form, ByVal type As Type, ByVal button As String) As Boolean
-        If Not type.IsInstanceOfType(f) Then Return False
-        BehindTheCheck.Find(Of Button)(f, button).PerformClick()
-        Return True
-    End Function
-
-    ''' <summary>Types the file name into a file dialog and presses its Open or Save button.</summary>
-    Private Shared Function PickFile(ByVal f As Form, ByVal name As String, ByVal button As String) As Boolean
-        Dim box = AllControls(f).OfType(Of ComboBox)().FirstOrDefault(Function(c) c.DropDownStyle = ComboBoxStyle.DropDown)
-        If box Is Nothing Then Return False
-        box.Text = name
-        Return PressText(f, button)
-    End Function
-
-    ''' <summary>Presses the button with the text, as in a message box.</summary>
-    Private Shared Function PressText(ByVal f As Form, ByVal text As String) As Boolean
-        Dim button = AllControls(f).OfType(Of Button)().FirstOrDefault(Function(b) b.Text.Replace("&", "") = text)
-        If button Is Nothing Then Return False
-        button.PerformClick()
-        Return True
-    End Function
-
-    Private Shared Function AllControls(ByVal c As Control) As IEnumerable(Of Control)
-        Return c.Controls.Cast(Of Control)().SelectMany(Function(x) {x}.Concat(AllControls(x)))
     End Function
 
 End Class

@@ -6,15 +6,11 @@ Imports Xunit
 ' The DMX output screen, the distributors and connections between fixtures, and the Fixture
 ' Manager's fixture IDs, each in a new project with patched fixtures, used as a user would.
 Public Class OutputAndConnectionTests
-    Implements IDisposable
+    Inherits OpenProjectTests
 
-    Private ReadOnly main As frmMain
     Private ReadOnly fixtures As TFixture()
 
     Public Sub New()
-        main = BehindTheCheck.Start()
-        Assert.True(Core.GUIActionControl.OpenRecentProject(BehindTheCheck.NewProjectFile()))
-        BehindTheCheck.Dialogs.Clear()
         fixtures = {ScreenTests.PatchedFixture(1), ScreenTests.PatchedFixture(5), ScreenTests.PatchedFixture(9), ScreenTests.PatchedFixture(13)}
         For i = 0 To 3
             fixtures(i).FixtureID = i + 1
@@ -22,24 +18,9 @@ Public Class OutputAndConnectionTests
         Next
     End Sub
 
-    Public Sub Dispose() Implements IDisposable.Dispose
-        BehindTheCheck.Answer = Nothing
-        Core.CloseSession()
-    End Sub
-
-    Private Shared Sub Click(ByVal menu As ToolStripDropDownItem, ByVal item As ToolStripItem)
-        BehindTheCheck.Invoke(menu, "OnDropDownShow", EventArgs.Empty)
-        item.PerformClick()
-    End Sub
-
-    Private Shared Function AllControls(ByVal c As Control) As IEnumerable(Of Control)
-        Return c.Controls.Cast(Of Control)().SelectMany(Function(x) {x}.Concat(AllControls(x)))
-    End Function
-
     ''' <summary>Adds a distributor from the viewport's object menu, as the user's right click opens it.</summary>
     Private Shared Function AddDistributor(ByVal item As Func(Of TRenderViewControl, ToolStripMenuItem)) As TFixture
-        Dim render = Core.Session.ScreenManager.LoockUpScreenList.OfType(Of frmScreen_RenderWindow)().First()
-        Dim view = AllControls(render).OfType(Of TRenderViewControl)().First()
+        Dim view = RenderView()
         Dim before = Core.Session.Project.AllFixtures.ToList()
         BehindTheCheck.Invoke(view.ContextMenu_Object, "OnOpening", New ComponentModel.CancelEventArgs())
         item(view).PerformClick()
@@ -64,16 +45,13 @@ Public Class OutputAndConnectionTests
         Dim distributor = AddDistributor(Function(v) v.PowerDistributorToolStripMenuItem)
         Dim input As New TPowerConnector With {.ConnectorType = ConnectorType.InputConnector, .MyFixture = fixtures(0)}
         fixtures(0).Connectors.Add(input)
-        Dim selection = Core.Session.Project.SelectionManager
-        selection.Selection_Clear(Nothing, False)
-        selection.Selection_Add(Nothing, New List(Of TFixture) From {distributor, fixtures(0)}, True)
+        SelectOnly(distributor, fixtures(0))
         Click(main.EditToolStripMenuItem, main.AutoConnectDependenciesToolStripMenuItem)
         Assert.Same(distributor, input.ConnectedTo.MyFixture)
         Assert.Same(input, input.ConnectedTo.ConnectedTo)
 
         ' The distributor alone is let go of: the fixture it fed no longer points at it.
-        selection.Selection_Clear(Nothing, False)
-        selection.Selection_Add(Nothing, distributor, True)
+        SelectOnly(distributor)
         Click(main.EditToolStripMenuItem, main.DisconnectDependenciesToolStripMenuItem)
         Assert.All(distributor.Connectors, Sub(c) Assert.Null(c.ConnectedTo))
         Assert.Null(input.ConnectedTo)
@@ -81,7 +59,7 @@ Public Class OutputAndConnectionTests
 
     <Fact>
     Public Sub TheFixtureManagerReplacesATypedFixtureIDThatAnotherFixtureHas()
-        Dim window = Core.Session.ScreenManager.LoockUpScreenList.OfType(Of frmScreen_FixtureManager)().Single()
+        Dim window = Screen(Of frmScreen_FixtureManager)()
         window.Show()
         Try
             window.ShowAllFixturesToolStripMenuItem.PerformClick()
@@ -101,8 +79,7 @@ Public Class OutputAndConnectionTests
 
     <Fact>
     Public Sub TheDMXViewOpensFromTheWindowsMenuAndShowsThePatchedChannels()
-        BehindTheCheck.Invoke(main.WindowsToolStripMenuItem, "OnDropDownShow", EventArgs.Empty)
-        Dim item = main.WindowsToolStripMenuItem.DropDownItems.OfType(Of ToolStripMenuItem)().First(Function(i) i.Text = "DMX View")
+        Dim item = OpenMenu(main.WindowsToolStripMenuItem).OfType(Of ToolStripMenuItem)().First(Function(i) i.Text = "DMX View")
         Dim window = DirectCast(item.Tag, frmScreen_DMXOutput)
         Dim grid = BehindTheCheck.Find(Of DMXOutputGrid)(window, "DmxOutputGrid1")
         Dim paints As Integer = 0

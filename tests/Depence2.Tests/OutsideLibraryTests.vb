@@ -11,7 +11,7 @@ Public Class OutsideLibraryTests
     Implements IDisposable
 
     Private ReadOnly main As frmMain
-    ''' <summary>The texts of the message boxes answered by Press.</summary>
+    ''' <summary>The texts of the message boxes answered by PressText.</summary>
     Private ReadOnly messages As New List(Of String)
 
     Public Sub New()
@@ -68,10 +68,10 @@ Public Class OutsideLibraryTests
             BehindTheCheck.Answer = Function(f)
                                         Dim boxes = AllControls(f).OfType(Of ComboBox)().ToList()
                                         Dim name = boxes.FirstOrDefault(Function(c) c.DropDownStyle = ComboBoxStyle.DropDown)
-                                        If name Is Nothing Then Return Press(f, "OK")
+                                        If name Is Nothing Then Return PressText(f, "OK", messages)
                                         filters.AddRange(boxes.Where(Function(c) c IsNot name).SelectMany(Function(c) c.Items.Cast(Of Object)().Select(Function(i) i.ToString())))
                                         name.Text = target
-                                        Return Press(f, "Save")
+                                        Return PressText(f, "Save", messages)
                                     End Function
             BehindTheCheck.Find(Of ToolStrip)(screen, "ToolStrip4").Items("btnRenderVideo").PerformClick()
             screen.Close()
@@ -88,8 +88,7 @@ Public Class OutsideLibraryTests
     Public Sub WithNoSpaceMouseTheProgramRunsOnAndSaysNoneWasFound()
         Assert.NotNull(Core.SpaceMouse)
         Assert.False(Core.SpaceMouse.Active)
-        BehindTheCheck.Invoke(main.ToolsToolStripMenuItem, "OnDropDownShow", EventArgs.Empty)
-        main.DConnexionToolStripMenuItem.PerformClick()
+        Click(main.ToolsToolStripMenuItem, main.DConnexionToolStripMenuItem)
         Dim dlg = Application.OpenForms.OfType(Of dlgSpaceMouse)().Single()
         Assert.Contains("No 3Dconnexion SpaceMouse was found", dlg.Label1.Text)
         dlg.Close()
@@ -102,18 +101,15 @@ Public Class OutsideLibraryTests
     Public Sub TheAssetBuildersCarallonImportImportsNothingAndSaysSo()
         Core.CloseSession()
         Globals.TGlobal.IsFixtureBuilder = True
-        BehindTheCheck.Invoke(main.FileAssetToolStripMenuItem, "OnDropDownShow", EventArgs.Empty)
-        main.FixtureAssetToolStripMenuItem.PerformClick()
+        Click(main.FileAssetToolStripMenuItem, main.FixtureAssetToolStripMenuItem)
         Core.Session.CurrentFixture.Name = "Spot X"
         BehindTheCheck.Answer = Function(f)
                                     Dim box = f.Controls.OfType(Of TextBox)().FirstOrDefault()
-                                    If box Is Nothing Then Return Press(f, "OK")
+                                    If box Is Nothing Then Return PressText(f, "OK", messages)
                                     box.Text = "12345"
-                                    Return Press(f, "OK")
+                                    Return PressText(f, "OK", messages)
                                 End Function
-        BehindTheCheck.Invoke(main.FileAssetToolStripMenuItem, "OnDropDownShow", EventArgs.Empty)
-        BehindTheCheck.Invoke(main.CarllaonToolStripMenuItem, "OnDropDownShow", EventArgs.Empty)
-        main.ImportSingleFixtureToolStripMenuItem.PerformClick()
+        Click(main.FileAssetToolStripMenuItem, main.ImportSingleFixtureToolStripMenuItem)
         Assert.Contains("not available", Assert.Single(messages))
         Assert.Equal("Spot X", Assert.Single(Core.Session.Project.AllFixtures).Name)
         Assert.NotEqual("Spot X", Core.Session.CurrentAssetPackageInfo.AssetName)
@@ -136,7 +132,7 @@ Public Class OutsideLibraryTests
                                             BehindTheCheck.Find(Of TextBox)(f, "txtPathAllFixtures").Text = folder
                                             BehindTheCheck.Find(Of TextBox)(f, "txtFileManufacturer").Text = manufacturers
                                         End If
-                                        Return Press(f, "OK")
+                                        Return PressText(f, "OK", messages)
                                     End Function
             ' The user clicks the Administrator tab (the fifth), then its Carallon button.
             Dim tabs = window.LinedTabSelector1
@@ -154,19 +150,5 @@ Public Class OutsideLibraryTests
         Assert.Empty(Application.OpenForms.OfType(Of dlgPleaseWait)())
         Assert.Empty(db.ReadTable("SELECT * FROM tblCategory WHERE Category = '" & maker & "'").Rows)
     End Sub
-
-    ''' <summary>Presses the button with the text; a message box's text is kept in messages.</summary>
-    Private Function Press(ByVal f As Form, ByVal text As String) As Boolean
-        Dim button = AllControls(f).OfType(Of Button)().FirstOrDefault(Function(b) b.Text.Replace("&", "") = text)
-        If button Is Nothing Then Return False
-        Dim message = f.GetType().GetField("msgbox_text", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic)
-        If message IsNot Nothing Then messages.Add(CStr(message.GetValue(f)))
-        button.PerformClick()
-        Return True
-    End Function
-
-    Private Shared Function AllControls(ByVal c As Control) As IEnumerable(Of Control)
-        Return c.Controls.Cast(Of Control)().SelectMany(Function(x) {x}.Concat(AllControls(x)))
-    End Function
 
 End Class

@@ -16,7 +16,7 @@ Public Class PhotometricTests
             dlg.Init(New List(Of TLight) From {light})
             dlg.Show()
             dlg.btnAdd.PerformClick()
-            BehindTheCheck.Answer = Function(f) PickFile(f, file)
+            BehindTheCheck.Answer = Function(f) PickFile(f, file, "Open")
             dlg.Button1.PerformClick()
             BehindTheCheck.Answer = Nothing
         End Using
@@ -27,17 +27,5 @@ Public Class PhotometricTests
         Assert.Equal(1.0F, curve.CandelaValues(0), 3)
         Core.CloseSession()
     End Sub
-
-    Private Shared Function PickFile(ByVal f As Form, ByVal name As String) As Boolean
-        Dim box = AllControls(f).OfType(Of ComboBox)().FirstOrDefault(Function(c) c.DropDownStyle = ComboBoxStyle.DropDown)
-        If box Is Nothing Then Return False
-        box.Text = name
-        AllControls(f).OfType(Of Button)().First(Function(b) b.Text.Replace("&", "") = "Open").PerformClick()
-        Return True
-    End Function
-
-    Private Shared Function AllControls(ByVal c As Control) As IEnumerable(Of Control)
-        Return c.Controls.Cast(Of Control)().SelectMany(Function(x) {x}.Concat(AllControls(x)))
-    End Function
 
 End Class

@@ -7,35 +7,7 @@ Imports Xunit
 
 ' The dock screens that the session's screen manager pools, each doing its job in an open session.
 Public Class ScreenTests
-    Implements IDisposable
-
-    Private ReadOnly main As frmMain
-
-    Public Sub New()
-        main = BehindTheCheck.Start()
-        Assert.True(Core.GUIActionControl.OpenRecentProject(BehindTheCheck.NewProjectFile()))
-        BehindTheCheck.Dialogs.Clear()
-    End Sub
-
-    Public Sub Dispose() Implements IDisposable.Dispose
-        BehindTheCheck.Answer = Nothing
-        Core.CloseSession()
-    End Sub
-
-    Private Shared Function Screen(Of T As Form)() As T
-        Return Core.Session.ScreenManager.LoockUpScreenList.OfType(Of T)().Single()
-    End Function
-
-    ''' <summary>Answers the next input box with the text, pressing OK.</summary>
-    Private Shared Sub Type(ByVal text As String)
-        BehindTheCheck.Answer = Function(f)
-                                    Dim box = f.Controls.OfType(Of TextBox)().FirstOrDefault()
-                                    If box Is Nothing Then Return False
-                                    box.Text = text
-                                    f.Controls.OfType(Of Button)().First(Function(b) b.Text = "OK").PerformClick()
-                                    Return True
-                                End Function
-    End Sub
+    Inherits OpenProjectTests
 
     ''' <summary>A fixture of four channels in the project, patched to universe 1 from the address.</summary>
     Friend Shared Function PatchedFixture(ByVal address As Integer) As TFixture
@@ -74,7 +46,7 @@ Public Class ScreenTests
     <Fact>
     Public Sub TheLayerScreenAddsANewLayerToTheProjectAndListsIt()
         Dim layers = Screen(Of frmScreen_Layer)()
-        Type("Rigging")
+        TypeIn("Rigging")
         DirectCast(BehindTheCheck.Find(Of ToolStrip)(layers, "ToolStrip1").Items("btnNewLayer"), ToolStripButton).PerformClick()
         Assert.Contains(Core.Session.Project.AllLayers, Function(l) l.Name = "Rigging")
         Dim list = BehindTheCheck.Find(Of ListView)(layers, "lvLayers")
@@ -118,7 +90,7 @@ Public Class ScreenTests
     Public Sub TheVideoSourcesScreenAddsAMediaPlayer()
         Dim window = Screen(Of frmScreen_VideoSources)()
         Dim sources = window.Controls.Find("GroupedListBox1", True).Cast(Of DControls.GroupedListBox)().Single()
-        Type("Backdrop")
+        TypeIn("Backdrop")
         Dim strip = BehindTheCheck.Find(Of ToolStrip)(window, "ToolStrip1")
         DirectCast(strip.Items("ToolStripDropDownButton1"), ToolStripDropDownButton).DropDownItems("AddMediaPlayerToolStripMenuItem").PerformClick()
         Assert.IsType(Of TMediaPlayerSource)(Core.Session.Project.VideoSources.Single())
@@ -126,7 +98,7 @@ Public Class ScreenTests
         Assert.Equal("Backdrop", sources.Items.Cast(Of DControls.TGroupedListBoxItem)().Single().Text)
     End Sub
 
-    Private Shared Function LogText() As String
+    Friend Shared Function LogText() As String
         Return String.Join("", Globals.Folders.Path_LogFiles.GetFiles("*.log").Select(Function(f) File.ReadAllText(f.FullName)))
     End Function
 
@@ -229,10 +201,6 @@ Public Class BuilderScreenTests
     Public Sub Dispose() Implements IDisposable.Dispose
         Core.CloseSession()
     End Sub
-
-    Private Shared Function Screen(Of T As Form)() As T
-        Return Core.Session.ScreenManager.LoockUpScreenList.OfType(Of T)().Single()
-    End Function
 
     <Fact>
     Public Sub TheAssetInfoEditsThePackageOfTheFixtureBeingBuilt()

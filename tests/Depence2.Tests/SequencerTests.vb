@@ -99,15 +99,6 @@ Public Class SequencerTests
         Return seq.TracksInHirachy(track).Blocks.Last()
     End Function
 
-    Private Shared Iterator Function AllControls(ByVal c As Control) As IEnumerable(Of Control)
-        For Each child As Control In c.Controls
-            Yield child
-            For Each grand In AllControls(child)
-                Yield grand
-            Next
-        Next
-    End Function
-
     <Fact>
     Public Sub OpeningASequenceShowsItInItsOwnTab()
         Assert.Same(seq, screen.TimeLine1.Sequence)
@@ -119,8 +110,7 @@ Public Class SequencerTests
 
     ' Windows > Show Sequencer, as the user opens it: floating, at its default size.
     Private Function ShowSequencer() As frmScreen_SequencerTimeLine
-        BehindTheCheck.Invoke(main.WindowsToolStripMenuItem, "OnDropDownShow", EventArgs.Empty)
-        Dim item = main.WindowsToolStripMenuItem.DropDownItems.OfType(Of ToolStripMenuItem)().Single(Function(i) TypeOf i.Tag Is frmScreen_SequencerTimeLine)
+        Dim item = OpenMenu(main.WindowsToolStripMenuItem).OfType(Of ToolStripMenuItem)().Single(Function(i) TypeOf i.Tag Is frmScreen_SequencerTimeLine)
         item.PerformClick()
         Return CType(item.Tag, frmScreen_SequencerTimeLine)
     End Function

@@ -6,33 +6,7 @@ Imports Xunit
 ' Show control in an open session with patched fixtures: the programmer, its wave effect, the
 ' selection groups and fixture modules, each used from its screen or menu as a user would.
 Public Class ShowControlTests
-    Implements IDisposable
-
-    Public Sub New()
-        BehindTheCheck.Start()
-        Assert.True(Core.GUIActionControl.OpenRecentProject(BehindTheCheck.NewProjectFile()))
-        BehindTheCheck.Dialogs.Clear()
-    End Sub
-
-    Public Sub Dispose() Implements IDisposable.Dispose
-        BehindTheCheck.Answer = Nothing
-        Core.CloseSession()
-    End Sub
-
-    Private Shared Function Screen(Of T As Form)() As T
-        Return Core.Session.ScreenManager.LoockUpScreenList.OfType(Of T)().Single()
-    End Function
-
-    Private Shared ReadOnly Property Selection As TSelectionManager
-        Get
-            Return Core.Session.Project.SelectionManager
-        End Get
-    End Property
-
-    Private Shared Sub SelectOnly(ByVal ParamArray objects As TNullObject())
-        Selection.Selection_Clear(Nothing, False)
-        Selection.Selection_Add(Nothing, objects.ToList(), True)
-    End Sub
+    Inherits OpenProjectTests
 
     ''' <summary>
     ''' A fixture of six channels patched from the address, its first channel a dimmer; its sub
@@ -60,16 +34,22 @@ Public Class ShowControlTests
     End Function
 
     ''' <summary>The user clicks the header of the programmer grid's first channel column.</summary>
-    Private Shared Sub PickFirstColumn(ByVal programmer As frmScreen_Programmer)
+    Friend Shared Sub PickFirstColumn(ByVal programmer As frmScreen_Programmer)
         Dim grid = programmer.ProgrammerGrid1
         grid.Size = New Size(800, 300)
         Using picture As New Bitmap(grid.Width, grid.Height)
             grid.DrawToBitmap(picture, New Rectangle(Point.Empty, grid.Size))
         End Using
-        Dim canvas = BehindTheCheck.Find(Of Control)(grid, "pDraw")
-        Dim header As New Point(ProgrammerGrid.ROW_HEADER_WIDTH + 5, ProgrammerGrid.ROW_HEADER_HEIGHT + 5)
-        BehindTheCheck.Invoke(canvas, "OnMouseDown", New MouseEventArgs(MouseButtons.Left, 1, header.X, header.Y, 0))
-        BehindTheCheck.Invoke(canvas, "OnMouseUp", New MouseEventArgs(MouseButtons.Left, 1, header.X, header.Y, 0))
+        Click(BehindTheCheck.Find(Of Control)(grid, "pDraw"), New Point(ProgrammerGrid.ROW_HEADER_WIDTH + 5, ProgrammerGrid.ROW_HEADER_HEIGHT + 5))
+    End Sub
+
+    ''' <summary>The user pushes the programmer's fader up by half its height.</summary>
+    Friend Shared Sub FaderUp(ByVal programmer As frmScreen_Programmer)
+        Dim fader = BehindTheCheck.Find(Of DControls.VerticalEndlesMultiValueFader)(programmer, "VF1")
+        Dim h = fader.Height
+        BehindTheCheck.Invoke(fader, "OnMouseDown", New MouseEventArgs(MouseButtons.Left, 1, 5, h - 1, 0))
+        BehindTheCheck.Invoke(fader, "OnMouseMove", New MouseEventArgs(MouseButtons.Left, 0, 5, h - 1 - h \ 2, 0))
+        BehindTheCheck.Invoke(fader, "OnMouseUp", New MouseEventArgs(MouseButtons.Left, 1, 5, h - 1 - h \ 2, 0))
     End Sub
 
     <Fact>
@@ -85,11 +65,7 @@ Public Class ShowControlTests
 
             ' The dimmer column for both, and the fader up by half its height.
             PickFirstColumn(programmer)
-            Dim fader = BehindTheCheck.Find(Of DControls.VerticalEndlesMultiValueFader)(programmer, "VF1")
-            Dim h = fader.Height
-            BehindTheCheck.Invoke(fader, "OnMouseDown", New MouseEventArgs(MouseButtons.Left, 1, 5, h - 1, 0))
-            BehindTheCheck.Invoke(fader, "OnMouseMove", New MouseEventArgs(MouseButtons.Left, 0, 5, h - 1 - h \ 2, 0))
-            BehindTheCheck.Invoke(fader, "OnMouseUp", New MouseEventArgs(MouseButtons.Left, 1, 5, h - 1 - h \ 2, 0))
+            FaderUp(programmer)
             ' Channel 1 and channel 13 move; channel 7, of the fixture left out, stays.
             Assert.InRange(CInt(DMX_Buffer.GetDMXOutput_ByChannel_Buffer4(0)), 125, 130)
             Assert.InRange(CInt(DMX_Buffer.GetDMXOutput_ByChannel_Buffer4(12)), 125, 130)
@@ -127,13 +103,7 @@ Public Class ShowControlTests
         Try
             Dim fixtures = FourFixtures()
             SelectOnly(fixtures(1), fixtures(3))
-            BehindTheCheck.Answer = Function(f)
-                                        Dim box = f.Controls.OfType(Of TextBox)().FirstOrDefault()
-                                        If box Is Nothing Then Return False
-                                        box.Text = "Side"
-                                        f.Controls.OfType(Of Button)().First(Function(b) b.Text = "OK").PerformClick()
-                                        Return True
-                                    End Function
+            TypeIn("Side")
             window.btnGroupSelected.PerformClick()
             Dim group = Core.Session.Project.SelectionGroups.OfType(Of TSelectionGroup)().Single()
             Selection.Selection_Clear(Nothing, True)
@@ -141,8 +111,7 @@ Public Class ShowControlTests
             Dim tree = window.TreeList
             Dim node = window.TreeList.GetNodeList().Single(Function(n) tree.GetDataRecordByNode(n) Is group)
             Dim p As New Point(node.Bounds.Left + 2, node.Bounds.Top + 2)
-            BehindTheCheck.Invoke(tree, "OnMouseDown", New MouseEventArgs(MouseButtons.Left, 1, p.X, p.Y, 0))
-            BehindTheCheck.Invoke(tree, "OnMouseUp", New MouseEventArgs(MouseButtons.Left, 1, p.X, p.Y, 0))
+            Click(tree, p)
             Assert.Equal({fixtures(1), fixtures(3)}, Selection.SelectedObjectsSorted)
 
             ' Edit from the group's context menu: the dialog lists each fixture's ID, name and position.
@@ -155,8 +124,7 @@ Public Class ShowControlTests
                                         f.DialogResult = DialogResult.Cancel
                                         Return True
                                     End Function
-            BehindTheCheck.Invoke(tree, "OnMouseDown", New MouseEventArgs(MouseButtons.Right, 1, p.X, p.Y, 0))
-            BehindTheCheck.Invoke(tree, "OnMouseUp", New MouseEventArgs(MouseButtons.Right, 1, p.X, p.Y, 0))
+            Click(tree, p, MouseButtons.Right)
             window.cmOnGroup.Close()
             window.EditToolStripMenuItem.PerformClick()
             Assert.Equal({New String() {"102", "Spot 102", "Truss 102"}, New String() {"104", "Spot 104", "Truss 104"}}, rows)
@@ -172,9 +140,7 @@ Public Class ShowControlTests
         Try
             Dim fixtures = FourFixtures()
             SelectOnly(fixtures(0), fixtures(1))
-            Dim render = Core.Session.ScreenManager.LoockUpScreenList.OfType(Of frmScreen_RenderWindow)().First()
-            Dim view = AllControls(render).OfType(Of TRenderViewControl)().First()
-            view.CreateFixtureModuleToolStripMenuItem.PerformClick()
+            RenderView().CreateFixtureModuleToolStripMenuItem.PerformClick()
 
             Dim [module] = Assert.IsType(Of TFixture)(Selection.SelectedObjects.Values.Single())
             Assert.True([module].IsAggregat)
@@ -185,9 +151,5 @@ Public Class ShowControlTests
             programmer.Hide()
         End Try
     End Sub
-
-    Private Shared Function AllControls(ByVal c As Control) As IEnumerable(Of Control)
-        Return c.Controls.Cast(Of Control)().SelectMany(Function(x) {x}.Concat(AllControls(x)))
-    End Function
 
 End Class
