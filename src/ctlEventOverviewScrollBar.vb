@@ -75,7 +75,8 @@ Public Class ctlEventOverviewScrollBar
                     If ScreenPixels < 0 Then ScreenPixels = 0
                     If ScreenPixels > pDraw.Width Then ScreenPixels = pDraw.Width
 
-                    value = _Sequence.SequenceLenght / pDraw.Width * ScreenPixels
+                    ' A bar without width (in a narrow window) keeps the value as given.
+                    If pDraw.Width > 0 Then value = _Sequence.SequenceLenght / pDraw.Width * ScreenPixels
 
                     ' In design mode or with no sequence the new value is dropped and the previous
                     ' one, initially 20, stays.

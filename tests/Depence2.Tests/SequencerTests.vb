@@ -142,6 +142,8 @@ Public Class SequencerTests
         Threading.Thread.Sleep(500)
         Application.DoEvents()
         Assert.Same(seq, shown.TimeLine1.Sequence)
+        ' Without width the bar keeps a usable view width, to draw with once it is made larger.
+        Assert.False(Double.IsNaN(shown.TimeLine1.HScrollBar1.ViewWidth))
     End Sub
 
     <Fact>
