@@ -163,6 +163,7 @@ Public Class MeshObjectsControl
         Next
         ' The sort lists are rebuilt once, after all swaps, while rendering is still paused.
         Core.Session.Project.UpdateSortLists()
+        Me.UpdateDisplay()
         V3D.ThreadSync.ResumeThread_3D_Only()
     End Sub
 

@@ -128,4 +128,18 @@ Public Class HierarchyTests
         Assert.Equal({a.Name, b.Name}, Selection.SelectedObjects.Values.Select(Function(o) o.Name).OrderBy(Function(n) n).ToArray())
     End Sub
 
+    <Fact>
+    Public Sub TheMaterialPageShowsTheMaterialTypeChosenLast()
+        Dim window = Screen(Of frmScreen_ObjectSettings)()
+        Dim a = AddCube(0, 0, 0)
+        Dim b = AddCube(200, 0, 0)
+        SelectOnly(a, b)
+        Dim settings = window.Controls.Find("cContainer", True).Single().Controls.OfType(Of MeshObjectsControl)().Single()
+        settings.buttonGroup.SelectedIndex = 1
+        settings.WaterShaderToolStripMenuItem.PerformClick()
+        settings.PBRMaterialToolStripMenuItem.PerformClick()
+        Assert.Equal("PBR Material", settings.lbType.Text)
+        Assert.Equal({a.Material, b.Material}, settings.SnPropertyGrid1.Grid.SelectedObjects)
+    End Sub
+
 End Class
