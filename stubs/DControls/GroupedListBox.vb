@@ -13,13 +13,28 @@ Namespace DControls
         Public Property Tag As Object
     End Class
 
+    ''' <summary>The list box's rows; an index outside the list gives Nothing, as its callers test.</summary>
+    Public Class TGroupedListBoxItems
+        Inherits List(Of TGroupedListBoxItem)
+
+        Default Public Shadows Property Item(index As Integer) As TGroupedListBoxItem
+            Get
+                If index < 0 OrElse index >= Count Then Return Nothing
+                Return MyBase.Item(index)
+            End Get
+            Set(value As TGroupedListBoxItem)
+                MyBase.Item(index) = value
+            End Set
+        End Property
+    End Class
+
     Public Class GroupedListBox
         Inherits ScrollableControl
 
         ''' <summary>Raised when the user selects another row.</summary>
         Public Event OnSelectedIndexChanged(sender As Object, e As EventArgs)
 
-        Private ReadOnly _items As New List(Of TGroupedListBoxItem)
+        Private ReadOnly _items As New TGroupedListBoxItems
         Private _selectedIndex As Integer = -1
 
         Public Sub New()
@@ -39,7 +54,7 @@ Namespace DControls
         ''' <summary>Held for the callers; rows carry no buttons.</summary>
         Public Property ShowItemButtons As Boolean
 
-        Public ReadOnly Property Items As List(Of TGroupedListBoxItem)
+        Public ReadOnly Property Items As TGroupedListBoxItems
             Get
                 Return _items
             End Get

@@ -171,6 +171,8 @@ Public Class EditingTests
                                     If Not TypeOf f Is frmChannelPatch Then Return False
                                     Dim list = BehindTheCheck.Find(Of ListBox)(f, "ListBox1")
                                     list.SelectedIndex = 0
+                                    ' Delete Master with no master chosen deletes nothing.
+                                    DirectCast(f, frmChannelPatch).btnDeleteMaster.PerformClick()
                                     Dim home = BehindTheCheck.Find(Of TextBox)(f, "txtHome")
                                     home.Focus()
                                     home.Text = "128"
