@@ -76,6 +76,27 @@ Public Class ShowControlTests
     End Sub
 
     <Fact>
+    Public Sub AfterNextTheFaderSetsOnlyTheFirstOfTwoFixtures()
+        Dim programmer = Screen(Of frmScreen_Programmer)()
+        programmer.Show()
+        Try
+            Dim fixtures = FourFixtures()
+            SelectOnly(fixtures(0), fixtures(2))
+            programmer.btnHighLight.PerformClick()
+            programmer.btnSelNext.PerformClick()
+            ' The single fixture view builds its grid again from the programmer's selection.
+            programmer.SingleModeToolStripMenuItem.PerformClick()
+            PickFirstColumn(programmer)
+            FaderUp(programmer)
+            Assert.InRange(CInt(DMX_Buffer.GetDMXOutput_ByChannel_Buffer4(0)), 125, 130)
+            Assert.Equal(0, CInt(DMX_Buffer.GetDMXOutput_ByChannel_Buffer4(12)))
+        Finally
+            programmer.btnHighLight.PerformClick()
+            programmer.Hide()
+        End Try
+    End Sub
+
+    <Fact>
     Public Sub TheWaveToolsNewButtonPutsADefaultWaveOnTheChosenChannels()
         Dim programmer = Screen(Of frmScreen_Programmer)()
         programmer.Show()

@@ -215,6 +215,10 @@ Namespace V3D
             _postSub = _preSub.Where(Function(s) Not _postSub.Contains(s)).ToList()
             Return _postSub
         End Function
+        ''' <summary>The programmer's own sub-selection (its step and select-on/off buttons).</summary>
+        Friend Sub SetPostSelection(ByVal subFixtures As List(Of TSubFixture))
+            _postSub = New List(Of TSubFixture)(subFixtures)
+        End Sub
 
         ''' <summary>count values from 0 to 1 spread over the items: split into blocks, each block
         ''' split into wings, every second wing mirrored.</summary>

@@ -257,6 +257,7 @@ Namespace V3D
         Public Sub SetPostSelectedFixtures(subFixtures As List(Of TSubFixture))
             _selection.Clear()
             If subFixtures IsNot Nothing Then _selection.AddRange(subFixtures)
+            _project.SelectionManager.SetPostSelection(_selection)
         End Sub
 
         ''' <summary>The sub fixtures of the project's current selection (its post-selection). The
