@@ -393,6 +393,35 @@ Public Class SequencerTests
     End Sub
 
     <Fact>
+    Public Sub ASceneTracksSceneEditedInTheProgrammerTakesTheUpdatedDimmer()
+        Dim programmer = BehindTheCheck.Screen(Of frmScreen_Programmer)()
+        programmer.Show()
+        Try
+            ' A scene track stored from the programmer: one fixture's dimmer at half.
+            SelectOnly(ShowControlTests.Fixture(101, 1))
+            ShowControlTests.PickFirstColumn(programmer)
+            ShowControlTests.FaderUp(programmer)
+            TypeIn("Intro")
+            screen.NewSceneTrackFromProgrammerToolStripMenuItem.PerformClick()
+            Dim item As TSceneItem = Assert.Single(CType(seq.TracksInHirachy.Single(), TTrack_Scenes).Scene.Items)
+            programmer.tsbRelease.PerformClick()
+
+            ' Edit Scene from the track's menu loads the dimmer into the programmer and enables Update.
+            Repaint()
+            Click(screen.TimeLine1.pTrack, New Point(10, Row(0)), MouseButtons.Right)
+            screen.cmMenuOnTrackView.Close()
+            screen.EditSceneToolStripMenuItem1.PerformClick()
+            Assert.InRange(CInt(DMX_Buffer.GetDMXOutput_ByChannel_Buffer4(0)), 125, 130)
+            ShowControlTests.FaderUp(programmer)
+            programmer.tsbUpdate.PerformClick()
+            Assert.InRange(item.ChannelValue.Center, 0.95F, 1.0F)
+            Assert.False(programmer.tsbUpdate.Enabled)
+        Finally
+            programmer.Hide()
+        End Try
+    End Sub
+
+    <Fact>
     Public Sub JumpToTheLeftLocatorPutsTheSongPositionThere()
         SetLocators(4, 12)
         screen.btnJumpLeft.PerformClick()

@@ -12,7 +12,7 @@ Public Class ShowControlTests
     ''' A fixture of six channels patched from the address, its first channel a dimmer; its sub
     ''' fixture made as the program makes it when it adds a fixture (TGUIActions3D.Add_AddObject).
     ''' </summary>
-    Private Shared Function Fixture(ByVal id As Integer, ByVal address As Integer) As TFixture
+    Friend Shared Function Fixture(ByVal id As Integer, ByVal address As Integer) As TFixture
         Dim spot As New TFixture With {.Name = "Spot " & id, .FixtureID = id, .UserPosition = "Truss " & id}
         Dim mode As New TFeatureMode(spot) With {.Name = "6 channel"}
         For slot As Integer = 1 To 6

@@ -232,9 +232,16 @@ Namespace V3D
         Public Property EditedScene As TScene
         Public Property EditedSceneOwner As Object
 
+        ''' <summary>Loads the scene's channel values into the programmer and enables the programmer's Update.</summary>
         Public Sub EditScene(scene As TScene, owner As Object)
             EditedScene = scene
             EditedSceneOwner = owner
+            For Each i As TSceneItem In scene.Items
+                If i.Source Is Nothing Then Continue For
+                _chase.GetOrAdd(i.Source).ChannelValue = i.ChannelValue.Clone
+                DMX_Buffer.WriteSource(i.Source, i.ChannelValue.Center)
+            Next
+            TEvent.Raise_Change_Enabled_UpdateSceneButton(Me, True)
         End Sub
         Private ReadOnly _chase As New TChase
         Private ReadOnly _selection As New List(Of TSubFixture)
@@ -335,8 +342,20 @@ Namespace V3D
             Next
         End Sub
 
-        ''' <summary>Stores into the scene or palette being edited; the stand-in edits none.</summary>
+        ''' <summary>Stores the programmer into the scene being edited, as a new scene is stored (its items keep
+        ''' their fade settings), ends the edit and disables Update again. The stand-in edits no palette.</summary>
         Public Sub UpdateSceneOrPalette()
+            If EditedScene Is Nothing Then Return
+            Dim stored As TScene = CreateScene(Globals.GlobalSettings.setting_Programmer.ClearStoreMarkerAfterCreateScene, Nothing, "")
+            If stored IsNot Nothing Then
+                For Each i As TSceneItem In stored.Items
+                    Dim old As TSceneItem = EditedScene.Items.Find(Function(x) x.Source Is i.Source)
+                    If old Is Nothing Then EditedScene.Items.Add(i) Else old.ChannelValue = i.ChannelValue
+                Next
+            End If
+            EditedScene = Nothing
+            EditedSceneOwner = Nothing
+            TEvent.Raise_Change_Enabled_UpdateSceneButton(Me, False)
         End Sub
 
         ''' <summary>Loads a palette's values into the programmer.</summary>
