@@ -12,7 +12,7 @@ Public Class ShowControlTests
     ''' A fixture of six channels patched from the address, its first channel a dimmer; its sub
     ''' fixture made as the program makes it when it adds a fixture (TGUIActions3D.Add_AddObject).
     ''' </summary>
-    Private Shared Function Fixture(ByVal id As Integer, ByVal address As Integer) As TFixture
+    Friend Shared Function Fixture(ByVal id As Integer, ByVal address As Integer) As TFixture
         Dim spot As New TFixture With {.Name = "Spot " & id, .FixtureID = id, .UserPosition = "Truss " & id}
         Dim mode As New TFeatureMode(spot) With {.Name = "6 channel"}
         For slot As Integer = 1 To 6
@@ -71,6 +71,27 @@ Public Class ShowControlTests
             Assert.InRange(CInt(DMX_Buffer.GetDMXOutput_ByChannel_Buffer4(12)), 125, 130)
             Assert.Equal(0, CInt(DMX_Buffer.GetDMXOutput_ByChannel_Buffer4(6)))
         Finally
+            programmer.Hide()
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub AfterNextTheFaderSetsOnlyTheFirstOfTwoFixtures()
+        Dim programmer = Screen(Of frmScreen_Programmer)()
+        programmer.Show()
+        Try
+            Dim fixtures = FourFixtures()
+            SelectOnly(fixtures(0), fixtures(2))
+            programmer.btnHighLight.PerformClick()
+            programmer.btnSelNext.PerformClick()
+            ' The single fixture view builds its grid again from the programmer's selection.
+            programmer.SingleModeToolStripMenuItem.PerformClick()
+            PickFirstColumn(programmer)
+            FaderUp(programmer)
+            Assert.InRange(CInt(DMX_Buffer.GetDMXOutput_ByChannel_Buffer4(0)), 125, 130)
+            Assert.Equal(0, CInt(DMX_Buffer.GetDMXOutput_ByChannel_Buffer4(12)))
+        Finally
+            programmer.btnHighLight.PerformClick()
             programmer.Hide()
         End Try
     End Sub
