@@ -46,6 +46,23 @@ Public Class HierarchyTests
         Assert.Null(b.ParentObject)
         AssertAt(a, 100, 0, 0)
         AssertAt(b, 300, 0, 40)
+
+        ' A group inside another: Undo of its ungroup puts it back there, with its children.
+        SelectOnly(a, b)
+        Click(main.EditToolStripMenuItem, main.GroupSelectedToolStripMenuItem)
+        group = Selection.SelectedObjects.Values.Single()
+        SelectOnly(group, AddCube(0, 0, -200))
+        Click(main.EditToolStripMenuItem, main.GroupSelectedToolStripMenuItem)
+        Dim outer = Selection.SelectedObjects.Values.Single()
+        SelectOnly(group)
+        Click(main.EditToolStripMenuItem, main.UngroupSelectedToolStripMenuItem)
+        Assert.Same(outer, a.ParentObject)
+        Click(main.EditToolStripMenuItem, main.UndoToolStripMenuItem)
+        Assert.Same(outer, group.ParentObject)
+        Assert.Same(group, a.ParentObject)
+        Assert.Same(group, b.ParentObject)
+        AssertAt(a, 100, 0, 0)
+        AssertAt(b, 300, 0, 40)
     End Sub
 
     <Fact>

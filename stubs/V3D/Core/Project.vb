@@ -284,7 +284,9 @@ Namespace V3D
                     If TypeOf t Is TFixture Then TFixture.PatchVersion += 1
                     SelectionManager.Selection_Remove(Me, t, False)
                 Next
+                Dim pg = o.ParentObjectGUID
                 o.ParentObject = Nothing
+                o.ParentObjectGUID = pg ' kept, so an undo that puts it back links it under its parent again
                 BackgroundObjects.Remove(o)
             Next
         End Sub
