@@ -14,7 +14,6 @@ Public Class AssetBuilderTests
 
     Private ReadOnly main As frmMain
     Private ReadOnly db As New DBEngine With {.ConnectionString = "Server=localhost;Port=3306;User ID=assetlib;Password=assetlib;Database=assetlib"}
-    Private ReadOnly human As String = Path.Combine(Globals.Folders.Path_EngineResources.FullName, "male.dmod")
 
     Public Sub New()
         main = BehindTheCheck.Start()
@@ -35,7 +34,6 @@ Public Class AssetBuilderTests
         For Each certificate In Globals.Folders.Path_Certificates.GetFiles()
             certificate.Delete()
         Next
-        File.Delete(human)
         ' The other tests' program is the project version.
         StartedWith()
     End Sub
@@ -71,16 +69,19 @@ Public Class AssetBuilderTests
         Assert.Contains("frmScreen_Menu_FixtureBuilder", Core.Session.ScreenManager.ScreenList.Select(Function(s) s.Name))
         Click(main.FileAssetToolStripMenuItem, main.MaterialAssetToolStripMenuItem)
         Assert.Contains("frmScreen_Library", Core.Session.ScreenManager.ScreenList.Select(Function(s) s.Name))
-        Assert.DoesNotContain(BehindTheCheck.Dialogs, Function(d) d.Contains("Form not found"))
+        ' The engine's resources beside the program: the atmosphere map is found, and the material
+        ' builder shows its shader ball (its rounded cube waits).
+        Assert.Empty(BehindTheCheck.Dialogs)
+        Dim models = Core.Session.Project.BackgroundObjects.OfType(Of T3DModel)()
+        Assert.False(models.Single(Function(m) m.Name = "Shader ball").HardInvisible)
+        Assert.True(models.Single(Function(m) m.Name = "Rounded cube").HardInvisible)
     End Sub
 
     <Fact>
     Public Sub ScaleHumanShowsTheTestHumanInTheModelBuilder()
-        ' The engine's test human, as a package the stand-in reads.
-        Call New TPackageFile(Nothing).ExportObject(New T3DModel With {.Name = "Test human"}, human, False)
         Click(main.FileAssetToolStripMenuItem, main.ModelAssetToolStripMenuItem)
         main.btnTestHuman.PerformClick()
-        Dim shown = Core.Session.Project.BackgroundObjects.OfType(Of T3DModel)().Single(Function(m) m.Name = "Test human")
+        Dim shown = Core.Session.Project.BackgroundObjects.OfType(Of T3DModel)().Single(Function(m) m.Name = "Human")
         Assert.False(shown.HardInvisible)
         ' Once the asset is closed, its human is not touched again.
         Click(main.FileAssetToolStripMenuItem, main.CloseAssetToolStripMenuItem)

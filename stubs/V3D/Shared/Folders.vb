@@ -174,9 +174,10 @@ Namespace Globals
             End Get
         End Property
 
+        ''' <summary>The engine's resources (test scenes' maps and models) ship with the program, beside it.</summary>
         Public ReadOnly Property Path_EngineResources As DirectoryInfo
             Get
-                Return Folder("EngineResources")
+                Return New DirectoryInfo(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "EngineResources"))
             End Get
         End Property
 
