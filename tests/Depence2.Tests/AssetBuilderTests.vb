@@ -27,6 +27,7 @@ Public Class AssetBuilderTests
     End Sub
 
     Public Sub Dispose() Implements IDisposable.Dispose
+        BehindTheCheck.Answer = Nothing
         Core.CloseSession()
         For Each window In BehindTheCheck.OpenForms().OfType(Of frmDatabaseManagement)()
             window.Close()
@@ -87,6 +88,24 @@ Public Class AssetBuilderTests
         Click(main.FileAssetToolStripMenuItem, main.CloseAssetToolStripMenuItem)
         main.btnTestHuman.PerformClick()
         Assert.False(shown.HardInvisible)
+    End Sub
+
+    <Fact>
+    Public Sub ATextFileOpenedAsAnAssetOrImportedAsAPackageAddsNothingAndLeavesTheThreadsRunning()
+        Dim folder As String = Path.GetDirectoryName(BehindTheCheck.NewProjectFile().FullName)
+        Dim asset As String = Path.Combine(folder, "Notes.dfix"), package As String = Path.Combine(folder, "Notes.DePack")
+        File.WriteAllText(asset, "not a package")
+        File.WriteAllText(package, "not a package")
+        BehindTheCheck.Answer = Function(f) PickFile(f, asset, "Open")
+        Click(main.FileAssetToolStripMenuItem, main.OpenAssetToolStripMenuItem)
+        Assert.Equal(frmMain.CurrentScreen.BuilderMode, main.CurrentScreenMode)
+        Assert.Empty(Core.Session.Project.AllObjects)
+
+        BehindTheCheck.Answer = Function(f) PickFile(f, package, "Open")
+        Screen(Of frmScreen_Hierachy)().ImportFromPackageToolStripMenuItem.PerformClick()
+        Assert.Empty(Core.Session.Project.AllObjects)
+        Assert.False(ThreadSync.Is3DPaused OrElse ThreadSync.IsControlPaused)
+        Assert.Empty(BehindTheCheck.Dialogs)
     End Sub
 
     <Fact>

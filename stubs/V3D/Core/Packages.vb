@@ -2,7 +2,8 @@
 ' and the model importer. A package this stand-in writes is a zip archive holding package.xml
 ' (the package info), objects.xml or material.xml, and the files put into TempPath (e.g.
 ' thumb.png); it reads those back. Packages of the real engine, and 3D model or animation files,
-' cannot be read without the engine: those calls say so with an exception.
+' cannot be read without the engine: those calls say so with an exception (the object import and
+' the package info with a line in the command log, handing back no objects and a blank info).
 Imports System.IO
 Imports System.Globalization
 Imports System.Xml
@@ -59,10 +60,17 @@ Namespace V3D
             WritePackage(fileName, "objects.xml", doc)
         End Sub
 
-        ''' <summary>The objects of a package written by ExportObject, with new GUIDs.</summary>
+        ''' <summary>The objects of a package written by ExportObject, with new GUIDs; none (and a line
+        ''' in the command log) when the file is not such a package.</summary>
         Public Function ImportObjectFromFile(ByVal fileName As String, ByVal keepGuids As Boolean) As List(Of Global.V3D.Objects.TNullObject)
-            Dim doc = ReadEntry(fileName, "objects.xml")
             Dim all As New List(Of Global.V3D.Objects.TNullObject)
+            Dim doc As XmlDocument
+            Try
+                doc = ReadEntry(fileName, "objects.xml")
+            Catch ex As InvalidDataException
+                Global.Rentelin.Shared.TCommand.Do(Global.Rentelin.Shared.TCommand.TCommandTypes.Error, ex.Message, fileName)
+                Return all
+            End Try
             For Each n As XmlElement In doc.SelectNodes("/Objects/Object")
                 Dim o = SceneXml.ReadObject(n)
                 If o IsNot Nothing Then all.Add(o)
@@ -127,10 +135,17 @@ Namespace V3D
             Return m
         End Function
 
-        ''' <summary>The package info of a package file (with the thumbnail check when wanted: no effect here).</summary>
+        ''' <summary>The package info of a package file (with the thumbnail check when wanted: no effect here);
+        ''' a blank one (and a line in the command log) when the file is not such a package.</summary>
         Public Shared Function ReadPackageInfoFromFile(ByVal fileName As String, ByVal withThumbnail As Boolean) As PackageInfo
-            Dim e = ReadEntry(fileName, "package.xml").DocumentElement
             Dim info As New PackageInfo()
+            Dim e As XmlElement
+            Try
+                e = ReadEntry(fileName, "package.xml").DocumentElement
+            Catch ex As InvalidDataException
+                Global.Rentelin.Shared.TCommand.Do(Global.Rentelin.Shared.TCommand.TCommandTypes.Error, ex.Message, fileName)
+                Return info
+            End Try
             [Enum].TryParse(e.GetAttribute("PackageType"), info.PackageType)
             info.AssetName = e.GetAttribute("AssetName")
             info.AssetManufacturer = e.GetAttribute("AssetManufacturer")
