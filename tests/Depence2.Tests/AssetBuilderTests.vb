@@ -14,7 +14,6 @@ Public Class AssetBuilderTests
 
     Private ReadOnly main As frmMain
     Private ReadOnly db As New DBEngine With {.ConnectionString = "Server=localhost;Port=3306;User ID=assetlib;Password=assetlib;Database=assetlib"}
-    Private ReadOnly human As String = Path.Combine(Globals.Folders.Path_EngineResources.FullName, "male.dmod")
 
     Public Sub New()
         main = BehindTheCheck.Start()
@@ -28,6 +27,7 @@ Public Class AssetBuilderTests
     End Sub
 
     Public Sub Dispose() Implements IDisposable.Dispose
+        BehindTheCheck.Answer = Nothing
         Core.CloseSession()
         For Each window In BehindTheCheck.OpenForms().OfType(Of frmDatabaseManagement)()
             window.Close()
@@ -35,7 +35,6 @@ Public Class AssetBuilderTests
         For Each certificate In Globals.Folders.Path_Certificates.GetFiles()
             certificate.Delete()
         Next
-        File.Delete(human)
         ' The other tests' program is the project version.
         StartedWith()
     End Sub
@@ -71,21 +70,42 @@ Public Class AssetBuilderTests
         Assert.Contains("frmScreen_Menu_FixtureBuilder", Core.Session.ScreenManager.ScreenList.Select(Function(s) s.Name))
         Click(main.FileAssetToolStripMenuItem, main.MaterialAssetToolStripMenuItem)
         Assert.Contains("frmScreen_Library", Core.Session.ScreenManager.ScreenList.Select(Function(s) s.Name))
-        Assert.DoesNotContain(BehindTheCheck.Dialogs, Function(d) d.Contains("Form not found"))
+        ' The engine's resources beside the program: the atmosphere map is found, and the material
+        ' builder shows its shader ball (its rounded cube waits).
+        Assert.Empty(BehindTheCheck.Dialogs)
+        Dim models = Core.Session.Project.BackgroundObjects.OfType(Of T3DModel)()
+        Assert.False(models.Single(Function(m) m.Name = "Shader ball").HardInvisible)
+        Assert.True(models.Single(Function(m) m.Name = "Rounded cube").HardInvisible)
     End Sub
 
     <Fact>
     Public Sub ScaleHumanShowsTheTestHumanInTheModelBuilder()
-        ' The engine's test human, as a package the stand-in reads.
-        Call New TPackageFile(Nothing).ExportObject(New T3DModel With {.Name = "Test human"}, human, False)
         Click(main.FileAssetToolStripMenuItem, main.ModelAssetToolStripMenuItem)
         main.btnTestHuman.PerformClick()
-        Dim shown = Core.Session.Project.BackgroundObjects.OfType(Of T3DModel)().Single(Function(m) m.Name = "Test human")
+        Dim shown = Core.Session.Project.BackgroundObjects.OfType(Of T3DModel)().Single(Function(m) m.Name = "Human")
         Assert.False(shown.HardInvisible)
         ' Once the asset is closed, its human is not touched again.
         Click(main.FileAssetToolStripMenuItem, main.CloseAssetToolStripMenuItem)
         main.btnTestHuman.PerformClick()
         Assert.False(shown.HardInvisible)
+    End Sub
+
+    <Fact>
+    Public Sub ATextFileOpenedAsAnAssetOrImportedAsAPackageAddsNothingAndLeavesTheThreadsRunning()
+        Dim folder As String = Path.GetDirectoryName(BehindTheCheck.NewProjectFile().FullName)
+        Dim asset As String = Path.Combine(folder, "Notes.dfix"), package As String = Path.Combine(folder, "Notes.DePack")
+        File.WriteAllText(asset, "not a package")
+        File.WriteAllText(package, "not a package")
+        BehindTheCheck.Answer = Function(f) PickFile(f, asset, "Open")
+        Click(main.FileAssetToolStripMenuItem, main.OpenAssetToolStripMenuItem)
+        Assert.Equal(frmMain.CurrentScreen.BuilderMode, main.CurrentScreenMode)
+        Assert.Empty(Core.Session.Project.AllObjects)
+
+        BehindTheCheck.Answer = Function(f) PickFile(f, package, "Open")
+        Screen(Of frmScreen_Hierachy)().ImportFromPackageToolStripMenuItem.PerformClick()
+        Assert.Empty(Core.Session.Project.AllObjects)
+        Assert.False(ThreadSync.Is3DPaused OrElse ThreadSync.IsControlPaused)
+        Assert.Empty(BehindTheCheck.Dialogs)
     End Sub
 
     <Fact>
