@@ -32,7 +32,7 @@ Public Class FixtureBuilderTests
     End Sub
 
     <Fact>
-    Public Sub AFeatureDroppedOnAChannelIsSavedAndOpenedAgainWithTheConnectorsAndWeight()
+    Public Sub AFeatureDroppedOnAChannelIsSavedAndOpenedAgainWithItsSettingsTheConnectorsAndWeight()
         Dim fixture As TFixture = Core.Session.CurrentFixture
         Dim mode As New TFeatureMode(fixture) With {.Name = "Standard"}
         mode.DataSources.Add(New TSource_DMX With {.Name = "Red", .Slot1 = 1, .MyFixture = fixture})
@@ -54,6 +54,13 @@ Public Class FixtureBuilderTests
         Assert.Equal(DragDropEffects.Move, drag.Effect)
         BehindTheCheck.Invoke(settings, "tvSources_DragDrop", settings.tvSources, drag)
         Assert.Equal("Red", Assert.Single(channel.Nodes.Cast(Of TreeNode)()).Text)
+        ' The user picks the feature and edits its rows in the feature settings grid.
+        settings.tvSources.SelectedNode = channel.Nodes(0)
+        Dim edits As New Dictionary(Of String, Object) From {{"Logical_Min", -10.5F}, {"Logical_Max", 270.0F}, {"Logical_Unit", "°"},
+            {"Hidden", True}, {"Description", "Red LED"}, {"IdentifyKey", "R1"}, {"FeatureGroup", Globals.FEATURE_CATEGORYS.Intensity}}
+        For Each edit In edits
+            GridRow(settings.FeatureSettings.PG1, edit.Key).PropertyDescriptor.SetValue(Nothing, edit.Value)
+        Next
         settings.Hide()
 
         Dim target As String = Path.Combine(Path.GetDirectoryName(BehindTheCheck.NewProjectFile().FullName), "Spot.dfix")
@@ -65,6 +72,9 @@ Public Class FixtureBuilderTests
 
         Dim source = Core.Session.CurrentFixture.Modes.Single().DataSources.Single()
         Assert.Same(source, Assert.IsType(Of Features.TFeature_Red)(source.Features.Single()).Source)
+        For Each edit In edits
+            Assert.Equal(edit.Value, CallByName(source.Features.Single(), edit.Key, CallType.Get))
+        Next
         Assert.Equal("Red", Screen(Of screen_DMXSettings)().tvSources.Nodes(0).Nodes(0).Nodes(0).Text)
         Dim connectors = Screen(Of screen_BuildConnectors)()
         Assert.Equal("Power 1", connectors.lvInput.Items.Cast(Of ListViewItem)().Single().Text)

@@ -630,7 +630,7 @@ Namespace V3D
         End Sub
     End Class
 
-    ''' <summary>Writes and reads scene objects as XML elements (projects and packages); a fixture keeps its modes, their sources with the sources' features, its connectors and its weight.</summary>
+    ''' <summary>Writes and reads scene objects as XML elements (projects and packages); a fixture keeps its modes, their sources with the sources' features (with what the feature settings grid edits), its connectors and its weight.</summary>
     Friend Module SceneXml
         Private ReadOnly Inv As CultureInfo = CultureInfo.InvariantCulture
 
@@ -677,6 +677,12 @@ Namespace V3D
                             fn.SetAttribute("Type", ft.GetType().AssemblyQualifiedName)
                             fn.SetAttribute("Text", ft.Text)
                             fn.SetAttribute("Range", Vec(ft.Minimum_Value, ft.Maximum_Value, ft.Default_Value))
+                            fn.SetAttribute("Logical", Vec(ft.Logical_Min, ft.Logical_Max))
+                            fn.SetAttribute("Unit", ft.Logical_Unit)
+                            fn.SetAttribute("Hidden", ft.Hidden.ToString())
+                            fn.SetAttribute("Description", ft.Description)
+                            fn.SetAttribute("IdentifyKey", ft.IdentifyKey)
+                            fn.SetAttribute("FeatureGroup", ft.FeatureGroup.ToString())
                         Next
                     Next
                 Next
@@ -744,6 +750,14 @@ Namespace V3D
                             feature.Minimum_Value = range(0)
                             feature.Maximum_Value = range(1)
                             feature.Default_Value = range(2)
+                            Dim logical = Nums(fn.GetAttribute("Logical"))
+                            feature.Logical_Min = logical(0)
+                            feature.Logical_Max = logical(1)
+                            feature.Logical_Unit = fn.GetAttribute("Unit")
+                            feature.Hidden = Boolean.Parse(fn.GetAttribute("Hidden"))
+                            feature.Description = fn.GetAttribute("Description")
+                            feature.IdentifyKey = fn.GetAttribute("IdentifyKey")
+                            feature.FeatureGroup = [Enum].Parse(GetType(Globals.FEATURE_CATEGORYS), fn.GetAttribute("FeatureGroup"))
                             src.Features.Add(feature)
                         Next
                         m.DataSources.Add(src)
