@@ -105,6 +105,11 @@ Public Class AssetBuilderTests
         Screen(Of frmScreen_Hierachy)().ImportFromPackageToolStripMenuItem.PerformClick()
         Assert.Empty(Core.Session.Project.AllObjects)
         Assert.False(ThreadSync.Is3DPaused OrElse ThreadSync.IsControlPaused)
+        Dim material As String = Path.ChangeExtension(asset, ".dmat")
+        File.WriteAllText(material, "not a package")
+        BehindTheCheck.Answer = Function(f) PickFile(f, material, "Open")
+        Click(main.FileAssetToolStripMenuItem, main.OpenAssetToolStripMenuItem)
+        Assert.Equal(frmMain.CurrentScreen.MaterialMode, main.CurrentScreenMode)
         Assert.Empty(BehindTheCheck.Dialogs)
     End Sub
 

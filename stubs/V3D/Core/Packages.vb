@@ -114,8 +114,16 @@ Namespace V3D
             WritePackage(fileName, "material.xml", doc)
         End Sub
 
+        ''' <summary>The material of a package written by ExportMaterialToPackage; Nothing (and a line in
+        ''' the command log) when the file is not such a package.</summary>
         Public Function ImportMaterialFromPackage(ByVal file As FileInfo) As IMaterial
-            Dim e = ReadEntry(file.FullName, "material.xml").DocumentElement
+            Dim e As XmlElement
+            Try
+                e = ReadEntry(file.FullName, "material.xml").DocumentElement
+            Catch ex As InvalidDataException
+                Global.Rentelin.Shared.TCommand.Do(Global.Rentelin.Shared.TCommand.TCommandTypes.Error, ex.Message, file.FullName)
+                Return Nothing
+            End Try
             Dim t = Type.GetType(e.GetAttribute("Type"), False)
             Dim m As IMaterial = If(t IsNot Nothing AndAlso GetType(IMaterial).IsAssignableFrom(t), DirectCast(Activator.CreateInstance(t), IMaterial), New TPBRMaterial())
             m.Name = e.GetAttribute("Name")
@@ -155,16 +163,21 @@ Namespace V3D
         End Function
 
         ''' <summary>The package's thumb.png, or Nothing when it has none.</summary>
+        ''' <summary>The package's thumbnail; Nothing when it has none or the file is not a package.</summary>
         Public Shared Function GetThumbnailFromPackageFile(ByVal fileName As String) As Image
-            Using zip = OpenPackage(fileName)
-                Dim entry = CObj(zip).GetEntry("thumb.png")
-                If entry Is Nothing Then Return Nothing
-                Using s As Stream = entry.Open(), ms As New MemoryStream()
-                    s.CopyTo(ms)
-                    ms.Position = 0
-                    Return New Bitmap(Image.FromStream(ms))
+            Try
+                Using zip = OpenPackage(fileName)
+                    Dim entry = CObj(zip).GetEntry("thumb.png")
+                    If entry Is Nothing Then Return Nothing
+                    Using s As Stream = entry.Open(), ms As New MemoryStream()
+                        s.CopyTo(ms)
+                        ms.Position = 0
+                        Return New Bitmap(Image.FromStream(ms))
+                    End Using
                 End Using
-            End Using
+            Catch ex As InvalidDataException
+                Return Nothing
+            End Try
         End Function
 
         Private Sub WritePackage(ByVal fileName As String, ByVal contentName As String, ByVal content As XmlDocument)
