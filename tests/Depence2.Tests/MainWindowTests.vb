@@ -290,10 +290,16 @@ Public Class MainWindowTests
         AddHandler TEvent.DisplayExternalObjectInSettings, handler
         Try
             Click(main.RenderingToolStripMenuItem, main.RenderSettingsToolStripMenuItem)
+            Assert.Same(Core.Session.V3DEngine.CurrentRenderSettings, Assert.Single(shown))
+            ' The VR view's render path, also before VR is started, from the debug menu that Ctrl+Shift+Alt+F12 shows.
+            Dim keys As New KeyEventArgs(Windows.Forms.Keys.F12 Or Windows.Forms.Keys.Shift Or Windows.Forms.Keys.Control Or Windows.Forms.Keys.Alt)
+            BehindTheCheck.Invoke(main, "frmMain_KeyUp", main, keys)
+            Click(main.DebugToolStripMenuItem, main.VRPathSettingsToolStripMenuItem)
+            BehindTheCheck.Invoke(main, "frmMain_KeyUp", main, keys)
         Finally
             RemoveHandler TEvent.DisplayExternalObjectInSettings, handler
         End Try
-        Assert.Same(Core.Session.V3DEngine.CurrentRenderSettings, Assert.Single(shown))
+        Assert.Same(Core.Session.V3DEngine.VREngine.View.RenderPath, Assert.Single(shown))
     End Sub
 
     <Fact>

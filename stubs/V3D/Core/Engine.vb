@@ -79,14 +79,14 @@ Namespace V3D
         Public ReadOnly Property PreviewBackground As TTexture = New TTexture("PreviewBackground")
         Public ReadOnly Property ThumbBackground As TTexture = New TTexture("ThumbBackground")
 
-        Public Property VREngine As TVREngine
+        ''' <summary>The VR output with its view; it is there from the engine's start, as its callers (the
+        ''' VR path settings) expect, and starting or stopping VR leaves it so: nothing is shown.</summary>
+        Public ReadOnly Property VREngine As New TVREngine(Me)
 
         Public Sub Init_VR()
-            If VREngine Is Nothing Then VREngine = New TVREngine(Me)
         End Sub
 
         Public Sub ShutDown_VR()
-            VREngine = Nothing
         End Sub
 
         ''' <summary>The last message shown to the user and its colour.</summary>
