@@ -159,4 +159,22 @@ Public Class HierarchyTests
         Assert.Equal({a.Material, b.Material}, settings.SnPropertyGrid1.Grid.SelectedObjects)
     End Sub
 
+    <Fact>
+    Public Sub UndoOfAGroupDeletedInTheHierarchyPutsItsChildrenBackInItWhereTheyWere()
+        Dim a = AddCube(100, 0, 0)
+        Dim b = AddCube(300, 0, 40)
+        SelectOnly(a, b)
+        Click(main.EditToolStripMenuItem, main.GroupSelectedToolStripMenuItem)
+        Dim group = Selection.SelectedObjects.Values.Single()
+        BehindTheCheck.Answer = Function(f) PressText(f, "Yes")
+        Screen(Of frmScreen_Hierachy)().DeleteSelectedToolStripMenuItem.PerformClick()
+        Assert.DoesNotContain(a, Core.Session.Project.AllObjects)
+
+        Click(main.EditToolStripMenuItem, main.UndoToolStripMenuItem)
+        Assert.Same(group, a.ParentObject)
+        Assert.Same(group, b.ParentObject)
+        AssertAt(a, 100, 0, 0)
+        AssertAt(b, 300, 0, 40)
+    End Sub
+
 End Class

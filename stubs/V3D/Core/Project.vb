@@ -267,7 +267,7 @@ Namespace V3D
             DeleteObjects(New List(Of TDepenceObject) From {obj}, True)
         End Sub
 
-        ''' <summary>Removes the objects with their children (when withChilds), else the children move up.</summary>
+        ''' <summary>Removes the objects with their children (when withChilds), else the children not removed with them move up.</summary>
         Public Sub DeleteObjects(ByVal objects As IEnumerable(Of TDepenceObject), ByVal withChilds As Boolean)
             For Each o In objects.OfType(Of TNullObject)().ToList()
                 Dim tree As New List(Of TNullObject)
@@ -276,7 +276,7 @@ Namespace V3D
                 Else
                     tree.Add(o)
                     For Each c In o.Childs.ToList()
-                        c.ParentObject = o.ParentObject
+                        If Not objects.Contains(c) Then c.ParentObject = o.ParentObject
                     Next
                 End If
                 For Each t In tree
