@@ -160,6 +160,22 @@ Public Class HierarchyTests
     End Sub
 
     <Fact>
+    Public Sub DeleteSelectedInTheHierarchyTakesTheObjectsRowOutOfTheTree()
+        Dim window = Screen(Of frmScreen_Hierachy)()
+        window.Show()
+        Try
+            Dim a = AddCube(100, 0, 0)
+            SelectOnly(a)
+            BehindTheCheck.Answer = Function(f) PressText(f, "Yes")
+            window.DeleteSelectedToolStripMenuItem.PerformClick()
+            Assert.DoesNotContain(a, Core.Session.Project.AllObjects)
+            Assert.Null(BehindTheCheck.Find(Of TreeList)(window, "TreeList").FindNodeByKeyID(a.GUID))
+        Finally
+            window.Hide()
+        End Try
+    End Sub
+
+    <Fact>
     Public Sub UndoOfAGroupDeletedInTheHierarchyPutsItsChildrenBackInItWhereTheyWere()
         Dim a = AddCube(100, 0, 0)
         Dim b = AddCube(300, 0, 40)

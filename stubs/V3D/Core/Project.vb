@@ -267,7 +267,8 @@ Namespace V3D
             DeleteObjects(New List(Of TDepenceObject) From {obj}, True)
         End Sub
 
-        ''' <summary>Removes the objects with their children (when withChilds), else the children not removed with them move up.</summary>
+        ''' <summary>Removes the objects with their children (when withChilds), else the children not removed with them move up;
+        ''' raises AfterChangeObjectList.</summary>
         Public Sub DeleteObjects(ByVal objects As IEnumerable(Of TDepenceObject), ByVal withChilds As Boolean)
             For Each o In objects.OfType(Of TNullObject)().ToList()
                 Dim tree As New List(Of TNullObject)
@@ -289,6 +290,7 @@ Namespace V3D
                 o.ParentObjectGUID = pg ' kept, so an undo that puts it back links it under its parent again
                 BackgroundObjects.Remove(o)
             Next
+            TEvent.Raise_AfterChangeObjectList(Me)
         End Sub
 
         ''' <summary>A deep copy added next to the original.</summary>
