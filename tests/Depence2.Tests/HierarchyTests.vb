@@ -193,4 +193,18 @@ Public Class HierarchyTests
         AssertAt(b, 300, 0, 40)
     End Sub
 
+    <Fact>
+    Public Sub UndoOfDuplicateSelectedInTheHierarchyTakesTheCopiesAwayAndKeepsTheOriginal()
+        Dim a = AddCube(100, 0, 0)
+        SelectOnly(a, AddCube(300, 0, 40))
+        Click(main.EditToolStripMenuItem, main.GroupSelectedToolStripMenuItem)
+        Dim before = Core.Session.Project.AllObjects.ToList()
+        Press(Of frmAddObjects)("btnOK")
+        Screen(Of frmScreen_Hierachy)().DuplicateSelectedToolStripMenuItem.PerformClick()
+        Assert.Equal(6, Core.Session.Project.AllObjects.Count)
+
+        Click(main.EditToolStripMenuItem, main.UndoToolStripMenuItem)
+        Assert.Equal(before, Core.Session.Project.AllObjects)
+    End Sub
+
 End Class

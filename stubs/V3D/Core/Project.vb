@@ -301,7 +301,7 @@ Namespace V3D
             Return New List(Of TNullObject) From {c}
         End Function
 
-        ''' <summary>count copies of the selected root objects, each moved offset further.</summary>
+        ''' <summary>count copies of the selected root objects, each moved offset further, added as one undo action.</summary>
         Public Sub DuplicateSelection(ByVal count As Integer, ByVal offset As Vector3, ByVal selectNew As Boolean)
             Dim sources = SelectionManager.SelectedObjects.Values.Where(Function(o) Not SelectionManager.SelectedObjects.ContainsKey(If(o.ParentObject Is Nothing, Guid.Empty, o.ParentObject.GUID))).ToList()
             Dim created As New List(Of TNullObject)
@@ -314,6 +314,9 @@ Namespace V3D
                 Next
             Next
             AddObjects(created)
+            Dim all As New List(Of TNullObject)
+            created.ForEach(Sub(c) c.GetAllChildsRecursive(all, True))
+            Global.Rentelin.Shared.UndoRedo.UndoManager.SingleActionAddObjectList("Duplicate", AllObjects, all)
             If selectNew Then
                 SelectionManager.Selection_Clear(Me, False)
                 SelectionManager.Selection_Add(Me, created, True)
