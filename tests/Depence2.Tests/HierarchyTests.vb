@@ -159,4 +159,52 @@ Public Class HierarchyTests
         Assert.Equal({a.Material, b.Material}, settings.SnPropertyGrid1.Grid.SelectedObjects)
     End Sub
 
+    <Fact>
+    Public Sub DeleteSelectedInTheHierarchyTakesTheObjectsRowOutOfTheTree()
+        Dim window = Screen(Of frmScreen_Hierachy)()
+        window.Show()
+        Try
+            Dim a = AddCube(100, 0, 0)
+            SelectOnly(a)
+            BehindTheCheck.Answer = Function(f) PressText(f, "Yes")
+            window.DeleteSelectedToolStripMenuItem.PerformClick()
+            Assert.DoesNotContain(a, Core.Session.Project.AllObjects)
+            Assert.Null(BehindTheCheck.Find(Of TreeList)(window, "TreeList").FindNodeByKeyID(a.GUID))
+        Finally
+            window.Hide()
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub UndoOfAGroupDeletedInTheHierarchyPutsItsChildrenBackInItWhereTheyWere()
+        Dim a = AddCube(100, 0, 0)
+        Dim b = AddCube(300, 0, 40)
+        SelectOnly(a, b)
+        Click(main.EditToolStripMenuItem, main.GroupSelectedToolStripMenuItem)
+        Dim group = Selection.SelectedObjects.Values.Single()
+        BehindTheCheck.Answer = Function(f) PressText(f, "Yes")
+        Screen(Of frmScreen_Hierachy)().DeleteSelectedToolStripMenuItem.PerformClick()
+        Assert.DoesNotContain(a, Core.Session.Project.AllObjects)
+
+        Click(main.EditToolStripMenuItem, main.UndoToolStripMenuItem)
+        Assert.Same(group, a.ParentObject)
+        Assert.Same(group, b.ParentObject)
+        AssertAt(a, 100, 0, 0)
+        AssertAt(b, 300, 0, 40)
+    End Sub
+
+    <Fact>
+    Public Sub UndoOfDuplicateSelectedInTheHierarchyTakesTheCopiesAwayAndKeepsTheOriginal()
+        Dim a = AddCube(100, 0, 0)
+        SelectOnly(a, AddCube(300, 0, 40))
+        Click(main.EditToolStripMenuItem, main.GroupSelectedToolStripMenuItem)
+        Dim before = Core.Session.Project.AllObjects.ToList()
+        Press(Of frmAddObjects)("btnOK")
+        Screen(Of frmScreen_Hierachy)().DuplicateSelectedToolStripMenuItem.PerformClick()
+        Assert.Equal(6, Core.Session.Project.AllObjects.Count)
+
+        Click(main.EditToolStripMenuItem, main.UndoToolStripMenuItem)
+        Assert.Equal(before, Core.Session.Project.AllObjects)
+    End Sub
+
 End Class

@@ -267,7 +267,8 @@ Namespace V3D
             DeleteObjects(New List(Of TDepenceObject) From {obj}, True)
         End Sub
 
-        ''' <summary>Removes the objects with their children (when withChilds), else the children move up.</summary>
+        ''' <summary>Removes the objects with their children (when withChilds), else the children not removed with them move up;
+        ''' raises AfterChangeObjectList.</summary>
         Public Sub DeleteObjects(ByVal objects As IEnumerable(Of TDepenceObject), ByVal withChilds As Boolean)
             For Each o In objects.OfType(Of TNullObject)().ToList()
                 Dim tree As New List(Of TNullObject)
@@ -276,7 +277,7 @@ Namespace V3D
                 Else
                     tree.Add(o)
                     For Each c In o.Childs.ToList()
-                        c.ParentObject = o.ParentObject
+                        If Not objects.Contains(c) Then c.ParentObject = o.ParentObject
                     Next
                 End If
                 For Each t In tree
@@ -289,6 +290,7 @@ Namespace V3D
                 o.ParentObjectGUID = pg ' kept, so an undo that puts it back links it under its parent again
                 BackgroundObjects.Remove(o)
             Next
+            TEvent.Raise_AfterChangeObjectList(Me)
         End Sub
 
         ''' <summary>A deep copy added next to the original.</summary>
@@ -299,7 +301,7 @@ Namespace V3D
             Return New List(Of TNullObject) From {c}
         End Function
 
-        ''' <summary>count copies of the selected root objects, each moved offset further.</summary>
+        ''' <summary>count copies of the selected root objects, each moved offset further, added as one undo action.</summary>
         Public Sub DuplicateSelection(ByVal count As Integer, ByVal offset As Vector3, ByVal selectNew As Boolean)
             Dim sources = SelectionManager.SelectedObjects.Values.Where(Function(o) Not SelectionManager.SelectedObjects.ContainsKey(If(o.ParentObject Is Nothing, Guid.Empty, o.ParentObject.GUID))).ToList()
             Dim created As New List(Of TNullObject)
@@ -312,6 +314,9 @@ Namespace V3D
                 Next
             Next
             AddObjects(created)
+            Dim all As New List(Of TNullObject)
+            created.ForEach(Sub(c) c.GetAllChildsRecursive(all, True))
+            Global.Rentelin.Shared.UndoRedo.UndoManager.SingleActionAddObjectList("Duplicate", AllObjects, all)
             If selectNew Then
                 SelectionManager.Selection_Clear(Me, False)
                 SelectionManager.Selection_Add(Me, created, True)
