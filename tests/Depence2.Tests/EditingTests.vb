@@ -186,4 +186,30 @@ Public Class EditingTests
         Assert.Equal(128, fixture.PatchedMode.DataSources(0).Function.DMXHomeValue)
     End Sub
 
+    <Fact>
+    Public Sub TheFixtureHangToolHangsTheObjectDroppedSinceTheLastCreate()
+        Dim spline = Core.GUIAction3D.AddSceneObject(GetType(TCircleSpline), True, True)
+        Dim cube = AddCube("Truss block")
+        Dim sphere = Core.GUIAction3D.AddSceneObject(GetType(T3DSphere), True, True)
+        Dim window = Screen(Of frmScreen_ToolSettings)()
+        window.Show()
+        Try
+            Click(main.ToolsToolStripMenuItem, main.FixtureHangToolStripMenuItem)
+            Dim tool = AllControls(window).OfType(Of FixtureHangTool)().Single()
+            Dim bar = BehindTheCheck.Find(Of DControls.HorzImageList)(tool, "HorzImageList1")
+            ' The user drags the object from the scene past the bar's last entry, picks the spline and presses Create.
+            For Each hung In {cube, sphere}
+                bar.DragDropAddingNewItemDrop = True
+                BehindTheCheck.Invoke(tool, "HorzImageList1_DragDrop", bar, New DragEventArgs(New DataObject(GetType(TNullObject()).FullName, {hung}), 0, 0, 0, DragDropEffects.Move, DragDropEffects.Move))
+                SelectOnly(spline)
+                BehindTheCheck.Find(Of Button)(tool, "Button1").PerformClick()
+            Next
+            ' Each object's template in the scene and its one copy on the spline.
+            Assert.Equal(3, Core.Session.Project.AllObjects.OfType(Of T3DCube)().Count())
+            Assert.Equal(3, Core.Session.Project.AllObjects.OfType(Of T3DSphere)().Count())
+        Finally
+            window.Hide()
+        End Try
+    End Sub
+
 End Class

@@ -79,7 +79,9 @@ Namespace V3D
             project.AddObjects(created)
         End Sub
 
+        ''' <summary>Starts afresh after CreateObjects: the panel then clears its bar, so the entries go too.</summary>
         Public Sub Reset()
+            ObjectsToPlace.Clear()
             Placements.Clear()
         End Sub
     End Class
