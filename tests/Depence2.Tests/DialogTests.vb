@@ -100,6 +100,7 @@ Public Class DialogTests
     Public Sub AddingAnAssetPlacesTheChosenNumberOfCopiesAtTheOffsets()
         Assert.True(Core.GUIActionControl.OpenRecentProject(BehindTheCheck.NewProjectFile()))
         Dim template As New V3D.Objects.T3DCube With {.Name = "Block"}
+        Dim part As New V3D.Objects.T3DCube With {.Name = "Part", .ParentObject = template}
         Fill(Of frmAddObjects)(Sub(f)
                                    f.numObjects.Value = 4
                                    f.InputLabel_0.Value = 8
@@ -111,6 +112,10 @@ Public Class DialogTests
         Dim copies = Core.Session.Project.AllObjects.Where(Function(o) o.Name = "Block").ToList()
         Assert.Equal({0.0F, 8, 16, 24}, copies.Select(Function(o) o.Position.X).OrderBy(Function(x) x))
         Assert.All(copies, Sub(o) Assert.Equal(-2.0F * (o.Position.X / 8), o.Position.Z))
+        Assert.Equal(4, Core.Session.Project.AllObjects.Where(Function(o) o.Name = "Part").Count)
+        ' Undo takes the copies away with their parts.
+        Rentelin.Shared.UndoRedo.UndoManager.Undo()
+        Assert.DoesNotContain(Core.Session.Project.AllObjects, Function(o) o.Name = "Block" OrElse o.Name = "Part")
         Assert.Empty(BehindTheCheck.Dialogs)
         Core.CloseSession()
     End Sub

@@ -293,12 +293,14 @@ Namespace V3D
             TEvent.Raise_AfterChangeObjectList(Me)
         End Sub
 
-        ''' <summary>A deep copy added next to the original.</summary>
+        ''' <summary>A deep copy added next to the original: the copy first, then its children (all levels).</summary>
         Public Function DuplicateObject(ByVal obj As TNullObject) As List(Of TNullObject)
             Dim c = obj.Clone(True)
             c.ParentObject = obj.ParentObject
             AddObject(c)
-            Return New List(Of TNullObject) From {c}
+            Dim copies As New List(Of TNullObject)
+            c.GetAllChildsRecursive(copies, True)
+            Return copies
         End Function
 
         ''' <summary>count copies of the selected root objects, each moved offset further, added as one undo action.</summary>

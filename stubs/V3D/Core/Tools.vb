@@ -69,7 +69,9 @@ Namespace V3D
             Dim created As New List(Of Global.V3D.Objects.TNullObject)
             For Each p In Placements
                 If p.Item1.Objects Is Nothing Then Continue For
-                For Each o In p.Item1.Objects
+                ' The entry holds its objects' children too (as an import or a duplicate gives them): each
+                ' top object is copied with its children.
+                For Each o In p.Item1.Objects.Where(Function(x) Not p.Item1.Objects.Contains(x.ParentObject))
                     Dim c = o.Clone(True)
                     c.Position = p.Item2
                     c.Rotation = p.Item3
