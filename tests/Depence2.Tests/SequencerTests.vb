@@ -430,4 +430,37 @@ Public Class SequencerTests
         Assert.Equal(seq.LeftLocator, seq.GetSongPosition())
     End Sub
 
+    <Fact>
+    Public Sub ExtractParameterMovesTheBlocksParameterToItsOwnTrack()
+        Dim programmer = BehindTheCheck.Screen(Of frmScreen_Programmer)()
+        programmer.Show()
+        Try
+            ' A fixture track with a block of the fixture's dimmer (a colour parameter) at half.
+            SelectOnly(ShowControlTests.Fixture(101, 1))
+            TypeIn("Front")
+            screen.NewFixtureTrackFromSelectedFixturesToolStripMenuItem.PerformClick()
+            ShowControlTests.PickFirstColumn(programmer)
+            ShowControlTests.FaderUp(programmer)
+            Dim track As TBaseTrack = seq.TracksInHirachy.Single()
+            DrawBlock(2, 6)
+
+            Repaint()
+            Click(screen.TimeLine1.pTrack, New Point(10, Row(0)), MouseButtons.Right)
+            screen.cmMenuOnTrackView.Close()
+            BehindTheCheck.Answer = Function(f)
+                                        If Not TypeOf f Is frmExtractParameterOrFunctions Then Return False
+                                        Find(Of CheckedListBox)(f, "clbParameter").SetItemChecked(0, True)
+                                        Find(Of Button)(f, "btnOK").PerformClick()
+                                        Return True
+                                    End Function
+            screen.ExtractParameterToolStripMenuItem1.PerformClick()
+            Dim child = Assert.IsType(Of TTrack_Parameter)(Assert.Single(track.ChildTracks()))
+            Dim block = Assert.IsType(Of TBlock_WithScene)(Assert.Single(child.Blocks))
+            Assert.Single(block.Scene.Items)
+            Assert.Empty(track.Blocks)
+        Finally
+            programmer.Hide()
+        End Try
+    End Sub
+
 End Class

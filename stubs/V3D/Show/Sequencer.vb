@@ -476,7 +476,8 @@ Namespace V3D
             MyBase.New(sequence)
         End Sub
         Public Property Parameter As Globals.PARAMETER_TYPES
-        Public Property ParameterID As Integer
+        ' The sub fixture of the parameter: the first is 1, as a source's SubFixtureID.
+        Public Property ParameterID As Integer = 1
     End Class
 
     Partial Public Class TTrack_Scenes
