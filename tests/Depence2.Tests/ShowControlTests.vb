@@ -173,4 +173,24 @@ Public Class ShowControlTests
         End Try
     End Sub
 
+    <Fact>
+    Public Sub TheRightToLeftFanRaisesTheFirstFixtureMost()
+        Dim programmer = Screen(Of frmScreen_Programmer)()
+        programmer.Show()
+        Try
+            SelectOnly(FourFixtures())
+            PickFirstColumn(programmer)
+            programmer.FaderControl.btnFan.PerformClick()
+            programmer.FaderControl.btnFanRL.PerformClick()
+            FaderUp(programmer)
+            ' Channel 1 of the first fixture at half, channel 19 of the last at nothing.
+            Assert.InRange(CInt(DMX_Buffer.GetDMXOutput_ByChannel_Buffer4(0)), 125, 130)
+            Assert.Equal(0, CInt(DMX_Buffer.GetDMXOutput_ByChannel_Buffer4(18)))
+        Finally
+            programmer.FaderControl.FlyoutPanel1.HideBeakForm()
+            programmer.tsbRelease.PerformClick()
+            programmer.Hide()
+        End Try
+    End Sub
+
 End Class

@@ -221,7 +221,7 @@ Namespace V3D
         End Sub
 
         ''' <summary>count values from 0 to 1 spread over the items: split into blocks, each block
-        ''' split into wings, every second wing mirrored.</summary>
+        ''' split into wings, every second wing mirrored, in the fan's direction.</summary>
         Public Function CreatePanorama(ByVal type As Object, ByVal wings As Integer, ByVal blocks As Integer, ByVal count As Integer, ByVal fromStart As Boolean, ByVal invert As Boolean) As List(Of Single)
             Dim result As New List(Of Single)
             If count <= 0 Then Return result
@@ -235,6 +235,8 @@ Namespace V3D
                 Dim inWing = inBlock Mod Math.Max(1, wingSize)
                 Dim v As Single = If(wingSize <= 1, 0, CSng(inWing / (wingSize - 1)))
                 If wing Mod 2 = 1 Then v = 1 - v
+                ' The fan's direction, as a scene's delays take it.
+                v = TScene.PanoramaValue(CType(type, PanoramaTypes), v)
                 If invert Then v = 1 - v
                 result.Add(v)
             Next

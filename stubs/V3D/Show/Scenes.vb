@@ -101,7 +101,7 @@ Namespace V3D
             Return res
         End Function
 
-        Private Shared Function PanoramaValue(panorama As PanoramaTypes, p As Single) As Single
+        Friend Shared Function PanoramaValue(panorama As PanoramaTypes, p As Single) As Single
             Select Case panorama
                 Case PanoramaTypes.Left_Right, PanoramaTypes.Wings_Increase, PanoramaTypes.Absolut
                     Return p
