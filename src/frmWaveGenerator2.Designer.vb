@@ -204,6 +204,7 @@ Partial Class frmWaveGenerator2
         '
         'ckIsSpline
         '
+        Me.ckIsSpline.CheckOnClick = True
         Me.ckIsSpline.DisplayStyle = System.Windows.Forms.ToolStripItemDisplayStyle.Image
         Me.ckIsSpline.Image = Global.Depence_2.My.Resources.Resources.Spline1
         Me.ckIsSpline.ImageTransparentColor = System.Drawing.Color.Magenta

@@ -193,4 +193,32 @@ Public Class ShowControlTests
         End Try
     End Sub
 
+    <Fact>
+    Public Sub TheWaveEditorsSplineButtonSmoothsASawWave()
+        Dim programmer = Screen(Of frmScreen_Programmer)()
+        programmer.Show()
+        Try
+            Dim spot = Fixture(101, 1)
+            SelectOnly(spot)
+            PickFirstColumn(programmer)
+            Dim wave = programmer.CtrFXContainer1.Controls.OfType(Of ctrFXWaveTool_R2)().Single()
+            wave.btnClearSettings.PerformClick()
+            Dim effect = CType(Core.Session.Project.ProgrammerTools.GetProgrammerChase().GetEffect(spot.PatchedMode.DataSources(0)), TFXWave)
+            BehindTheCheck.Answer = Function(f)
+                                        Dim editor = TryCast(f, frmWaveGenerator2)
+                                        If editor Is Nothing Then Return False
+                                        editor.SawUpToolStripMenuItem.PerformClick()
+                                        editor.ckIsSpline.PerformClick()
+                                        editor.btnClose.PerformClick()
+                                        Return True
+                                    End Function
+            wave.btnFXEdit.PerformClick()
+            Assert.True(effect.IsSpline)
+            ' A quarter of the way up the saw, the smoothed curve is below the straight line.
+            Assert.InRange(effect.RunTimePointList(25).Y, 0.1F, 0.2F)
+        Finally
+            programmer.Hide()
+        End Try
+    End Sub
+
 End Class
