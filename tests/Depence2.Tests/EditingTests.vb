@@ -186,4 +186,24 @@ Public Class EditingTests
         Assert.Equal(128, fixture.PatchedMode.DataSources(0).Function.DMXHomeValue)
     End Sub
 
+    <Fact>
+    Public Sub TheChannelPatchDialogsResetSetsTheChannelBackToItsDefaults()
+        Dim fixture = DimmedFixture(1)
+        fixture.PatchedMode.DataSources(0).Function.DMXHomeValue = 77
+        SelectOnly(fixture)
+        Dim pressed As Boolean = False
+        BehindTheCheck.Answer = Function(f)
+                                    If Not TypeOf f Is frmChannelPatch Then Return PressText(f, "Yes")
+                                    ' The dialog stays open while its question is answered.
+                                    If pressed Then Return True
+                                    pressed = True
+                                    DirectCast(f, frmChannelPatch).btnReset.PerformClick()
+                                    BehindTheCheck.Find(Of Button)(f, "btnClose").PerformClick()
+                                    Return True
+                                End Function
+        Core.GUIActionControl.ShowChannelSettings(main)
+        Assert.Equal(0, fixture.PatchedMode.DataSources(0).Function.DMXHomeValue)
+        Assert.Empty(BehindTheCheck.Dialogs)
+    End Sub
+
 End Class

@@ -155,15 +155,12 @@ Namespace V3D.Objects
             Return c
         End Function
 
-        ''' <summary>Sets every function of every mode back to its default (late-bound on the modes).</summary>
+        ''' <summary>Sets the function of every channel of every mode back to the settings of a new channel.</summary>
         Public Sub Initialize_FunctionDefaultSettings()
             For Each m In Modes
-                Dim o As Object = m
-                Try
-                    o.SetDefaultSettings()
-                Catch ex As MissingMemberException
-                    ' A mode without defaults keeps its settings.
-                End Try
+                For Each source In m.DataSources
+                    source.ResetFunction()
+                Next
             Next
         End Sub
 

@@ -44,6 +44,11 @@ Namespace V3D
             End Get
         End Property
 
+        ''' <summary>Gives the source the function settings of a new channel.</summary>
+        Friend Sub ResetFunction()
+            _function = New TFixtureFunction(Me)
+        End Sub
+
         Public ReadOnly Property Features As List(Of TBaseFeature)
             Get
                 Return _features
