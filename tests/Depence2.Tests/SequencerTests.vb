@@ -463,4 +463,22 @@ Public Class SequencerTests
         End Try
     End Sub
 
+    <Fact>
+    Public Sub ATrackDraggedByItsGripOntoTheUpperHalfOfAnotherGoesAboveIt()
+        Dim scene As TTrack_Scenes = AddSceneTrack()
+        screen.AudioTrackToolStripMenuItem.PerformClick()
+        Dim audio As TBaseTrack = seq.TracksInHirachy(1)
+        Repaint()
+        ' A press on the audio track's grip starts the drag (StartTrackDrag), which Mono can't run
+        ' without a hand on the mouse; the drag is let go on the upper half of the first row.
+        Dim timeline = screen.TimeLine1
+        GetType(TimeLineControl).GetField("Track_DragSource", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).SetValue(timeline, audio)
+        Dim p = timeline.pTrack.PointToScreen(New Point(20, Row(0) - 10))
+        Dim over As New DragEventArgs(New DataObject(audio), 0, p.X, p.Y, DragDropEffects.Move Or DragDropEffects.Scroll, DragDropEffects.None)
+        BehindTheCheck.Invoke(timeline, "pTrack_DragOver", timeline.pTrack, over)
+        BehindTheCheck.Invoke(timeline, "pTrack_DragDrop", timeline.pTrack, New DragEventArgs(over.Data, 0, p.X, p.Y, over.AllowedEffect, over.Effect))
+        Assert.Equal({audio, scene}, seq.TracksInHirachy)
+        Assert.Empty(scene.ChildTracks())
+    End Sub
+
 End Class

@@ -303,9 +303,11 @@ Namespace V3D
                 Return True
             End Get
         End Property
+        ''' <summary>Holds child tracks: the folder and master tracks that the sequencer groups tracks
+        ''' in, and a track that has some (extracted parameters, keyframe properties).</summary>
         Public Overridable ReadOnly Property IsContainer As Boolean
             Get
-                Return True
+                Return TypeOf Me Is TTrack_Owner OrElse TypeOf Me Is TTrack_MasterChase OrElse _children.Count > 0
             End Get
         End Property
 
