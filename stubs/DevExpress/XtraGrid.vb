@@ -36,6 +36,8 @@ Namespace DevExpress.XtraGrid
 
         Public Sub New()
             AutoGenerateColumns = False
+            ' No new-item row: DevExpress shows one only when the view's NewItemRowPosition asks for it,
+            ' and no caller does (AllowAddRows alone lets the callers' own buttons add rows).
             AllowUserToAddRows = False
             AllowUserToDeleteRows = False
             MultiSelect = False
@@ -105,7 +107,6 @@ Namespace DevExpress.XtraGrid
             Dim props = ListBindingHelper.GetListItemProperties(_binding)
             If _view.Columns.Count = 0 AndAlso _source IsNot Nothing Then _view.PopulateColumns(props)
             Updating = True
-            AllowUserToAddRows = _view.OptionsBehavior.AllowAddRows = DefaultBoolean.True
             AllowUserToDeleteRows = _view.OptionsBehavior.AllowDeleteRows = DefaultBoolean.True
             MultiSelect = _view.OptionsSelection.MultiSelect
             SelectionMode = If(_view.OptionsSelection.MultiSelectMode = GridMultiSelectMode.CellSelect, DataGridViewSelectionMode.CellSelect, DataGridViewSelectionMode.FullRowSelect)

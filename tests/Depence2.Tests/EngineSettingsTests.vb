@@ -170,4 +170,19 @@ Public Class EngineSettingsTests
         Assert.Empty(BehindTheCheck.Dialogs)
     End Sub
 
+    <Fact>
+    Public Sub TheNozzleDialogsAddButtonAddsHeightsToAFountainWithoutAny()
+        Dim fountain = DirectCast(Core.GUIAction3D.AddSceneObject(GetType(TFountainObject), True, True), TFountainObject)
+        BehindTheCheck.Answer = Function(f)
+                                    If Not TypeOf f Is dlgNozzleCharacteristics Then Return False
+                                    DirectCast(f, dlgNozzleCharacteristics).ToolStripButton1.PerformClick()
+                                    DirectCast(f, dlgNozzleCharacteristics).ToolStripButton1.PerformClick()
+                                    f.DialogResult = DialogResult.OK
+                                    Return True
+                                End Function
+        OpenRow(AllControls(Screen(Of frmScreen_ObjectSettings)()).OfType(Of SNPropertyGrid)().First(), "Characteristic")
+        Assert.Equal(2, fountain.Characteristic.Items.Count)
+        Assert.Empty(BehindTheCheck.Dialogs)
+    End Sub
+
 End Class
