@@ -122,4 +122,30 @@ Public Class FixtureBuilderTests
         Assert.Empty(BehindTheCheck.Dialogs)
     End Sub
 
+    <Fact>
+    Public Sub RemoveLinkInTheFeatureSettingsClearsTheLinksOfTheFeature()
+        Dim fixture As TFixture = Core.Session.CurrentFixture
+        Dim mode As New TFeatureMode(fixture) With {.Name = "Standard"}
+        Dim source As New TSource_DMX With {.Name = "Red", .Slot1 = 1, .MyFixture = fixture}
+        Dim feature As New TFeature_RAW(source) With {.Text = "Red"}
+        source.Features.Add(feature)
+        mode.DataSources.Add(source)
+        fixture.Modes.Add(mode)
+        TEvent.Raise_AssetBuilderFixtureChanged(main)
+        Dim settings = Screen(Of screen_DMXSettings)()
+        settings.Show()
+        ' The user picks the feature (the tree reports it once it has its window).
+        Dim handle = settings.tvSources.Handle
+        settings.tvSources.SelectedNode = settings.tvSources.Nodes(0).Nodes(0).Nodes(0)
+        ' The user links the selected lens to the feature, then removes the links again.
+        SelectOnly(Core.GUIAction3D.AddSceneObject(GetType(T3DCube), True, True))
+        BehindTheCheck.Answer = Function(f) PressText(f, "Yes")
+        settings.FeatureSettings.ToolStripButton1.PerformClick()
+        settings.FeatureSettings.ListBox1.SelectedIndex = 0
+        settings.FeatureSettings.btnDelLink.PerformClick()
+        settings.Hide()
+        Assert.Empty(feature.LinkedObjects)
+        Assert.Equal(0, settings.FeatureSettings.ListBox1.Items.Count)
+    End Sub
+
 End Class

@@ -147,7 +147,8 @@ Namespace V3D
     ''' <summary>A part of a source's value range with its own meaning, e.g. a wheel slot or a dimmer curve.</summary>
     Partial Public Class TBaseFeature
         Private _conditions As New List(Of TCondition)
-        Private _linked As New List(Of Object)
+        ' A list that tells the list boxes bound to it of each change: the feature settings clear it in place.
+        Private _linked As New System.ComponentModel.BindingList(Of Object)
         Private _linkedGuids As New List(Of Guid)
 
         Public Property Source As TSource_DMX
@@ -177,7 +178,7 @@ Namespace V3D
             End Get
         End Property
 
-        Public ReadOnly Property LinkedObjects As List(Of Object)
+        Public ReadOnly Property LinkedObjects As System.ComponentModel.BindingList(Of Object)
             Get
                 Return _linked
             End Get
@@ -194,7 +195,7 @@ Namespace V3D
             Dim c As TBaseFeature = DirectCast(MemberwiseClone(), TBaseFeature)
             c.Source = source
             c._conditions = _conditions.ConvertAll(Function(x) x.Clone())
-            c._linked = New List(Of Object)(_linked)
+            c._linked = New System.ComponentModel.BindingList(Of Object)(_linked.ToList())
             c._linkedGuids = New List(Of Guid)(_linkedGuids)
             Return c
         End Function
