@@ -221,4 +221,17 @@ Public Class ShowControlTests
         End Try
     End Sub
 
+    <Fact>
+    Public Sub TheGradientToolSavesTheGradientUnderTheTypedName()
+        Dim sources = Fixture(101, 1).PatchedMode.DataSources.Take(1).ToList()
+        Dim page = Screen(Of frmScreen_Programmer)().CtrFXContainer1
+        page.ShowFX_Color(sources)
+        Dim tool = page.Controls.OfType(Of ctrFXGradientTool)().Single()
+        tool.btnClearSettings.PerformClick()
+        TypeIn("Sunset")
+        tool.btnSaveSettings.PerformClick()
+        Dim saved = Assert.IsType(Of TFXColorGardient)(Core.Session.Project.AllEffectTypes.Single())
+        Assert.Equal("Sunset", saved.Name)
+    End Sub
+
 End Class

@@ -19,11 +19,8 @@ Namespace V3D
         End Sub
     End Class
 
-    ''' <summary>The common part of all effects; on its own a colour gradient over the fixtures.</summary>
-    Partial Public Class TFXColorGardient
-        Private _positions As New List(Of Single)
-        Private _colors As New List(Of Color)
-
+    ''' <summary>The common part of all effects.</summary>
+    Partial Public Class TFXBase
         Public Sub New()
         End Sub
 
@@ -35,13 +32,30 @@ Namespace V3D
         Public Property EffectCount As Integer = 1
         Public Property Width As Single = 1
 
-        ''' <summary>Black to white.</summary>
         Public Overridable Sub InitDefault()
-            _positions = New List(Of Single) From {0, 1}
-            _colors = New List(Of Color) From {Color.Black, Color.White}
         End Sub
 
         Public Overridable Sub UpdateEffect()
+        End Sub
+
+        Public Overridable Function Clone(deep As Boolean) As TFXBase
+            Return CType(MemberwiseClone(), TFXBase)
+        End Function
+
+        Public Overrides Function ToString() As String
+            Return Name
+        End Function
+    End Class
+
+    ''' <summary>A colour gradient over the fixtures.</summary>
+    Partial Public Class TFXColorGardient
+        Private _positions As New List(Of Single)
+        Private _colors As New List(Of Color)
+
+        ''' <summary>Black to white.</summary>
+        Public Overrides Sub InitDefault()
+            _positions = New List(Of Single) From {0, 1}
+            _colors = New List(Of Color) From {Color.Black, Color.White}
         End Sub
 
         Public Function GetPositions() As Single()
@@ -61,19 +75,12 @@ Namespace V3D
             End Get
         End Property
 
-        Public Overridable Function Clone(deep As Boolean) As TFXColorGardient
-            Dim c As TFXColorGardient = CType(MemberwiseClone(), TFXColorGardient)
+        Public Overrides Function Clone(deep As Boolean) As TFXBase
+            Dim c As TFXColorGardient = CType(MyBase.Clone(deep), TFXColorGardient)
             c._positions = New List(Of Single)(_positions)
             c._colors = New List(Of Color)(_colors)
             Return c
         End Function
-
-        Public Overrides Function ToString() As String
-            Return Name
-        End Function
-    End Class
-
-    Partial Public Class TFXBase
     End Class
 
     ''' <summary>The effect that does nothing.</summary>
@@ -176,7 +183,7 @@ Namespace V3D
             UpdateEffect()
         End Sub
 
-        Public Overrides Function Clone(deep As Boolean) As TFXColorGardient
+        Public Overrides Function Clone(deep As Boolean) As TFXBase
             Dim c As TFXWave = CType(MyBase.Clone(deep), TFXWave)
             c._keys = _keys.Select(Function(k) New TKeyPoint(k.x, k.y)).ToList
             c._runTime = New List(Of PointF)(_runTime)

@@ -10,7 +10,7 @@ Namespace V3D
     ''' <summary>The value of one channel in a chase or scene: a level and, when an effect runs, its modulation.</summary>
     Public Class TChannelValue
         Public Property Center As Single
-        Public Property Effect As TFXColorGardient
+        Public Property Effect As TFXBase
         Public Property FXTypeGUID As Guid
         Public Property Offset As Single
         Public Property Phase As Single
@@ -91,7 +91,7 @@ Namespace V3D
             Return ContainsChannel(source) AndAlso _items(source).CanStore
         End Function
 
-        Public Function GetEffect(source As TSource_DMX) As TFXColorGardient
+        Public Function GetEffect(source As TSource_DMX) As TFXBase
             If Not ContainsChannel(source) Then Return Nothing
             Return _items(source).ChannelValue.Effect
         End Function
@@ -108,7 +108,7 @@ Namespace V3D
         Public ReadOnly Property Source As TSource_DMX
         Public ReadOnly Property ValueType As TChaseChannel.FADE_VALUE_TYPES
         Public ReadOnly Property Value As Single
-        Public ReadOnly Property Effect As TFXColorGardient
+        Public ReadOnly Property Effect As TFXBase
         Public ReadOnly Property FadeTime As Double
         Public ReadOnly Property Delay As Double
         Public ReadOnly Property CanStore As Boolean = True
@@ -126,7 +126,7 @@ Namespace V3D
             Me.CanStore = canStore
         End Sub
 
-        Public Sub New(source As TSource_DMX, effect As TFXColorGardient, fadeTime As Double, delay As Double, canStore As Boolean)
+        Public Sub New(source As TSource_DMX, effect As TFXBase, fadeTime As Double, delay As Double, canStore As Boolean)
             Me.Source = source
             Me.ValueType = TChaseChannel.FADE_VALUE_TYPES.Effect
             Me.Effect = effect

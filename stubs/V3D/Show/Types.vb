@@ -193,9 +193,9 @@ Namespace V3D
     Partial Public Class TFixtureSelectionTool
     End Class
     Partial Public Class TFXBase
-        Inherits Global.V3D.TFXColorGardient
     End Class
     Partial Public Class TFXColorGardient
+        Inherits Global.V3D.TFXBase
     End Class
     Partial Public Class TFXController
         Inherits Global.V3D.Objects.TNullObject
