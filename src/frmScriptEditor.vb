@@ -64,7 +64,7 @@ Public Class frmScriptEditor
 
   Private Sub btnExport_Click(sender As System.Object, e As System.EventArgs) Handles btnExport.Click
     Dim sfd As New SaveFileDialog
-    sfd.Filter = "Depence Scripts (*.dsr)|*dsr"
+    sfd.Filter = "Depence Scripts (*.dsr)|*.dsr"
     If sfd.ShowDialog(Me) = Windows.Forms.DialogResult.OK Then
       Try
         Dim sFileName As String = sfd.FileName

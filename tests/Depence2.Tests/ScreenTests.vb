@@ -183,6 +183,16 @@ Public Class ScreenTests
         End Using
     End Sub
 
+    <Fact>
+    Public Sub TheMacroEditorExportsTheMacroToTheNamedScriptFile()
+        Dim editor = Screen(Of frmScreen_MacroEditor)()
+        editor.Controls.Find("CRTB1", True).Single().Text = "Group 2 Full"
+        Dim file = BehindTheCheck.NewProjectFile().FullName.Replace(".depence", "")
+        BehindTheCheck.Answer = Function(f) PickFile(f, file, "Save")
+        editor.Controls.Find("ToolStrip1", True).Cast(Of ToolStrip)().Single().Items("btnExport").PerformClick()
+        Assert.Equal("Group 2 Full", IO.File.ReadAllText(file & ".dsr"))
+    End Sub
+
 End Class
 
 ' The fixture builder's screens, in the session that New Fixture Asset opens.
