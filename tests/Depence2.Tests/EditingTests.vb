@@ -232,4 +232,29 @@ Public Class EditingTests
         Assert.Empty(BehindTheCheck.Dialogs)
     End Sub
 
+    <Fact>
+    Public Sub TheArrangeToolTurnsTheObjectsOnTheSplineByTheTypedAngle()
+        Dim spline = DirectCast(Core.GUIAction3D.AddSceneObject(GetType(TCircleSpline), True, True), TSpline3D)
+        spline.Points.AddRange({New SlimDX.Vector3(0, 0, 0), New SlimDX.Vector3(0, 0, 1000)})
+        Dim cubes = {AddCube("Left"), AddCube("Right")}
+        Dim window = Screen(Of frmScreen_ToolSettings)()
+        window.Show()
+        Try
+            SelectOnly(cubes)
+            Core.GUIAction3D.ArrangeSelectedObjects()
+            Dim tool = AllControls(window).OfType(Of ArrangeTool)().Single()
+            ' The user drags the spline onto its box, turns on live arranging and types 45 as the Y angle.
+            BehindTheCheck.Invoke(tool.edSpline, "OnDragOver", New DragEventArgs(New DataObject(GetType(TNullObject()).FullName, New TNullObject() {spline}), 0, 0, 0, DragDropEffects.Copy, DragDropEffects.None))
+            tool.cbRealtimeSpline.Checked = True
+            BehindTheCheck.Invoke(tool.edSplineRotOffY, "OnDoubleClick", EventArgs.Empty)
+            Dim box = tool.edSplineRotOffY.Controls.OfType(Of TextBox)().Single()
+            box.Text = "45"
+            BehindTheCheck.Invoke(box, "OnKeyDown", New KeyEventArgs(Keys.Enter))
+            Assert.Equal(1000.0F, cubes(1).Position.Z)
+            Assert.Equal(45.0F, cubes(1).Rotation_Y, 2)
+        Finally
+            window.Hide()
+        End Try
+    End Sub
+
 End Class

@@ -510,8 +510,9 @@ Namespace V3D.Objects
             Return pts(pts.Count - 1)
         End Function
 
-        ''' <summary>The rotation of the spline's direction at t, turned by offsetDegrees.</summary>
-        Public Function GetRotationOnSpline(ByVal t As Single, ByVal orientation As TOrientation, ByVal offsetDegrees As Vector3) As Rotation
+        ''' <summary>The rotation of the spline's direction at t, turned by the offset (in radians, as the arrange tool gives it).</summary>
+        Public Function GetRotationOnSpline(ByVal t As Single, ByVal orientation As TOrientation, ByVal offsetRadians As Vector3) As Rotation
+            Dim offsetDegrees = offsetRadians * CSng(180 / Math.PI)
             Dim a = GetPositionOnSpline(Math.Max(0, t - 0.001F))
             Dim b = GetPositionOnSpline(Math.Min(1, t + 0.001F))
             Dim dir = b - a

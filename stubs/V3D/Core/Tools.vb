@@ -55,7 +55,7 @@ Namespace V3D
                     If ElementLimitTo > ElementLimitFrom AndAlso (i < ElementLimitFrom OrElse i > ElementLimitTo) Then Continue For
                     Dim f As Single = If(Count = 1, 0.5F, CSng(i / (Count - 1)))
                     Dim t As Single = (SplineFrom + (SplineTo - SplineFrom) * f + SplineShift) / 100.0F
-                    Dim rot = If(RailRotationActive <> 0, spline.GetRotationOnSpline(t, SplineRotAlign, offset), New Global.V3D.Defines.Rotation(offset))
+                    Dim rot = If(RailRotationActive <> 0, spline.GetRotationOnSpline(t, SplineRotAlign, offset * CSng(Math.PI / 180)), New Global.V3D.Defines.Rotation(offset))
                     Placements.Add(Tuple.Create(ObjectsToPlace(i Mod ObjectsToPlace.Count), spline.GetPositionOnSpline(t), rot))
                 Next
             Next
