@@ -38,6 +38,8 @@ Public Class TerrainSurfaceTool
                 btnToolType.SelectedIndex = 2
             Case TerrainToolMode.Smooth
                 btnToolType.SelectedIndex = 3
+            Case TerrainToolMode.Flatten
+                btnToolType.SelectedIndex = 4
             Case TerrainToolMode.TerrainToolmode_none
                 'Nothing
         End Select

@@ -257,4 +257,21 @@ Public Class EditingTests
         End Try
     End Sub
 
+    <Fact>
+    Public Sub TheTerrainSurfaceToolShowsFlattenAgainWhenOpenedAgain()
+        Dim window = Screen(Of frmScreen_ToolSettings)()
+        window.Show()
+        Try
+            ' Opened as the Terrains module would open it; the user picks the fifth button, Flatten.
+            TEvent.Raise_ShowToolSetting(Me, New TerrainSurfaceTool(Core.Session.V3DEngine.Toolset.TerrainTool))
+            Dim buttons = AllControls(window).OfType(Of TerrainSurfaceTool)().Single().btnToolType
+            Click(buttons, New Point(buttons.Width * 9 \ 10, buttons.Height \ 2))
+            TEvent.Raise_ShowToolSetting(Me, New TerrainSurfaceTool(Core.Session.V3DEngine.Toolset.TerrainTool))
+            Assert.Equal(4, AllControls(window).OfType(Of TerrainSurfaceTool)().Single().btnToolType.SelectedIndex)
+            Assert.Equal(TerrainToolMode.Flatten, Core.Session.V3DEngine.Toolset.TerrainTool.Mode)
+        Finally
+            window.Hide()
+        End Try
+    End Sub
+
 End Class
