@@ -8,6 +8,7 @@ Public Class TerrainMeshPainterTool
         Me.meshPainter = terrainMeshPainter
         Me.edToolSize.Value = terrainMeshPainter.ToolSize
         Me.edMinDistance.Value = terrainMeshPainter.MinDistance
+        Me.edNumber.Value = terrainMeshPainter.Number
         ' The painter stores variation as a fraction and the field shows a percent: 0.1 shows as
         ' 10.
         Me.edSizeVariance.Value = terrainMeshPainter.SizeVariation * 100

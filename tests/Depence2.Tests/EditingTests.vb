@@ -274,4 +274,24 @@ Public Class EditingTests
         End Try
     End Sub
 
+    <Fact>
+    Public Sub TheTerrainMeshPainterShowsTheTypedNumberWhenOpenedAgain()
+        Dim window = Screen(Of frmScreen_ToolSettings)()
+        window.Show()
+        Try
+            ' Opened as the Terrains module would open it; the user types 7 as the number of meshes.
+            TEvent.Raise_ShowToolSetting(Me, New TerrainMeshPainterTool(Core.Session.V3DEngine.Toolset.TerrainMeshPainter))
+            Dim number = AllControls(window).OfType(Of TerrainMeshPainterTool)().Single().edNumber
+            BehindTheCheck.Invoke(number, "OnDoubleClick", EventArgs.Empty)
+            Dim box = number.Controls.OfType(Of TextBox)().Single()
+            box.Text = "7"
+            BehindTheCheck.Invoke(box, "OnKeyDown", New KeyEventArgs(Keys.Enter))
+            TEvent.Raise_ShowToolSetting(Me, New TerrainMeshPainterTool(Core.Session.V3DEngine.Toolset.TerrainMeshPainter))
+            Assert.Equal(7.0, AllControls(window).OfType(Of TerrainMeshPainterTool)().Single().edNumber.Value)
+            Assert.Equal(7, Core.Session.V3DEngine.Toolset.TerrainMeshPainter.Number)
+        Finally
+            window.Hide()
+        End Try
+    End Sub
+
 End Class
