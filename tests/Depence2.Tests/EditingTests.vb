@@ -232,4 +232,28 @@ Public Class EditingTests
         Assert.Empty(BehindTheCheck.Dialogs)
     End Sub
 
+    <Fact>
+    Public Sub TheChannelPatchDialogsSettingsAreKeptWhenTheProjectIsSavedAndOpened()
+        SelectOnly(DimmedFixture(1))
+        BehindTheCheck.Answer = Function(f)
+                                    If Not TypeOf f Is frmChannelPatch Then Return False
+                                    BehindTheCheck.Find(Of ListBox)(f, "ListBox1").SelectedIndex = 0
+                                    BehindTheCheck.Find(Of CheckBox)(f, "chkIsSnap").Checked = True
+                                    BehindTheCheck.Find(Of ComboBox)(f, "cmbPriority").SelectedItem = "HTP"
+                                    BehindTheCheck.Find(Of NumericUpDown)(f, "nudDelay").Value = 2
+                                    BehindTheCheck.Find(Of Button)(f, "btnClose").PerformClick()
+                                    Return True
+                                End Function
+        Core.GUIActionControl.ShowChannelSettings(main)
+        Assert.True(Core.GUIActionControl.SaveProject())
+        Dim file As String = IO.Path.Combine(Globals.Folders.Path_CurrentProjectFinal.FullName, Core.CurrentProjectFileTitle)
+        BehindTheCheck.Answer = Function(f) PickFile(f, file, "Open")
+        Core.GUIActionControl.OpenProjectFromDialog()
+        Dim channel = Core.Session.Project.AllFixtures.Single().PatchedMode.DataSources(0).Function
+        Assert.True(channel.Snap)
+        Assert.Equal(TFixtureFunction.ChannelPrioritys.HTP, channel.Priority)
+        Assert.Equal(2.0F, channel.ChannelDelay)
+        Assert.Empty(BehindTheCheck.Dialogs)
+    End Sub
+
 End Class

@@ -681,6 +681,11 @@ Namespace V3D
                         sn.SetAttribute("Slot2", src.Slot2.ToString(Inv))
                         sn.SetAttribute("SlotType", src.SlotType.ToString())
                         sn.SetAttribute("SubFixtureID", src.SubFixtureID.ToString(Inv))
+                        ' The channel's patch settings (home, blackout and highlight values, flags, priority).
+                        Dim fu = src.Function
+                        sn.SetAttribute("Function", Vec(fu.DMXHomeValue, fu.DMXBlackOutValue, fu.DMXHighLightValue, fu.ChannelOffset, fu.ChannelDelay, fu.ArrangerValue))
+                        sn.SetAttribute("FunctionFlags", String.Join(";", New Object() {fu.BlackOutEnabled, fu.HighLightEnabled, fu.HideInProgrammer, fu.Snap, fu.UserChangedBlackOutValue, fu.UserChangedHightLightValue}))
+                        sn.SetAttribute("Priority", fu.Priority.ToString())
                         For Each ft In src.Features
                             Dim fn = DirectCast(sn.AppendChild(doc.CreateElement("Feature")), XmlElement)
                             fn.SetAttribute("Type", ft.GetType().AssemblyQualifiedName)
@@ -751,6 +756,16 @@ Namespace V3D
                             .Slot1 = Integer.Parse(sn.GetAttribute("Slot1"), Inv), .Slot2 = Integer.Parse(sn.GetAttribute("Slot2"), Inv),
                             .SlotType = [Enum].Parse(GetType(TSource_DMX.SlotTypes), sn.GetAttribute("SlotType")),
                             .SubFixtureID = Integer.Parse(sn.GetAttribute("SubFixtureID"), Inv), .MyFixture = f}
+                        If sn.HasAttribute("Function") Then
+                            Dim fu = src.Function
+                            Dim v = Nums(sn.GetAttribute("Function"))
+                            Dim b = sn.GetAttribute("FunctionFlags").Split(";"c).Select(AddressOf Boolean.Parse).ToArray()
+                            fu.DMXHomeValue = CInt(v(0)) : fu.DMXBlackOutValue = CInt(v(1)) : fu.DMXHighLightValue = CInt(v(2))
+                            fu.ChannelOffset = v(3) : fu.ChannelDelay = v(4) : fu.ArrangerValue = v(5)
+                            fu.BlackOutEnabled = b(0) : fu.HighLightEnabled = b(1) : fu.HideInProgrammer = b(2)
+                            fu.Snap = b(3) : fu.UserChangedBlackOutValue = b(4) : fu.UserChangedHightLightValue = b(5)
+                            fu.Priority = [Enum].Parse(GetType(TFixtureFunction.ChannelPrioritys), sn.GetAttribute("Priority"))
+                        End If
                         For Each fn As XmlElement In sn.SelectNodes("Feature")
                             Dim feature = DirectCast(Activator.CreateInstance(Type.GetType(fn.GetAttribute("Type"))), TBaseFeature)
                             Dim range = Nums(fn.GetAttribute("Range"))
