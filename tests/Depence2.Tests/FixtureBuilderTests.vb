@@ -148,4 +148,39 @@ Public Class FixtureBuilderTests
         Assert.Equal(0, settings.FeatureSettings.ListBox1.Items.Count)
     End Sub
 
+    <Fact>
+    Public Sub TheConditionsOfAFeatureAreSavedWithTheFixtureAndOpenedAgain()
+        Dim fixture As TFixture = Core.Session.CurrentFixture
+        Dim mode As New TFeatureMode(fixture) With {.Name = "Standard"}
+        Dim source As New TSource_DMX With {.Name = "Red", .Slot1 = 1, .MyFixture = fixture}
+        source.Features.Add(New Features.TFeature_Red(source))
+        mode.DataSources.Add(source)
+        fixture.Modes.Add(mode)
+        TEvent.Raise_AssetBuilderFixtureChanged(main)
+        Dim settings = Screen(Of screen_DMXSettings)()
+        settings.Show()
+        Dim handle = settings.tvSources.Handle
+        settings.tvSources.SelectedNode = settings.tvSources.Nodes(0).Nodes(0).Nodes(0)
+        ' The user opens the feature's conditions, adds one with a range from 10 to 20 and closes them.
+        settings.FeatureSettings.ToolStripButton2.PerformClick()
+        Dim conditions = BehindTheCheck.OpenForms().OfType(Of dlgConditions)().Single()
+        conditions.btnAddCondition.PerformClick()
+        conditions.btnAddRange.PerformClick()
+        conditions.nudMaximum.Value = 20
+        conditions.nudMinimum.Value = 10
+        conditions.btnClose.PerformClick()
+        settings.Hide()
+
+        Dim target As String = Path.Combine(Path.GetDirectoryName(BehindTheCheck.NewProjectFile().FullName), "Spot.dfix")
+        BehindTheCheck.Answer = Function(f) PickFile(f, target, "Save")
+        Click(main.FileAssetToolStripMenuItem, main.SaveAsAssetToolStripMenuItem)
+        Click(main.FileAssetToolStripMenuItem, main.CloseAssetToolStripMenuItem)
+        BehindTheCheck.Answer = Function(f) PickFile(f, target, "Open")
+        Click(main.FileAssetToolStripMenuItem, main.OpenAssetToolStripMenuItem)
+        Dim feature = Core.Session.CurrentFixture.Modes.Single().DataSources.Single().Features.Single()
+        Dim range = Assert.Single(Assert.Single(feature.Conditions).Ranges)
+        Assert.Equal(10.0F, range.Minimum)
+        Assert.Equal(20.0F, range.Maximum)
+    End Sub
+
 End Class

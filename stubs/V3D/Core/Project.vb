@@ -697,6 +697,10 @@ Namespace V3D
                             fn.SetAttribute("Description", ft.Description)
                             fn.SetAttribute("IdentifyKey", ft.IdentifyKey)
                             fn.SetAttribute("FeatureGroup", ft.FeatureGroup.ToString())
+                            ' Each condition of the feature, its ranges as from;to pairs.
+                            For Each cd In ft.Conditions
+                                DirectCast(fn.AppendChild(doc.CreateElement("Condition")), XmlElement).SetAttribute("Ranges", Vec(cd.Ranges.SelectMany(Function(r) {r.Minimum, r.Maximum}).ToArray()))
+                            Next
                         Next
                     Next
                 Next
@@ -782,6 +786,14 @@ Namespace V3D
                             feature.Description = fn.GetAttribute("Description")
                             feature.IdentifyKey = fn.GetAttribute("IdentifyKey")
                             feature.FeatureGroup = [Enum].Parse(GetType(Globals.FEATURE_CATEGORYS), fn.GetAttribute("FeatureGroup"))
+                            For Each cdn As XmlElement In fn.SelectNodes("Condition")
+                                Dim cd As New TCondition
+                                Dim pairs = Nums(cdn.GetAttribute("Ranges"))
+                                For i = 0 To pairs.Length - 2 Step 2
+                                    cd.Ranges.Add(New TConditionRange With {.Minimum = pairs(i), .Maximum = pairs(i + 1)})
+                                Next
+                                feature.Conditions.Add(cd)
+                            Next
                             src.Features.Add(feature)
                         Next
                         m.DataSources.Add(src)
