@@ -185,4 +185,30 @@ Public Class EngineSettingsTests
         Assert.Empty(BehindTheCheck.Dialogs)
     End Sub
 
+    <Fact>
+    Public Sub TheGeometricCorrectionKeepsTheWaterScreenMaskAndShowsItAgain()
+        Dim window = Screen(Of frmScreen_ObjectSettings)()
+        window.Show()
+        Dim projector = DirectCast(Core.GUIAction3D.AddSceneObject(GetType(TVideoProjector), True, True), TVideoProjector)
+        Dim shown As Double = -1
+        BehindTheCheck.Answer = Function(f)
+                                    If Not TypeOf f Is dlgGeometricCorrection Then Return False
+                                    Dim mask = DirectCast(f, dlgGeometricCorrection).lbWaterScreen
+                                    ' The first time the user sets the mask to 30 %, the second time it is read.
+                                    If shown = -1 Then BehindTheCheck.Invoke(mask, "UserSetValue", 30.0R)
+                                    shown = mask.Value
+                                    f.DialogResult = DialogResult.OK
+                                    Return True
+                                End Function
+        Try
+            Dim grid = window.Controls.Find("SnPropertyGrid1", True).Cast(Of SNPropertyGrid)().Single()
+            OpenRow(grid, "GeoCorrection")
+            OpenRow(grid, "GeoCorrection")
+        Finally
+            window.Hide()
+        End Try
+        Assert.Equal(30.0F, projector.GeoCorrection.WaterScreenMask)
+        Assert.Equal(30.0R, shown)
+    End Sub
+
 End Class

@@ -471,7 +471,7 @@ Namespace V3D.Objects
         Public Property SoftEdge_Bottom As Single
         Public Property InvertH As Boolean
         Public Property InvertV As Boolean
-        Public Property WaterScreenMask As Boolean
+        Public Property WaterScreenMask As Single
         Public Property WaterScreenMaskSmooth As Single
 
         ''' <summary>Set by Generate: the settings were applied.</summary>
