@@ -681,6 +681,11 @@ Namespace V3D
                         sn.SetAttribute("Slot2", src.Slot2.ToString(Inv))
                         sn.SetAttribute("SlotType", src.SlotType.ToString())
                         sn.SetAttribute("SubFixtureID", src.SubFixtureID.ToString(Inv))
+                        ' The channel's patch settings (home, blackout and highlight values, flags, priority).
+                        Dim fu = src.Function
+                        sn.SetAttribute("Function", Vec(fu.DMXHomeValue, fu.DMXBlackOutValue, fu.DMXHighLightValue, fu.ChannelOffset, fu.ChannelDelay, fu.ArrangerValue))
+                        sn.SetAttribute("FunctionFlags", String.Join(";", New Object() {fu.BlackOutEnabled, fu.HighLightEnabled, fu.HideInProgrammer, fu.Snap, fu.UserChangedBlackOutValue, fu.UserChangedHightLightValue}))
+                        sn.SetAttribute("Priority", fu.Priority.ToString())
                         For Each ft In src.Features
                             Dim fn = DirectCast(sn.AppendChild(doc.CreateElement("Feature")), XmlElement)
                             fn.SetAttribute("Type", ft.GetType().AssemblyQualifiedName)
@@ -692,6 +697,10 @@ Namespace V3D
                             fn.SetAttribute("Description", ft.Description)
                             fn.SetAttribute("IdentifyKey", ft.IdentifyKey)
                             fn.SetAttribute("FeatureGroup", ft.FeatureGroup.ToString())
+                            ' Each condition of the feature, its ranges as from;to pairs.
+                            For Each cd In ft.Conditions
+                                DirectCast(fn.AppendChild(doc.CreateElement("Condition")), XmlElement).SetAttribute("Ranges", Vec(cd.Ranges.SelectMany(Function(r) {r.Minimum, r.Maximum}).ToArray()))
+                            Next
                         Next
                     Next
                 Next
@@ -751,6 +760,16 @@ Namespace V3D
                             .Slot1 = Integer.Parse(sn.GetAttribute("Slot1"), Inv), .Slot2 = Integer.Parse(sn.GetAttribute("Slot2"), Inv),
                             .SlotType = [Enum].Parse(GetType(TSource_DMX.SlotTypes), sn.GetAttribute("SlotType")),
                             .SubFixtureID = Integer.Parse(sn.GetAttribute("SubFixtureID"), Inv), .MyFixture = f}
+                        If sn.HasAttribute("Function") Then
+                            Dim fu = src.Function
+                            Dim v = Nums(sn.GetAttribute("Function"))
+                            Dim b = sn.GetAttribute("FunctionFlags").Split(";"c).Select(AddressOf Boolean.Parse).ToArray()
+                            fu.DMXHomeValue = CInt(v(0)) : fu.DMXBlackOutValue = CInt(v(1)) : fu.DMXHighLightValue = CInt(v(2))
+                            fu.ChannelOffset = v(3) : fu.ChannelDelay = v(4) : fu.ArrangerValue = v(5)
+                            fu.BlackOutEnabled = b(0) : fu.HighLightEnabled = b(1) : fu.HideInProgrammer = b(2)
+                            fu.Snap = b(3) : fu.UserChangedBlackOutValue = b(4) : fu.UserChangedHightLightValue = b(5)
+                            fu.Priority = [Enum].Parse(GetType(TFixtureFunction.ChannelPrioritys), sn.GetAttribute("Priority"))
+                        End If
                         For Each fn As XmlElement In sn.SelectNodes("Feature")
                             Dim feature = DirectCast(Activator.CreateInstance(Type.GetType(fn.GetAttribute("Type"))), TBaseFeature)
                             Dim range = Nums(fn.GetAttribute("Range"))
@@ -767,6 +786,14 @@ Namespace V3D
                             feature.Description = fn.GetAttribute("Description")
                             feature.IdentifyKey = fn.GetAttribute("IdentifyKey")
                             feature.FeatureGroup = [Enum].Parse(GetType(Globals.FEATURE_CATEGORYS), fn.GetAttribute("FeatureGroup"))
+                            For Each cdn As XmlElement In fn.SelectNodes("Condition")
+                                Dim cd As New TCondition
+                                Dim pairs = Nums(cdn.GetAttribute("Ranges"))
+                                For i = 0 To pairs.Length - 2 Step 2
+                                    cd.Ranges.Add(New TConditionRange With {.Minimum = pairs(i), .Maximum = pairs(i + 1)})
+                                Next
+                                feature.Conditions.Add(cd)
+                            Next
                             src.Features.Add(feature)
                         Next
                         m.DataSources.Add(src)
