@@ -234,4 +234,23 @@ Public Class ShowControlTests
         Assert.Equal("Sunset", saved.Name)
     End Sub
 
+    <Fact>
+    Public Sub TheWaveToolsPhaseStepReachesTheChannel()
+        Dim programmer = Screen(Of frmScreen_Programmer)()
+        programmer.Show()
+        Try
+            Dim spot = Fixture(101, 1)
+            SelectOnly(spot)
+            PickFirstColumn(programmer)
+            Dim wave = programmer.CtrFXContainer1.Controls.OfType(Of ctrFXWaveTool_R2)().Single()
+            wave.btnClearSettings.PerformClick()
+            ' The phase one degree down from the new wave's full turn.
+            BehindTheCheck.Invoke(wave.ilPhase, "OnKeyDown", New KeyEventArgs(Keys.Down))
+            Dim value = Core.Session.Project.ProgrammerTools.GetProgrammerChase().GetProgrammerValue(spot.PatchedMode.DataSources(0)).ChannelValue
+            Assert.Equal(359 / 360, value.Phase, 4)
+        Finally
+            programmer.Hide()
+        End Try
+    End Sub
+
 End Class

@@ -147,10 +147,12 @@ Namespace V3D
                     End If
                 Case TChaseChannel.FADE_VALUE_TYPES.OFFSET
                     cv.Offset = Value
-                Case TChaseChannel.FADE_VALUE_TYPES.Phase, TChaseChannel.FADE_VALUE_TYPES.PHASE_WITH_OFFSET,
-                     TChaseChannel.FADE_VALUE_TYPES.PHASE_PANORAMA, TChaseChannel.FADE_VALUE_TYPES.PhasePanorama,
-                     TChaseChannel.FADE_VALUE_TYPES.Winkel
+                Case TChaseChannel.FADE_VALUE_TYPES.Phase, TChaseChannel.FADE_VALUE_TYPES.Winkel
                     cv.Phase = Value
+                    cv.RealPhase = Value
+                Case TChaseChannel.FADE_VALUE_TYPES.PHASE_PANORAMA, TChaseChannel.FADE_VALUE_TYPES.PhasePanorama,
+                     TChaseChannel.FADE_VALUE_TYPES.PHASE_WITH_OFFSET
+                    ' The phase scaled by the sub fixture's panorama: the phase the effect runs with.
                     cv.RealPhase = Value
                 Case TChaseChannel.FADE_VALUE_TYPES.SPEED, TChaseChannel.FADE_VALUE_TYPES.MoveSpeed
                     cv.Speed = Value
