@@ -481,7 +481,7 @@ Insert_This:
             list_fade.Add(New TFadeCommand(source, TChaseChannel.FADE_VALUE_TYPES.SPEED_TYPE, ilSpeedRate.Value, 0, 0, True))
         End If
         If fade_TYPE = TChaseChannel.FADE_VALUE_TYPES.OFFSET Then
-            list_fade.Add(New TFadeCommand(source, TChaseChannel.FADE_VALUE_TYPES.OFFSET, WaveView.Offset, 0, 0, True))
+            list_fade.Add(New TFadeCommand(source, TChaseChannel.FADE_VALUE_TYPES.OFFSET, pfOffset.Value, 0, 0, True))
         End If
         If fade_TYPE = TChaseChannel.FADE_VALUE_TYPES.PHASE Then
             list_fade.Add(New TFadeCommand(source, TChaseChannel.FADE_VALUE_TYPES.PHASE, pfPhase.Value, 0, 0, True))

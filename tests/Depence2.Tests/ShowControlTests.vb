@@ -235,7 +235,7 @@ Public Class ShowControlTests
     End Sub
 
     <Fact>
-    Public Sub TheWaveToolsPhaseStepReachesTheChannel()
+    Public Sub TheWaveToolsPhaseAndOffsetStepsReachTheChannel()
         Dim programmer = Screen(Of frmScreen_Programmer)()
         programmer.Show()
         Try
@@ -244,10 +244,12 @@ Public Class ShowControlTests
             PickFirstColumn(programmer)
             Dim wave = programmer.CtrFXContainer1.Controls.OfType(Of ctrFXWaveTool_R2)().Single()
             wave.btnClearSettings.PerformClick()
-            ' The phase one degree down from the new wave's full turn.
+            ' The phase one degree down from the new wave's full turn, the offset one degree up.
             BehindTheCheck.Invoke(wave.ilPhase, "OnKeyDown", New KeyEventArgs(Keys.Down))
+            BehindTheCheck.Invoke(wave.ilOffset, "OnKeyDown", New KeyEventArgs(Keys.Up))
             Dim value = Core.Session.Project.ProgrammerTools.GetProgrammerChase().GetProgrammerValue(spot.PatchedMode.DataSources(0)).ChannelValue
             Assert.Equal(359 / 360, value.Phase, 4)
+            Assert.Equal(1 / 360, value.Offset, 4)
         Finally
             programmer.Hide()
         End Try
