@@ -255,4 +255,16 @@ Public Class ShowControlTests
         End Try
     End Sub
 
+    <Fact>
+    Public Sub AfterTheGradientToolsNewButtonItsCountSetsTheEffect()
+        Dim sources = Fixture(101, 1).PatchedMode.DataSources.Take(1).ToList()
+        Dim page = Screen(Of frmScreen_Programmer)().CtrFXContainer1
+        page.ShowFX_Color(sources)
+        Dim tool = page.Controls.OfType(Of ctrFXGradientTool)().Single()
+        tool.btnClearSettings.PerformClick()
+        Assert.True(tool.nudCountEffect.Enabled)
+        BehindTheCheck.Invoke(tool.nudCountEffect, "OnKeyDown", New KeyEventArgs(Keys.Up))
+        Assert.Equal(2, Core.Session.Project.ProgrammerTools.GetProgrammerChase().GetEffect(sources(0)).EffectCount)
+    End Sub
+
 End Class

@@ -228,6 +228,8 @@ Namespace V3D
         End Sub
         Public Shared Sub Raise_UpdateProgrammerValues(ByVal sender As Object)
             RaiseEvent UpdateProgrammerValues(sender)
+            ' The programmer's pages (grid and effect tools) listen for the new values under this name.
+            RaiseEvent UpdateProgrammerPages(sender, EventArgs.Empty)
         End Sub
         Public Shared Sub Raise_ProgrammerValueChanged(ByVal sender As Object, ByVal e As EventArgs)
             RaiseEvent ProgrammerValueChanged(sender, e)
