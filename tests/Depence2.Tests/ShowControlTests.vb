@@ -267,4 +267,25 @@ Public Class ShowControlTests
         Assert.Equal(2, Core.Session.Project.ProgrammerTools.GetProgrammerChase().GetEffect(sources(0)).EffectCount)
     End Sub
 
+    <Fact>
+    Public Sub PickingTheFadersSecondFeatureSetsTheChannelToItsMiddle()
+        Dim programmer = Screen(Of frmScreen_Programmer)()
+        programmer.Show()
+        Try
+            ' The dimmer's channel holds a strobe in its upper half.
+            Dim channel = Fixture(101, 1).PatchedMode.DataSources(0)
+            channel.Features(0).Maximum_Value = 0.5
+            channel.Features.Add(New Features.TFeature_Amber(channel) With {.IdentifyKey = "Strobe", .Text = "Strobe", .Minimum_Value = 0.5})
+            SelectOnly(channel.MyFixture)
+            PickFirstColumn(programmer)
+            Dim buttons = programmer.FaderControl.BGV1
+            buttons.Size = New Size(100, 200)
+            Click(buttons, New Point(5, buttons.ButtonHeight + 5))
+            Assert.Equal(191, CInt(DMX_Buffer.GetDMXOutput_ByChannel_Buffer4(0)))
+        Finally
+            programmer.tsbRelease.PerformClick()
+            programmer.Hide()
+        End Try
+    End Sub
+
 End Class

@@ -172,9 +172,11 @@ Namespace V3D
             End Get
         End Property
 
+        ''' <summary>True when the feature may be used now: it has no conditions, or they hold. The stand-in
+        ''' keeps no channel values for a condition to test, so its conditions hold.</summary>
         Public ReadOnly Property CheckConditions As Boolean
             Get
-                Return _conditions.Count > 0
+                Return True
             End Get
         End Property
 
