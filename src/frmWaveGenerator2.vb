@@ -99,9 +99,9 @@ Public Class frmWaveGenerator2
         End If
 
 
-        ' 0.007843137255 is 2/255 and maps the output value 0..255 onto -1..1. For example, 0
-        ' gives -1, 255 gives 1 and 128 gives about 0.004.
-        Dim v As Single = (0.007843137255F * sender.Value) - 1.0F
+        ' 0.003921568627 is 1/255 and maps the output value 0..255 onto 0..1, as the box shows a
+        ' point. For example, 0 gives 0, 255 gives 1 and 128 gives about 0.502.
+        Dim v As Single = 0.003921568627F * sender.Value
         Dim yW As Single = WaveEditor.MinMax(v, -1, 1)
         p.Y = yW
 

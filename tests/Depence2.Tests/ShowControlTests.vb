@@ -288,4 +288,33 @@ Public Class ShowControlTests
         End Try
     End Sub
 
+    <Fact>
+    Public Sub TheWaveEditorsOutputBoxSetsThePickedPointAsItShowsIt()
+        Dim programmer = Screen(Of frmScreen_Programmer)()
+        programmer.Show()
+        Try
+            SelectOnly(Fixture(101, 1))
+            PickFirstColumn(programmer)
+            Dim wave = programmer.CtrFXContainer1.Controls.OfType(Of ctrFXWaveTool_R2)().Single()
+            wave.btnClearSettings.PerformClick()
+            Dim top = CType(wave.WaveView.Effect, TFXWave).KeyPointList(1)
+            Dim shown As Decimal = 0
+            BehindTheCheck.Answer = Function(f)
+                                        Dim editor = TryCast(f, frmWaveGenerator2)
+                                        If editor Is Nothing Then Return False
+                                        ' The sine's top picked where it is drawn, then its output typed as 128.
+                                        Click(editor.WaveEditor, New Point(CInt(Int((editor.WaveEditor.Width - 1) * top.x)), 0))
+                                        shown = editor.NumericUpDown2.Value
+                                        editor.NumericUpDown2.Value = 128
+                                        editor.btnClose.PerformClick()
+                                        Return True
+                                    End Function
+            wave.btnFXEdit.PerformClick()
+            Assert.Equal(255, shown)
+            Assert.Equal(0.5, top.y, 2)
+        Finally
+            programmer.Hide()
+        End Try
+    End Sub
+
 End Class
