@@ -234,4 +234,87 @@ Public Class ShowControlTests
         Assert.Equal("Sunset", saved.Name)
     End Sub
 
+    <Fact>
+    Public Sub TheWaveToolsPhaseAndOffsetStepsReachTheChannel()
+        Dim programmer = Screen(Of frmScreen_Programmer)()
+        programmer.Show()
+        Try
+            Dim spot = Fixture(101, 1)
+            SelectOnly(spot)
+            PickFirstColumn(programmer)
+            Dim wave = programmer.CtrFXContainer1.Controls.OfType(Of ctrFXWaveTool_R2)().Single()
+            wave.btnClearSettings.PerformClick()
+            ' The phase one degree down from the new wave's full turn, the offset one degree up.
+            BehindTheCheck.Invoke(wave.ilPhase, "OnKeyDown", New KeyEventArgs(Keys.Down))
+            BehindTheCheck.Invoke(wave.ilOffset, "OnKeyDown", New KeyEventArgs(Keys.Up))
+            Dim value = Core.Session.Project.ProgrammerTools.GetProgrammerChase().GetProgrammerValue(spot.PatchedMode.DataSources(0)).ChannelValue
+            Assert.Equal(359 / 360, value.Phase, 4)
+            Assert.Equal(1 / 360, value.Offset, 4)
+        Finally
+            programmer.Hide()
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub AfterTheGradientToolsNewButtonItsCountSetsTheEffect()
+        Dim sources = Fixture(101, 1).PatchedMode.DataSources.Take(1).ToList()
+        Dim page = Screen(Of frmScreen_Programmer)().CtrFXContainer1
+        page.ShowFX_Color(sources)
+        Dim tool = page.Controls.OfType(Of ctrFXGradientTool)().Single()
+        tool.btnClearSettings.PerformClick()
+        Assert.True(tool.nudCountEffect.Enabled)
+        BehindTheCheck.Invoke(tool.nudCountEffect, "OnKeyDown", New KeyEventArgs(Keys.Up))
+        Assert.Equal(2, Core.Session.Project.ProgrammerTools.GetProgrammerChase().GetEffect(sources(0)).EffectCount)
+    End Sub
+
+    <Fact>
+    Public Sub PickingTheFadersSecondFeatureSetsTheChannelToItsMiddle()
+        Dim programmer = Screen(Of frmScreen_Programmer)()
+        programmer.Show()
+        Try
+            ' The dimmer's channel holds a strobe in its upper half.
+            Dim channel = Fixture(101, 1).PatchedMode.DataSources(0)
+            channel.Features(0).Maximum_Value = 0.5
+            channel.Features.Add(New Features.TFeature_Amber(channel) With {.IdentifyKey = "Strobe", .Text = "Strobe", .Minimum_Value = 0.5})
+            SelectOnly(channel.MyFixture)
+            PickFirstColumn(programmer)
+            Dim buttons = programmer.FaderControl.BGV1
+            buttons.Size = New Size(100, 200)
+            Click(buttons, New Point(5, buttons.ButtonHeight + 5))
+            Assert.Equal(191, CInt(DMX_Buffer.GetDMXOutput_ByChannel_Buffer4(0)))
+        Finally
+            programmer.tsbRelease.PerformClick()
+            programmer.Hide()
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub TheWaveEditorsOutputBoxSetsThePickedPointAsItShowsIt()
+        Dim programmer = Screen(Of frmScreen_Programmer)()
+        programmer.Show()
+        Try
+            SelectOnly(Fixture(101, 1))
+            PickFirstColumn(programmer)
+            Dim wave = programmer.CtrFXContainer1.Controls.OfType(Of ctrFXWaveTool_R2)().Single()
+            wave.btnClearSettings.PerformClick()
+            Dim top = CType(wave.WaveView.Effect, TFXWave).KeyPointList(1)
+            Dim shown As Decimal = 0
+            BehindTheCheck.Answer = Function(f)
+                                        Dim editor = TryCast(f, frmWaveGenerator2)
+                                        If editor Is Nothing Then Return False
+                                        ' The sine's top picked where it is drawn, then its output typed as 128.
+                                        Click(editor.WaveEditor, New Point(CInt(Int((editor.WaveEditor.Width - 1) * top.x)), 0))
+                                        shown = editor.NumericUpDown2.Value
+                                        editor.NumericUpDown2.Value = 128
+                                        editor.btnClose.PerformClick()
+                                        Return True
+                                    End Function
+            wave.btnFXEdit.PerformClick()
+            Assert.Equal(255, shown)
+            Assert.Equal(0.5, top.y, 2)
+        Finally
+            programmer.Hide()
+        End Try
+    End Sub
+
 End Class
