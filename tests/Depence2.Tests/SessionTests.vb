@@ -22,6 +22,23 @@ Public Class SessionTests
     End Sub
 
     <Fact>
+    Public Sub ACamerasSettingsAreKeptWhenTheProjectIsSavedAndOpened()
+        Dim main As frmMain = BehindTheCheck.Start()
+        Dim file = BehindTheCheck.NewProjectFile()
+        Assert.True(Core.GUIActionControl.OpenRecentProject(file))
+        ' The menu's camera comes without interpolation; the user narrows its field of view in the object settings.
+        Click(main.ObjectsToolStripMenuItem, main.CameraToolStripMenuItem)
+        Core.Session.Project.AllObjects.OfType(Of TRTSCamera)().Single().FieldOfView = 30
+        Assert.True(Core.GUIActionControl.SaveProject())
+        file.Refresh()
+        Assert.True(Core.GUIActionControl.OpenRecentProject(file))
+        Dim camera = Core.Session.Project.AllObjects.OfType(Of TRTSCamera)().Single()
+        Assert.Equal(30.0F, camera.FieldOfView)
+        Assert.True(camera.NoCameraInterpolation)
+        Core.CloseSession()
+    End Sub
+
+    <Fact>
     Public Sub EachWorkspaceOpensWithItsScreens()
         Dim main As frmMain = BehindTheCheck.Start()
         Assert.True(Core.GUIActionControl.OpenRecentProject(BehindTheCheck.NewProjectFile()))

@@ -711,6 +711,7 @@ Namespace V3D
                     cn.SetAttribute("ConnectorType", c.ConnectorType.ToString())
                 Next
             End If
+            WriteSettings(n, o, True)
             Return n
         End Function
 
@@ -811,6 +812,58 @@ Namespace V3D
                 If n.HasAttribute("Weight") Then f.Weight = Single.Parse(n.GetAttribute("Weight"), Inv)
                 If n.HasAttribute("PatchedMode") Then f.PatchedModeIndex = Integer.Parse(n.GetAttribute("PatchedMode"), Inv)
             End If
+            ReadSettings(n, o)
+        End Sub
+
+        ' Held by the attributes above (position, scale, rotation, address, patched mode) or the
+        ' selection's state: no settings of their own.
+        Private ReadOnly NoSetting As String() = {"Position_X", "Position_Y", "Position_Z", "Scale_X", "Scale_Y", "Scale_Z",
+            "Rotation_X", "Rotation_Y", "Rotation_Z", "DMXAddress", "PatchedModeIndex", "Selected", "SelectionIndex"}
+
+        ''' <summary>The properties the property grid shows and edits.</summary>
+        Private Function Settings(ByVal o As Object) As List(Of ComponentModel.PropertyDescriptor)
+            Return ComponentModel.TypeDescriptor.GetProperties(o).Cast(Of ComponentModel.PropertyDescriptor)().Where(Function(p) p.IsBrowsable AndAlso Not p.IsReadOnly AndAlso Not NoSetting.Contains(p.Name)).ToList()
+        End Function
+
+        ''' <summary>Writes each setting of a simple kind (numbers, Boolean, text, enums, colours, vectors)
+        ''' that no attribute holds as a Setting child; the settings objects of the scene objects'
+        ''' namespace (e.g. a projector's geometric correction) one level deep the same way.</summary>
+        Private Sub WriteSettings(ByVal n As XmlElement, ByVal o As Object, ByVal nested As Boolean)
+            For Each p In Settings(o)
+                Dim v = p.GetValue(o), t = p.PropertyType
+                If v Is Nothing OrElse n.HasAttribute(p.Name) Then Continue For
+                Dim sn = n.OwnerDocument.CreateElement("Setting")
+                sn.SetAttribute("Name", p.Name)
+                If t.IsPrimitive OrElse t.IsEnum OrElse t Is GetType(String) OrElse t Is GetType(Color) Then
+                    sn.SetAttribute("Value", p.Converter.ConvertToInvariantString(v))
+                ElseIf t.Namespace = "SlimDX" AndAlso t.Name.StartsWith("Vector") Then
+                    sn.SetAttribute("Value", Vec(t.GetFields().Select(Function(x) CSng(x.GetValue(v))).ToArray()))
+                ElseIf nested AndAlso t.Namespace = GetType(TNullObject).Namespace AndAlso Not TypeOf v Is TDepenceObject Then
+                    WriteSettings(sn, v, False)
+                    If Not sn.HasChildNodes Then Continue For
+                Else
+                    Continue For
+                End If
+                n.AppendChild(sn)
+            Next
+        End Sub
+
+        ''' <summary>Sets back what WriteSettings wrote; a setting the file lacks keeps its default.</summary>
+        Private Sub ReadSettings(ByVal n As XmlElement, ByVal o As Object)
+            Dim props = Settings(o)
+            For Each sn As XmlElement In n.SelectNodes("Setting")
+                Dim name = sn.GetAttribute("Name")
+                Dim p = props.FirstOrDefault(Function(x) x.Name = name)
+                If p Is Nothing Then Continue For
+                Dim t = p.PropertyType
+                If Not sn.HasAttribute("Value") Then
+                    If p.GetValue(o) IsNot Nothing Then ReadSettings(sn, p.GetValue(o))
+                ElseIf t.Namespace = "SlimDX" Then
+                    p.SetValue(o, Activator.CreateInstance(t, Nums(sn.GetAttribute("Value")).Cast(Of Object)().ToArray()))
+                Else
+                    p.SetValue(o, p.Converter.ConvertFromInvariantString(sn.GetAttribute("Value")))
+                End If
+            Next
         End Sub
 
         Public Function Vec(ParamArray v As Single()) As String
