@@ -21,6 +21,8 @@ Public Class FixtureCopyTests
             mode.DataSources.Add(New TSource_DMX With {.Name = "Channel " & slot, .Slot1 = slot, .MyFixture = spot})
         Next
         mode.DataSources(0).Features.Add(New Features.TFeature_Amber(mode.DataSources(0)) With {.IdentifyKey = "Dimmer", .Text = "Dimmer"})
+        mode.DataSources(0).Features(0).Conditions.Add(New TCondition)
+        mode.DataSources(0).Features(0).Conditions(0).Ranges.Add(New TConditionRange With {.Maximum = 1})
         spot.Modes.Add(mode)
         spot.PatchedMode = mode
         Return spot
@@ -46,6 +48,9 @@ Public Class FixtureCopyTests
             Core.GUIAction3D.AddAssetToProject(LibrarySpot(), True)
             Dim copies = Core.Session.Project.AllFixtures.OrderBy(Function(f) f.DMXStartAddr).ToList()
             Assert.Equal({"1.1", "1.7", "1.13"}, copies.Select(Function(f) f.DMXStartAddressText))
+            ' A condition's range edited on one copy (as the conditions dialog does) stays the other copies' own.
+            copies(0).Modes(0).DataSources(0).Features(0).Conditions(0).Ranges(0).Maximum = 0.5F
+            Assert.Equal(1.0F, copies(1).Modes(0).DataSources(0).Features(0).Conditions(0).Ranges(0).Maximum)
 
             ' The output earlier sessions left is cleared, as the DMX console's reset does.
             DMX_Buffer.ResetBuffers(False)

@@ -402,9 +402,10 @@ Namespace V3D
             End Get
         End Property
 
+        ''' <summary>A copy with ranges of its own.</summary>
         Public Function Clone() As TCondition
             Dim c As New TCondition
-            c._ranges.AddRange(_ranges)
+            c._ranges.AddRange(_ranges.Select(Function(r) New TConditionRange With {.Minimum = r.Minimum, .Maximum = r.Maximum}))
             Return c
         End Function
     End Class
