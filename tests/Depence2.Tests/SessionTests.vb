@@ -39,6 +39,41 @@ Public Class SessionTests
     End Sub
 
     <Fact>
+    Public Sub TrackersAndVideoSourcesAreKeptWhenTheProjectIsSavedAndOpened()
+        BehindTheCheck.Start()
+        Dim file = BehindTheCheck.NewProjectFile()
+        Assert.True(Core.GUIActionControl.OpenRecentProject(file))
+        ' The tracker window's PSN tracker, renamed, and its SPNet camera, numbered by the user.
+        Using window As New dlgTracker()
+            BehindTheCheck.Press(Of dlgAddSPNetTracker)("btnOK")
+            BehindTheCheck.Invoke(window, "AddPSNTrackerToolStripMenuItem_Click", Nothing, EventArgs.Empty)
+            BehindTheCheck.Find(Of TextBox)(window, "edName").Text = "Dancer"
+            BehindTheCheck.TypeIn("Crane")
+            BehindTheCheck.Invoke(window, "ToolStripMenuItem2_Click", Nothing, EventArgs.Empty)
+            BehindTheCheck.Find(Of TextBox)(window, "spNetCameraIDText").Text = "42"
+        End Using
+        ' The video sources window's NDI source on the lowest quality.
+        Using window As New frmVideoSources()
+            BehindTheCheck.TypeIn("Stage feed")
+            BehindTheCheck.Invoke(window, "AddNDISourceToolStripMenuItem_Click", Nothing, EventArgs.Empty)
+            BehindTheCheck.Find(Of ComboBox)(window, "cbNDIQuality").SelectedIndex = 0
+        End Using
+        BehindTheCheck.Answer = Nothing
+        Assert.True(Core.GUIActionControl.SaveProject())
+        file.Refresh()
+        Assert.True(Core.GUIActionControl.OpenRecentProject(file))
+        Assert.Equal("Dancer", Assert.IsType(Of V3D.TPSNPositionTracker)(Core.Session.Project.Tracker.Single()).Name)
+        Dim camera = Assert.IsType(Of V3D.TSPNetPositionCamera)(Core.Session.Project.Camera.Single())
+        Assert.Equal({"Crane", "42"}, {camera.Name, CStr(camera.ID)})
+        Dim source = Assert.IsType(Of V3D.TNDISource)(Core.Session.Project.VideoSources.Single())
+        Assert.Equal("Stage feed", source.Name)
+        Assert.Equal(V3D.NDI.NDIlib_recv_bandwidth_e.NDIlib_recv_bandwidth_lowest, source.Bandwidth)
+        ' The opened project's video source asks for the spotlight module, which the tests' licence lacks.
+        Assert.StartsWith("Missing Modules:", Assert.Single(BehindTheCheck.Dialogs))
+        Core.CloseSession()
+    End Sub
+
+    <Fact>
     Public Sub EachWorkspaceOpensWithItsScreens()
         Dim main As frmMain = BehindTheCheck.Start()
         Assert.True(Core.GUIActionControl.OpenRecentProject(BehindTheCheck.NewProjectFile()))

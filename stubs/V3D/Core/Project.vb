@@ -534,7 +534,7 @@ Namespace V3D
         ' Saving and loading
         Private Shared ReadOnly Inv As CultureInfo = CultureInfo.InvariantCulture
 
-        ''' <summary>Writes layers, objects (with their transforms, parents and patch) and render settings.</summary>
+        ''' <summary>Writes layers, objects (with their transforms, parents and patch), render settings, video sources and trackers.</summary>
         Public Sub PatchAndWorldData_ToXML(ByVal node As XmlNode)
             Dim doc = node.OwnerDocument
             Dim e = DirectCast(node, XmlElement)
@@ -572,6 +572,9 @@ Namespace V3D
                 n.SetAttribute("Exposure", r.PostFX.Exposure.ToString(Inv))
                 rs.AppendChild(n)
             Next
+            WriteItems(node, "VideoSources", "VideoSource", VideoSources)
+            WriteItems(node, "Trackers", "Tracker", Tracker)
+            WriteItems(node, "TrackerCameras", "Camera", Camera)
         End Sub
 
         ''' <summary>Reads what PatchAndWorldData_ToXML wrote; object types that cannot be found are skipped.</summary>
@@ -622,6 +625,9 @@ Namespace V3D
                     RenderSettings.Add(r)
                 Next
             End If
+            ReadItems(node, "VideoSources/VideoSource", VideoSources)
+            ReadItems(node, "Trackers/Tracker", Tracker)
+            ReadItems(node, "TrackerCameras/Camera", Camera)
             UpdateSceneGraph()
             UpdateLayerHierachy()
         End Sub
@@ -813,6 +819,28 @@ Namespace V3D
                 If n.HasAttribute("PatchedMode") Then f.PatchedModeIndex = Integer.Parse(n.GetAttribute("PatchedMode"), Inv)
             End If
             ReadSettings(n, o)
+        End Sub
+
+        ''' <summary>The project's video sources, trackers or tracker cameras: each as an element with its type and its settings.</summary>
+        Public Sub WriteItems(ByVal node As XmlNode, ByVal listName As String, ByVal itemName As String, ByVal items As IEnumerable)
+            Dim l = node.AppendChild(node.OwnerDocument.CreateElement(listName))
+            For Each item In items
+                Dim n = node.OwnerDocument.CreateElement(itemName)
+                n.SetAttribute("Type", item.GetType().AssemblyQualifiedName)
+                WriteSettings(n, item, False)
+                l.AppendChild(n)
+            Next
+        End Sub
+
+        ''' <summary>Adds what WriteItems wrote to the list; types that cannot be found are skipped, a file without the elements adds none.</summary>
+        Public Sub ReadItems(Of T)(ByVal node As XmlNode, ByVal path As String, ByVal items As List(Of T))
+            For Each n As XmlElement In node.SelectNodes(path)
+                Dim ty = Type.GetType(n.GetAttribute("Type"), False)
+                If ty Is Nothing OrElse Not GetType(T).IsAssignableFrom(ty) Then Continue For
+                Dim item = Activator.CreateInstance(ty)
+                ReadSettings(n, item)
+                items.Add(DirectCast(item, T))
+            Next
         End Sub
 
         ' Held by the attributes above (position, scale, rotation, address, patched mode) or the
