@@ -64,13 +64,8 @@ Namespace V3D
         ''' in the command log) when the file is not such a package.</summary>
         Public Function ImportObjectFromFile(ByVal fileName As String, ByVal keepGuids As Boolean) As List(Of Global.V3D.Objects.TNullObject)
             Dim all As New List(Of Global.V3D.Objects.TNullObject)
-            Dim doc As XmlDocument
-            Try
-                doc = ReadEntry(fileName, "objects.xml")
-            Catch ex As InvalidDataException
-                Global.Rentelin.Shared.TCommand.Do(Global.Rentelin.Shared.TCommand.TCommandTypes.Error, ex.Message, fileName)
-                Return all
-            End Try
+            Dim doc = ReadEntryOrLog(fileName, "objects.xml")
+            If doc Is Nothing Then Return all
             For Each n As XmlElement In doc.SelectNodes("/Objects/Object")
                 Dim o = SceneXml.ReadObject(n)
                 If o IsNot Nothing Then all.Add(o)
@@ -117,13 +112,9 @@ Namespace V3D
         ''' <summary>The material of a package written by ExportMaterialToPackage; Nothing (and a line in
         ''' the command log) when the file is not such a package.</summary>
         Public Function ImportMaterialFromPackage(ByVal file As FileInfo) As IMaterial
-            Dim e As XmlElement
-            Try
-                e = ReadEntry(file.FullName, "material.xml").DocumentElement
-            Catch ex As InvalidDataException
-                Global.Rentelin.Shared.TCommand.Do(Global.Rentelin.Shared.TCommand.TCommandTypes.Error, ex.Message, file.FullName)
-                Return Nothing
-            End Try
+            Dim doc = ReadEntryOrLog(file.FullName, "material.xml")
+            If doc Is Nothing Then Return Nothing
+            Dim e = doc.DocumentElement
             Dim t = Type.GetType(e.GetAttribute("Type"), False)
             Dim m As IMaterial = If(t IsNot Nothing AndAlso GetType(IMaterial).IsAssignableFrom(t), DirectCast(Activator.CreateInstance(t), IMaterial), New TPBRMaterial())
             m.Name = e.GetAttribute("Name")
@@ -147,13 +138,9 @@ Namespace V3D
         ''' a blank one (and a line in the command log) when the file is not such a package.</summary>
         Public Shared Function ReadPackageInfoFromFile(ByVal fileName As String, ByVal withThumbnail As Boolean) As PackageInfo
             Dim info As New PackageInfo()
-            Dim e As XmlElement
-            Try
-                e = ReadEntry(fileName, "package.xml").DocumentElement
-            Catch ex As InvalidDataException
-                Global.Rentelin.Shared.TCommand.Do(Global.Rentelin.Shared.TCommand.TCommandTypes.Error, ex.Message, fileName)
-                Return info
-            End Try
+            Dim doc = ReadEntryOrLog(fileName, "package.xml")
+            If doc Is Nothing Then Return info
+            Dim e = doc.DocumentElement
             [Enum].TryParse(e.GetAttribute("PackageType"), info.PackageType)
             info.AssetName = e.GetAttribute("AssetName")
             info.AssetManufacturer = e.GetAttribute("AssetManufacturer")
@@ -204,6 +191,16 @@ Namespace V3D
                 End If
             End Using
         End Sub
+
+        ''' <summary>ReadEntry; Nothing, and a line in the command log, when the file is not such a package.</summary>
+        Private Shared Function ReadEntryOrLog(ByVal fileName As String, ByVal entryName As String) As XmlDocument
+            Try
+                Return ReadEntry(fileName, entryName)
+            Catch ex As InvalidDataException
+                Global.Rentelin.Shared.TCommand.Do(Global.Rentelin.Shared.TCommand.TCommandTypes.Error, ex.Message, fileName)
+                Return Nothing
+            End Try
+        End Function
 
         Private Shared Function OpenPackage(ByVal fileName As String) As IDisposable
             Try
