@@ -31,14 +31,33 @@ Public Class FixtureBuilderTests
         Core.CloseSession()
     End Sub
 
-    <Fact>
-    Public Sub AFeatureDroppedOnAChannelIsSavedAndOpenedAgainWithItsSettingsTheConnectorsAndWeight()
+    ''' <summary>Gives the builder's fixture a mode of one channel, Red, with the feature made for it if any, and
+    ''' shows it in the builder's screens.</summary>
+    Private Function RedChannel(Optional ByVal withFeature As Func(Of TSource_DMX, TBaseFeature) = Nothing) As TSource_DMX
         Dim fixture As TFixture = Core.Session.CurrentFixture
         Dim mode As New TFeatureMode(fixture) With {.Name = "Standard"}
-        mode.DataSources.Add(New TSource_DMX With {.Name = "Red", .Slot1 = 1, .MyFixture = fixture})
+        Dim source As New TSource_DMX With {.Name = "Red", .Slot1 = 1, .MyFixture = fixture}
+        If withFeature IsNot Nothing Then source.Features.Add(withFeature(source))
+        mode.DataSources.Add(source)
         fixture.Modes.Add(mode)
         TEvent.Raise_AssetBuilderFixtureChanged(main)
-        fixture.Weight = 12.5F
+        Return source
+    End Function
+
+    ''' <summary>Saves the fixture as Spot.dfix, closes it and opens the file again, through the File (Asset) menu.</summary>
+    Private Sub SaveCloseAndOpenAgain()
+        Dim target As String = Path.Combine(Path.GetDirectoryName(BehindTheCheck.NewProjectFile().FullName), "Spot.dfix")
+        BehindTheCheck.Answer = Function(f) PickFile(f, target, "Save")
+        Click(main.FileAssetToolStripMenuItem, main.SaveAsAssetToolStripMenuItem)
+        Click(main.FileAssetToolStripMenuItem, main.CloseAssetToolStripMenuItem)
+        BehindTheCheck.Answer = Function(f) PickFile(f, target, "Open")
+        Click(main.FileAssetToolStripMenuItem, main.OpenAssetToolStripMenuItem)
+    End Sub
+
+    <Fact>
+    Public Sub AFeatureDroppedOnAChannelIsSavedAndOpenedAgainWithItsSettingsTheConnectorsAndWeight()
+        RedChannel()
+        Core.Session.CurrentFixture.Weight = 12.5F
         Screen(Of screen_BuildConnectors)().btnInputElectrical.PerformClick()
         Screen(Of screen_BuildConnectors)().btnOutputLight.PerformClick()
 
@@ -63,12 +82,7 @@ Public Class FixtureBuilderTests
         Next
         settings.Hide()
 
-        Dim target As String = Path.Combine(Path.GetDirectoryName(BehindTheCheck.NewProjectFile().FullName), "Spot.dfix")
-        BehindTheCheck.Answer = Function(f) PickFile(f, target, "Save")
-        Click(main.FileAssetToolStripMenuItem, main.SaveAsAssetToolStripMenuItem)
-        Click(main.FileAssetToolStripMenuItem, main.CloseAssetToolStripMenuItem)
-        BehindTheCheck.Answer = Function(f) PickFile(f, target, "Open")
-        Click(main.FileAssetToolStripMenuItem, main.OpenAssetToolStripMenuItem)
+        SaveCloseAndOpenAgain()
 
         Dim source = Core.Session.CurrentFixture.Modes.Single().DataSources.Single()
         Assert.Same(source, Assert.IsType(Of Features.TFeature_Red)(source.Features.Single()).Source)
@@ -124,14 +138,7 @@ Public Class FixtureBuilderTests
 
     <Fact>
     Public Sub RemoveLinkInTheFeatureSettingsClearsTheLinksOfTheFeature()
-        Dim fixture As TFixture = Core.Session.CurrentFixture
-        Dim mode As New TFeatureMode(fixture) With {.Name = "Standard"}
-        Dim source As New TSource_DMX With {.Name = "Red", .Slot1 = 1, .MyFixture = fixture}
-        Dim feature As New TFeature_RAW(source) With {.Text = "Red"}
-        source.Features.Add(feature)
-        mode.DataSources.Add(source)
-        fixture.Modes.Add(mode)
-        TEvent.Raise_AssetBuilderFixtureChanged(main)
+        Dim feature = RedChannel(Function(s) New TFeature_RAW(s) With {.Text = "Red"}).Features.Single()
         Dim settings = Screen(Of screen_DMXSettings)()
         settings.Show()
         ' The user picks the feature (the tree reports it once it has its window).
@@ -150,13 +157,7 @@ Public Class FixtureBuilderTests
 
     <Fact>
     Public Sub TheConditionsOfAFeatureAreSavedWithTheFixtureAndOpenedAgain()
-        Dim fixture As TFixture = Core.Session.CurrentFixture
-        Dim mode As New TFeatureMode(fixture) With {.Name = "Standard"}
-        Dim source As New TSource_DMX With {.Name = "Red", .Slot1 = 1, .MyFixture = fixture}
-        source.Features.Add(New Features.TFeature_Red(source))
-        mode.DataSources.Add(source)
-        fixture.Modes.Add(mode)
-        TEvent.Raise_AssetBuilderFixtureChanged(main)
+        RedChannel(Function(s) New Features.TFeature_Red(s))
         Dim settings = Screen(Of screen_DMXSettings)()
         settings.Show()
         Dim handle = settings.tvSources.Handle
@@ -171,12 +172,7 @@ Public Class FixtureBuilderTests
         conditions.btnClose.PerformClick()
         settings.Hide()
 
-        Dim target As String = Path.Combine(Path.GetDirectoryName(BehindTheCheck.NewProjectFile().FullName), "Spot.dfix")
-        BehindTheCheck.Answer = Function(f) PickFile(f, target, "Save")
-        Click(main.FileAssetToolStripMenuItem, main.SaveAsAssetToolStripMenuItem)
-        Click(main.FileAssetToolStripMenuItem, main.CloseAssetToolStripMenuItem)
-        BehindTheCheck.Answer = Function(f) PickFile(f, target, "Open")
-        Click(main.FileAssetToolStripMenuItem, main.OpenAssetToolStripMenuItem)
+        SaveCloseAndOpenAgain()
         Dim feature = Core.Session.CurrentFixture.Modes.Single().DataSources.Single().Features.Single()
         Dim range = Assert.Single(Assert.Single(feature.Conditions).Ranges)
         Assert.Equal(10.0F, range.Minimum)

@@ -43,6 +43,24 @@ Public Class ShowControlTests
         Click(BehindTheCheck.Find(Of Control)(grid, "pDraw"), New Point(ProgrammerGrid.ROW_HEADER_WIDTH + 5, ProgrammerGrid.ROW_HEADER_HEIGHT + 5))
     End Sub
 
+    ''' <summary>The fixtures alone selected, their first channel picked and a new wave made in the programmer's wave tool.</summary>
+    Private Shared Function NewWave(ByVal programmer As frmScreen_Programmer, ParamArray fixtures As TFixture()) As ctrFXWaveTool_R2
+        SelectOnly(fixtures)
+        PickFirstColumn(programmer)
+        Dim wave = programmer.CtrFXContainer1.Controls.OfType(Of ctrFXWaveTool_R2)().Single()
+        wave.btnClearSettings.PerformClick()
+        Return wave
+    End Function
+
+    ''' <summary>The programmer's gradient tool with a new gradient on the channels.</summary>
+    Private Shared Function NewGradient(ByVal sources As List(Of TSource_DMX)) As ctrFXGradientTool
+        Dim page = Screen(Of frmScreen_Programmer)().CtrFXContainer1
+        page.ShowFX_Color(sources)
+        Dim tool = page.Controls.OfType(Of ctrFXGradientTool)().Single()
+        tool.btnClearSettings.PerformClick()
+        Return tool
+    End Function
+
     ''' <summary>The user pushes the programmer's fader up by half its height.</summary>
     Friend Shared Sub FaderUp(ByVal programmer As frmScreen_Programmer)
         Dim fader = BehindTheCheck.Find(Of DControls.VerticalEndlesMultiValueFader)(programmer, "VF1")
@@ -102,10 +120,7 @@ Public Class ShowControlTests
         programmer.Show()
         Try
             Dim fixtures = FourFixtures()
-            SelectOnly(fixtures(0), fixtures(1))
-            PickFirstColumn(programmer)
-            Dim wave = programmer.CtrFXContainer1.Controls.OfType(Of ctrFXWaveTool_R2)().Single()
-            wave.btnClearSettings.PerformClick()
+            Dim wave = NewWave(programmer, fixtures(0), fixtures(1))
 
             Dim chase = Core.Session.Project.ProgrammerTools.GetProgrammerChase()
             Assert.All(fixtures.Take(2), Sub(f) Assert.IsType(Of TFXWave)(chase.GetEffect(f.PatchedMode.DataSources(0))))
@@ -199,10 +214,7 @@ Public Class ShowControlTests
         programmer.Show()
         Try
             Dim spot = Fixture(101, 1)
-            SelectOnly(spot)
-            PickFirstColumn(programmer)
-            Dim wave = programmer.CtrFXContainer1.Controls.OfType(Of ctrFXWaveTool_R2)().Single()
-            wave.btnClearSettings.PerformClick()
+            Dim wave = NewWave(programmer, spot)
             Dim effect = CType(Core.Session.Project.ProgrammerTools.GetProgrammerChase().GetEffect(spot.PatchedMode.DataSources(0)), TFXWave)
             BehindTheCheck.Answer = Function(f)
                                         Dim editor = TryCast(f, frmWaveGenerator2)
@@ -224,10 +236,7 @@ Public Class ShowControlTests
     <Fact>
     Public Sub TheGradientToolSavesTheGradientUnderTheTypedName()
         Dim sources = Fixture(101, 1).PatchedMode.DataSources.Take(1).ToList()
-        Dim page = Screen(Of frmScreen_Programmer)().CtrFXContainer1
-        page.ShowFX_Color(sources)
-        Dim tool = page.Controls.OfType(Of ctrFXGradientTool)().Single()
-        tool.btnClearSettings.PerformClick()
+        Dim tool = NewGradient(sources)
         TypeIn("Sunset")
         tool.btnSaveSettings.PerformClick()
         Dim saved = Assert.IsType(Of TFXColorGardient)(Core.Session.Project.AllEffectTypes.Single())
@@ -240,10 +249,7 @@ Public Class ShowControlTests
         programmer.Show()
         Try
             Dim spot = Fixture(101, 1)
-            SelectOnly(spot)
-            PickFirstColumn(programmer)
-            Dim wave = programmer.CtrFXContainer1.Controls.OfType(Of ctrFXWaveTool_R2)().Single()
-            wave.btnClearSettings.PerformClick()
+            Dim wave = NewWave(programmer, spot)
             ' The phase one degree down from the new wave's full turn, the offset one degree up.
             BehindTheCheck.Invoke(wave.ilPhase, "OnKeyDown", New KeyEventArgs(Keys.Down))
             BehindTheCheck.Invoke(wave.ilOffset, "OnKeyDown", New KeyEventArgs(Keys.Up))
@@ -258,10 +264,7 @@ Public Class ShowControlTests
     <Fact>
     Public Sub AfterTheGradientToolsNewButtonItsCountSetsTheEffect()
         Dim sources = Fixture(101, 1).PatchedMode.DataSources.Take(1).ToList()
-        Dim page = Screen(Of frmScreen_Programmer)().CtrFXContainer1
-        page.ShowFX_Color(sources)
-        Dim tool = page.Controls.OfType(Of ctrFXGradientTool)().Single()
-        tool.btnClearSettings.PerformClick()
+        Dim tool = NewGradient(sources)
         Assert.True(tool.nudCountEffect.Enabled)
         BehindTheCheck.Invoke(tool.nudCountEffect, "OnKeyDown", New KeyEventArgs(Keys.Up))
         Assert.Equal(2, Core.Session.Project.ProgrammerTools.GetProgrammerChase().GetEffect(sources(0)).EffectCount)
@@ -293,10 +296,7 @@ Public Class ShowControlTests
         Dim programmer = Screen(Of frmScreen_Programmer)()
         programmer.Show()
         Try
-            SelectOnly(Fixture(101, 1))
-            PickFirstColumn(programmer)
-            Dim wave = programmer.CtrFXContainer1.Controls.OfType(Of ctrFXWaveTool_R2)().Single()
-            wave.btnClearSettings.PerformClick()
+            Dim wave = NewWave(programmer, Fixture(101, 1))
             Dim top = CType(wave.WaveView.Effect, TFXWave).KeyPointList(1)
             Dim shown As Decimal = 0
             BehindTheCheck.Answer = Function(f)
