@@ -88,6 +88,27 @@ Public Class EditingTests
     End Sub
 
     <Fact>
+    Public Sub TheFixtureManagersLaserSourceNumbersStayWithTheFixturesLasers()
+        Dim window = Screen(Of frmScreen_FixtureManager)()
+        window.Show()
+        Try
+            Dim lasers = Enumerable.Range(0, 4).Select(Function(i) New TLaser With {.ParentObject = ScreenTests.PatchedFixture(1 + 4 * i)}).ToList()
+            window.ShowAllFixturesToolStripMenuItem.PerformClick()
+            window.DataGrid.SelectAll()
+            TypeIn("5")
+            window.AutoIncrementLaserSourceIDToolStripMenuItem.PerformClick()
+            Assert.Equal({"5", "6", "7", "8"}, lasers.Select(Function(l) CStr(l.LaserSource)).OrderBy(Function(x) x))
+            ' The table filled again shows each fixture's number.
+            window.ShowAllFixturesToolStripMenuItem.PerformClick()
+            Dim column = window.DataGrid.Columns.Cast(Of DataGridViewColumn)().Single(Function(c) c.DataPropertyName = "LaserSource")
+            Assert.Equal({"5", "6", "7", "8"}, window.DataGrid.Rows.Cast(Of DataGridViewRow)().Select(Function(r) CStr(r.Cells(column.Index).Value)).OrderBy(Function(x) x))
+        Finally
+            Answer = Nothing
+            window.Hide()
+        End Try
+    End Sub
+
+    <Fact>
     Public Sub TheTransformationScreenMovesTheSelectedObject()
         Dim window = Screen(Of frmScreen_Transformation)()
         window.Show()

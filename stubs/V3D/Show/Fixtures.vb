@@ -18,6 +18,7 @@ Namespace V3D
         Private _features As New List(Of TBaseFeature)
         Private _masters As New List(Of TVirtualMaster)
         Private _function As TFixtureFunction
+        Private _raw As TFeature_RAW
 
         Public Sub New()
             _function = New TFixtureFunction(Me)
@@ -91,6 +92,7 @@ Namespace V3D
             c.MyFixture = fixture
             c.SubFixture = Nothing
             c.IdentifyGUID = Guid.NewGuid
+            c._raw = Nothing
             c._features = _features.ConvertAll(Function(f) f.CopyFor(c))
             c._masters = New List(Of TVirtualMaster)(_masters)
             c._function = _function.CopyFor(c)
@@ -109,8 +111,14 @@ Namespace V3D
             End Get
         End Property
 
+        ''' <summary>The feature with the key; every source also has a RAW feature of its own under the RAW key.</summary>
         Public Function FindUniqueFeature(identifyKey As Object) As TBaseFeature
-            Return _features.Find(Function(f) f.IdentifyKey = CStr(identifyKey))
+            Dim found As TBaseFeature = _features.Find(Function(f) f.IdentifyKey = CStr(identifyKey))
+            If found Is Nothing AndAlso CStr(identifyKey) = TFeature_RAW.RAW_KEY Then
+                If _raw Is Nothing Then _raw = New TFeature_RAW(Me)
+                found = _raw
+            End If
+            Return found
         End Function
 
         Public Function ContainsFeatureType(t As Type) As Boolean
@@ -255,9 +263,12 @@ Namespace V3D
     End Class
 
     Partial Public Class TFeature_RAW
+        Friend Const RAW_KEY As String = "RAW"
+
         Public Sub New(source As TSource_DMX)
             Me.Source = source
             Text = "RAW"
+            IdentifyKey = RAW_KEY
             Logical_Min = 0
             Logical_Max = 255
             Logical_Unit = ""
@@ -718,7 +729,27 @@ Namespace V3D
             Return _fixture
         End Function
 
+        Private _laserSource As Object
+
+        ''' <summary>The laser source of the fixture's lasers (the first one's); a fixture without lasers keeps the row's own value.</summary>
         Public Property LaserSource As Object
+            Get
+                Dim lasers As List(Of TLaser) = FixtureLasers()
+                Return If(lasers.Count > 0, lasers(0).LaserSource, _laserSource)
+            End Get
+            Set(value As Object)
+                _laserSource = value
+                For Each laser As TLaser In FixtureLasers()
+                    laser.LaserSource = value
+                Next
+            End Set
+        End Property
+
+        Private Function FixtureLasers() As List(Of TLaser)
+            Dim all As New List(Of TNullObject)
+            _fixture.GetAllChildsRecursive(all, False)
+            Return all.OfType(Of TLaser)().ToList()
+        End Function
 
         ' The columns of the fixture manager and the fixture report: the fixture's own values.
         ' Universes count from 1 here; positions are in the engine's units (metres).
