@@ -853,6 +853,7 @@ Partial Class frmMain
         Me.WorldSpaceToolStripMenuItem.Name = "WorldSpaceToolStripMenuItem"
         Me.WorldSpaceToolStripMenuItem.ShortcutKeys = CType((System.Windows.Forms.Keys.Control Or System.Windows.Forms.Keys.W), System.Windows.Forms.Keys)
         Me.WorldSpaceToolStripMenuItem.Size = New System.Drawing.Size(196, 22)
+        Me.WorldSpaceToolStripMenuItem.Tag = "-1"
         Me.WorldSpaceToolStripMenuItem.Text = "World Space"
         '
         'ToolStripMenuItem3
@@ -988,6 +989,7 @@ Partial Class frmMain
         '
         Me.MIDIMonitorToolStripMenuItem.Name = "MIDIMonitorToolStripMenuItem"
         Me.MIDIMonitorToolStripMenuItem.Size = New System.Drawing.Size(196, 22)
+        Me.MIDIMonitorToolStripMenuItem.Tag = "-1"
         Me.MIDIMonitorToolStripMenuItem.Text = "MIDI Monitor"
         '
         'MeshToolsToolStripMenuItem
@@ -995,6 +997,7 @@ Partial Class frmMain
         Me.MeshToolsToolStripMenuItem.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.CalculateSurfaceNormalsToolStripMenuItem})
         Me.MeshToolsToolStripMenuItem.Name = "MeshToolsToolStripMenuItem"
         Me.MeshToolsToolStripMenuItem.Size = New System.Drawing.Size(196, 22)
+        Me.MeshToolsToolStripMenuItem.Tag = "-1"
         Me.MeshToolsToolStripMenuItem.Text = "Mesh tools"
         '
         'CalculateSurfaceNormalsToolStripMenuItem

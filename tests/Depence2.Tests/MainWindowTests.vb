@@ -209,6 +209,16 @@ Public Class MainWindowTests
     End Sub
 
     <Fact>
+    Public Sub CtrlWAfterCtrlEPutsTheToolsInWorldSpace()
+        OpenNewProject()
+        Shortcut(Keys.Control Or Keys.R)
+        Shortcut(Keys.Control Or Keys.E)
+        Shortcut(Keys.Control Or Keys.W)
+        Assert.True(Core.Session.V3DEngine.Toolset.WorldSpace)
+        Assert.False(main.MIDIMonitorToolStripMenuItem.Checked, "Only the picked tool is ticked.")
+    End Sub
+
+    <Fact>
     Public Sub ToolsArrangeShowsTheArrangeToolForTheSelectedObjects()
         OpenNewProject()
         Dim cubes = {AddCube(), AddCube()}
@@ -446,6 +456,11 @@ Public Class MainWindowTests
     End Sub
 
     ' ---- Helpers ----
+
+    ''' <summary>A key pressed in the main window, as its message loop hands it to the menus' shortcuts.</summary>
+    Private Sub Shortcut(ByVal keys As Keys)
+        Assert.True(CBool(BehindTheCheck.Invoke(main, "ProcessCmdKey", Message.Create(main.Handle, &H100, IntPtr.Zero, IntPtr.Zero), keys)))
+    End Sub
 
     ''' <summary>A project of its own file, not one in the pre-save folder (as File > Open sets).</summary>
     Private Shared Function OpenNewProject() As FileInfo
