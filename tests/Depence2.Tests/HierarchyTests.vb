@@ -207,4 +207,14 @@ Public Class HierarchyTests
         Assert.Equal(before, Core.Session.Project.AllObjects)
     End Sub
 
+    <Fact>
+    Public Sub TheOKeyInTheHierarchyTurnsTheViewLastPointedAtToTheSelectedObject()
+        Dim view = RenderView()
+        BehindTheCheck.Invoke(view, "RenderPanel_MouseEnter", Nothing, EventArgs.Empty)
+        BehindTheCheck.Invoke(view, "RenderPanel_MouseLeave", Nothing, EventArgs.Empty)
+        SelectOnly(AddCube(5000, 0, 0))
+        BehindTheCheck.Invoke(BehindTheCheck.Find(Of TreeList)(Screen(Of frmScreen_Hierachy)(), "TreeList"), "OnKeyPress", New KeyPressEventArgs("o"c))
+        Assert.Equal(5000.0F, view.View.Camera.Position.X)
+    End Sub
+
 End Class

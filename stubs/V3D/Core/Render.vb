@@ -76,15 +76,13 @@ Namespace V3D
             End Set
         End Property
 
-        ''' <summary>A focused view becomes the engine's FocusedView.</summary>
+        ''' <summary>A focused view becomes the engine's FocusedView and stays it when the pointer
+        ''' leaves (the menus and screens act on the view last focused), until another view is
+        ''' focused or it is disposed.</summary>
         Public WriteOnly Property Focused As Boolean
             Set(ByVal value As Boolean)
                 If Engine Is Nothing Then Return
-                If value Then
-                    Engine.FocusedView = Me
-                ElseIf Engine.FocusedView Is Me Then
-                    Engine.FocusedView = Nothing
-                End If
+                If value Then Engine.FocusedView = Me
             End Set
         End Property
 
@@ -153,7 +151,7 @@ Namespace V3D
         End Sub
 
         Public Sub Dispose() Implements IDisposable.Dispose
-            Focused = False
+            If Engine IsNot Nothing AndAlso Engine.FocusedView Is Me Then Engine.FocusedView = Nothing
         End Sub
     End Class
 
