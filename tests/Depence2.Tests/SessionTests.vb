@@ -74,6 +74,32 @@ Public Class SessionTests
     End Sub
 
     <Fact>
+    Public Sub AModelsMaterialIsKeptWhenTheProjectIsSavedAndOpened()
+        BehindTheCheck.Start()
+        Dim file = BehindTheCheck.NewProjectFile()
+        Assert.True(Core.GUIActionControl.OpenRecentProject(file))
+        Dim pool = Core.GUIAction3D.AddSceneObject(GetType(T3DCube), True, True)
+        Dim floor = Core.GUIAction3D.AddSceneObject(GetType(T3DCube), True, True)
+        ' On the object settings' material page the user makes one a water surface and tiles the other's red material.
+        Dim settings = AllControls(BehindTheCheck.Screen(Of frmScreen_ObjectSettings)()).OfType(Of MeshObjectsControl)().Single()
+        settings.buttonGroup.SelectedIndex = 1
+        BehindTheCheck.SelectOnly(pool)
+        settings.WaterShaderToolStripMenuItem.PerformClick()
+        BehindTheCheck.SelectOnly(floor)
+        GridRow(settings.SnPropertyGrid1, "DiffuseColor").PropertyDescriptor.SetValue(Nothing, Color.Red)
+        GridRow(settings.SnPropertyGrid1, "UScale").PropertyDescriptor.SetValue(Nothing, 4.0F)
+        Assert.True(Core.GUIActionControl.SaveProject())
+        file.Refresh()
+        Assert.True(Core.GUIActionControl.OpenRecentProject(file))
+        Dim models = Core.Session.Project.All3DModels
+        Assert.IsType(Of V3D.TWaterMaterial)(models.Single(Function(m) m.GUID = pool.GUID).Material)
+        Dim material = Assert.IsType(Of V3D.TPBRMaterial)(models.Single(Function(m) m.GUID = floor.GUID).Material)
+        Assert.Equal(Color.Red.ToArgb(), material.DiffuseColor.ToArgb())
+        Assert.Equal(4.0F, material.UScale)
+        Core.CloseSession()
+    End Sub
+
+    <Fact>
     Public Sub EachWorkspaceOpensWithItsScreens()
         Dim main As frmMain = BehindTheCheck.Start()
         Assert.True(Core.GUIActionControl.OpenRecentProject(BehindTheCheck.NewProjectFile()))

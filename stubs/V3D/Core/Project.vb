@@ -855,7 +855,8 @@ Namespace V3D
 
         ''' <summary>Writes each setting of a simple kind (numbers, Boolean, text, enums, colours, vectors)
         ''' that no attribute holds as a Setting child; the settings objects of the scene objects'
-        ''' namespace (e.g. a projector's geometric correction) one level deep the same way.</summary>
+        ''' namespace (e.g. a projector's geometric correction) and a model's material (with its type)
+        ''' one level deep the same way.</summary>
         Private Sub WriteSettings(ByVal n As XmlElement, ByVal o As Object, ByVal nested As Boolean)
             For Each p In Settings(o)
                 Dim v = p.GetValue(o), t = p.PropertyType
@@ -866,9 +867,10 @@ Namespace V3D
                     sn.SetAttribute("Value", p.Converter.ConvertToInvariantString(v))
                 ElseIf t.Namespace = "SlimDX" AndAlso t.Name.StartsWith("Vector") Then
                     sn.SetAttribute("Value", Vec(t.GetFields().Select(Function(x) CSng(x.GetValue(v))).ToArray()))
-                ElseIf nested AndAlso t.Namespace = GetType(TNullObject).Namespace AndAlso Not TypeOf v Is TDepenceObject Then
+                ElseIf nested AndAlso (t.Namespace = GetType(TNullObject).Namespace AndAlso Not TypeOf v Is TDepenceObject OrElse TypeOf v Is IMaterial) Then
+                    If TypeOf v Is IMaterial Then sn.SetAttribute("Type", v.GetType().AssemblyQualifiedName)
                     WriteSettings(sn, v, False)
-                    If Not sn.HasChildNodes Then Continue For
+                    If Not sn.HasChildNodes AndAlso Not sn.HasAttribute("Type") Then Continue For
                 Else
                     Continue For
                 End If
@@ -884,6 +886,7 @@ Namespace V3D
                 Dim p = props.FirstOrDefault(Function(x) x.Name = name)
                 If p Is Nothing Then Continue For
                 Dim t = p.PropertyType
+                If sn.HasAttribute("Type") Then p.SetValue(o, Activator.CreateInstance(Type.GetType(sn.GetAttribute("Type"))))
                 If Not sn.HasAttribute("Value") Then
                     If p.GetValue(o) IsNot Nothing Then ReadSettings(sn, p.GetValue(o))
                 ElseIf t.Namespace = "SlimDX" Then
