@@ -100,6 +100,35 @@ Public Class SessionTests
     End Sub
 
     <Fact>
+    Public Sub SelectionGroupsAndTheirFoldersAreKeptWhenTheProjectIsSavedAndOpened()
+        BehindTheCheck.Start()
+        Dim file = BehindTheCheck.NewProjectFile()
+        Assert.True(Core.GUIActionControl.OpenRecentProject(file))
+        Dim window = BehindTheCheck.Screen(Of frmScreen_SelectionGroups)()
+        Dim tree = window.TreeList
+        ' A group of two fixtures, and a folder "Front" in a folder "Washes".
+        Dim fixtures = {ScreenTests.PatchedFixture(1), ScreenTests.PatchedFixture(5)}
+        BehindTheCheck.SelectOnly(fixtures)
+        BehindTheCheck.TypeIn("Front wash")
+        window.btnGroupSelected.PerformClick()
+        BehindTheCheck.TypeIn("Washes")
+        window.btnNewFolder.PerformClick()
+        tree.FocusedNode = tree.GetNodeList().Single(Function(n) tree.GetDataRecordByNode(n).Name = "Washes")
+        BehindTheCheck.TypeIn("Front")
+        window.btnNewFolder.PerformClick()
+        Assert.True(Core.GUIActionControl.SaveProject())
+        file.Refresh()
+        Assert.True(Core.GUIActionControl.OpenRecentProject(file))
+        tree = BehindTheCheck.Screen(Of frmScreen_SelectionGroups)().TreeList
+        Dim front = tree.GetNodeList().Single(Function(n) tree.GetDataRecordByNode(n).Name = "Front")
+        Assert.Equal("Washes", tree.GetDataRecordByNode(front.ParentNode).Name)
+        Dim group = Core.Session.Project.SelectionGroups.OfType(Of V3D.TSelectionGroup)().Single()
+        Assert.Equal("Front wash", group.Name)
+        Assert.Equal(fixtures.Select(Function(f) f.GUID), group.Items.Select(Function(i) i.Fixture.GUID))
+        Core.CloseSession()
+    End Sub
+
+    <Fact>
     Public Sub EachWorkspaceOpensWithItsScreens()
         Dim main As frmMain = BehindTheCheck.Start()
         Assert.True(Core.GUIActionControl.OpenRecentProject(BehindTheCheck.NewProjectFile()))

@@ -534,7 +534,7 @@ Namespace V3D
         ' Saving and loading
         Private Shared ReadOnly Inv As CultureInfo = CultureInfo.InvariantCulture
 
-        ''' <summary>Writes layers, objects (with their transforms, parents and patch), render settings, video sources and trackers.</summary>
+        ''' <summary>Writes layers, objects (with their transforms, parents and patch), render settings, video sources, trackers and selection groups.</summary>
         Public Sub PatchAndWorldData_ToXML(ByVal node As XmlNode)
             Dim doc = node.OwnerDocument
             Dim e = DirectCast(node, XmlElement)
@@ -575,6 +575,7 @@ Namespace V3D
             WriteItems(node, "VideoSources", "VideoSource", VideoSources)
             WriteItems(node, "Trackers", "Tracker", Tracker)
             WriteItems(node, "TrackerCameras", "Camera", Camera)
+            WriteItems(node, "SelectionGroups", "Group", SelectionGroups)
         End Sub
 
         ''' <summary>Reads what PatchAndWorldData_ToXML wrote; object types that cannot be found are skipped.</summary>
@@ -628,6 +629,13 @@ Namespace V3D
             ReadItems(node, "VideoSources/VideoSource", VideoSources)
             ReadItems(node, "Trackers/Tracker", Tracker)
             ReadItems(node, "TrackerCameras/Camera", Camera)
+            ReadItems(node, "SelectionGroups/Group", SelectionGroups)
+            For Each g In SelectionGroups
+                g.Reorg(Me)
+                For Each i In If(TryCast(g, TSelectionGroup)?.Items, New List(Of TFixtureGroupItem))
+                    i.Fixture = FindFixtureByGUID(i.FixtureGUID)
+                Next
+            Next
             UpdateSceneGraph()
             UpdateLayerHierachy()
         End Sub
@@ -821,13 +829,18 @@ Namespace V3D
             ReadSettings(n, o)
         End Sub
 
-        ''' <summary>The project's video sources, trackers or tracker cameras: each as an element with its type and its settings.</summary>
+        ''' <summary>The project's video sources, trackers, tracker cameras or selection groups: each as an element with its type and its settings (a selection group with its fixtures).</summary>
         Public Sub WriteItems(ByVal node As XmlNode, ByVal listName As String, ByVal itemName As String, ByVal items As IEnumerable)
             Dim l = node.AppendChild(node.OwnerDocument.CreateElement(listName))
             For Each item In items
                 Dim n = node.OwnerDocument.CreateElement(itemName)
                 n.SetAttribute("Type", item.GetType().AssemblyQualifiedName)
                 WriteSettings(n, item, False)
+                For Each i In If(TryCast(item, TSelectionGroup)?.Items, New List(Of TFixtureGroupItem))
+                    Dim e = DirectCast(n.AppendChild(n.OwnerDocument.CreateElement("Item")), XmlElement)
+                    e.SetAttribute("Fixture", i.FixtureGUID.ToString())
+                    e.SetAttribute("SelectionIndex", i.SelectionIndex.ToString(Inv))
+                Next
                 l.AppendChild(n)
             Next
         End Sub
@@ -839,6 +852,9 @@ Namespace V3D
                 If ty Is Nothing OrElse Not GetType(T).IsAssignableFrom(ty) Then Continue For
                 Dim item = Activator.CreateInstance(ty)
                 ReadSettings(n, item)
+                For Each e As XmlElement In n.SelectNodes("Item")
+                    DirectCast(item, TSelectionGroup).Items.Add(New TFixtureGroupItem With {.FixtureGUID = New Guid(e.GetAttribute("Fixture")), .SelectionIndex = Integer.Parse(e.GetAttribute("SelectionIndex"), Inv)})
+                Next
                 items.Add(DirectCast(item, T))
             Next
         End Sub
@@ -846,7 +862,7 @@ Namespace V3D
         ' Held by the attributes above (position, scale, rotation, address, patched mode) or the
         ' selection's state: no settings of their own.
         Private ReadOnly NoSetting As String() = {"Position_X", "Position_Y", "Position_Z", "Scale_X", "Scale_Y", "Scale_Z",
-            "Rotation_X", "Rotation_Y", "Rotation_Z", "DMXAddress", "PatchedModeIndex", "Selected", "SelectionIndex"}
+            "Rotation_X", "Rotation_Y", "Rotation_Z", "DMXAddress", "PatchedModeIndex", "Selected", "SelectionIndex", "ParentObjectGUID", "LayerGUID"}
 
         ''' <summary>The properties the property grid shows and edits.</summary>
         Private Function Settings(ByVal o As Object) As List(Of ComponentModel.PropertyDescriptor)
@@ -863,7 +879,7 @@ Namespace V3D
                 If v Is Nothing OrElse n.HasAttribute(p.Name) Then Continue For
                 Dim sn = n.OwnerDocument.CreateElement("Setting")
                 sn.SetAttribute("Name", p.Name)
-                If t.IsPrimitive OrElse t.IsEnum OrElse t Is GetType(String) OrElse t Is GetType(Color) Then
+                If t.IsPrimitive OrElse t.IsEnum OrElse t Is GetType(String) OrElse t Is GetType(Color) OrElse t Is GetType(Guid) Then
                     sn.SetAttribute("Value", p.Converter.ConvertToInvariantString(v))
                 ElseIf t.Namespace = "SlimDX" AndAlso t.Name.StartsWith("Vector") Then
                     sn.SetAttribute("Value", Vec(t.GetFields().Select(Function(x) CSng(x.GetValue(v))).ToArray()))
