@@ -129,6 +129,29 @@ Public Class SessionTests
     End Sub
 
     <Fact>
+    Public Sub ConnectionsBetweenFixturesAreKeptWhenTheProjectIsSavedAndOpened()
+        Dim main As frmMain = BehindTheCheck.Start()
+        Dim file = BehindTheCheck.NewProjectFile()
+        Assert.True(Core.GUIActionControl.OpenRecentProject(file))
+        ' A spot with a power input, fed by a power distributor from the viewport's object menu.
+        Dim spot = ScreenTests.PatchedFixture(1)
+        spot.Connectors.Add(New TPowerConnector With {.ConnectorType = ConnectorType.InputConnector, .MyFixture = spot})
+        Dim view = BehindTheCheck.RenderView()
+        BehindTheCheck.Invoke(view.ContextMenu_Object, "OnOpening", New ComponentModel.CancelEventArgs())
+        view.PowerDistributorToolStripMenuItem.PerformClick()
+        Dim distributor = Core.Session.Project.AllFixtures.Single(Function(f) f IsNot spot)
+        BehindTheCheck.SelectOnly(distributor, spot)
+        Click(main.EditToolStripMenuItem, main.AutoConnectDependenciesToolStripMenuItem)
+        Assert.True(Core.GUIActionControl.SaveProject())
+        file.Refresh()
+        Assert.True(Core.GUIActionControl.OpenRecentProject(file))
+        Dim input = Core.Session.Project.FindFixtureByGUID(spot.GUID).Connectors.Single()
+        Assert.Equal(distributor.GUID, input.ConnectedTo.MyFixture.GUID)
+        Assert.Same(input, input.ConnectedTo.ConnectedTo)
+        Core.CloseSession()
+    End Sub
+
+    <Fact>
     Public Sub EachWorkspaceOpensWithItsScreens()
         Dim main As frmMain = BehindTheCheck.Start()
         Assert.True(Core.GUIActionControl.OpenRecentProject(BehindTheCheck.NewProjectFile()))

@@ -612,6 +612,15 @@ Namespace V3D
                 If o.MyEngine Is Nothing Then o.MyEngine = Engine
                 If Not AllObjects.Contains(o) Then AllObjects.Add(o)
             Next
+            ' Plugged connectors, once every fixture is there: each names the fixture and the index of the
+            ' connector it is plugged into (a fixture no longer in the project plugs in nothing).
+            For Each n As XmlElement In node.SelectNodes("Objects/Object")
+                Dim cns = n.SelectNodes("Connector")
+                For i = 0 To cns.Count - 1
+                    Dim link = DirectCast(cns(i), XmlElement).GetAttribute("ConnectedTo").Split(";"c)
+                    If link.Length = 2 Then FindFixtureByGUID(n.GetAttribute("GUID")).Connectors(i).ConnectedTo = FindFixtureByGUID(link(0))?.Connectors(Integer.Parse(link(1), Inv))
+                Next
+            Next
             For Each n As XmlElement In node.SelectNodes("Background/Object")
                 Dim o = ReadObject(n)
                 If o IsNot Nothing Then AddBackgroundObject(o)
@@ -653,7 +662,7 @@ Namespace V3D
         End Sub
     End Class
 
-    ''' <summary>Writes and reads scene objects as XML elements (projects and packages); a fixture keeps its modes, their sources with the sources' features (with what the feature settings grid edits), its connectors and its weight.</summary>
+    ''' <summary>Writes and reads scene objects as XML elements (projects and packages); a fixture keeps its modes, their sources with the sources' features (with what the feature settings grid edits), its connectors (with the fixture and connector each is plugged into) and its weight.</summary>
     Friend Module SceneXml
         Private ReadOnly Inv As CultureInfo = CultureInfo.InvariantCulture
 
@@ -723,6 +732,7 @@ Namespace V3D
                     cn.SetAttribute("Type", c.GetType().AssemblyQualifiedName)
                     cn.SetAttribute("Name", c.Name)
                     cn.SetAttribute("ConnectorType", c.ConnectorType.ToString())
+                    If c.ConnectedTo IsNot Nothing Then cn.SetAttribute("ConnectedTo", c.ConnectedTo.MyFixture.GUID.ToString() & ";" & c.ConnectedTo.MyFixture.Connectors.IndexOf(c.ConnectedTo).ToString(Inv))
                 Next
             End If
             WriteSettings(n, o, True)
