@@ -74,6 +74,84 @@ Public Class SessionTests
     End Sub
 
     <Fact>
+    Public Sub AModelsMaterialIsKeptWhenTheProjectIsSavedAndOpened()
+        BehindTheCheck.Start()
+        Dim file = BehindTheCheck.NewProjectFile()
+        Assert.True(Core.GUIActionControl.OpenRecentProject(file))
+        Dim pool = Core.GUIAction3D.AddSceneObject(GetType(T3DCube), True, True)
+        Dim floor = Core.GUIAction3D.AddSceneObject(GetType(T3DCube), True, True)
+        ' On the object settings' material page the user makes one a water surface and tiles the other's red material.
+        Dim settings = AllControls(BehindTheCheck.Screen(Of frmScreen_ObjectSettings)()).OfType(Of MeshObjectsControl)().Single()
+        settings.buttonGroup.SelectedIndex = 1
+        BehindTheCheck.SelectOnly(pool)
+        settings.WaterShaderToolStripMenuItem.PerformClick()
+        BehindTheCheck.SelectOnly(floor)
+        GridRow(settings.SnPropertyGrid1, "DiffuseColor").PropertyDescriptor.SetValue(Nothing, Color.Red)
+        GridRow(settings.SnPropertyGrid1, "UScale").PropertyDescriptor.SetValue(Nothing, 4.0F)
+        Assert.True(Core.GUIActionControl.SaveProject())
+        file.Refresh()
+        Assert.True(Core.GUIActionControl.OpenRecentProject(file))
+        Dim models = Core.Session.Project.All3DModels
+        Assert.IsType(Of V3D.TWaterMaterial)(models.Single(Function(m) m.GUID = pool.GUID).Material)
+        Dim material = Assert.IsType(Of V3D.TPBRMaterial)(models.Single(Function(m) m.GUID = floor.GUID).Material)
+        Assert.Equal(Color.Red.ToArgb(), material.DiffuseColor.ToArgb())
+        Assert.Equal(4.0F, material.UScale)
+        Core.CloseSession()
+    End Sub
+
+    <Fact>
+    Public Sub SelectionGroupsAndTheirFoldersAreKeptWhenTheProjectIsSavedAndOpened()
+        BehindTheCheck.Start()
+        Dim file = BehindTheCheck.NewProjectFile()
+        Assert.True(Core.GUIActionControl.OpenRecentProject(file))
+        Dim window = BehindTheCheck.Screen(Of frmScreen_SelectionGroups)()
+        Dim tree = window.TreeList
+        ' A group of two fixtures, and a folder "Front" in a folder "Washes".
+        Dim fixtures = {ScreenTests.PatchedFixture(1), ScreenTests.PatchedFixture(5)}
+        BehindTheCheck.SelectOnly(fixtures)
+        BehindTheCheck.TypeIn("Front wash")
+        window.btnGroupSelected.PerformClick()
+        BehindTheCheck.TypeIn("Washes")
+        window.btnNewFolder.PerformClick()
+        tree.FocusedNode = tree.GetNodeList().Single(Function(n) tree.GetDataRecordByNode(n).Name = "Washes")
+        BehindTheCheck.TypeIn("Front")
+        window.btnNewFolder.PerformClick()
+        Assert.True(Core.GUIActionControl.SaveProject())
+        file.Refresh()
+        Assert.True(Core.GUIActionControl.OpenRecentProject(file))
+        tree = BehindTheCheck.Screen(Of frmScreen_SelectionGroups)().TreeList
+        Dim front = tree.GetNodeList().Single(Function(n) tree.GetDataRecordByNode(n).Name = "Front")
+        Assert.Equal("Washes", tree.GetDataRecordByNode(front.ParentNode).Name)
+        Dim group = Core.Session.Project.SelectionGroups.OfType(Of V3D.TSelectionGroup)().Single()
+        Assert.Equal("Front wash", group.Name)
+        Assert.Equal(fixtures.Select(Function(f) f.GUID), group.Items.Select(Function(i) i.Fixture.GUID))
+        Core.CloseSession()
+    End Sub
+
+    <Fact>
+    Public Sub ConnectionsBetweenFixturesAreKeptWhenTheProjectIsSavedAndOpened()
+        Dim main As frmMain = BehindTheCheck.Start()
+        Dim file = BehindTheCheck.NewProjectFile()
+        Assert.True(Core.GUIActionControl.OpenRecentProject(file))
+        ' A spot with a power input, fed by a power distributor from the viewport's object menu.
+        Dim spot = ScreenTests.PatchedFixture(1)
+        spot.Connectors.Add(New TPowerConnector With {.ConnectorType = ConnectorType.InputConnector, .MyFixture = spot})
+        Dim view = BehindTheCheck.RenderView()
+        BehindTheCheck.Invoke(view.ContextMenu_Object, "OnOpening", New ComponentModel.CancelEventArgs())
+        view.PowerDistributorToolStripMenuItem.PerformClick()
+        Dim distributor = Core.Session.Project.AllFixtures.Single(Function(f) f IsNot spot)
+        BehindTheCheck.SelectOnly(distributor, spot)
+        Click(main.EditToolStripMenuItem, main.AutoConnectDependenciesToolStripMenuItem)
+        Assert.True(Core.GUIActionControl.SaveProject())
+        file.Refresh()
+        Assert.True(Core.GUIActionControl.OpenRecentProject(file))
+        Dim input = Core.Session.Project.FindFixtureByGUID(spot.GUID).Connectors.Single()
+        Assert.Equal(distributor.GUID, input.ConnectedTo.MyFixture.GUID)
+        Assert.Same(input, input.ConnectedTo.ConnectedTo)
+        Core.CloseSession()
+    End Sub
+
+    <Fact>
     Public Sub EachWorkspaceOpensWithItsScreens()
         Dim main As frmMain = BehindTheCheck.Start()
         Assert.True(Core.GUIActionControl.OpenRecentProject(BehindTheCheck.NewProjectFile()))

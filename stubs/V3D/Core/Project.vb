@@ -534,7 +534,7 @@ Namespace V3D
         ' Saving and loading
         Private Shared ReadOnly Inv As CultureInfo = CultureInfo.InvariantCulture
 
-        ''' <summary>Writes layers, objects (with their transforms, parents and patch), render settings, video sources and trackers.</summary>
+        ''' <summary>Writes layers, objects (with their transforms, parents and patch), render settings, video sources, trackers and selection groups.</summary>
         Public Sub PatchAndWorldData_ToXML(ByVal node As XmlNode)
             Dim doc = node.OwnerDocument
             Dim e = DirectCast(node, XmlElement)
@@ -575,6 +575,7 @@ Namespace V3D
             WriteItems(node, "VideoSources", "VideoSource", VideoSources)
             WriteItems(node, "Trackers", "Tracker", Tracker)
             WriteItems(node, "TrackerCameras", "Camera", Camera)
+            WriteItems(node, "SelectionGroups", "Group", SelectionGroups)
         End Sub
 
         ''' <summary>Reads what PatchAndWorldData_ToXML wrote; object types that cannot be found are skipped.</summary>
@@ -611,6 +612,15 @@ Namespace V3D
                 If o.MyEngine Is Nothing Then o.MyEngine = Engine
                 If Not AllObjects.Contains(o) Then AllObjects.Add(o)
             Next
+            ' Plugged connectors, once every fixture is there: each names the fixture and the index of the
+            ' connector it is plugged into (a fixture no longer in the project plugs in nothing).
+            For Each n As XmlElement In node.SelectNodes("Objects/Object")
+                Dim cns = n.SelectNodes("Connector")
+                For i = 0 To cns.Count - 1
+                    Dim link = DirectCast(cns(i), XmlElement).GetAttribute("ConnectedTo").Split(";"c)
+                    If link.Length = 2 Then FindFixtureByGUID(n.GetAttribute("GUID")).Connectors(i).ConnectedTo = FindFixtureByGUID(link(0))?.Connectors(Integer.Parse(link(1), Inv))
+                Next
+            Next
             For Each n As XmlElement In node.SelectNodes("Background/Object")
                 Dim o = ReadObject(n)
                 If o IsNot Nothing Then AddBackgroundObject(o)
@@ -628,6 +638,13 @@ Namespace V3D
             ReadItems(node, "VideoSources/VideoSource", VideoSources)
             ReadItems(node, "Trackers/Tracker", Tracker)
             ReadItems(node, "TrackerCameras/Camera", Camera)
+            ReadItems(node, "SelectionGroups/Group", SelectionGroups)
+            For Each g In SelectionGroups
+                g.Reorg(Me)
+                For Each i In If(TryCast(g, TSelectionGroup)?.Items, New List(Of TFixtureGroupItem))
+                    i.Fixture = FindFixtureByGUID(i.FixtureGUID)
+                Next
+            Next
             UpdateSceneGraph()
             UpdateLayerHierachy()
         End Sub
@@ -645,7 +662,7 @@ Namespace V3D
         End Sub
     End Class
 
-    ''' <summary>Writes and reads scene objects as XML elements (projects and packages); a fixture keeps its modes, their sources with the sources' features (with what the feature settings grid edits), its connectors and its weight.</summary>
+    ''' <summary>Writes and reads scene objects as XML elements (projects and packages); a fixture keeps its modes, their sources with the sources' features (with what the feature settings grid edits), its connectors (with the fixture and connector each is plugged into) and its weight.</summary>
     Friend Module SceneXml
         Private ReadOnly Inv As CultureInfo = CultureInfo.InvariantCulture
 
@@ -715,6 +732,7 @@ Namespace V3D
                     cn.SetAttribute("Type", c.GetType().AssemblyQualifiedName)
                     cn.SetAttribute("Name", c.Name)
                     cn.SetAttribute("ConnectorType", c.ConnectorType.ToString())
+                    If c.ConnectedTo IsNot Nothing Then cn.SetAttribute("ConnectedTo", c.ConnectedTo.MyFixture.GUID.ToString() & ";" & c.ConnectedTo.MyFixture.Connectors.IndexOf(c.ConnectedTo).ToString(Inv))
                 Next
             End If
             WriteSettings(n, o, True)
@@ -821,13 +839,18 @@ Namespace V3D
             ReadSettings(n, o)
         End Sub
 
-        ''' <summary>The project's video sources, trackers or tracker cameras: each as an element with its type and its settings.</summary>
+        ''' <summary>The project's video sources, trackers, tracker cameras or selection groups: each as an element with its type and its settings (a selection group with its fixtures).</summary>
         Public Sub WriteItems(ByVal node As XmlNode, ByVal listName As String, ByVal itemName As String, ByVal items As IEnumerable)
             Dim l = node.AppendChild(node.OwnerDocument.CreateElement(listName))
             For Each item In items
                 Dim n = node.OwnerDocument.CreateElement(itemName)
                 n.SetAttribute("Type", item.GetType().AssemblyQualifiedName)
                 WriteSettings(n, item, False)
+                For Each i In If(TryCast(item, TSelectionGroup)?.Items, New List(Of TFixtureGroupItem))
+                    Dim e = DirectCast(n.AppendChild(n.OwnerDocument.CreateElement("Item")), XmlElement)
+                    e.SetAttribute("Fixture", i.FixtureGUID.ToString())
+                    e.SetAttribute("SelectionIndex", i.SelectionIndex.ToString(Inv))
+                Next
                 l.AppendChild(n)
             Next
         End Sub
@@ -839,6 +862,9 @@ Namespace V3D
                 If ty Is Nothing OrElse Not GetType(T).IsAssignableFrom(ty) Then Continue For
                 Dim item = Activator.CreateInstance(ty)
                 ReadSettings(n, item)
+                For Each e As XmlElement In n.SelectNodes("Item")
+                    DirectCast(item, TSelectionGroup).Items.Add(New TFixtureGroupItem With {.FixtureGUID = New Guid(e.GetAttribute("Fixture")), .SelectionIndex = Integer.Parse(e.GetAttribute("SelectionIndex"), Inv)})
+                Next
                 items.Add(DirectCast(item, T))
             Next
         End Sub
@@ -846,7 +872,7 @@ Namespace V3D
         ' Held by the attributes above (position, scale, rotation, address, patched mode) or the
         ' selection's state: no settings of their own.
         Private ReadOnly NoSetting As String() = {"Position_X", "Position_Y", "Position_Z", "Scale_X", "Scale_Y", "Scale_Z",
-            "Rotation_X", "Rotation_Y", "Rotation_Z", "DMXAddress", "PatchedModeIndex", "Selected", "SelectionIndex"}
+            "Rotation_X", "Rotation_Y", "Rotation_Z", "DMXAddress", "PatchedModeIndex", "Selected", "SelectionIndex", "ParentObjectGUID", "LayerGUID"}
 
         ''' <summary>The properties the property grid shows and edits.</summary>
         Private Function Settings(ByVal o As Object) As List(Of ComponentModel.PropertyDescriptor)
@@ -855,20 +881,22 @@ Namespace V3D
 
         ''' <summary>Writes each setting of a simple kind (numbers, Boolean, text, enums, colours, vectors)
         ''' that no attribute holds as a Setting child; the settings objects of the scene objects'
-        ''' namespace (e.g. a projector's geometric correction) one level deep the same way.</summary>
+        ''' namespace (e.g. a projector's geometric correction) and a model's material (with its type)
+        ''' one level deep the same way.</summary>
         Private Sub WriteSettings(ByVal n As XmlElement, ByVal o As Object, ByVal nested As Boolean)
             For Each p In Settings(o)
                 Dim v = p.GetValue(o), t = p.PropertyType
                 If v Is Nothing OrElse n.HasAttribute(p.Name) Then Continue For
                 Dim sn = n.OwnerDocument.CreateElement("Setting")
                 sn.SetAttribute("Name", p.Name)
-                If t.IsPrimitive OrElse t.IsEnum OrElse t Is GetType(String) OrElse t Is GetType(Color) Then
+                If t.IsPrimitive OrElse t.IsEnum OrElse t Is GetType(String) OrElse t Is GetType(Color) OrElse t Is GetType(Guid) Then
                     sn.SetAttribute("Value", p.Converter.ConvertToInvariantString(v))
                 ElseIf t.Namespace = "SlimDX" AndAlso t.Name.StartsWith("Vector") Then
                     sn.SetAttribute("Value", Vec(t.GetFields().Select(Function(x) CSng(x.GetValue(v))).ToArray()))
-                ElseIf nested AndAlso t.Namespace = GetType(TNullObject).Namespace AndAlso Not TypeOf v Is TDepenceObject Then
+                ElseIf nested AndAlso (t.Namespace = GetType(TNullObject).Namespace AndAlso Not TypeOf v Is TDepenceObject OrElse TypeOf v Is IMaterial) Then
+                    If TypeOf v Is IMaterial Then sn.SetAttribute("Type", v.GetType().AssemblyQualifiedName)
                     WriteSettings(sn, v, False)
-                    If Not sn.HasChildNodes Then Continue For
+                    If Not sn.HasChildNodes AndAlso Not sn.HasAttribute("Type") Then Continue For
                 Else
                     Continue For
                 End If
@@ -884,6 +912,7 @@ Namespace V3D
                 Dim p = props.FirstOrDefault(Function(x) x.Name = name)
                 If p Is Nothing Then Continue For
                 Dim t = p.PropertyType
+                If sn.HasAttribute("Type") Then p.SetValue(o, Activator.CreateInstance(Type.GetType(sn.GetAttribute("Type"))))
                 If Not sn.HasAttribute("Value") Then
                     If p.GetValue(o) IsNot Nothing Then ReadSettings(sn, p.GetValue(o))
                 ElseIf t.Namespace = "SlimDX" Then
