@@ -424,6 +424,51 @@ Public Class SequencerTests
     End Sub
 
     <Fact>
+    Public Sub ScenesExtractedToTheirOwnTrackAreKeptThroughSaveAndOpenAndRecalledByTheTestForm()
+        Dim programmer = BehindTheCheck.Screen(Of frmScreen_Programmer)()
+        programmer.Show()
+        Try
+            ' Two blocks of a fixture track, the dimmer at half, extracted into scenes of the choreographer.
+            SelectOnly(ShowControlTests.Fixture(101, 1))
+            TypeIn("Front")
+            screen.NewFixtureTrackFromSelectedFixturesToolStripMenuItem.PerformClick()
+            For Each at In {2, 8}
+                ShowControlTests.PickFirstColumn(programmer)
+                ShowControlTests.FaderUp(programmer)
+                DrawBlock(at, at + 4)
+            Next
+            Repaint()
+            Click(screen.TimeLine1.pTrack, New Point(10, Row(0)), MouseButtons.Right)
+            screen.cmMenuOnTrackView.Close()
+            BehindTheCheck.Answer = Function(f)
+                                        If Not TypeOf f Is frmExtractParameterOrFunctions Then Return False
+                                        Find(Of CheckedListBox)(f, "clbParameter").SetItemChecked(0, True)
+                                        Find(Of Button)(f, "btnOK").PerformClick()
+                                        Return True
+                                    End Function
+            screen.ExtractParameterToolStripMenuItem1.PerformClick()
+            programmer.tsbRelease.PerformClick()
+            Assert.True(Core.GUIActionControl.SaveProject())
+            file.Refresh()
+            Assert.True(Core.GUIActionControl.OpenRecentProject(file))
+            Assert.Equal(0, CInt(DMX_Buffer.GetDMXOutput_ByChannel_Buffer4(0)))
+
+            ' Ctrl+Shift+Alt+F12 shows the Debug menu; its test form starts the first scene: the dimmer at half again.
+            Dim keys As New KeyEventArgs(Windows.Forms.Keys.F12 Or Windows.Forms.Keys.Shift Or Windows.Forms.Keys.Control Or Windows.Forms.Keys.Alt)
+            BehindTheCheck.Invoke(main, "frmMain_KeyUp", main, keys)
+            Click(main.DebugToolStripMenuItem, main.TestFormAnzeigenToolStripMenuItem)
+            BehindTheCheck.Invoke(main, "frmMain_KeyUp", main, keys)
+            Dim tools = Application.OpenForms.OfType(Of frmTestTools)().Single()
+            tools.Button1.PerformClick()
+            BehindTheCheck.Invoke(tools, "Timer1_Tick", Nothing, EventArgs.Empty)
+            tools.Close()
+            Assert.InRange(CInt(DMX_Buffer.GetDMXOutput_ByChannel_Buffer4(0)), 125, 130)
+        Finally
+            programmer.Hide()
+        End Try
+    End Sub
+
+    <Fact>
     Public Sub JumpToTheLeftLocatorPutsTheSongPositionThere()
         SetLocators(4, 12)
         screen.btnJumpLeft.PerformClick()

@@ -649,16 +649,25 @@ Namespace V3D
             UpdateLayerHierachy()
         End Sub
 
-        ''' <summary>Writes one choreographer (a show file) into node.</summary>
+        ''' <summary>Writes one choreographer (a show file) into node, with the scenes it owns.</summary>
         Public Sub ShowDataObjects_ToXML(ByVal node As XmlNode, ByVal choreographer As TChoreographer)
             choreographer.ToXML(node)
+            For Each s In GetAllScenes().Where(Function(x) x.Choreographer Is choreographer)
+                s.ToXML(node)
+            Next
         End Sub
 
-        ''' <summary>Reads a choreographer from a show file and adds it to AllChoreographer.</summary>
+        ''' <summary>Reads a choreographer from a show file and adds it to AllChoreographer, its scenes to the show content
+        ''' (a file without scenes adds none).</summary>
         Public Sub ShowDataObjects_FromXML(ByVal node As XmlNode)
             Dim c As New TChoreographer()
             c.FromXML(node)
             AllChoreographer.Add(c)
+            For Each n As XmlElement In node.SelectNodes("Scene")
+                Dim s As New TScene With {.Choreographer = c}
+                s.FromXML(n, Me)
+                AllShowContentObjects.Add(s)
+            Next
         End Sub
     End Class
 
@@ -704,6 +713,7 @@ Namespace V3D
                         sn.SetAttribute("Slot2", src.Slot2.ToString(Inv))
                         sn.SetAttribute("SlotType", src.SlotType.ToString())
                         sn.SetAttribute("SubFixtureID", src.SubFixtureID.ToString(Inv))
+                        sn.SetAttribute("IdentifyGUID", src.IdentifyGUID.ToString())
                         ' The channel's patch settings (home, blackout and highlight values, flags, priority).
                         Dim fu = src.Function
                         sn.SetAttribute("Function", Vec(fu.DMXHomeValue, fu.DMXBlackOutValue, fu.DMXHighLightValue, fu.ChannelOffset, fu.ChannelDelay, fu.ArrangerValue))
@@ -785,6 +795,7 @@ Namespace V3D
                             .Slot1 = Integer.Parse(sn.GetAttribute("Slot1"), Inv), .Slot2 = Integer.Parse(sn.GetAttribute("Slot2"), Inv),
                             .SlotType = [Enum].Parse(GetType(TSource_DMX.SlotTypes), sn.GetAttribute("SlotType")),
                             .SubFixtureID = Integer.Parse(sn.GetAttribute("SubFixtureID"), Inv), .MyFixture = f}
+                        If sn.HasAttribute("IdentifyGUID") Then src.IdentifyGUID = New Guid(sn.GetAttribute("IdentifyGUID"))
                         If sn.HasAttribute("Function") Then
                             Dim fu = src.Function
                             Dim v = Nums(sn.GetAttribute("Function"))

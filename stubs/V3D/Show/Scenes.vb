@@ -1,6 +1,7 @@
 ' Plain stand-in for the engine's scenes, palettes, choreographers, selection groups and the
 ' fixture selection (arranger) tool. It holds what callers set and hands it back; starting a scene
-' writes its levels to the DMX output buffer, and the arranger delays are computed for real.
+' writes its levels to the DMX output buffer, and the arranger delays are computed for real. A scene
+' writes and reads itself for its choreographer's show file.
 Imports V3D.Objects
 
 Namespace V3D
@@ -64,6 +65,36 @@ Namespace V3D
         Public Sub Start(project As TProject, sceneGuid As Guid, settings As TFadeSettings, startItem As Object, restart As Boolean)
             For Each i As TSceneItem In _items
                 If i.Source IsNot Nothing Then DMX_Buffer.WriteSource(i.Source, i.ChannelValue.Center)
+            Next
+        End Sub
+
+        ''' <summary>Writes a Scene element with the scene's plain settings into node, and each item with its fade
+        ''' settings, its channel (the fixture's GUID and the source's IdentifyGUID) and its value.</summary>
+        Public Sub ToXML(node As Xml.XmlNode)
+            Dim e As Xml.XmlElement = node.OwnerDocument.CreateElement("Scene")
+            ShowXml.WriteProperties(e, Me)
+            For Each i As TSceneItem In _items
+                Dim ie As Xml.XmlElement = CType(e.AppendChild(node.OwnerDocument.CreateElement("Item")), Xml.XmlElement)
+                ShowXml.WriteProperties(ie, i)
+                If i.Source IsNot Nothing Then
+                    ie.SetAttribute("FixtureGUID", i.Source.MyFixture.GUID.ToString)
+                    ie.SetAttribute("IdentifyGUID", i.Source.IdentifyGUID.ToString)
+                End If
+                ShowXml.WriteProperties(CType(ie.AppendChild(node.OwnerDocument.CreateElement("Value")), Xml.XmlElement), i.ChannelValue)
+            Next
+            node.AppendChild(e)
+        End Sub
+
+        ''' <summary>Reads what ToXML wrote; an item finds its channel again among the project's fixtures.</summary>
+        Public Sub FromXML(e As Xml.XmlElement, project As TProject)
+            ShowXml.ReadProperties(e, Me)
+            For Each ie As Xml.XmlElement In e.SelectNodes("Item")
+                Dim i As New TSceneItem
+                ShowXml.ReadProperties(ie, i)
+                ShowXml.ReadProperties(CType(ie.SelectSingleNode("Value"), Xml.XmlElement), i.ChannelValue)
+                i.Fixture = project.FindFixtureByGUID(i.FixtureGUID)
+                If i.Fixture IsNot Nothing Then i.Source = i.Fixture.Modes.SelectMany(Function(m) m.DataSources).FirstOrDefault(Function(src) src.IdentifyGUID = i.IdentifyGUID)
+                _items.Add(i)
             Next
         End Sub
 
