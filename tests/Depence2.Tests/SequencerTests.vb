@@ -464,6 +464,29 @@ Public Class SequencerTests
     End Sub
 
     <Fact>
+    Public Sub ComputeStateSendsTheFixtureTracksBlockUnderTheSongPosition()
+        Dim programmer = BehindTheCheck.Screen(Of frmScreen_Programmer)()
+        programmer.Show()
+        Try
+            ' A fixture track with a block of the fixture's dimmer at half, drawn from 2 to 6 s.
+            SelectOnly(ShowControlTests.Fixture(101, 1))
+            TypeIn("Front")
+            screen.NewFixtureTrackFromSelectedFixturesToolStripMenuItem.PerformClick()
+            ShowControlTests.PickFirstColumn(programmer)
+            ShowControlTests.FaderUp(programmer)
+            DrawBlock(2, 6)
+            programmer.tsbRelease.PerformClick()
+            Assert.Equal(0, CInt(DMX_Buffer.GetDMXOutput_ByChannel_Buffer4(0)))
+
+            BehindTheCheck.Invoke(screen.TimeLine1, "pRuler_MouseDown", screen.TimeLine1.pRuler, New MouseEventArgs(MouseButtons.Left, 1, X(4), 5, 0))
+            screen.btnComputeState.PerformClick()
+            Assert.InRange(CInt(DMX_Buffer.GetDMXOutput_ByChannel_Buffer4(0)), 125, 130)
+        Finally
+            programmer.Hide()
+        End Try
+    End Sub
+
+    <Fact>
     Public Sub ATrackDraggedByItsGripOntoTheUpperHalfOfAnotherGoesAboveIt()
         Dim scene As TTrack_Scenes = AddSceneTrack()
         screen.AudioTrackToolStripMenuItem.PerformClick()

@@ -1,7 +1,7 @@
 ' Plain stand-in for the engine's sequencer: the sequence (song position, play state, locators,
 ' loop, beat line, editor view values), its tracks and its blocks. It holds what the editor sets
 ' and hands it back; tracks and blocks paint themselves as plain rectangles so the timeline shows
-' what the user made. Nothing is played.
+' what the user made. Nothing is played; Compute State sends the scenes under the song position.
 Imports System.Drawing
 Imports System.Windows.Forms
 
@@ -75,8 +75,18 @@ Namespace V3D
             TEvent.Raise_Sequence_StateChanged(Me)
         End Sub
 
-        ''' <summary>There is no DMX output to compute here.</summary>
+        ''' <summary>
+        ''' Sends the scenes of the blocks under the song position to the DMX output as their scenes
+        ''' start (no fade runs); a block of a scene track plays the track's scene.
+        ''' </summary>
         Public Sub ComputeState()
+            For Each t As TBaseTrack In GetAllTracks
+                For Each b As TBaseBlock In t.Blocks
+                    If _songPosition < b.StartTime OrElse _songPosition >= b.StartTime + b.LengthTime Then Continue For
+                    Dim scene As TScene = If(TypeOf b Is TBlock_WithScene, CType(b, TBlock_WithScene).Scene, If(TypeOf t Is TTrack_Scenes, CType(t, TTrack_Scenes).Scene, Nothing))
+                    If scene IsNot Nothing Then scene.Start(_project, scene.GUID, Nothing, Nothing, False)
+                Next
+            Next
         End Sub
 
         ''' <summary>The end of the last block, at least 60 seconds.</summary>
