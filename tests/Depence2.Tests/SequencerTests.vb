@@ -463,12 +463,12 @@ Public Class SequencerTests
         End Try
     End Sub
 
-    <Fact>
-    Public Sub ComputeStateSendsTheFixtureTracksBlockUnderTheSongPosition()
+    ' A fixture track with a block of the fixture's dimmer at half, drawn from 2 to 6 s; the
+    ' programmer is released after.
+    Private Sub AddFixtureTrackWithDimmerBlock()
         Dim programmer = BehindTheCheck.Screen(Of frmScreen_Programmer)()
         programmer.Show()
         Try
-            ' A fixture track with a block of the fixture's dimmer at half, drawn from 2 to 6 s.
             SelectOnly(ShowControlTests.Fixture(101, 1))
             TypeIn("Front")
             screen.NewFixtureTrackFromSelectedFixturesToolStripMenuItem.PerformClick()
@@ -476,14 +476,37 @@ Public Class SequencerTests
             ShowControlTests.FaderUp(programmer)
             DrawBlock(2, 6)
             programmer.tsbRelease.PerformClick()
-            Assert.Equal(0, CInt(DMX_Buffer.GetDMXOutput_ByChannel_Buffer4(0)))
-
-            BehindTheCheck.Invoke(screen.TimeLine1, "pRuler_MouseDown", screen.TimeLine1.pRuler, New MouseEventArgs(MouseButtons.Left, 1, X(4), 5, 0))
-            screen.btnComputeState.PerformClick()
-            Assert.InRange(CInt(DMX_Buffer.GetDMXOutput_ByChannel_Buffer4(0)), 125, 130)
         Finally
             programmer.Hide()
         End Try
+    End Sub
+
+    ' A click on the ruler at the time, then Compute State; the fixture's dimmer as sent.
+    Private Function ComputeStateAt(ByVal seconds As Double) As Integer
+        BehindTheCheck.Invoke(screen.TimeLine1, "pRuler_MouseDown", screen.TimeLine1.pRuler, New MouseEventArgs(MouseButtons.Left, 1, X(seconds), 5, 0))
+        screen.btnComputeState.PerformClick()
+        Return DMX_Buffer.GetDMXOutput_ByChannel_Buffer4(0)
+    End Function
+
+    <Fact>
+    Public Sub ComputeStateSendsTheFixtureTracksBlockUnderTheSongPosition()
+        AddFixtureTrackWithDimmerBlock()
+        Assert.Equal(0, CInt(DMX_Buffer.GetDMXOutput_ByChannel_Buffer4(0)))
+        Assert.InRange(ComputeStateAt(4), 125, 130)
+    End Sub
+
+    <Fact>
+    Public Sub AFixtureTracksBlockKeepsItsFixturesAndSceneThroughSaveAndOpen()
+        AddFixtureTrackWithDimmerBlock()
+        Assert.True(Core.GUIActionControl.SaveProject())
+        file.Refresh()
+        Assert.True(Core.GUIActionControl.OpenRecentProject(file))
+        Dim shown As frmScreen_SequencerTimeLine = ShowSequencer()
+        Dim track = Assert.IsType(Of TTrack_FixtureGroup)(Assert.Single(shown.TimeLine1.Sequence.TracksInHirachy))
+        Assert.Equal("Spot 101", Assert.Single(track.FixtureGroup.Items).Fixture.Name)
+        shown.TimeLine1.Sequence.SetSongPosition(4)
+        shown.btnComputeState.PerformClick()
+        Assert.InRange(CInt(DMX_Buffer.GetDMXOutput_ByChannel_Buffer4(0)), 125, 130)
     End Sub
 
     <Fact>

@@ -4,6 +4,7 @@
 ' what the user made. Nothing is played; Compute State sends the scenes under the song position.
 Imports System.Drawing
 Imports System.Windows.Forms
+Imports V3D.Objects
 
 Namespace V3D
 
@@ -32,7 +33,7 @@ Namespace V3D
             recording
         End Enum
 
-        Private ReadOnly _project As TProject
+        Friend ReadOnly _project As TProject
         Private _songPosition As Double
         Private _tracks As New List(Of TBaseTrack)
         Private _scenes As New List(Of TScene)
@@ -174,6 +175,9 @@ Namespace V3D
             End Try
             e.SetAttribute("SongPosition", _songPosition.ToString(Globalization.CultureInfo.InvariantCulture))
             ShowXml.WriteProperties(e, Me)
+            For Each sc As TScene In _scenes
+                e.AppendChild(ShowXml.WriteScene(doc, sc))
+            Next
             For Each t As TBaseTrack In _tracks
                 e.AppendChild(ShowXml.WriteTrack(doc, t))
             Next
@@ -192,6 +196,10 @@ Namespace V3D
             End If
             If e.HasAttribute("SongPosition") Then _songPosition = Double.Parse(e.GetAttribute("SongPosition"), Globalization.CultureInfo.InvariantCulture)
             ShowXml.ReadProperties(e, Me)
+            _scenes.Clear()
+            For Each se As Xml.XmlElement In e.SelectNodes("Scene")
+                _scenes.Add(ShowXml.ReadScene(se, _project))
+            Next
             _tracks.Clear()
             For Each te As Xml.XmlElement In e.SelectNodes("Track")
                 Dim t As TBaseTrack = ShowXml.ReadTrack(te, Me)
@@ -200,7 +208,11 @@ Namespace V3D
         End Sub
     End Class
 
-    ''' <summary>Writes and reads tracks and blocks as elements holding their plain read/write properties.</summary>
+    ''' <summary>
+    ''' Writes and reads tracks and blocks as elements holding their plain read/write properties; a
+    ''' scene's items name their channel by the fixture's GUID and the source's place in its modes,
+    ''' a fixture track its fixtures by GUID, and a scene track and a block their scene by GUID.
+    ''' </summary>
     Friend Module ShowXml
         Private Function IsPlain(t As Type) As Boolean
             Return t.IsPrimitive OrElse t.IsEnum OrElse t Is GetType(String) OrElse t Is GetType(Guid) OrElse t Is GetType(Double) OrElse t Is GetType(Decimal)
@@ -237,6 +249,12 @@ Namespace V3D
             Dim e As Xml.XmlElement = doc.CreateElement("Track")
             e.SetAttribute("Type", t.GetType.FullName)
             WriteProperties(e, t)
+            If TypeOf t Is TTrack_Scenes AndAlso CType(t, TTrack_Scenes).Scene IsNot Nothing Then e.SetAttribute("SceneGUID", CType(t, TTrack_Scenes).Scene.GUID.ToString)
+            If TypeOf t Is TTrack_FixtureGroup AndAlso CType(t, TTrack_FixtureGroup).FixtureGroup IsNot Nothing Then
+                For Each i As TFixtureGroupItem In CType(t, TTrack_FixtureGroup).FixtureGroup.Items
+                    If i.Fixture IsNot Nothing Then CType(e.AppendChild(doc.CreateElement("Fixture")), Xml.XmlElement).SetAttribute("GUID", i.Fixture.GUID.ToString)
+                Next
+            End If
             For Each b As TBaseBlock In t.Blocks
                 Dim be As Xml.XmlElement = doc.CreateElement("Block")
                 be.SetAttribute("Type", b.GetType.FullName)
@@ -260,12 +278,22 @@ Namespace V3D
             If t Is Nothing Then Return Nothing
             ReadProperties(e, t)
             t.MySequence = sequence
+            If TypeOf t Is TTrack_Scenes Then CType(t, TTrack_Scenes).Scene = sequence.InternalSceneList.Find(Function(sc) sc.GUID.ToString = e.GetAttribute("SceneGUID"))
+            If TypeOf t Is TTrack_FixtureGroup AndAlso e.SelectNodes("Fixture").Count > 0 Then
+                Dim fixtures As New List(Of TFixture)
+                For Each fe As Xml.XmlElement In e.SelectNodes("Fixture")
+                    Dim f As TFixture = sequence._project.FindFixtureByGUID(fe.GetAttribute("GUID"))
+                    If f IsNot Nothing Then fixtures.Add(f)
+                Next
+                CType(t, TTrack_FixtureGroup).FixtureGroup = TSelectionGroup.CreateGroupFromFixtures(fixtures)
+            End If
             For Each be As Xml.XmlElement In e.SelectNodes("Block")
                 Dim b As TBaseBlock = CType(Create(be, GetType(TBaseBlock), Nothing), TBaseBlock)
                 If b Is Nothing Then Continue For
                 ReadProperties(be, b)
                 Dim fe As Xml.XmlElement = TryCast(be.SelectSingleNode("Fade"), Xml.XmlElement)
                 If fe IsNot Nothing AndAlso TypeOf b Is TBlock_Scene Then ReadProperties(fe, CType(b, TBlock_Scene).FadeOptions)
+                If TypeOf b Is TBlock_WithScene Then CType(b, TBlock_WithScene).ReorgAfterLoad(Nothing, sequence)
                 t.AddBlock(b)
             Next
             For Each ce As Xml.XmlElement In e.SelectNodes("Track")
@@ -273,6 +301,39 @@ Namespace V3D
                 If c IsNot Nothing Then t.AddTrack(c)
             Next
             Return t
+        End Function
+
+        Friend Function WriteScene(doc As Xml.XmlDocument, scene As TScene) As Xml.XmlElement
+            Dim e As Xml.XmlElement = doc.CreateElement("Scene")
+            WriteProperties(e, scene)
+            For Each i As TSceneItem In scene.Items
+                Dim ie As Xml.XmlElement = CType(e.AppendChild(doc.CreateElement("Item")), Xml.XmlElement)
+                WriteProperties(ie, i)
+                WriteProperties(CType(ie.AppendChild(doc.CreateElement("Value")), Xml.XmlElement), i.ChannelValue)
+                Dim f As TFixture = If(i.Fixture, If(i.Source Is Nothing, Nothing, i.Source.MyFixture))
+                If f Is Nothing Then Continue For
+                ie.SetAttribute("Fixture", f.GUID.ToString)
+                For m As Integer = 0 To f.Modes.Count - 1
+                    If f.Modes(m).DataSources.Contains(i.Source) Then ie.SetAttribute("Source", m & ";" & f.Modes(m).DataSources.IndexOf(i.Source))
+                Next
+            Next
+            Return e
+        End Function
+
+        Friend Function ReadScene(e As Xml.XmlElement, project As TProject) As TScene
+            Dim scene As New TScene
+            ReadProperties(e, scene)
+            For Each ie As Xml.XmlElement In e.SelectNodes("Item")
+                Dim i As New TSceneItem
+                ReadProperties(ie, i)
+                Dim ve As Xml.XmlElement = TryCast(ie.SelectSingleNode("Value"), Xml.XmlElement)
+                If ve IsNot Nothing Then ReadProperties(ve, i.ChannelValue)
+                If ie.HasAttribute("Fixture") Then i.Fixture = project.FindFixtureByGUID(ie.GetAttribute("Fixture"))
+                Dim place As String() = ie.GetAttribute("Source").Split(";"c)
+                If i.Fixture IsNot Nothing AndAlso place.Length = 2 Then i.Source = i.Fixture.Modes(CInt(place(0))).DataSources(CInt(place(1)))
+                scene.Items.Add(i)
+            Next
+            Return scene
         End Function
 
         Private Function Create(e As Xml.XmlElement, baseType As Type, sequence As TSequence) As Object
