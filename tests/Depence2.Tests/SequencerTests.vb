@@ -370,6 +370,16 @@ Public Class SequencerTests
     End Sub
 
     <Fact>
+    Public Sub UndoPutsADraggedFadeInBack()
+        AddSceneTrack()
+        Dim block As TBlock_Scene = CType(DrawBlock(2, 8), TBlock_Scene)
+        Drag(X(2), X(4), Row(0) - 15, Row(0) - 15)
+        Rentelin.Shared.UndoRedo.UndoManager.Undo()
+        Assert.Equal(0.0, block.FadeOptions.FadeTime_In)
+        Assert.Single(seq.TracksInHirachy(0).Blocks)
+    End Sub
+
+    <Fact>
     Public Sub AFadeHandleSnapsToTheStartOfABlockOnAnotherTrack()
         AddSceneTrack()
         AddSceneTrack()

@@ -654,6 +654,39 @@ Namespace V3D
                 Return _fade
             End Get
         End Property
+        ''' <summary>The fade options' times under the names the editor's tools record for undo.</summary>
+        Public Property FadeTime_In As Double
+            Get
+                Return _fade.FadeTime_In
+            End Get
+            Set(value As Double)
+                _fade.FadeTime_In = value
+            End Set
+        End Property
+        Public Property FadeTime_Out As Double
+            Get
+                Return _fade.FadeTime_Out
+            End Get
+            Set(value As Double)
+                _fade.FadeTime_Out = value
+            End Set
+        End Property
+        Public Property DelayTime_In As Double
+            Get
+                Return _fade.DelayTime_In
+            End Get
+            Set(value As Double)
+                _fade.DelayTime_In = value
+            End Set
+        End Property
+        Public Property DelayTime_Out As Double
+            Get
+                Return _fade.DelayTime_Out
+            End Get
+            Set(value As Double)
+                _fade.DelayTime_Out = value
+            End Set
+        End Property
         Public Property tempFadeOptions As TBlockProperties_SceneFadeDelay
         Public Property Tracking As Boolean
         Public Property Memo_FadeTime_In As Double
