@@ -370,6 +370,16 @@ Public Class SequencerTests
     End Sub
 
     <Fact>
+    Public Sub UndoPutsADraggedFadeInBack()
+        AddSceneTrack()
+        Dim block As TBlock_Scene = CType(DrawBlock(2, 8), TBlock_Scene)
+        Drag(X(2), X(4), Row(0) - 15, Row(0) - 15)
+        Rentelin.Shared.UndoRedo.UndoManager.Undo()
+        Assert.Equal(0.0, block.FadeOptions.FadeTime_In)
+        Assert.Single(seq.TracksInHirachy(0).Blocks)
+    End Sub
+
+    <Fact>
     Public Sub AFadeHandleSnapsToTheStartOfABlockOnAnotherTrack()
         AddSceneTrack()
         AddSceneTrack()
@@ -506,6 +516,52 @@ Public Class SequencerTests
         Finally
             programmer.Hide()
         End Try
+    End Sub
+
+    ' A fixture track with a block of the fixture's dimmer at half, drawn from 2 to 6 s; the
+    ' programmer is released after.
+    Private Sub AddFixtureTrackWithDimmerBlock()
+        Dim programmer = BehindTheCheck.Screen(Of frmScreen_Programmer)()
+        programmer.Show()
+        Try
+            SelectOnly(ShowControlTests.Fixture(101, 1))
+            TypeIn("Front")
+            screen.NewFixtureTrackFromSelectedFixturesToolStripMenuItem.PerformClick()
+            ShowControlTests.PickFirstColumn(programmer)
+            ShowControlTests.FaderUp(programmer)
+            DrawBlock(2, 6)
+            programmer.tsbRelease.PerformClick()
+        Finally
+            programmer.Hide()
+        End Try
+    End Sub
+
+    ' A click on the ruler at the time, then Compute State; the fixture's dimmer as sent.
+    Private Function ComputeStateAt(ByVal seconds As Double) As Integer
+        BehindTheCheck.Invoke(screen.TimeLine1, "pRuler_MouseDown", screen.TimeLine1.pRuler, New MouseEventArgs(MouseButtons.Left, 1, X(seconds), 5, 0))
+        screen.btnComputeState.PerformClick()
+        Return DMX_Buffer.GetDMXOutput_ByChannel_Buffer4(0)
+    End Function
+
+    <Fact>
+    Public Sub ComputeStateSendsTheFixtureTracksBlockUnderTheSongPosition()
+        AddFixtureTrackWithDimmerBlock()
+        Assert.Equal(0, CInt(DMX_Buffer.GetDMXOutput_ByChannel_Buffer4(0)))
+        Assert.InRange(ComputeStateAt(4), 125, 130)
+    End Sub
+
+    <Fact>
+    Public Sub AFixtureTracksBlockKeepsItsFixturesAndSceneThroughSaveAndOpen()
+        AddFixtureTrackWithDimmerBlock()
+        Assert.True(Core.GUIActionControl.SaveProject())
+        file.Refresh()
+        Assert.True(Core.GUIActionControl.OpenRecentProject(file))
+        Dim shown As frmScreen_SequencerTimeLine = ShowSequencer()
+        Dim track = Assert.IsType(Of TTrack_FixtureGroup)(Assert.Single(shown.TimeLine1.Sequence.TracksInHirachy))
+        Assert.Equal("Spot 101", Assert.Single(track.FixtureGroup.Items).Fixture.Name)
+        shown.TimeLine1.Sequence.SetSongPosition(4)
+        shown.btnComputeState.PerformClick()
+        Assert.InRange(CInt(DMX_Buffer.GetDMXOutput_ByChannel_Buffer4(0)), 125, 130)
     End Sub
 
     <Fact>
