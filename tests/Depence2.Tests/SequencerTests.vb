@@ -473,6 +473,13 @@ Public Class SequencerTests
             BehindTheCheck.Invoke(tools, "Timer1_Tick", Nothing, EventArgs.Empty)
             tools.Close()
             Assert.InRange(CInt(DMX_Buffer.GetDMXOutput_ByChannel_Buffer4(0)), 125, 130)
+
+            ' The extracted track's blocks find their scenes again: Compute State under the first sends it.
+            DMX_Buffer.Write_DMXFromFixBuilder(0, 0, 0)
+            Dim shown As frmScreen_SequencerTimeLine = ShowSequencer()
+            shown.TimeLine1.Sequence.SetSongPosition(4)
+            shown.btnComputeState.PerformClick()
+            Assert.InRange(CInt(DMX_Buffer.GetDMXOutput_ByChannel_Buffer4(0)), 125, 130)
         Finally
             programmer.Hide()
         End Try

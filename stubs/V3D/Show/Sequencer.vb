@@ -176,7 +176,7 @@ Namespace V3D
             e.SetAttribute("SongPosition", _songPosition.ToString(Globalization.CultureInfo.InvariantCulture))
             ShowXml.WriteProperties(e, Me)
             For Each sc As TScene In _scenes
-                e.AppendChild(ShowXml.WriteScene(doc, sc))
+                sc.ToXML(e)
             Next
             For Each t As TBaseTrack In _tracks
                 e.AppendChild(ShowXml.WriteTrack(doc, t))
@@ -198,7 +198,9 @@ Namespace V3D
             ShowXml.ReadProperties(e, Me)
             _scenes.Clear()
             For Each se As Xml.XmlElement In e.SelectNodes("Scene")
-                _scenes.Add(ShowXml.ReadScene(se, _project))
+                Dim sc As New TScene
+                sc.FromXML(se, _project)
+                _scenes.Add(sc)
             Next
             _tracks.Clear()
             For Each te As Xml.XmlElement In e.SelectNodes("Track")
@@ -210,8 +212,7 @@ Namespace V3D
 
     ''' <summary>
     ''' Writes and reads tracks and blocks as elements holding their plain read/write properties; a
-    ''' scene's items name their channel by the fixture's GUID and the source's place in its modes,
-    ''' a fixture track its fixtures by GUID, and a scene track and a block their scene by GUID.
+    ''' fixture track names its fixtures by GUID, and a scene track and a block their scene by GUID.
     ''' </summary>
     Friend Module ShowXml
         Private Function IsPlain(t As Type) As Boolean
@@ -293,7 +294,7 @@ Namespace V3D
                 ReadProperties(be, b)
                 Dim fe As Xml.XmlElement = TryCast(be.SelectSingleNode("Fade"), Xml.XmlElement)
                 If fe IsNot Nothing AndAlso TypeOf b Is TBlock_Scene Then ReadProperties(fe, CType(b, TBlock_Scene).FadeOptions)
-                If TypeOf b Is TBlock_WithScene Then CType(b, TBlock_WithScene).ReorgAfterLoad(Nothing, sequence)
+                If TypeOf b Is TBlock_WithScene Then CType(b, TBlock_WithScene).ReorgAfterLoad(sequence._project, sequence)
                 t.AddBlock(b)
             Next
             For Each ce As Xml.XmlElement In e.SelectNodes("Track")
@@ -301,39 +302,6 @@ Namespace V3D
                 If c IsNot Nothing Then t.AddTrack(c)
             Next
             Return t
-        End Function
-
-        Friend Function WriteScene(doc As Xml.XmlDocument, scene As TScene) As Xml.XmlElement
-            Dim e As Xml.XmlElement = doc.CreateElement("Scene")
-            WriteProperties(e, scene)
-            For Each i As TSceneItem In scene.Items
-                Dim ie As Xml.XmlElement = CType(e.AppendChild(doc.CreateElement("Item")), Xml.XmlElement)
-                WriteProperties(ie, i)
-                WriteProperties(CType(ie.AppendChild(doc.CreateElement("Value")), Xml.XmlElement), i.ChannelValue)
-                Dim f As TFixture = If(i.Fixture, If(i.Source Is Nothing, Nothing, i.Source.MyFixture))
-                If f Is Nothing Then Continue For
-                ie.SetAttribute("Fixture", f.GUID.ToString)
-                For m As Integer = 0 To f.Modes.Count - 1
-                    If f.Modes(m).DataSources.Contains(i.Source) Then ie.SetAttribute("Source", m & ";" & f.Modes(m).DataSources.IndexOf(i.Source))
-                Next
-            Next
-            Return e
-        End Function
-
-        Friend Function ReadScene(e As Xml.XmlElement, project As TProject) As TScene
-            Dim scene As New TScene
-            ReadProperties(e, scene)
-            For Each ie As Xml.XmlElement In e.SelectNodes("Item")
-                Dim i As New TSceneItem
-                ReadProperties(ie, i)
-                Dim ve As Xml.XmlElement = TryCast(ie.SelectSingleNode("Value"), Xml.XmlElement)
-                If ve IsNot Nothing Then ReadProperties(ve, i.ChannelValue)
-                If ie.HasAttribute("Fixture") Then i.Fixture = project.FindFixtureByGUID(ie.GetAttribute("Fixture"))
-                Dim place As String() = ie.GetAttribute("Source").Split(";"c)
-                If i.Fixture IsNot Nothing AndAlso place.Length = 2 Then i.Source = i.Fixture.Modes(CInt(place(0))).DataSources(CInt(place(1)))
-                scene.Items.Add(i)
-            Next
-            Return scene
         End Function
 
         Private Function Create(e As Xml.XmlElement, baseType As Type, sequence As TSequence) As Object
@@ -741,11 +709,14 @@ Namespace V3D
             End Get
         End Property
 
-        ''' <summary>Finds the block's scene again by its GUID in the sequence's scene list.</summary>
+        ''' <summary>Finds the block's scene again by its GUID in the sequence's scene list, then among the project's scenes.</summary>
         Public Sub ReorgAfterLoad(project As TProject, sequence As TSequence)
             If sequence Is Nothing Then Return
-            For Each s As TScene In sequence.InternalSceneList
-                If s.GUID = SceneGUID Then Scene = s
+            For Each s As TScene In sequence.InternalSceneList.Concat(If(project Is Nothing, New List(Of TScene), project.GetAllScenes()))
+                If s.GUID = SceneGUID Then
+                    Scene = s
+                    Return
+                End If
             Next
         End Sub
 
