@@ -215,15 +215,15 @@ Friend Module BehindTheCheck
 
     ''' <summary>
     ''' Opens the editor of the row with the label in the grid, as the user does: a drop-down is
-    ''' kept, a panel of buttons has the button with the index pressed.
+    ''' kept, a panel of buttons has the button with the index pressed, or the entry pick of its list clicked.
     ''' </summary>
-    Friend Function OpenRow(ByVal grid As SNPropertyGrid, ByVal label As String, Optional ByVal button As Integer = 0) As RowEditor
+    Friend Function OpenRow(ByVal grid As SNPropertyGrid, ByVal label As String, Optional ByVal button As Integer = 0, Optional ByVal pick As String = Nothing) As RowEditor
         Dim inner = grid.Grid.Controls.OfType(Of PropertyGrid)().Single()
         Dim row = GridRow(grid, label)
         inner.SelectedGridItem = row
         Dim editor = DirectCast(row.PropertyDescriptor.GetEditor(GetType(Drawing.Design.UITypeEditor)), Drawing.Design.UITypeEditor)
         Assert.True(editor IsNot Nothing, label & " has no editor.")
-        Dim service As New RowEditor With {.Index = button}
+        Dim service As New RowEditor With {.Index = button, .Pick = pick}
         editor.EditValue(Nothing, service, row.Value)
         Return service
     End Function
@@ -246,6 +246,7 @@ Friend Module BehindTheCheck
         Implements IServiceProvider, System.Windows.Forms.Design.IWindowsFormsEditorService
 
         Friend Index As Integer
+        Friend Pick As String
         Friend DroppedDown As Control
 
         Public Function GetService(ByVal serviceType As Type) As Object Implements IServiceProvider.GetService
@@ -255,7 +256,13 @@ Friend Module BehindTheCheck
         Public Sub DropDownControl(ByVal control As Control) Implements System.Windows.Forms.Design.IWindowsFormsEditorService.DropDownControl
             DroppedDown = control
             Dim buttons = AllControls(control).OfType(Of Button)().ToList()
-            If buttons.Count > 0 Then buttons(Index).PerformClick()
+            If Pick IsNot Nothing Then
+                Dim list = AllControls(control).OfType(Of ListBox)().Single()
+                list.SelectedIndex = list.FindStringExact(Pick)
+                Invoke(list, "OnClick", EventArgs.Empty)
+            ElseIf buttons.Count > 0 Then
+                buttons(Index).PerformClick()
+            End If
         End Sub
 
         Public Sub CloseDropDown() Implements System.Windows.Forms.Design.IWindowsFormsEditorService.CloseDropDown

@@ -94,6 +94,20 @@ Public Class EngineSettingsTests
         End Try
     End Sub
 
+    <Fact>
+    Public Sub AProjectorShowsTheVideoSourcePickedInItsSettings()
+        Dim window = Screen(Of frmScreen_ObjectSettings)()
+        window.Show()
+        Try
+            Core.Session.Project.VideoSources.Add(New TMediaPlayerSource With {.Name = "Clip"})
+            Dim projector = DirectCast(Core.GUIAction3D.AddSceneObject(GetType(TVideoProjector), True, True), TVideoProjector)
+            OpenRow(window.Controls.Find("SnPropertyGrid1", True).Cast(Of SNPropertyGrid)().Single(), "VideoSource", pick:="Clip")
+            Assert.Same(Core.Session.Project.VideoSources.Single(), projector.VideoSource)
+        Finally
+            window.Hide()
+        End Try
+    End Sub
+
     ''' <summary>An object whose second row points at an object of the first fixture's scene graph.</summary>
     Public Class AttachedPart
         Public Property Caption As String = "Bracket"

@@ -60,6 +60,7 @@ Namespace V3D
 
     Partial Public Class TVideoWallMaterial
         Inherits TBaseMaterial
+        <Global.Globals.UseVideoChannelEditor>
         Public Property VideoSource As TBaseVideoSource
     End Class
 

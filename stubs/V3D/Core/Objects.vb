@@ -436,6 +436,7 @@ Namespace V3D.Objects
 
     Partial Public Class TVideoProjector
         Implements IUVMappable
+        <Global.Globals.UseVideoChannelEditor>
         Public Property VideoSource As TBaseVideoSource
         Public Property AspectRatio As Single = 16.0F / 9.0F
         <Global.Globals.UseGeoCorrectionEditor>
