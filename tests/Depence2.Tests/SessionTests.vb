@@ -74,6 +74,22 @@ Public Class SessionTests
     End Sub
 
     <Fact>
+    Public Sub AProjectorsVideoSourceIsKeptWhenTheProjectIsSavedAndOpened()
+        BehindTheCheck.Start()
+        Dim file = BehindTheCheck.NewProjectFile()
+        Assert.True(Core.GUIActionControl.OpenRecentProject(file))
+        ' The projector shows the second of the project's video sources, picked in its settings.
+        Core.Session.Project.VideoSources.AddRange({New V3D.TMediaPlayerSource With {.Name = "Intro"}, New V3D.TMediaPlayerSource With {.Name = "Show"}})
+        Dim projector = DirectCast(Core.GUIAction3D.AddSceneObject(GetType(TVideoProjector), True, True), TVideoProjector)
+        projector.VideoSource = Core.Session.Project.VideoSources(1)
+        Assert.True(Core.GUIActionControl.SaveProject())
+        file.Refresh()
+        Assert.True(Core.GUIActionControl.OpenRecentProject(file))
+        Assert.Same(Core.Session.Project.VideoSources(1), Core.Session.Project.AllObjects.OfType(Of TVideoProjector)().Single().VideoSource)
+        Core.CloseSession()
+    End Sub
+
+    <Fact>
     Public Sub AModelsMaterialIsKeptWhenTheProjectIsSavedAndOpened()
         BehindTheCheck.Start()
         Dim file = BehindTheCheck.NewProjectFile()

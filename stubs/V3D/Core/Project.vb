@@ -534,7 +534,7 @@ Namespace V3D
         ' Saving and loading
         Private Shared ReadOnly Inv As CultureInfo = CultureInfo.InvariantCulture
 
-        ''' <summary>Writes layers, objects (with their transforms, parents and patch), render settings, video sources, trackers and selection groups.</summary>
+        ''' <summary>Writes layers, objects (with their transforms, parents and patch, a projector with its video source), render settings, video sources, trackers and selection groups.</summary>
         Public Sub PatchAndWorldData_ToXML(ByVal node As XmlNode)
             Dim doc = node.OwnerDocument
             Dim e = DirectCast(node, XmlElement)
@@ -558,7 +558,9 @@ Namespace V3D
             Next
             Dim objs = node.AppendChild(doc.CreateElement("Objects"))
             For Each o In AllObjects
-                objs.AppendChild(WriteObject(doc, o))
+                Dim n = objs.AppendChild(WriteObject(doc, o))
+                ' The video source a projector shows, by its place among the project's video sources.
+                If TypeOf o Is TVideoProjector Then DirectCast(n, XmlElement).SetAttribute("VideoSource", VideoSources.IndexOf(DirectCast(o, TVideoProjector).VideoSource).ToString(Inv))
             Next
             Dim bg = node.AppendChild(doc.CreateElement("Background"))
             For Each o In BackgroundObjects
@@ -635,7 +637,12 @@ Namespace V3D
                     RenderSettings.Add(r)
                 Next
             End If
+            Dim firstSource = VideoSources.Count
             ReadItems(node, "VideoSources/VideoSource", VideoSources)
+            For Each n As XmlElement In node.SelectNodes("Objects/Object[@VideoSource]")
+                Dim i = Integer.Parse(n.GetAttribute("VideoSource"), Inv)
+                If i >= 0 Then DirectCast(FindObjectByGUID(New Guid(n.GetAttribute("GUID"))), TVideoProjector).VideoSource = VideoSources(firstSource + i)
+            Next
             ReadItems(node, "Trackers/Tracker", Tracker)
             ReadItems(node, "TrackerCameras/Camera", Camera)
             ReadItems(node, "SelectionGroups/Group", SelectionGroups)
