@@ -90,6 +90,26 @@ Public Class SessionTests
     End Sub
 
     <Fact>
+    Public Sub ALockedLayerStaysLockedWhenTheProjectIsSavedAndOpened()
+        BehindTheCheck.Start()
+        Dim file = BehindTheCheck.NewProjectFile()
+        Assert.True(Core.GUIActionControl.OpenRecentProject(file))
+        ' The user picks the layer in the layers window and ticks Locked in its settings.
+        Dim layers = Screen(Of frmScreen_Layer)()
+        layers.Show()
+        BehindTheCheck.Find(Of ListView)(layers, "lvLayers").Items(0).Selected = True
+        layers.Hide()
+        Dim grid = Screen(Of frmScreen_ObjectSettings)().Controls.Find("SnPropertyGrid1", True).Cast(Of SNPropertyGrid)().Single()
+        Dim row = grid.Grid.Controls.OfType(Of PropertyGrid)().Single().SelectedObject
+        ComponentModel.TypeDescriptor.GetProperties(row)("Locked").SetValue(row, True)
+        Assert.True(Core.GUIActionControl.SaveProject())
+        file.Refresh()
+        Assert.True(Core.GUIActionControl.OpenRecentProject(file))
+        Assert.True(Core.Session.Project.AllLayers.Single().Locked)
+        Core.CloseSession()
+    End Sub
+
+    <Fact>
     Public Sub AModelsMaterialIsKeptWhenTheProjectIsSavedAndOpened()
         BehindTheCheck.Start()
         Dim file = BehindTheCheck.NewProjectFile()

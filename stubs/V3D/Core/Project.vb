@@ -553,6 +553,7 @@ Namespace V3D
                 n.SetAttribute("Name", l.Name)
                 n.SetAttribute("Color", l.Color.ToArgb().ToString(Inv))
                 n.SetAttribute("Visible", l.Visible.ToString())
+                n.SetAttribute("Locked", l.Locked.ToString())
                 n.SetAttribute("Parent", If(l.ParentLayer Is Nothing, "", l.ParentLayer.GUID.ToString()))
                 layers.AppendChild(n)
             Next
@@ -597,7 +598,7 @@ Namespace V3D
                 AllLayers.Clear()
                 Dim parents As New Dictionary(Of TLayer, String)
                 For Each n As XmlElement In layerNodes
-                    Dim l As New TLayer() With {.GUID = New Guid(n.GetAttribute("GUID")), .Name = n.GetAttribute("Name"), .Color = Color.FromArgb(Integer.Parse(n.GetAttribute("Color"), Inv)), .Visible = Boolean.Parse(n.GetAttribute("Visible"))}
+                    Dim l As New TLayer() With {.GUID = New Guid(n.GetAttribute("GUID")), .Name = n.GetAttribute("Name"), .Color = Color.FromArgb(Integer.Parse(n.GetAttribute("Color"), Inv)), .Visible = Boolean.Parse(n.GetAttribute("Visible")), .Locked = n.GetAttribute("Locked") = Boolean.TrueString}
                     parents(l) = n.GetAttribute("Parent")
                     AllLayers.Add(l)
                 Next
