@@ -316,6 +316,28 @@ Public Class EditingTests
     End Sub
 
     <Fact>
+    Public Sub ObjectSettingsImportedFromAHungLightLeaveTheLightOutsideTheTruss()
+        Dim truss = AddCube("Truss")
+        Dim hung = Core.GUIAction3D.AddSceneObject(GetType(TLight), True, True)
+        hung.ParentObject = truss
+        Dim file = IO.Path.Combine(IO.Path.GetTempPath(), Guid.NewGuid().ToString("N") & ".xml")
+        ' The user exports the hung light's settings and imports them into a light standing alone.
+        SelectOnly(hung)
+        Dim settings = AllControls(Screen(Of frmScreen_ObjectSettings)()).OfType(Of BasicObjectsControl)().Single()
+        BehindTheCheck.Answer = Function(f) PickFile(f, file, "Save")
+        settings.ExportObjectSettingsToXMLToolStripMenuItem.PerformClick()
+        SelectOnly()
+        Dim light = Core.GUIAction3D.AddSceneObject(GetType(TLight), True, True)
+        BehindTheCheck.Answer = Function(f) PickFile(f, file, "Open")
+        settings.ImportObjectSettingsToolStripMenuItem.PerformClick()
+        Assert.True(Core.GUIActionControl.SaveProject())
+        Dim project As String = IO.Path.Combine(Globals.Folders.Path_CurrentProjectFinal.FullName, Core.CurrentProjectFileTitle)
+        BehindTheCheck.Answer = Function(f) PickFile(f, project, "Open")
+        Core.GUIActionControl.OpenProjectFromDialog()
+        Assert.Null(Core.Session.Project.FindObjectByGUID(light.GUID).ParentObject)
+    End Sub
+
+    <Fact>
     Public Sub TheChannelPatchDialogsSettingsAreKeptWhenTheProjectIsSavedAndOpened()
         SelectOnly(DimmedFixture(1))
         BehindTheCheck.Answer = Function(f)
