@@ -74,6 +74,42 @@ Public Class SessionTests
     End Sub
 
     <Fact>
+    Public Sub AProjectorsVideoSourceIsKeptWhenTheProjectIsSavedAndOpened()
+        BehindTheCheck.Start()
+        Dim file = BehindTheCheck.NewProjectFile()
+        Assert.True(Core.GUIActionControl.OpenRecentProject(file))
+        ' The projector shows the second of the project's video sources, picked in its settings.
+        Core.Session.Project.VideoSources.AddRange({New V3D.TMediaPlayerSource With {.Name = "Intro"}, New V3D.TMediaPlayerSource With {.Name = "Show"}})
+        Dim projector = DirectCast(Core.GUIAction3D.AddSceneObject(GetType(TVideoProjector), True, True), TVideoProjector)
+        projector.VideoSource = Core.Session.Project.VideoSources(1)
+        Assert.True(Core.GUIActionControl.SaveProject())
+        file.Refresh()
+        Assert.True(Core.GUIActionControl.OpenRecentProject(file))
+        Assert.Same(Core.Session.Project.VideoSources(1), Core.Session.Project.AllObjects.OfType(Of TVideoProjector)().Single().VideoSource)
+        Core.CloseSession()
+    End Sub
+
+    <Fact>
+    Public Sub ALockedLayerStaysLockedWhenTheProjectIsSavedAndOpened()
+        BehindTheCheck.Start()
+        Dim file = BehindTheCheck.NewProjectFile()
+        Assert.True(Core.GUIActionControl.OpenRecentProject(file))
+        ' The user picks the layer in the layers window and ticks Locked in its settings.
+        Dim layers = Screen(Of frmScreen_Layer)()
+        layers.Show()
+        BehindTheCheck.Find(Of ListView)(layers, "lvLayers").Items(0).Selected = True
+        layers.Hide()
+        Dim grid = Screen(Of frmScreen_ObjectSettings)().Controls.Find("SnPropertyGrid1", True).Cast(Of SNPropertyGrid)().Single()
+        Dim row = grid.Grid.Controls.OfType(Of PropertyGrid)().Single().SelectedObject
+        ComponentModel.TypeDescriptor.GetProperties(row)("Locked").SetValue(row, True)
+        Assert.True(Core.GUIActionControl.SaveProject())
+        file.Refresh()
+        Assert.True(Core.GUIActionControl.OpenRecentProject(file))
+        Assert.True(Core.Session.Project.AllLayers.Single().Locked)
+        Core.CloseSession()
+    End Sub
+
+    <Fact>
     Public Sub AModelsMaterialIsKeptWhenTheProjectIsSavedAndOpened()
         BehindTheCheck.Start()
         Dim file = BehindTheCheck.NewProjectFile()

@@ -491,13 +491,15 @@ Namespace V3D
             doc.Save(fileName)
         End Sub
 
-        ''' <summary>Reads settings written by ExportObjectSettingsToFile into the object (its GUID stays).</summary>
+        ''' <summary>Reads settings written by ExportObjectSettingsToFile into the object (its GUID, parent and layer stay).</summary>
         Public Sub ImportObjectSettingsFromFile(ByVal fileName As String, ByVal obj As TNullObject)
             Dim doc As New XmlDocument()
             doc.Load(fileName)
-            Dim guid = obj.GUID
+            Dim guid = obj.GUID, parent = obj.ParentObjectGUID, layer = obj.Layer
             ReadObjectSettings(DirectCast(doc.DocumentElement, XmlElement), obj)
             obj.GUID = guid
+            obj.ParentObjectGUID = parent
+            obj.Layer = layer
         End Sub
 
         ''' <summary>Would renew the fixtures from their asset library definitions. The stand-in has no
@@ -534,7 +536,7 @@ Namespace V3D
         ' Saving and loading
         Private Shared ReadOnly Inv As CultureInfo = CultureInfo.InvariantCulture
 
-        ''' <summary>Writes layers, objects (with their transforms, parents and patch), render settings, video sources, trackers and selection groups.</summary>
+        ''' <summary>Writes layers, objects (with their transforms, parents and patch, a projector with its video source), render settings, video sources, trackers and selection groups.</summary>
         Public Sub PatchAndWorldData_ToXML(ByVal node As XmlNode)
             Dim doc = node.OwnerDocument
             Dim e = DirectCast(node, XmlElement)
@@ -553,12 +555,15 @@ Namespace V3D
                 n.SetAttribute("Name", l.Name)
                 n.SetAttribute("Color", l.Color.ToArgb().ToString(Inv))
                 n.SetAttribute("Visible", l.Visible.ToString())
+                n.SetAttribute("Locked", l.Locked.ToString())
                 n.SetAttribute("Parent", If(l.ParentLayer Is Nothing, "", l.ParentLayer.GUID.ToString()))
                 layers.AppendChild(n)
             Next
             Dim objs = node.AppendChild(doc.CreateElement("Objects"))
             For Each o In AllObjects
-                objs.AppendChild(WriteObject(doc, o))
+                Dim n = objs.AppendChild(WriteObject(doc, o))
+                ' The video source a projector shows, by its place among the project's video sources.
+                If TypeOf o Is TVideoProjector Then DirectCast(n, XmlElement).SetAttribute("VideoSource", VideoSources.IndexOf(DirectCast(o, TVideoProjector).VideoSource).ToString(Inv))
             Next
             Dim bg = node.AppendChild(doc.CreateElement("Background"))
             For Each o In BackgroundObjects
@@ -595,7 +600,7 @@ Namespace V3D
                 AllLayers.Clear()
                 Dim parents As New Dictionary(Of TLayer, String)
                 For Each n As XmlElement In layerNodes
-                    Dim l As New TLayer() With {.GUID = New Guid(n.GetAttribute("GUID")), .Name = n.GetAttribute("Name"), .Color = Color.FromArgb(Integer.Parse(n.GetAttribute("Color"), Inv)), .Visible = Boolean.Parse(n.GetAttribute("Visible"))}
+                    Dim l As New TLayer() With {.GUID = New Guid(n.GetAttribute("GUID")), .Name = n.GetAttribute("Name"), .Color = Color.FromArgb(Integer.Parse(n.GetAttribute("Color"), Inv)), .Visible = Boolean.Parse(n.GetAttribute("Visible")), .Locked = n.GetAttribute("Locked") = Boolean.TrueString}
                     parents(l) = n.GetAttribute("Parent")
                     AllLayers.Add(l)
                 Next
@@ -635,7 +640,12 @@ Namespace V3D
                     RenderSettings.Add(r)
                 Next
             End If
+            Dim firstSource = VideoSources.Count
             ReadItems(node, "VideoSources/VideoSource", VideoSources)
+            For Each n As XmlElement In node.SelectNodes("Objects/Object[@VideoSource]")
+                Dim i = Integer.Parse(n.GetAttribute("VideoSource"), Inv)
+                If i >= 0 Then DirectCast(FindObjectByGUID(New Guid(n.GetAttribute("GUID"))), TVideoProjector).VideoSource = VideoSources(firstSource + i)
+            Next
             ReadItems(node, "Trackers/Tracker", Tracker)
             ReadItems(node, "TrackerCameras/Camera", Camera)
             ReadItems(node, "SelectionGroups/Group", SelectionGroups)
