@@ -58,6 +58,8 @@ Public Class frmTeamManager
         If MsgBox("Delete " & member.Name & "?", MsgBoxStyle.YesNo Or MsgBoxStyle.Question) <> MsgBoxResult.Yes Then Exit Sub
 
         Core.Session.Project.AllChoreographer.Remove(member)
+        ' The member's show file in the open project would bring it back when the project is saved and opened again.
+        IO.File.Delete(IO.Path.Combine(Globals.Folders.Path_CurrentProject.FullName, "Showfiles", member.GUID.ToString + ".cfo"))
         If Core.Session.Project.CurrentChoreographer Is member Then
             Core.Session.Project.CurrentChoreographer = Core.GUIActionControl.GetPublicUser()
             TEvent.Raise_AfterUserChange(Me)

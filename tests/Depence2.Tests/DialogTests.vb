@@ -213,6 +213,37 @@ Public Class DialogTests
     End Sub
 
     <Fact>
+    Public Sub ADeletedTeamMemberStaysGoneWhenTheProjectIsSavedAndOpened()
+        Dim file = BehindTheCheck.NewProjectFile()
+        Assert.True(Core.GUIActionControl.OpenRecentProject(file))
+        Fill(Of frmTeamManager)(Sub(f)
+                                    f.txtName.Text = "Anna"
+                                    Click(f, "btnAdd")
+                                    Click(f, "btnClose")
+                                End Sub)
+        Core.GUIActionControl.ShowTeamManagerDialog()
+        Assert.True(Core.GUIActionControl.SaveProject())
+        file.Refresh()
+        Assert.True(Core.GUIActionControl.OpenRecentProject(file))
+        ' Anna is deleted (answering Yes) and the project saved and opened again.
+        BehindTheCheck.Answer = Function(f)
+                                    If Not TypeOf f Is frmTeamManager Then Return PressText(f, "Yes")
+                                    Dim manager = DirectCast(f, frmTeamManager)
+                                    manager.ListBox1.SelectedItem = manager.ListBox1.Items.Cast(Of TChoreographer)().Single(Function(m) m.Name = "Anna")
+                                    Click(f, "btnDelete")
+                                    Click(f, "btnClose")
+                                    Return True
+                                End Function
+        Core.GUIActionControl.ShowTeamManagerDialog()
+        BehindTheCheck.Answer = Nothing
+        Assert.True(Core.GUIActionControl.SaveProject())
+        Assert.True(Core.GUIActionControl.OpenRecentProject(file))
+        Assert.DoesNotContain(Core.Session.Project.AllChoreographer, Function(c) c.Name = "Anna")
+        Assert.Empty(BehindTheCheck.Dialogs)
+        Core.CloseSession()
+    End Sub
+
+    <Fact>
     Public Sub TheGradientEditorWritesTheStopsIntoTheEffect()
         Assert.True(Core.GUIActionControl.OpenRecentProject(BehindTheCheck.NewProjectFile()))
         Dim gradient As New V3D.TFXColorGardient With {.Name = "Sunset"}
