@@ -86,6 +86,22 @@ Public Class MainWindowTests
     End Sub
 
     <Fact>
+    Public Sub FileSaveAsIntoAFolderOfTheProjectsFolderSavesTheProjectThere()
+        Dim file = OpenNewProject()
+        AddCube().Name = "Stage block"
+        Click(main.FileToolStripMenuItem, main.SaveToolStripMenuItem)
+        ' The user makes a folder Backup beside the project file and saves the copy in it.
+        Dim copy As New FileInfo(Path.Combine(Directory.CreateDirectory(Path.Combine(file.DirectoryName, "Backup")).FullName, "Copy.depence"))
+        BehindTheCheck.Answer = Function(f) PickFile(f, copy.FullName, "Save")
+        Click(main.FileToolStripMenuItem, main.SaveAsToolStripMenuItem)
+        Core.CloseSession()
+
+        copy.Refresh()
+        Assert.True(Core.GUIActionControl.OpenRecentProject(copy))
+        Assert.Contains(Core.Session.Project.AllObjects, Function(o) o.Name = "Stage block")
+    End Sub
+
+    <Fact>
     Public Sub FileCloseProjectAsksAndLeavesTheStartPage()
         Dim file = OpenNewProject()
         Press(Of dlgExitDepence)("btnYes")

@@ -45,13 +45,15 @@ Namespace Globals
             mProjectFinal = New DirectoryInfo(folderPath)
         End Sub
 
-        ' Copies a folder with all its files and subfolders, overwriting files of the same name.
+        ' Copies a folder with all its files and subfolders, overwriting files of the same name; the
+        ' subfolders are those it had before the copy, so a destination inside it is not copied into itself.
         Public Sub CopyFolder(source As DirectoryInfo, destination As DirectoryInfo)
+            Dim folders = source.GetDirectories
             If Not destination.Exists Then destination.Create()
             For Each f In source.GetFiles
                 f.CopyTo(Path.Combine(destination.FullName, f.Name), True)
             Next
-            For Each d In source.GetDirectories
+            For Each d In folders
                 CopyFolder(d, New DirectoryInfo(Path.Combine(destination.FullName, d.Name)))
             Next
         End Sub
