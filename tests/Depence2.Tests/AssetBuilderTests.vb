@@ -79,6 +79,23 @@ Public Class AssetBuilderTests
     End Sub
 
     <Fact>
+    Public Sub AMaterialSavedFromTheMenuOpensAgainWithItsSettings()
+        Click(main.FileAssetToolStripMenuItem, main.MaterialAssetToolStripMenuItem)
+        DirectCast(main.CurrentMaterial, TPBRMaterial).DiffuseColor = Color.FromArgb(10, 20, 30)
+        ' The user looks at the shader ball, then goes to the menu.
+        BehindTheCheck.Invoke(RenderView(), "RenderPanel_MouseEnter", Nothing, EventArgs.Empty)
+        BehindTheCheck.Invoke(RenderView(), "RenderPanel_MouseLeave", Nothing, EventArgs.Empty)
+        Dim target As String = Path.Combine(Path.GetDirectoryName(BehindTheCheck.NewProjectFile().FullName), "Oak.dmat")
+        BehindTheCheck.Answer = Function(f) PickFile(f, target, "Save")
+        Click(main.FileAssetToolStripMenuItem, main.SaveAsAssetToolStripMenuItem)
+        Assert.Empty(BehindTheCheck.Dialogs)
+        Click(main.FileAssetToolStripMenuItem, main.CloseAssetToolStripMenuItem)
+        BehindTheCheck.Answer = Function(f) PickFile(f, target, "Open")
+        Click(main.FileAssetToolStripMenuItem, main.OpenAssetToolStripMenuItem)
+        Assert.Equal(Color.FromArgb(10, 20, 30).ToArgb(), DirectCast(main.CurrentMaterial, TPBRMaterial).DiffuseColor.ToArgb())
+    End Sub
+
+    <Fact>
     Public Sub ScaleHumanShowsTheTestHumanInTheModelBuilder()
         Click(main.FileAssetToolStripMenuItem, main.ModelAssetToolStripMenuItem)
         main.btnTestHuman.PerformClick()

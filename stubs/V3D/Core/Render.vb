@@ -76,15 +76,12 @@ Namespace V3D
             End Set
         End Property
 
-        ''' <summary>A focused view becomes the engine's FocusedView.</summary>
+        ''' <summary>A focused view becomes the engine's FocusedView and stays it once the pointer leaves,
+        ''' as the menus' commands that use it (asset save, new camera) are reached from outside the view.</summary>
         Public WriteOnly Property Focused As Boolean
             Set(ByVal value As Boolean)
                 If Engine Is Nothing Then Return
-                If value Then
-                    Engine.FocusedView = Me
-                ElseIf Engine.FocusedView Is Me Then
-                    Engine.FocusedView = Nothing
-                End If
+                If value Then Engine.FocusedView = Me
             End Set
         End Property
 
