@@ -193,6 +193,31 @@ Public Class ScreenTests
         Assert.Equal("Group 2 Full", IO.File.ReadAllText(file & ".dsr"))
     End Sub
 
+    <Fact>
+    Public Sub ImportedObjectSettingsLeaveTheObjectInItsGroup()
+        Dim settings = Screen(Of frmScreen_ObjectSettings)()
+        Dim source As TVideoProjector = Core.GUIAction3D.AddSceneObject(GetType(TVideoProjector), True, True)
+        source.AspectRatio = 1.25F
+        Dim file As String = Path.Combine(Path.GetDirectoryName(BehindTheCheck.NewProjectFile().FullName), "Projector.xml")
+        BehindTheCheck.Answer = Function(f) PickFile(f, file, "Save")
+        AllControls(settings).OfType(Of BasicObjectsControl)().Single().ExportObjectSettingsToXMLToolStripMenuItem.PerformClick()
+        ' A projector grouped with a cube takes the settings.
+        Dim target As TVideoProjector = Core.GUIAction3D.AddSceneObject(GetType(TVideoProjector), True, True)
+        SelectOnly(target, Core.GUIAction3D.AddSceneObject(GetType(T3DCube), True, True))
+        Click(main.EditToolStripMenuItem, main.GroupSelectedToolStripMenuItem)
+        Selection.SelectedObjects.Values.Single().Name = "Rig"
+        SelectOnly(target)
+        BehindTheCheck.Answer = Function(f) PickFile(f, file, "Open")
+        AllControls(settings).OfType(Of BasicObjectsControl)().Single().ImportObjectSettingsToolStripMenuItem.PerformClick()
+        Assert.Equal(1.25F, target.AspectRatio)
+        ' The projector is still in its group once the project is saved and opened again.
+        Assert.True(Core.GUIActionControl.SaveProject())
+        Dim project As String = Path.Combine(Globals.Folders.Path_CurrentProjectFinal.FullName, Core.CurrentProjectFileTitle)
+        BehindTheCheck.Answer = Function(f) PickFile(f, project, "Open")
+        Core.GUIActionControl.OpenProjectFromDialog()
+        Assert.Single(Core.Session.Project.AllObjects.OfType(Of TVideoProjector)(), Function(p) p.ParentObject IsNot Nothing AndAlso p.ParentObject.Name = "Rig")
+    End Sub
+
 End Class
 
 ' The fixture builder's screens, in the session that New Fixture Asset opens.

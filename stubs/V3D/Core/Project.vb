@@ -491,13 +491,15 @@ Namespace V3D
             doc.Save(fileName)
         End Sub
 
-        ''' <summary>Reads settings written by ExportObjectSettingsToFile into the object (its GUID stays).</summary>
+        ''' <summary>Reads settings written by ExportObjectSettingsToFile into the object (its GUID, parent and layer stay).</summary>
         Public Sub ImportObjectSettingsFromFile(ByVal fileName As String, ByVal obj As TNullObject)
             Dim doc As New XmlDocument()
             doc.Load(fileName)
-            Dim guid = obj.GUID
+            Dim guid = obj.GUID, parent = obj.ParentObjectGUID, layer = obj.LayerGUID
             ReadObjectSettings(DirectCast(doc.DocumentElement, XmlElement), obj)
             obj.GUID = guid
+            obj.ParentObjectGUID = parent
+            obj.LayerGUID = layer
         End Sub
 
         ''' <summary>Would renew the fixtures from their asset library definitions. The stand-in has no
