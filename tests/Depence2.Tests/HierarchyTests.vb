@@ -207,4 +207,20 @@ Public Class HierarchyTests
         Assert.Equal(before, Core.Session.Project.AllObjects)
     End Sub
 
+    <Fact>
+    Public Sub AGroupImportedFromAnotherProjectsPackageIsOnTheActiveLayer()
+        Dim a = AddCube(100, 0, 0)
+        SelectOnly(a, AddCube(300, 0, 40))
+        Click(main.EditToolStripMenuItem, main.GroupSelectedToolStripMenuItem)
+        Dim file As String = IO.Path.Combine(IO.Path.GetDirectoryName(BehindTheCheck.NewProjectFile().FullName), "Boxes.DePack")
+        BehindTheCheck.Answer = Function(f) PickFile(f, file, "Save")
+        Screen(Of frmScreen_Hierachy)().ExportToPackageToolStripMenuItem.PerformClick()
+        ' Another project, whose layers are its own.
+        Assert.True(Core.GUIActionControl.OpenRecentProject(BehindTheCheck.NewProjectFile()))
+        BehindTheCheck.Answer = Function(f) PickFile(f, file, "Open")
+        Screen(Of frmScreen_Hierachy)().ImportFromPackageToolStripMenuItem.PerformClick()
+        Assert.Equal(3, Core.Session.Project.AllObjects.Count)
+        Assert.All(Core.Session.Project.AllObjects, Sub(o) Assert.Same(Core.Session.Project.CurrentActiveLayer, o.Layer))
+    End Sub
+
 End Class

@@ -60,7 +60,8 @@ Namespace V3D
             WritePackage(fileName, "objects.xml", doc)
         End Sub
 
-        ''' <summary>The objects of a package written by ExportObject, with new GUIDs; none (and a line
+        ''' <summary>The objects of a package written by ExportObject, with new GUIDs and without the layer of the
+        ''' project they came from (AddObjects puts them on the active layer); none (and a line
         ''' in the command log) when the file is not such a package.</summary>
         Public Function ImportObjectFromFile(ByVal fileName As String, ByVal keepGuids As Boolean) As List(Of Global.V3D.Objects.TNullObject)
             Dim all As New List(Of Global.V3D.Objects.TNullObject)
@@ -74,6 +75,7 @@ Namespace V3D
             For Each o In all
                 Dim p As Global.V3D.Objects.TNullObject = Nothing
                 If byGuid.TryGetValue(o.ParentObjectGUID, p) Then o.ParentObject = p Else o.ParentObjectGUID = Guid.Empty
+                o.LayerGUID = Guid.Empty
                 If Engine IsNot Nothing Then o.Init(Engine)
             Next
             If Not keepGuids Then
