@@ -27,11 +27,12 @@ Public Class frmScreen_IORouting
     Private Sub tmrActivity_Tick(sender As Object, e As EventArgs) Handles tmrActivity.Tick
         If Core.Session Is Nothing OrElse Core.Session.Project Is Nothing Then Return
 
-        ' Channels are global and one-based: universe 2 (index 1) holds channels 513 to 1024.
+        ' Channels are global and one-based: universe 2 (index 1) holds channels 513 to 1024, read
+        ' from the output at their index from 0.
         For u As Integer = 0 To UniverseCount - 1
             Dim active As Boolean = False
             For c As Integer = 1 To ChannelsPerUniverse
-                If V3D.DMX_Buffer.GetDMXOutput_ByChannel_Buffer4(u * ChannelsPerUniverse + c) > 0 Then
+                If V3D.DMX_Buffer.GetDMXOutput_ByChannel_Buffer4(u * ChannelsPerUniverse + c - 1) > 0 Then
                     active = True
                     Exit For
                 End If

@@ -111,4 +111,35 @@ Public Class OutputAndConnectionTests
         End Try
     End Sub
 
+    <Fact>
+    Public Sub TheIORoutingLightsTheUniverseThatSends()
+        ' A dimmer on universe 2, channel 1, at half from the programmer.
+        Dim spot = ShowControlTests.Fixture(101, 1)
+        spot.DMXLine = 1
+        Dim programmer = Screen(Of frmScreen_Programmer)()
+        Dim window = Screen(Of frmScreen_IORouting)()
+        programmer.Show()
+        window.Show()
+        Try
+            SelectOnly(spot)
+            ShowControlTests.PickFirstColumn(programmer)
+            ShowControlTests.FaderUp(programmer)
+            Dim until = Now.AddSeconds(1.2)
+            While Now < until
+                Application.DoEvents()
+            End While
+            ' The cell of universe 2 is lit, the cell of universe 3 beside it is not.
+            Dim view = window.UniverseView
+            Dim cell = view.LED_Width + view.LED_Distance_X
+            Using picture As New Bitmap(view.Width, view.Height)
+                view.DrawToBitmap(picture, New Rectangle(Point.Empty, view.Size))
+                Assert.NotEqual(picture.GetPixel(cell * 2 + 2, 2), picture.GetPixel(cell + 2, 2))
+            End Using
+        Finally
+            programmer.tsbRelease.PerformClick()
+            window.Hide()
+            programmer.Hide()
+        End Try
+    End Sub
+
 End Class
