@@ -182,7 +182,7 @@ Public Class DMXOutputGrid
               If Not ts Is Nothing Then
                 Dim cancanstore As Boolean = MyprogrammerTools.GetProgrammerChase().GetChannelCanStore(ts)
 
-                Dim Value As Byte = DMX_Buffer.GetDMXOutput_ByChannel_Buffer4(DMXChannel)
+                Dim Value As Byte = DMX_Buffer.GetDMXOutput_ByChannel_Buffer4(DMXChannel - 1)
                 Dim MyBrush As System.Drawing.Brush = MyBrush2
                 If Value > 0 Then MyBrush = MyBrush3
                 ' Orange (storable in the programmer) takes priority over highlight (value above

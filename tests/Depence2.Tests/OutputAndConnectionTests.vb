@@ -142,4 +142,33 @@ Public Class OutputAndConnectionTests
         End Try
     End Sub
 
+    <Fact>
+    Public Sub AValueTypedIntoTheDMXViewShowsInItsOwnChannelsCell()
+        Dim window = Screen(Of frmScreen_DMXOutput)()
+        window.Show()
+        Try
+            Dim grid = BehindTheCheck.Find(Of DMXOutputGrid)(window, "DmxOutputGrid1")
+            grid.Size = New Size(48 * 10 + 30, 32 * 10)
+            Dim cell1 = Function() As Color()
+                            Using picture As New Bitmap(grid.Width, grid.Height)
+                                grid.DrawToBitmap(picture, New Rectangle(Point.Empty, grid.Size))
+                                Return (From x In Enumerable.Range(2, 44) From y In Enumerable.Range(2, 24) Select picture.GetPixel(x, y)).ToArray()
+                            End Using
+                        End Function
+            ' The output starts dark; the user double clicks channel 2 and types 200.
+            DMX_Buffer.ResetBuffers(False)
+            BehindTheCheck.Invoke(grid, "OnMouseMove", New MouseEventArgs(MouseButtons.None, 0, 68, 12, 0))
+            cell1()
+            TypeIn("200")
+            BehindTheCheck.Invoke(grid, "OnMouseDoubleClick", New MouseEventArgs(MouseButtons.Left, 2, 68, 12, 0))
+            Assert.Equal(200, CInt(DMX_Buffer.GetDMXOutput_ByChannel_Buffer4(1)))
+            ' Channel 1's cell still shows its 0 in the plain colour, not a value above 0 in the
+            ' highlight colour (blue, drawn smoothed).
+            Assert.DoesNotContain(cell1(), Function(c) c.B > c.R + 80)
+        Finally
+            Answer = Nothing
+            window.Hide()
+        End Try
+    End Sub
+
 End Class
