@@ -111,4 +111,64 @@ Public Class OutputAndConnectionTests
         End Try
     End Sub
 
+    <Fact>
+    Public Sub TheIORoutingLightsTheUniverseThatSends()
+        ' A dimmer on universe 2, channel 1, at half from the programmer.
+        Dim spot = ShowControlTests.Fixture(101, 1)
+        spot.DMXLine = 1
+        Dim programmer = Screen(Of frmScreen_Programmer)()
+        Dim window = Screen(Of frmScreen_IORouting)()
+        programmer.Show()
+        window.Show()
+        Try
+            SelectOnly(spot)
+            ShowControlTests.PickFirstColumn(programmer)
+            ShowControlTests.FaderUp(programmer)
+            Dim until = Now.AddSeconds(1.2)
+            While Now < until
+                Application.DoEvents()
+            End While
+            ' The cell of universe 2 is lit, the cell of universe 3 beside it is not.
+            Dim view = window.UniverseView
+            Dim cell = view.LED_Width + view.LED_Distance_X
+            Using picture As New Bitmap(view.Width, view.Height)
+                view.DrawToBitmap(picture, New Rectangle(Point.Empty, view.Size))
+                Assert.NotEqual(picture.GetPixel(cell * 2 + 2, 2), picture.GetPixel(cell + 2, 2))
+            End Using
+        Finally
+            programmer.tsbRelease.PerformClick()
+            window.Hide()
+            programmer.Hide()
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub AValueTypedIntoTheDMXViewShowsInItsOwnChannelsCell()
+        Dim window = Screen(Of frmScreen_DMXOutput)()
+        window.Show()
+        Try
+            Dim grid = BehindTheCheck.Find(Of DMXOutputGrid)(window, "DmxOutputGrid1")
+            grid.Size = New Size(48 * 10 + 30, 32 * 10)
+            Dim cell1 = Function() As Color()
+                            Using picture As New Bitmap(grid.Width, grid.Height)
+                                grid.DrawToBitmap(picture, New Rectangle(Point.Empty, grid.Size))
+                                Return (From x In Enumerable.Range(2, 44) From y In Enumerable.Range(2, 24) Select picture.GetPixel(x, y)).ToArray()
+                            End Using
+                        End Function
+            ' The output starts dark; the user double clicks channel 2 and types 200.
+            DMX_Buffer.ResetBuffers(False)
+            BehindTheCheck.Invoke(grid, "OnMouseMove", New MouseEventArgs(MouseButtons.None, 0, 68, 12, 0))
+            cell1()
+            TypeIn("200")
+            BehindTheCheck.Invoke(grid, "OnMouseDoubleClick", New MouseEventArgs(MouseButtons.Left, 2, 68, 12, 0))
+            Assert.Equal(200, CInt(DMX_Buffer.GetDMXOutput_ByChannel_Buffer4(1)))
+            ' Channel 1's cell still shows its 0 in the plain colour, not a value above 0 in the
+            ' highlight colour (blue, drawn smoothed).
+            Assert.DoesNotContain(cell1(), Function(c) c.B > c.R + 80)
+        Finally
+            Answer = Nothing
+            window.Hide()
+        End Try
+    End Sub
+
 End Class
