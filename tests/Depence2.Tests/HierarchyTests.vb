@@ -208,6 +208,22 @@ Public Class HierarchyTests
     End Sub
 
     <Fact>
+    Public Sub ACubeAddedInAGroupAndTakenAwayByUndoIsNotCopiedWithTheGroup()
+        Dim a = AddCube(100, 0, 0)
+        SelectOnly(a, AddCube(300, 0, 40))
+        Click(main.EditToolStripMenuItem, main.GroupSelectedToolStripMenuItem)
+        Dim group = Selection.SelectedObjects.Values.Single()
+        SelectOnly(a)
+        AddCube(0, 0, 0)
+        Click(main.EditToolStripMenuItem, main.UndoToolStripMenuItem)
+
+        SelectOnly(group)
+        Press(Of frmAddObjects)("btnOK")
+        Screen(Of frmScreen_Hierachy)().DuplicateSelectedToolStripMenuItem.PerformClick()
+        Assert.Equal(6, Core.Session.Project.AllObjects.Count)
+    End Sub
+
+    <Fact>
     Public Sub TheOKeyInTheHierarchyTurnsTheViewLastPointedAtToTheSelectedObject()
         Dim view = RenderView()
         BehindTheCheck.Invoke(view, "RenderPanel_MouseEnter", Nothing, EventArgs.Empty)

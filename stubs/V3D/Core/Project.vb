@@ -47,8 +47,15 @@ Namespace V3D
         End Function
 
         ''' <summary>World matrices are computed from the parents when read: this links each object to
-        ''' the parent its ParentObjectGUID names now (an undo may have set it back).</summary>
+        ''' the parent its ParentObjectGUID names now (an undo may have set it back). Children an undo or
+        ''' redo took out of the project leave their parent, keeping its GUID to be linked again.</summary>
         Public Sub UpdateAllWorldMatrix()
+            Dim inProject As New HashSet(Of TNullObject)(AllObjects)
+            For Each c In AllObjects.SelectMany(Function(o) o.Childs).Where(Function(o) Not inProject.Contains(o)).ToList()
+                Dim pg = c.ParentObjectGUID
+                c.ParentObject = Nothing
+                c.ParentObjectGUID = pg
+            Next
             DirectCast(Me, TProject).UpdateSceneGraph()
         End Sub
     End Class
