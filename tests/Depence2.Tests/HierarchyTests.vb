@@ -224,6 +224,13 @@ Public Class HierarchyTests
     End Sub
 
     <Fact>
+    Public Sub UndoOfAnAddedCubeTakesItOutOfTheSelection()
+        AddCube(100, 0, 0)
+        Click(main.EditToolStripMenuItem, main.UndoToolStripMenuItem)
+        Assert.Empty(Selection.SelectedObjects)
+    End Sub
+
+    <Fact>
     Public Sub TheOKeyInTheHierarchyTurnsTheViewLastPointedAtToTheSelectedObject()
         Dim view = RenderView()
         BehindTheCheck.Invoke(view, "RenderPanel_MouseEnter", Nothing, EventArgs.Empty)

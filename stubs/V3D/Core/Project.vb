@@ -48,14 +48,17 @@ Namespace V3D
 
         ''' <summary>World matrices are computed from the parents when read: this links each object to
         ''' the parent its ParentObjectGUID names now (an undo may have set it back). Children an undo or
-        ''' redo took out of the project leave their parent, keeping its GUID to be linked again.</summary>
+        ''' redo took out of the project leave their parent, keeping its GUID to be linked again, and
+        ''' leave the selection (raising AfterSelectionChange).</summary>
         Public Sub UpdateAllWorldMatrix()
-            Dim inProject As New HashSet(Of TNullObject)(AllObjects)
+            Dim inProject As New HashSet(Of TNullObject)(AllObjects.Concat(DirectCast(Me, TProject).BackgroundObjects))
             For Each c In AllObjects.SelectMany(Function(o) o.Childs).Where(Function(o) Not inProject.Contains(o)).ToList()
                 Dim pg = c.ParentObjectGUID
                 c.ParentObject = Nothing
                 c.ParentObjectGUID = pg
             Next
+            Dim gone = SelectionManager.SelectedObjects.Values.Where(Function(o) Not inProject.Contains(o)).ToList()
+            If gone.Count > 0 Then SelectionManager.Selection_Remove(Me, gone, True)
             DirectCast(Me, TProject).UpdateSceneGraph()
         End Sub
     End Class
