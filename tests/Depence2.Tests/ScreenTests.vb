@@ -77,6 +77,23 @@ Public Class ScreenTests
     End Sub
 
     <Fact>
+    Public Sub ThePatchingGridShowsAFixtureBroughtBackByUndoOfItsDelete()
+        Dim fixture = PatchedFixture(5)
+        fixture.PatchColor = Color.FromArgb(255, 0, 200, 0)
+        Dim grid As DMXPatchingGrid = Screen(Of frmScreen_PatchingGrid)().PatchingGrid
+        grid.Size = New Size(48 * 10 + 30, 16 * 60)
+        SelectOnly(fixture)
+        BehindTheCheck.Answer = Function(f) PressText(f, "Yes")
+        Click(main.EditToolStripMenuItem, main.DeleteToolStripMenuItem)
+        Using picture As New Bitmap(grid.Width, grid.Height)
+            grid.DrawToBitmap(picture, New Rectangle(Point.Empty, grid.Size))
+            Click(main.EditToolStripMenuItem, main.UndoToolStripMenuItem)
+            grid.DrawToBitmap(picture, New Rectangle(Point.Empty, grid.Size))
+            Assert.Equal(fixture.PatchColor.ToArgb(), picture.GetPixel(4 * 48 + 5, 3).ToArgb())
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub TheToolPaneShowsTheArrangeTool()
         Dim pane = Screen(Of frmScreen_ToolSettings)()
         Core.GUIAction3D.ArrangeSelectedObjects()

@@ -148,7 +148,9 @@ Namespace V3D
         Public Shared Sub Raise_AfterClickRelease(ByVal control As Object)
             RaiseEvent AfterClickRelease(control)
         End Sub
+        ''' <summary>The channel map is built again on its next use (an undo may have brought fixtures back or taken them away).</summary>
         Public Shared Sub Raise_DoPatchWasChanged(ByVal sender As Object)
+            Global.V3D.Objects.TFixture.PatchVersion += 1
             RaiseEvent DoPatchWasChanged(sender)
         End Sub
         Public Shared Sub Raise_EditorSelectionMatrixWasChanged(ByVal sender As Object)
