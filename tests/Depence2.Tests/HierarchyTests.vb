@@ -231,6 +231,25 @@ Public Class HierarchyTests
     End Sub
 
     <Fact>
+    Public Sub UndoOfADeletedFixturePutsItBackOnTheSchematicPage()
+        Dim schematic = Screen(Of frmScreen_SchematicView)()
+        TypeIn("Stage")
+        DirectCast(BehindTheCheck.Find(Of ToolStrip)(schematic, "ToolStrip2").Items("btnAddPage"), ToolStripButton).PerformClick()
+        Dim fixture = ScreenTests.PatchedFixture(1)
+        Press(Of frmGetSchematicViewOptions)("btnOK")
+        BehindTheCheck.Invoke(schematic, "PasteSchematic_Fixtures", fixture.SubFixtures, New Point(20, 20))
+        Dim page = Core.Session.Project.SchematicView.Pages.Single()
+        Assert.Single(page.Items)
+
+        SelectOnly(fixture)
+        BehindTheCheck.Answer = Function(f) PressText(f, "Yes")
+        Click(main.EditToolStripMenuItem, main.DeleteToolStripMenuItem)
+        Assert.Empty(page.Items)
+        Click(main.EditToolStripMenuItem, main.UndoToolStripMenuItem)
+        Assert.Single(page.Items)
+    End Sub
+
+    <Fact>
     Public Sub TheOKeyInTheHierarchyTurnsTheViewLastPointedAtToTheSelectedObject()
         Dim view = RenderView()
         BehindTheCheck.Invoke(view, "RenderPanel_MouseEnter", Nothing, EventArgs.Empty)

@@ -193,12 +193,14 @@ Namespace V3D
             Next
         End Sub
 
-        ''' <summary>Takes the objects of the fixtures' sub fixtures off every page.</summary>
+        ''' <summary>Takes the objects of the fixtures' sub fixtures off every page, recorded for undo.</summary>
         Public Sub RemoveFixtures(fixtures As List(Of Objects.TFixture))
             For Each p As TSchematic_Page In Pages
-                p.Items.RemoveAll(Function(o) TypeOf o Is TSchematic_FixtureObject AndAlso
+                Dim gone = p.Items.Where(Function(o) TypeOf o Is TSchematic_FixtureObject AndAlso
                     DirectCast(o, TSchematic_FixtureObject).SubFixture IsNot Nothing AndAlso
-                    fixtures.Contains(DirectCast(o, TSchematic_FixtureObject).SubFixture.ParentFixture))
+                    fixtures.Contains(DirectCast(o, TSchematic_FixtureObject).SubFixture.ParentFixture)).ToList()
+                Global.Rentelin.Shared.UndoRedo.UndoManager.DeleteObjectList(p.Items, gone)
+                p.Items.RemoveAll(Function(o) gone.Contains(o))
             Next
         End Sub
 
