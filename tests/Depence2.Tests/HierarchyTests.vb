@@ -250,6 +250,21 @@ Public Class HierarchyTests
     End Sub
 
     <Fact>
+    Public Sub ADeletedFixtureLeavesItsSelectionGroupUntilUndo()
+        Dim fixtures = {ScreenTests.PatchedFixture(1), ScreenTests.PatchedFixture(5)}
+        SelectOnly(fixtures)
+        TypeIn("Front wash")
+        Screen(Of frmScreen_SelectionGroups)().btnGroupSelected.PerformClick()
+        Dim group = Core.Session.Project.SelectionGroups.OfType(Of TSelectionGroup)().Single()
+        SelectOnly(fixtures(0))
+        BehindTheCheck.Answer = Function(f) PressText(f, "Yes")
+        Click(main.EditToolStripMenuItem, main.DeleteToolStripMenuItem)
+        Assert.Equal({fixtures(1)}, group.Items.Select(Function(i) i.Fixture))
+        Click(main.EditToolStripMenuItem, main.UndoToolStripMenuItem)
+        Assert.Equal(fixtures, group.Items.Select(Function(i) i.Fixture))
+    End Sub
+
+    <Fact>
     Public Sub TheOKeyInTheHierarchyTurnsTheViewLastPointedAtToTheSelectedObject()
         Dim view = RenderView()
         BehindTheCheck.Invoke(view, "RenderPanel_MouseEnter", Nothing, EventArgs.Empty)

@@ -558,6 +558,15 @@ Public Class SequencerTests
     End Sub
 
     <Fact>
+    Public Sub ADeletedFixturesBlocksSendNothing()
+        AddFixtureTrackWithDimmerBlock()
+        BehindTheCheck.Answer = Function(f) PressText(f, "Yes")
+        Click(main.EditToolStripMenuItem, main.DeleteToolStripMenuItem)
+        Assert.Equal(0, ComputeStateAt(4))
+        Assert.Empty(DirectCast(seq.TracksInHirachy(0), TTrack_FixtureGroup).FixtureGroup.Items)
+    End Sub
+
+    <Fact>
     Public Sub AFixtureTracksBlockKeepsItsFixturesAndSceneThroughSaveAndOpen()
         AddFixtureTrackWithDimmerBlock()
         Assert.True(Core.GUIActionControl.SaveProject())

@@ -432,13 +432,33 @@ Namespace V3D
             TEvent.Raise_AfterSelectionGroupListChanged(Me)
         End Sub
 
-        ' Removing fixtures and objects from the show content is the show part's job: these
-        ' remove them from the project's selection groups where they can be found.
+        ' Deleted fixtures leave the scenes, the sequences (their scenes, blocks' scenes and fixture
+        ' tracks) and the selection groups; recorded for undo, as the delete runs these inside its action.
         Public Sub RemoveFixturesFromScenes(ByVal fixtures As List(Of TFixture))
+            For Each s In GetAllScenes()
+                RemoveFixtureItems(s.Items, Function(i) fixtures.Contains(If(i.Fixture, i.Source?.MyFixture)))
+            Next
         End Sub
         Public Sub RemoveFixturesFromSequences(ByVal fixtures As List(Of TFixture))
+            For Each q In AllShowContentObjects.OfType(Of TSequence)()
+                Dim blockScenes = q.GetAllTracks.SelectMany(Function(t) t.Blocks).OfType(Of TBlock_WithScene)().Select(Function(b) b.Scene)
+                For Each s In q.InternalSceneList.Concat(blockScenes).Where(Function(x) x IsNot Nothing).Distinct()
+                    RemoveFixtureItems(s.Items, Function(i) fixtures.Contains(If(i.Fixture, i.Source?.MyFixture)))
+                Next
+                For Each t In q.GetAllTracks.OfType(Of TTrack_FixtureGroup)().Where(Function(x) x.FixtureGroup IsNot Nothing)
+                    RemoveFixtureItems(t.FixtureGroup.Items, Function(i) fixtures.Contains(i.Fixture))
+                Next
+            Next
         End Sub
         Public Sub RemoveFixturesFromSelectionGroup(ByVal fixtures As List(Of TFixture))
+            For Each g In SelectionGroups.OfType(Of TSelectionGroup)()
+                RemoveFixtureItems(g.Items, Function(i) fixtures.Contains(i.Fixture))
+            Next
+        End Sub
+        Private Shared Sub RemoveFixtureItems(Of T)(ByVal items As List(Of T), ByVal ofFixture As Predicate(Of T))
+            Dim gone = items.FindAll(ofFixture)
+            Global.Rentelin.Shared.UndoRedo.UndoManager.DeleteObjectList(items, gone)
+            items.RemoveAll(Function(x) gone.Contains(x))
         End Sub
         Public Sub RemoveObjectWithKeyframeTracksFromSequences(ByVal objects As List(Of TNullObject))
         End Sub
