@@ -116,6 +116,26 @@ Public Class EngineSettingsTests
     End Class
 
     <Fact>
+    Public Sub TheFixturePageInvertsThePanMotorAndTurnsOnTheBeamsOfAFixturesLight()
+        Dim fixture = ScreenTests.PatchedFixture(1)
+        Dim motor As New TMotorObject With {.DefaultMotor = TDefaultMotor.Pan, .ParentObject = fixture}
+        Dim light As New TLight With {.ParentObject = fixture}
+        Dim window = Screen(Of frmScreen_ObjectSettings)()
+        window.Show()
+        Try
+            SelectOnly(fixture)
+            Dim grid = window.Controls.Find("SnPropertyGrid1", True).Cast(Of SNPropertyGrid)().Single()
+            GridRow(grid, "Invert Pan").PropertyDescriptor.SetValue(Nothing, True)
+            GridRow(grid, "Volumetric Beams").PropertyDescriptor.SetValue(Nothing, True)
+            ' Selected again, the page reads the motor and the light.
+            SelectOnly(fixture)
+            Assert.Equal({True, True}, {GridRow(grid, "Invert Pan").Value, GridRow(grid, "Volumetric Beams").Value})
+        Finally
+            window.Hide()
+        End Try
+    End Sub
+
+    <Fact>
     Public Sub AChildPickedInTheRowsDialogGoesToThatRow()
         Dim fixture = ScreenTests.PatchedFixture(1)
         Dim lens As New TNullObject With {.Name = "Lens", .ParentObject = fixture}

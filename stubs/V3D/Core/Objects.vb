@@ -432,6 +432,7 @@ Namespace V3D.Objects
         Public Property DependencyLightingBrightness As Single = 1
         Public Property IntensityFactor As Single = 1
         Public Property UnderwaterSpot As Boolean
+        Public Property VolumetricBeams As Boolean
     End Class
 
     Partial Public Class TVideoProjector
@@ -753,7 +754,6 @@ Namespace V3D
     End Class
     Partial Public Class TOmniLight
         Inherits Global.V3D.Objects.TLight
-        Public Property VolumetricBeams As Boolean
     End Class
     Partial Public Class TZoomFountainObject
         Inherits Global.V3D.Objects.TFountainObject
@@ -777,6 +777,8 @@ Namespace V3D
 
     Partial Public Class TMotorObject
         Public Property DefaultMotor As TDefaultMotor
+        ''' <summary>The motor turns the other way.</summary>
+        Public Property Inverted As Boolean
     End Class
 
     ''' <summary>Which axis a motor drives by default.</summary>
