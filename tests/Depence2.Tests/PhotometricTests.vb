@@ -25,6 +25,8 @@ Public Class PhotometricTests
         Assert.Equal(1000.0F, curve.PeakCandela)
         Assert.Equal(60.0F, curve.MaxFieldAngle)
         Assert.Equal(1.0F, curve.CandelaValues(0), 3)
+        ' The curve ends at the field's edge: 100 cd at 30°.
+        Assert.Equal(0.1F, curve.CandelaValues.Last(), 3)
         Core.CloseSession()
     End Sub
 

@@ -85,7 +85,8 @@ Namespace V3D
         ''' <summary>The profile the curve was made from (Nothing: made from angles).</summary>
         Public Property GeneratedByProfile As TProfile
 
-        Private Const Steps As Integer = 90
+        ''' <summary>The photometric dialog reads an IES file into this many values.</summary>
+        Private Const Steps As Integer = 64
 
         ''' <summary>Full intensity inside the beam angle, falling off (cosine) to zero at the field angle.</summary>
         Public Sub GenerateDefaultCandela(ByVal beamAngle As Single, ByVal fieldAngle As Single, ByVal maxCandela As Single)
