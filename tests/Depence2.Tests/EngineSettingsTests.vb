@@ -108,6 +108,26 @@ Public Class EngineSettingsTests
         End Try
     End Sub
 
+    <Fact>
+    Public Sub ALaserSourceTypedOnTheFixturePageIsSavedWithTheProject()
+        Dim fixture = ScreenTests.PatchedFixture(1)
+        Core.Session.Project.AddObject(New TLaser With {.ParentObject = fixture})
+        Dim window = Screen(Of frmScreen_ObjectSettings)()
+        window.Show()
+        Try
+            SelectOnly(fixture)
+            Dim row = GridRow(window.Controls.Find("SnPropertyGrid1", True).Cast(Of SNPropertyGrid)().Single(), "Laser Source")
+            row.PropertyDescriptor.SetValue(Nothing, row.PropertyDescriptor.Converter.ConvertFromString("7"))
+        Finally
+            window.Hide()
+        End Try
+        Assert.True(Core.GUIActionControl.SaveProject())
+        Core.CloseSession()
+        projectFile.Refresh()
+        Assert.True(Core.GUIActionControl.OpenRecentProject(projectFile))
+        Assert.Equal("7", Core.Session.Project.AllObjects.OfType(Of TLaser)().Single().LaserSource)
+    End Sub
+
     ''' <summary>An object whose second row points at an object of the first fixture's scene graph.</summary>
     Public Class AttachedPart
         Public Property Caption As String = "Bracket"

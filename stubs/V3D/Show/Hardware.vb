@@ -386,7 +386,8 @@ Namespace V3D
 #Region "Lasers and DMX matrix"
 
     Partial Public Class TLaser
-        Public Property LaserSource As Object
+        ''' <summary>The number of the laser source the laser's output goes to, as the user types it.</summary>
+        Public Property LaserSource As String
         Public Property ScanningAngle As Single = 60
         Public Property ProjectionIntensity As Single = 1
         Public Property ProjectionLineWidth As Single = 1
@@ -399,7 +400,7 @@ Namespace V3D
     End Class
 
     Partial Public Class TLaserLink
-        Public Property LaserSource As Object
+        Public Property LaserSource As String
     End Class
 
     ''' <summary>The mapping of a material's pixels to DMX channels.</summary>
