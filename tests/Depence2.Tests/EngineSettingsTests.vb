@@ -205,11 +205,15 @@ Public Class EngineSettingsTests
         Dim control = AllControls(Screen(Of frmScreen_ObjectSettings)()).OfType(Of RenderSettingsControl)().Single()
         Press(BehindTheCheck.Find(Of DControls.SNButtonGroup)(control, "buttonGroup"), 4)
         GridRow(control.SnPropertyGrid1, "Exposure").PropertyDescriptor.SetValue(Nothing, 2.5F)
+        ' The lighting is no longer rendered.
+        Press(BehindTheCheck.Find(Of DControls.SNButtonGroup)(control, "buttonGroup"), 1)
+        GridRow(control.SnPropertyGrid1, "Enabled").PropertyDescriptor.SetValue(Nothing, False)
         Assert.True(Core.GUIActionControl.SaveProject())
         Core.CloseSession()
         projectFile.Refresh()
         Assert.True(Core.GUIActionControl.OpenRecentProject(projectFile))
         Assert.Equal(2.5F, Core.Session.V3DEngine.CurrentRenderSettings.PostFX.Exposure)
+        Assert.False(Core.Session.V3DEngine.CurrentRenderSettings.Lighting.Enabled)
     End Sub
 
     <Fact>

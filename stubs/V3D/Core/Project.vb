@@ -605,6 +605,8 @@ Namespace V3D
                 n.SetAttribute("Name", r.Name)
                 n.SetAttribute("AutoExposure", r.PostFX.AutoExposure.ToString())
                 n.SetAttribute("Exposure", r.PostFX.Exposure.ToString(Inv))
+                ' Which parts (scene, lighting, laser, fountain) are rendered.
+                n.SetAttribute("Enabled", String.Join(";", New Object() {r.Scene.Enabled, r.Lighting.Enabled, r.Laser.Enabled, r.Fountain.Enabled}))
                 rs.AppendChild(n)
             Next
             WriteItems(node, "VideoSources", "VideoSource", VideoSources)
@@ -667,6 +669,12 @@ Namespace V3D
                     Dim r As New TRenderSettings() With {.Name = n.GetAttribute("Name")}
                     r.PostFX.AutoExposure = Boolean.Parse(n.GetAttribute("AutoExposure"))
                     r.PostFX.Exposure = Single.Parse(n.GetAttribute("Exposure"), Inv)
+                    ' An older file without the parts renders them all.
+                    Dim parts = n.GetAttribute("Enabled").Split(";"c)
+                    r.Scene.Enabled = parts(0) <> Boolean.FalseString
+                    r.Lighting.Enabled = parts.ElementAtOrDefault(1) <> Boolean.FalseString
+                    r.Laser.Enabled = parts.ElementAtOrDefault(2) <> Boolean.FalseString
+                    r.Fountain.Enabled = parts.ElementAtOrDefault(3) <> Boolean.FalseString
                     RenderSettings.Add(r)
                 Next
             End If
