@@ -165,6 +165,34 @@ Public Class SessionTests
     End Sub
 
     <Fact>
+    Public Sub ASelectionGroupMovedToTheEndKeepsItsPlaceWhenTheProjectIsSavedAndOpened()
+        BehindTheCheck.Start()
+        Dim file = BehindTheCheck.NewProjectFile()
+        Assert.True(Core.GUIActionControl.OpenRecentProject(file))
+        Dim window = BehindTheCheck.Screen(Of frmScreen_SelectionGroups)()
+        window.Show()
+        Dim tree = window.TreeList
+        For Each name In {"Front", "Back"}
+            BehindTheCheck.SelectOnly(ScreenTests.PatchedFixture(1))
+            BehindTheCheck.TypeIn(name)
+            window.btnGroupSelected.PerformClick()
+        Next
+        ' The user drags Front below the last row.
+        Dim front = tree.GetNodeList().First()
+        GetType(DevExpress.XtraTreeList.TreeList).GetField("_dragNodes", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).SetValue(tree, New List(Of DevExpress.XtraTreeList.Nodes.TreeListNode) From {front})
+        Dim p = tree.PointToScreen(New Point(2, tree.Height - 2))
+        BehindTheCheck.Invoke(tree, "OnDragDrop", New DragEventArgs(New DataObject(front), 0, p.X, p.Y, DragDropEffects.Move, DragDropEffects.Move))
+        BehindTheCheck.Invoke(window, "TreeList_AfterDragNode", tree, New DevExpress.XtraTreeList.AfterDragNodeEventArgs(front))
+        window.Hide()
+        Assert.True(Core.GUIActionControl.SaveProject())
+        file.Refresh()
+        Assert.True(Core.GUIActionControl.OpenRecentProject(file))
+        tree = BehindTheCheck.Screen(Of frmScreen_SelectionGroups)().TreeList
+        Assert.Equal({"Back", "Front"}, tree.GetNodeList().Select(Function(n) tree.GetDataRecordByNode(n).Name))
+        Core.CloseSession()
+    End Sub
+
+    <Fact>
     Public Sub ConnectionsBetweenFixturesAreKeptWhenTheProjectIsSavedAndOpened()
         Dim main As frmMain = BehindTheCheck.Start()
         Dim file = BehindTheCheck.NewProjectFile()

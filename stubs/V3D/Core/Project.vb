@@ -986,9 +986,11 @@ Namespace V3D
 
     ''' <summary>A group of objects or a folder of groups.</summary>
     Partial Public Class TBaseGroup
+        Implements Global.Globals.IOrderableObject
         Public Property GUID As Guid = Guid.NewGuid()
         Public Property Name As String = ""
-        Public Property Order As Integer
+        ' A new group has no place yet: it comes after its siblings until the tree numbers them.
+        Public Property Order As Integer = Integer.MaxValue Implements Global.Globals.IOrderableObject.Order
         Public Property Hiden As Boolean
         Public Property Parent As TBaseGroup
         Public Property ParentFolderGUID As Guid
