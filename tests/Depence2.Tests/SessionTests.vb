@@ -193,6 +193,28 @@ Public Class SessionTests
     End Sub
 
     <Fact>
+    Public Sub ASelectionGroupOfAnOpenedProjectDroppedOnASchematicPagePlacesItsFixtures()
+        BehindTheCheck.Start()
+        Dim file = BehindTheCheck.NewProjectFile()
+        Assert.True(Core.GUIActionControl.OpenRecentProject(file))
+        BehindTheCheck.SelectOnly(ShowControlTests.Fixture(101, 1), ShowControlTests.Fixture(102, 7))
+        BehindTheCheck.TypeIn("Front")
+        BehindTheCheck.Screen(Of frmScreen_SelectionGroups)().btnGroupSelected.PerformClick()
+        Assert.True(Core.GUIActionControl.SaveProject())
+        file.Refresh()
+        Assert.True(Core.GUIActionControl.OpenRecentProject(file))
+        ' The user adds a page and drags the group's row onto it.
+        Dim schematic = BehindTheCheck.Screen(Of frmScreen_SchematicView)()
+        BehindTheCheck.TypeIn("Stage")
+        DirectCast(BehindTheCheck.Find(Of ToolStrip)(schematic, "ToolStrip2").Items("btnAddPage"), ToolStripButton).PerformClick()
+        BehindTheCheck.Press(Of frmGetSchematicViewOptions)("btnOK")
+        Dim row = BehindTheCheck.Screen(Of frmScreen_SelectionGroups)().TreeList.GetNodeList().Single()
+        BehindTheCheck.Invoke(schematic, "pDraw_DragDrop", Nothing, New DragEventArgs(New DataObject(row), 0, 10, 10, DragDropEffects.Move, DragDropEffects.Move))
+        Assert.Equal(2, Core.Session.Project.SchematicView.Pages.Single().Items.Count)
+        Core.CloseSession()
+    End Sub
+
+    <Fact>
     Public Sub ConnectionsBetweenFixturesAreKeptWhenTheProjectIsSavedAndOpened()
         Dim main As frmMain = BehindTheCheck.Start()
         Dim file = BehindTheCheck.NewProjectFile()

@@ -684,6 +684,7 @@ Namespace V3D
                 For Each i In If(TryCast(g, TSelectionGroup)?.Items, New List(Of TFixtureGroupItem))
                     i.Fixture = FindFixtureByGUID(i.FixtureGUID)
                 Next
+                TryCast(g, TSelectionGroup)?.UpdateSubFixtures()
             Next
             UpdateSceneGraph()
             UpdateLayerHierachy()
