@@ -82,10 +82,14 @@ Public Class SessionTests
         Core.Session.Project.VideoSources.AddRange({New V3D.TMediaPlayerSource With {.Name = "Intro"}, New V3D.TMediaPlayerSource With {.Name = "Show"}})
         Dim projector = DirectCast(Core.GUIAction3D.AddSceneObject(GetType(TVideoProjector), True, True), TVideoProjector)
         projector.VideoSource = Core.Session.Project.VideoSources(1)
+        ' A wall whose video wall material shows the first.
+        Dim wall = DirectCast(Core.GUIAction3D.AddSceneObject(GetType(T3DCube), True, True), T3DModel)
+        wall.Material = New V3D.TVideoWallMaterial With {.VideoSource = Core.Session.Project.VideoSources(0)}
         Assert.True(Core.GUIActionControl.SaveProject())
         file.Refresh()
         Assert.True(Core.GUIActionControl.OpenRecentProject(file))
         Assert.Same(Core.Session.Project.VideoSources(1), Core.Session.Project.AllObjects.OfType(Of TVideoProjector)().Single().VideoSource)
+        Assert.Same(Core.Session.Project.VideoSources(0), DirectCast(Core.Session.Project.All3DModels.Single().Material, V3D.TVideoWallMaterial).VideoSource)
         Core.CloseSession()
     End Sub
 

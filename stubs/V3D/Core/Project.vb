@@ -592,8 +592,10 @@ Namespace V3D
             Dim objs = node.AppendChild(doc.CreateElement("Objects"))
             For Each o In AllObjects
                 Dim n = objs.AppendChild(WriteObject(doc, o))
-                ' The video source a projector shows, by its place among the project's video sources.
+                ' The video source a projector or a model's video wall material shows, by its place among the project's video sources.
+                Dim wall = TryCast(TryCast(o, T3DModel)?.Material, TVideoWallMaterial)
                 If TypeOf o Is TVideoProjector Then DirectCast(n, XmlElement).SetAttribute("VideoSource", VideoSources.IndexOf(DirectCast(o, TVideoProjector).VideoSource).ToString(Inv))
+                If wall IsNot Nothing Then DirectCast(n, XmlElement).SetAttribute("VideoSource", VideoSources.IndexOf(wall.VideoSource).ToString(Inv))
             Next
             Dim bg = node.AppendChild(doc.CreateElement("Background"))
             For Each o In BackgroundObjects
@@ -682,7 +684,9 @@ Namespace V3D
             ReadItems(node, "VideoSources/VideoSource", VideoSources)
             For Each n As XmlElement In node.SelectNodes("Objects/Object[@VideoSource]")
                 Dim i = Integer.Parse(n.GetAttribute("VideoSource"), Inv)
-                If i >= 0 Then DirectCast(FindObjectByGUID(New Guid(n.GetAttribute("GUID"))), TVideoProjector).VideoSource = VideoSources(firstSource + i)
+                Dim shows = FindObjectByGUID(New Guid(n.GetAttribute("GUID")))
+                If i < 0 Then Continue For
+                If TypeOf shows Is TVideoProjector Then DirectCast(shows, TVideoProjector).VideoSource = VideoSources(firstSource + i) Else DirectCast(DirectCast(shows, T3DModel).Material, TVideoWallMaterial).VideoSource = VideoSources(firstSource + i)
             Next
             ReadItems(node, "Trackers/Tracker", Tracker)
             ReadItems(node, "TrackerCameras/Camera", Camera)
