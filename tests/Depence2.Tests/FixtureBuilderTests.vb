@@ -179,4 +179,34 @@ Public Class FixtureBuilderTests
         Assert.Equal(20.0F, range.Maximum)
     End Sub
 
+    <Fact>
+    Public Sub AWheelsSlotsBuiltInTheWheelEditorAreSavedWithTheFixtureAndOpenedAgain()
+        ' The user adds a colour wheel from the hierarchy and drags it into the fixture.
+        Screen(Of frmScreen_Hierachy)().ColorWheelToolStripMenuItem.PerformClick()
+        Dim wheel = Core.Session.Project.AllWheelObjects.Single()
+        wheel.ParentObject = Core.Session.CurrentFixture
+        ' In the wheel's Slots row the user adds two slots and makes the
+        ' second a prism of 4 facets.
+        Dim window = Screen(Of frmScreen_ObjectSettings)()
+        window.Show()
+        Dim editor = DirectCast(OpenRow(window.Controls.Find("SnPropertyGrid1", True).Cast(Of SNPropertyGrid)().Single(), "Slots").DroppedDown, TPGEdit_Wheel).WheelEdit
+        window.Hide()
+        TypeIn("2")
+        editor.AddSlotToolStripMenuItem.PerformClick()
+        editor.SelectedSlotIndex = 1
+        BehindTheCheck.Answer = Function(f)
+                                    If Not TypeOf f Is frmPrismEditor OrElse Not PressText(f, "4 facettes") Then Return False
+                                    f.Close()
+                                    Return True
+                                End Function
+        editor.ChangeToPrismToolStripMenuItem.PerformClick()
+
+        SaveCloseAndOpenAgain()
+        Dim slots = Core.Session.Project.AllWheelObjects.Single().Slots.Entries
+        Assert.Equal(2, slots.Count)
+        Assert.False(slots(0).IsPrism)
+        Assert.True(slots(1).IsPrism)
+        Assert.Equal(4, slots(1).PrismFacetPosScale.Count)
+    End Sub
+
 End Class

@@ -755,6 +755,19 @@ Namespace V3D
                     If c.ConnectedTo IsNot Nothing Then cn.SetAttribute("ConnectedTo", c.ConnectedTo.MyFixture.GUID.ToString() & ";" & c.ConnectedTo.MyFixture.Connectors.IndexOf(c.ConnectedTo).ToString(Inv))
                 Next
             End If
+            ' A wheel's slots: colour, prism facets (x;y;scale;rotation each), and the picture's file
+            ' (empty for a slot filled with its colour).
+            Dim w = TryCast(o, TWheelObject)
+            If w IsNot Nothing Then
+                For Each sl In w.Slots.Entries
+                    Dim wn = DirectCast(n.AppendChild(doc.CreateElement("Slot")), XmlElement)
+                    wn.SetAttribute("Color", sl.Color.ToArgb().ToString(Inv))
+                    wn.SetAttribute("Prism", String.Join(";", New Object() {sl.IsPrism, sl.Kaleidoscope}))
+                    wn.SetAttribute("BeamFactor", sl.BeamFactor.ToString("R", Inv))
+                    wn.SetAttribute("Facets", Vec(sl.PrismFacetPosScale.SelectMany(Function(v) {v.X, v.Y, v.Z, v.W}).ToArray()))
+                    If sl.Tex IsNot Nothing Then wn.SetAttribute("Texture", If(sl.Tex.File Is Nothing, "", sl.Tex.File.FullName))
+                Next
+            End If
             WriteSettings(n, o, True)
             Return n
         End Function
@@ -856,6 +869,25 @@ Namespace V3D
                 Next
                 If n.HasAttribute("Weight") Then f.Weight = Single.Parse(n.GetAttribute("Weight"), Inv)
                 If n.HasAttribute("PatchedMode") Then f.PatchedModeIndex = Integer.Parse(n.GetAttribute("PatchedMode"), Inv)
+            End If
+            Dim w = TryCast(o, TWheelObject)
+            If w IsNot Nothing Then
+                w.Slots.Entries.Clear()
+                For Each wn As XmlElement In n.SelectNodes("Slot")
+                    Dim b = wn.GetAttribute("Prism").Split(";"c).Select(AddressOf Boolean.Parse).ToArray()
+                    Dim v = Nums(wn.GetAttribute("Facets"))
+                    Dim sl As New TWheelSlot With {.Color = Color.FromArgb(Integer.Parse(wn.GetAttribute("Color"), Inv)), .IsPrism = b(0), .Kaleidoscope = b(1),
+                        .BeamFactor = Single.Parse(wn.GetAttribute("BeamFactor"), Inv)}
+                    For i = 0 To v.Length - 4 Step 4
+                        sl.PrismFacetPosScale.Add(New Vector4(v(i), v(i + 1), v(i + 2), v(i + 3)))
+                    Next
+                    w.Slots.Entries.Add(sl)
+                    If wn.GetAttribute("Texture") <> "" Then
+                        w.Slots.SetSlotImage(w.Slots.Entries.Count - 1, wn.GetAttribute("Texture"))
+                    ElseIf wn.HasAttribute("Texture") Then
+                        w.Slots.FillSlotWithColor(w.Slots.Entries.Count - 1, sl.Color)
+                    End If
+                Next
             End If
             ReadSettings(n, o)
         End Sub
