@@ -198,6 +198,9 @@ Public Class MeshObjectsControl
                     Util.FreeObject(nm.Material)
                     nm.Material = New V3D.TBulbMaterial
                     nm.Material.Init(Core.Session.V3DEngine)
+                    If Globals.TGlobal.IsFixtureBuilder And Core.MainForm.CurrentMaterial IsNot Nothing Then
+                        Core.MainForm.MaterialBuilderChangeCurrentMatrial(nm.Material)
+                    End If
                 End If
             End If
         Next
@@ -217,6 +220,9 @@ Public Class MeshObjectsControl
                     Util.FreeObject(nm.Material)
                     nm.Material = New V3D.TVideoWallMaterial
                     nm.Material.Init(Core.Session.V3DEngine)
+                    If Globals.TGlobal.IsFixtureBuilder And Core.MainForm.CurrentMaterial IsNot Nothing Then
+                        Core.MainForm.MaterialBuilderChangeCurrentMatrial(nm.Material)
+                    End If
                 End If
             End If
         Next

@@ -96,6 +96,23 @@ Public Class AssetBuilderTests
     End Sub
 
     <Fact>
+    Public Sub ALightEmitterMaterialPickedInTheMaterialBuilderIsTheOneSaved()
+        Click(main.FileAssetToolStripMenuItem, main.MaterialAssetToolStripMenuItem)
+        ' The user picks Light Emitter in the shader ball's mesh settings, and saves.
+        main.btnShaderBall.PerformClick()
+        Dim settings = AllControls(Screen(Of frmScreen_ObjectSettings)()).OfType(Of MeshObjectsControl)().Single()
+        settings.LightEmitterToolStripMenuItem.PerformClick()
+        BehindTheCheck.Invoke(RenderView(), "RenderPanel_MouseEnter", Nothing, EventArgs.Empty)
+        Dim target As String = Path.Combine(Path.GetDirectoryName(BehindTheCheck.NewProjectFile().FullName), "Lamp.dmat")
+        BehindTheCheck.Answer = Function(f) PickFile(f, target, "Save")
+        Click(main.FileAssetToolStripMenuItem, main.SaveAsAssetToolStripMenuItem)
+        Click(main.FileAssetToolStripMenuItem, main.CloseAssetToolStripMenuItem)
+        BehindTheCheck.Answer = Function(f) PickFile(f, target, "Open")
+        Click(main.FileAssetToolStripMenuItem, main.OpenAssetToolStripMenuItem)
+        Assert.IsType(Of TBulbMaterial)(main.CurrentMaterial)
+    End Sub
+
+    <Fact>
     Public Sub ScaleHumanShowsTheTestHumanInTheModelBuilder()
         Click(main.FileAssetToolStripMenuItem, main.ModelAssetToolStripMenuItem)
         main.btnTestHuman.PerformClick()
