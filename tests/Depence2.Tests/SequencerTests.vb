@@ -581,6 +581,20 @@ Public Class SequencerTests
     End Sub
 
     <Fact>
+    Public Sub ADuplicatedBlockKeepsItsSceneThroughSaveAndOpen()
+        AddFixtureTrackWithDimmerBlock()
+        screen.DuplicateSelectedToolStripMenuItem2.PerformClick()
+        Assert.True(Core.GUIActionControl.SaveProject())
+        file.Refresh()
+        Assert.True(Core.GUIActionControl.OpenRecentProject(file))
+        ' The copy runs from 6 to 10 s.
+        Dim shown As frmScreen_SequencerTimeLine = ShowSequencer()
+        shown.TimeLine1.Sequence.SetSongPosition(8)
+        shown.btnComputeState.PerformClick()
+        Assert.InRange(CInt(DMX_Buffer.GetDMXOutput_ByChannel_Buffer4(0)), 125, 130)
+    End Sub
+
+    <Fact>
     Public Sub ATrackDraggedByItsGripOntoTheUpperHalfOfAnotherGoesAboveIt()
         Dim scene As TTrack_Scenes = AddSceneTrack()
         screen.AudioTrackToolStripMenuItem.PerformClick()

@@ -212,7 +212,8 @@ Namespace V3D
 
     ''' <summary>
     ''' Writes and reads tracks and blocks as elements holding their plain read/write properties; a
-    ''' fixture track names its fixtures by GUID, and a scene track and a block their scene by GUID.
+    ''' fixture track names its fixtures by GUID, and a scene track and a block their scene by GUID; a
+    ''' block's scene that neither the sequence nor the project holds (a copied block's) is written in the block.
     ''' </summary>
     Friend Module ShowXml
         Private Function IsPlain(t As Type) As Boolean
@@ -260,6 +261,8 @@ Namespace V3D
                 Dim be As Xml.XmlElement = doc.CreateElement("Block")
                 be.SetAttribute("Type", b.GetType.FullName)
                 WriteProperties(be, b)
+                Dim ws As TBlock_WithScene = TryCast(b, TBlock_WithScene)
+                If ws IsNot Nothing AndAlso ws.Scene IsNot Nothing AndAlso Not t.MySequence.InternalSceneList.Concat(t.MySequence._project.GetAllScenes).Contains(ws.Scene) Then ws.Scene.ToXML(be)
                 Dim sb As TBlock_Scene = TryCast(b, TBlock_Scene)
                 If sb IsNot Nothing Then
                     Dim fe As Xml.XmlElement = doc.CreateElement("Fade")
@@ -295,6 +298,11 @@ Namespace V3D
                 Dim fe As Xml.XmlElement = TryCast(be.SelectSingleNode("Fade"), Xml.XmlElement)
                 If fe IsNot Nothing AndAlso TypeOf b Is TBlock_Scene Then ReadProperties(fe, CType(b, TBlock_Scene).FadeOptions)
                 If TypeOf b Is TBlock_WithScene Then CType(b, TBlock_WithScene).ReorgAfterLoad(sequence._project, sequence)
+                Dim se As Xml.XmlElement = TryCast(be.SelectSingleNode("Scene"), Xml.XmlElement)
+                If se IsNot Nothing AndAlso TypeOf b Is TBlock_WithScene Then
+                    CType(b, TBlock_WithScene).Scene = New TScene
+                    CType(b, TBlock_WithScene).Scene.FromXML(se, sequence._project)
+                End If
                 t.AddBlock(b)
             Next
             For Each ce As Xml.XmlElement In e.SelectNodes("Track")
