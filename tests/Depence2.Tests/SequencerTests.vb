@@ -434,6 +434,40 @@ Public Class SequencerTests
     End Sub
 
     <Fact>
+    Public Sub CancelInTheFadePathEditorKeepsTheDelaysOfBothTabs()
+        Dim programmer = BehindTheCheck.Screen(Of frmScreen_Programmer)()
+        programmer.Show()
+        Try
+            SelectOnly(ShowControlTests.Fixture(101, 1))
+            ShowControlTests.PickFirstColumn(programmer)
+            ShowControlTests.FaderUp(programmer)
+            TypeIn("Intro")
+            screen.NewSceneTrackFromProgrammerToolStripMenuItem.PerformClick()
+            Dim item As TSceneItem = Assert.Single(CType(seq.TracksInHirachy.Single(), TTrack_Scenes).Scene.Items)
+            Repaint()
+            Click(screen.TimeLine1.pTrack, New Point(10, Row(0)), MouseButtons.Right)
+            screen.cmMenuOnTrackView.Close()
+
+            ' The row's delay set to the middle on the Scene Start tab, the Scene End tab picked, then Cancel.
+            BehindTheCheck.Answer = Function(f)
+                                        If Not TypeOf f Is frmTool_SceneDelayEditor Then Return False
+                                        Dim fader = AllControls(f).OfType(Of ctFadeDelayPathItem)().Single().vFader
+                                        BehindTheCheck.Invoke(fader, "OnMouseDown", New MouseEventArgs(MouseButtons.Left, 1, 1, 5, 0))
+                                        BehindTheCheck.Invoke(fader, "OnMouseMove", New MouseEventArgs(MouseButtons.Left, 0, fader.Width \ 2, 5, 0))
+                                        BehindTheCheck.Invoke(fader, "OnMouseUp", New MouseEventArgs(MouseButtons.Left, 1, fader.Width \ 2, 5, 0))
+                                        Dim tabs = Find(Of DControls.LinedTabSelector)(f, "SelectorInOut")
+                                        tabs.Refresh()
+                                        Click(tabs, New Point(TextRenderer.MeasureText(tabs.Items(0).Text, tabs.Font).Width + 2 * tabs.ItemPadding + 5, 5))
+                                        Return False
+                                    End Function
+            screen.EditSceneFadePathToolStripMenuItem.PerformClick()
+            Assert.Equal(0.0F, item.DelayPathPoint_In)
+        Finally
+            programmer.Hide()
+        End Try
+    End Sub
+
+    <Fact>
     Public Sub ScenesExtractedToTheirOwnTrackAreKeptThroughSaveAndOpenAndRecalledByTheTestForm()
         Dim programmer = BehindTheCheck.Screen(Of frmScreen_Programmer)()
         programmer.Show()

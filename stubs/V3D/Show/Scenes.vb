@@ -47,7 +47,7 @@ Namespace V3D
             c.GUID = Guid.NewGuid
             c._items = New List(Of TSceneItem)
             For Each i As TSceneItem In _items
-                c._items.Add(If(deep, i.Clone, i))
+                c._items.Add(i.Clone)
             Next
             Return c
         End Function
