@@ -217,6 +217,18 @@ Public Class EngineSettingsTests
     End Sub
 
     <Fact>
+    Public Sub NewAsCopyOfTheRenderSettingsRendersWhatTheOriginalRenders()
+        BehindTheCheck.Invoke(main, "RenderSettingsToolStripMenuItem_Click", Nothing, EventArgs.Empty)
+        Dim control = AllControls(Screen(Of frmScreen_ObjectSettings)()).OfType(Of RenderSettingsControl)().Single()
+        Press(BehindTheCheck.Find(Of DControls.SNButtonGroup)(control, "buttonGroup"), 1)
+        GridRow(control.SnPropertyGrid1, "Enabled").PropertyDescriptor.SetValue(Nothing, False)
+        TypeIn("Night")
+        control.NewAsCopyToolStripMenuItem.PerformClick()
+        Assert.Equal("Night", Core.Session.V3DEngine.CurrentRenderSettings.Name)
+        Assert.False(Core.Session.V3DEngine.CurrentRenderSettings.Lighting.Enabled)
+    End Sub
+
+    <Fact>
     Public Sub ImportAnimationLogsThatNoFileIsReadAndLeavesTheAnimation()
         Dim animation = DirectCast(Core.GUIAction3D.AddSceneObject(GetType(TBoneAnimation), True, True), TBoneAnimation)
         Dim file = Path.Combine(projectFile.DirectoryName, "walk" & Guid.NewGuid().ToString("N") & ".fbx")

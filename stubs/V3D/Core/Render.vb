@@ -268,6 +268,10 @@ Namespace V3D
             c.Name = Name
             c.PostFX.AutoExposure = PostFX.AutoExposure
             c.PostFX.Exposure = PostFX.Exposure
+            c.Scene.Enabled = Scene.Enabled
+            c.Lighting.Enabled = Lighting.Enabled
+            c.Laser.Enabled = Laser.Enabled
+            c.Fountain.Enabled = Fountain.Enabled
             Return c
         End Function
 
