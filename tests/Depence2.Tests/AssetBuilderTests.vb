@@ -103,12 +103,7 @@ Public Class AssetBuilderTests
         Dim settings = AllControls(Screen(Of frmScreen_ObjectSettings)()).OfType(Of MeshObjectsControl)().Single()
         settings.LightEmitterToolStripMenuItem.PerformClick()
         BehindTheCheck.Invoke(RenderView(), "RenderPanel_MouseEnter", Nothing, EventArgs.Empty)
-        Dim target As String = Path.Combine(Path.GetDirectoryName(BehindTheCheck.NewProjectFile().FullName), "Lamp.dmat")
-        BehindTheCheck.Answer = Function(f) PickFile(f, target, "Save")
-        Click(main.FileAssetToolStripMenuItem, main.SaveAsAssetToolStripMenuItem)
-        Click(main.FileAssetToolStripMenuItem, main.CloseAssetToolStripMenuItem)
-        BehindTheCheck.Answer = Function(f) PickFile(f, target, "Open")
-        Click(main.FileAssetToolStripMenuItem, main.OpenAssetToolStripMenuItem)
+        SaveAssetCloseAndOpenAgain(main, "Lamp.dmat")
         Assert.IsType(Of TBulbMaterial)(main.CurrentMaterial)
     End Sub
 

@@ -128,6 +128,23 @@ Friend Module BehindTheCheck
 
     ' ---- What the test classes do as a user in the program ----
 
+    ''' <summary>Saves the open asset under the name in a new folder, closes it and opens the file again, through the File (Asset) menu.</summary>
+    Friend Sub SaveAssetCloseAndOpenAgain(ByVal main As frmMain, ByVal name As String)
+        Dim target As String = Path.Combine(Path.GetDirectoryName(NewProjectFile().FullName), name)
+        Answer = Function(f) PickFile(f, target, "Save")
+        Click(main.FileAssetToolStripMenuItem, main.SaveAsAssetToolStripMenuItem)
+        Click(main.FileAssetToolStripMenuItem, main.CloseAssetToolStripMenuItem)
+        Answer = Function(f) PickFile(f, target, "Open")
+        Click(main.FileAssetToolStripMenuItem, main.OpenAssetToolStripMenuItem)
+    End Sub
+
+    ''' <summary>File > Save of the open project, then its file opened again as a recent project.</summary>
+    Friend Sub SaveAndOpenAgain(ByVal file As FileInfo)
+        Assert.True(Core.GUIActionControl.SaveProject())
+        file.Refresh()
+        Assert.True(Core.GUIActionControl.OpenRecentProject(file))
+    End Sub
+
     ''' <summary>The session's screen of the type, as its screen manager pools it.</summary>
     Friend Function Screen(Of T As Form)() As T
         Return Core.Session.ScreenManager.LoockUpScreenList.OfType(Of T)().Single()

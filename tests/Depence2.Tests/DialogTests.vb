@@ -186,15 +186,20 @@ Public Class DialogTests
         Core.CloseSession()
     End Sub
 
-    <Fact>
-    Public Sub ANewTeamMemberCanLogIn()
-        Assert.True(Core.GUIActionControl.OpenRecentProject(BehindTheCheck.NewProjectFile()))
+    ''' <summary>File > Team > Manager: a member added under the name.</summary>
+    Private Sub AddTeamMember(ByVal name As String)
         Fill(Of frmTeamManager)(Sub(f)
-                                    f.txtName.Text = "Anna"
+                                    f.txtName.Text = name
                                     Click(f, "btnAdd")
                                     Click(f, "btnClose")
                                 End Sub)
         Core.GUIActionControl.ShowTeamManagerDialog()
+    End Sub
+
+    <Fact>
+    Public Sub ANewTeamMemberCanLogIn()
+        Assert.True(Core.GUIActionControl.OpenRecentProject(BehindTheCheck.NewProjectFile()))
+        AddTeamMember("Anna")
         Dim anna = Core.Session.Project.AllChoreographer.Single(Function(c) c.Name = "Anna")
         Dim changed As Integer = 0
         Dim onChange As TEvent.AfterUserChangeEventHandler = Sub(s) changed += 1
@@ -216,15 +221,8 @@ Public Class DialogTests
     Public Sub ADeletedTeamMemberStaysGoneWhenTheProjectIsSavedAndOpened()
         Dim file = BehindTheCheck.NewProjectFile()
         Assert.True(Core.GUIActionControl.OpenRecentProject(file))
-        Fill(Of frmTeamManager)(Sub(f)
-                                    f.txtName.Text = "Anna"
-                                    Click(f, "btnAdd")
-                                    Click(f, "btnClose")
-                                End Sub)
-        Core.GUIActionControl.ShowTeamManagerDialog()
-        Assert.True(Core.GUIActionControl.SaveProject())
-        file.Refresh()
-        Assert.True(Core.GUIActionControl.OpenRecentProject(file))
+        AddTeamMember("Anna")
+        SaveAndOpenAgain(file)
         ' Anna is deleted (answering Yes) and the project saved and opened again.
         BehindTheCheck.Answer = Function(f)
                                     If Not TypeOf f Is frmTeamManager Then Return PressText(f, "Yes")

@@ -199,15 +199,20 @@ Public Class EngineSettingsTests
         End Try
     End Sub
 
-    <Fact>
-    Public Sub AnEditOfTheRenderSettingsShownIsSavedWithTheProject()
+    ''' <summary>The render settings shown in the object settings, the lighting no longer rendered.</summary>
+    Private Function RenderSettingsWithoutLighting() As RenderSettingsControl
         BehindTheCheck.Invoke(main, "RenderSettingsToolStripMenuItem_Click", Nothing, EventArgs.Empty)
         Dim control = AllControls(Screen(Of frmScreen_ObjectSettings)()).OfType(Of RenderSettingsControl)().Single()
-        Press(BehindTheCheck.Find(Of DControls.SNButtonGroup)(control, "buttonGroup"), 4)
-        GridRow(control.SnPropertyGrid1, "Exposure").PropertyDescriptor.SetValue(Nothing, 2.5F)
-        ' The lighting is no longer rendered.
         Press(BehindTheCheck.Find(Of DControls.SNButtonGroup)(control, "buttonGroup"), 1)
         GridRow(control.SnPropertyGrid1, "Enabled").PropertyDescriptor.SetValue(Nothing, False)
+        Return control
+    End Function
+
+    <Fact>
+    Public Sub AnEditOfTheRenderSettingsShownIsSavedWithTheProject()
+        Dim control = RenderSettingsWithoutLighting()
+        Press(BehindTheCheck.Find(Of DControls.SNButtonGroup)(control, "buttonGroup"), 4)
+        GridRow(control.SnPropertyGrid1, "Exposure").PropertyDescriptor.SetValue(Nothing, 2.5F)
         Assert.True(Core.GUIActionControl.SaveProject())
         Core.CloseSession()
         projectFile.Refresh()
@@ -218,10 +223,7 @@ Public Class EngineSettingsTests
 
     <Fact>
     Public Sub NewAsCopyOfTheRenderSettingsRendersWhatTheOriginalRenders()
-        BehindTheCheck.Invoke(main, "RenderSettingsToolStripMenuItem_Click", Nothing, EventArgs.Empty)
-        Dim control = AllControls(Screen(Of frmScreen_ObjectSettings)()).OfType(Of RenderSettingsControl)().Single()
-        Press(BehindTheCheck.Find(Of DControls.SNButtonGroup)(control, "buttonGroup"), 1)
-        GridRow(control.SnPropertyGrid1, "Enabled").PropertyDescriptor.SetValue(Nothing, False)
+        Dim control = RenderSettingsWithoutLighting()
         TypeIn("Night")
         control.NewAsCopyToolStripMenuItem.PerformClick()
         Assert.Equal("Night", Core.Session.V3DEngine.CurrentRenderSettings.Name)

@@ -44,15 +44,6 @@ Public Class FixtureBuilderTests
         Return source
     End Function
 
-    ''' <summary>Saves the fixture as Spot.dfix, closes it and opens the file again, through the File (Asset) menu.</summary>
-    Private Sub SaveCloseAndOpenAgain()
-        Dim target As String = Path.Combine(Path.GetDirectoryName(BehindTheCheck.NewProjectFile().FullName), "Spot.dfix")
-        BehindTheCheck.Answer = Function(f) PickFile(f, target, "Save")
-        Click(main.FileAssetToolStripMenuItem, main.SaveAsAssetToolStripMenuItem)
-        Click(main.FileAssetToolStripMenuItem, main.CloseAssetToolStripMenuItem)
-        BehindTheCheck.Answer = Function(f) PickFile(f, target, "Open")
-        Click(main.FileAssetToolStripMenuItem, main.OpenAssetToolStripMenuItem)
-    End Sub
 
     <Fact>
     Public Sub AFeatureDroppedOnAChannelIsSavedAndOpenedAgainWithItsSettingsTheConnectorsAndWeight()
@@ -82,7 +73,7 @@ Public Class FixtureBuilderTests
         Next
         settings.Hide()
 
-        SaveCloseAndOpenAgain()
+        SaveAssetCloseAndOpenAgain(main, "Spot.dfix")
 
         Dim source = Core.Session.CurrentFixture.Modes.Single().DataSources.Single()
         Assert.Same(source, Assert.IsType(Of Features.TFeature_Red)(source.Features.Single()).Source)
@@ -172,7 +163,7 @@ Public Class FixtureBuilderTests
         conditions.btnClose.PerformClick()
         settings.Hide()
 
-        SaveCloseAndOpenAgain()
+        SaveAssetCloseAndOpenAgain(main, "Spot.dfix")
         Dim feature = Core.Session.CurrentFixture.Modes.Single().DataSources.Single().Features.Single()
         Dim range = Assert.Single(Assert.Single(feature.Conditions).Ranges)
         Assert.Equal(10.0F, range.Minimum)
@@ -201,7 +192,7 @@ Public Class FixtureBuilderTests
                                 End Function
         editor.ChangeToPrismToolStripMenuItem.PerformClick()
 
-        SaveCloseAndOpenAgain()
+        SaveAssetCloseAndOpenAgain(main, "Spot.dfix")
         Dim slots = Core.Session.Project.AllWheelObjects.Single().Slots.Entries
         Assert.Equal(2, slots.Count)
         Assert.False(slots(0).IsPrism)

@@ -120,9 +120,7 @@ Public Class SequencerTests
         Assert.Same(seq, ShowSequencer().TimeLine1.Sequence)
         AddSceneTrack()
         DrawBlock(2, 6)
-        Assert.True(Core.GUIActionControl.SaveProject())
-        file.Refresh()
-        Assert.True(Core.GUIActionControl.OpenRecentProject(file))
+        SaveAndOpenAgain(file)
 
         Dim track As TBaseTrack = Assert.Single(ShowSequencer().TimeLine1.Sequence.TracksInHirachy)
         Assert.IsType(Of TTrack_Scenes)(track)
@@ -481,20 +479,9 @@ Public Class SequencerTests
                 ShowControlTests.FaderUp(programmer)
                 DrawBlock(at, at + 4)
             Next
-            Repaint()
-            Click(screen.TimeLine1.pTrack, New Point(10, Row(0)), MouseButtons.Right)
-            screen.cmMenuOnTrackView.Close()
-            BehindTheCheck.Answer = Function(f)
-                                        If Not TypeOf f Is frmExtractParameterOrFunctions Then Return False
-                                        Find(Of CheckedListBox)(f, "clbParameter").SetItemChecked(0, True)
-                                        Find(Of Button)(f, "btnOK").PerformClick()
-                                        Return True
-                                    End Function
-            screen.ExtractParameterToolStripMenuItem1.PerformClick()
+            ExtractFirstParameter()
             programmer.tsbRelease.PerformClick()
-            Assert.True(Core.GUIActionControl.SaveProject())
-            file.Refresh()
-            Assert.True(Core.GUIActionControl.OpenRecentProject(file))
+            SaveAndOpenAgain(file)
             Assert.Equal(0, CInt(DMX_Buffer.GetDMXOutput_ByChannel_Buffer4(0)))
 
             ' Ctrl+Shift+Alt+F12 shows the Debug menu; its test form starts the first scene: the dimmer at half again.
@@ -540,16 +527,7 @@ Public Class SequencerTests
             Dim track As TBaseTrack = seq.TracksInHirachy.Single()
             DrawBlock(2, 6)
 
-            Repaint()
-            Click(screen.TimeLine1.pTrack, New Point(10, Row(0)), MouseButtons.Right)
-            screen.cmMenuOnTrackView.Close()
-            BehindTheCheck.Answer = Function(f)
-                                        If Not TypeOf f Is frmExtractParameterOrFunctions Then Return False
-                                        Find(Of CheckedListBox)(f, "clbParameter").SetItemChecked(0, True)
-                                        Find(Of Button)(f, "btnOK").PerformClick()
-                                        Return True
-                                    End Function
-            screen.ExtractParameterToolStripMenuItem1.PerformClick()
+            ExtractFirstParameter()
             Dim child = Assert.IsType(Of TTrack_Parameter)(Assert.Single(track.ChildTracks()))
             Dim block = Assert.IsType(Of TBlock_WithScene)(Assert.Single(child.Blocks))
             Assert.Single(block.Scene.Items)
@@ -557,6 +535,20 @@ Public Class SequencerTests
         Finally
             programmer.Hide()
         End Try
+    End Sub
+
+    ' The first track's menu opened, then Extract Parameter on its first parameter.
+    Private Sub ExtractFirstParameter()
+        Repaint()
+        Click(screen.TimeLine1.pTrack, New Point(10, Row(0)), MouseButtons.Right)
+        screen.cmMenuOnTrackView.Close()
+        BehindTheCheck.Answer = Function(f)
+                                    If Not TypeOf f Is frmExtractParameterOrFunctions Then Return False
+                                    Find(Of CheckedListBox)(f, "clbParameter").SetItemChecked(0, True)
+                                    Find(Of Button)(f, "btnOK").PerformClick()
+                                    Return True
+                                End Function
+        screen.ExtractParameterToolStripMenuItem1.PerformClick()
     End Sub
 
     ' A fixture track with a block of the fixture's dimmer at half, drawn from 2 to 6 s; the
@@ -603,9 +595,7 @@ Public Class SequencerTests
     <Fact>
     Public Sub AFixtureTracksBlockKeepsItsFixturesAndSceneThroughSaveAndOpen()
         AddFixtureTrackWithDimmerBlock()
-        Assert.True(Core.GUIActionControl.SaveProject())
-        file.Refresh()
-        Assert.True(Core.GUIActionControl.OpenRecentProject(file))
+        SaveAndOpenAgain(file)
         Dim shown As frmScreen_SequencerTimeLine = ShowSequencer()
         Dim track = Assert.IsType(Of TTrack_FixtureGroup)(Assert.Single(shown.TimeLine1.Sequence.TracksInHirachy))
         Assert.Equal("Spot 101", Assert.Single(track.FixtureGroup.Items).Fixture.Name)
@@ -618,9 +608,7 @@ Public Class SequencerTests
     Public Sub ADuplicatedBlockKeepsItsSceneThroughSaveAndOpen()
         AddFixtureTrackWithDimmerBlock()
         screen.DuplicateSelectedToolStripMenuItem2.PerformClick()
-        Assert.True(Core.GUIActionControl.SaveProject())
-        file.Refresh()
-        Assert.True(Core.GUIActionControl.OpenRecentProject(file))
+        SaveAndOpenAgain(file)
         ' The copy runs from 6 to 10 s.
         Dim shown As frmScreen_SequencerTimeLine = ShowSequencer()
         shown.TimeLine1.Sequence.SetSongPosition(8)

@@ -29,9 +29,7 @@ Public Class SessionTests
         ' The menu's camera comes without interpolation; the user narrows its field of view in the object settings.
         Click(main.ObjectsToolStripMenuItem, main.CameraToolStripMenuItem)
         Core.Session.Project.AllObjects.OfType(Of TRTSCamera)().Single().FieldOfView = 30
-        Assert.True(Core.GUIActionControl.SaveProject())
-        file.Refresh()
-        Assert.True(Core.GUIActionControl.OpenRecentProject(file))
+        SaveAndOpenAgain(file)
         Dim camera = Core.Session.Project.AllObjects.OfType(Of TRTSCamera)().Single()
         Assert.Equal(30.0F, camera.FieldOfView)
         Assert.True(camera.NoCameraInterpolation)
@@ -59,9 +57,7 @@ Public Class SessionTests
             BehindTheCheck.Find(Of ComboBox)(window, "cbNDIQuality").SelectedIndex = 0
         End Using
         BehindTheCheck.Answer = Nothing
-        Assert.True(Core.GUIActionControl.SaveProject())
-        file.Refresh()
-        Assert.True(Core.GUIActionControl.OpenRecentProject(file))
+        SaveAndOpenAgain(file)
         Assert.Equal("Dancer", Assert.IsType(Of V3D.TPSNPositionTracker)(Core.Session.Project.Tracker.Single()).Name)
         Dim camera = Assert.IsType(Of V3D.TSPNetPositionCamera)(Core.Session.Project.Camera.Single())
         Assert.Equal({"Crane", "42"}, {camera.Name, CStr(camera.ID)})
@@ -85,9 +81,7 @@ Public Class SessionTests
         ' A wall whose video wall material shows the first.
         Dim wall = DirectCast(Core.GUIAction3D.AddSceneObject(GetType(T3DCube), True, True), T3DModel)
         wall.Material = New V3D.TVideoWallMaterial With {.VideoSource = Core.Session.Project.VideoSources(0)}
-        Assert.True(Core.GUIActionControl.SaveProject())
-        file.Refresh()
-        Assert.True(Core.GUIActionControl.OpenRecentProject(file))
+        SaveAndOpenAgain(file)
         Assert.Same(Core.Session.Project.VideoSources(1), Core.Session.Project.AllObjects.OfType(Of TVideoProjector)().Single().VideoSource)
         Assert.Same(Core.Session.Project.VideoSources(0), DirectCast(Core.Session.Project.All3DModels.Single().Material, V3D.TVideoWallMaterial).VideoSource)
         Core.CloseSession()
@@ -106,9 +100,7 @@ Public Class SessionTests
         Dim grid = Screen(Of frmScreen_ObjectSettings)().Controls.Find("SnPropertyGrid1", True).Cast(Of SNPropertyGrid)().Single()
         Dim row = grid.Grid.Controls.OfType(Of PropertyGrid)().Single().SelectedObject
         ComponentModel.TypeDescriptor.GetProperties(row)("Locked").SetValue(row, True)
-        Assert.True(Core.GUIActionControl.SaveProject())
-        file.Refresh()
-        Assert.True(Core.GUIActionControl.OpenRecentProject(file))
+        SaveAndOpenAgain(file)
         Assert.True(Core.Session.Project.AllLayers.Single().Locked)
         Core.CloseSession()
     End Sub
@@ -128,9 +120,7 @@ Public Class SessionTests
         BehindTheCheck.SelectOnly(floor)
         GridRow(settings.SnPropertyGrid1, "DiffuseColor").PropertyDescriptor.SetValue(Nothing, Color.Red)
         GridRow(settings.SnPropertyGrid1, "UScale").PropertyDescriptor.SetValue(Nothing, 4.0F)
-        Assert.True(Core.GUIActionControl.SaveProject())
-        file.Refresh()
-        Assert.True(Core.GUIActionControl.OpenRecentProject(file))
+        SaveAndOpenAgain(file)
         Dim models = Core.Session.Project.All3DModels
         Assert.IsType(Of V3D.TWaterMaterial)(models.Single(Function(m) m.GUID = pool.GUID).Material)
         Dim material = Assert.IsType(Of V3D.TPBRMaterial)(models.Single(Function(m) m.GUID = floor.GUID).Material)
@@ -156,9 +146,7 @@ Public Class SessionTests
         tree.FocusedNode = tree.GetNodeList().Single(Function(n) tree.GetDataRecordByNode(n).Name = "Washes")
         BehindTheCheck.TypeIn("Front")
         window.btnNewFolder.PerformClick()
-        Assert.True(Core.GUIActionControl.SaveProject())
-        file.Refresh()
-        Assert.True(Core.GUIActionControl.OpenRecentProject(file))
+        SaveAndOpenAgain(file)
         tree = BehindTheCheck.Screen(Of frmScreen_SelectionGroups)().TreeList
         Dim front = tree.GetNodeList().Single(Function(n) tree.GetDataRecordByNode(n).Name = "Front")
         Assert.Equal("Washes", tree.GetDataRecordByNode(front.ParentNode).Name)
@@ -188,9 +176,7 @@ Public Class SessionTests
         BehindTheCheck.Invoke(tree, "OnDragDrop", New DragEventArgs(New DataObject(front), 0, p.X, p.Y, DragDropEffects.Move, DragDropEffects.Move))
         BehindTheCheck.Invoke(window, "TreeList_AfterDragNode", tree, New DevExpress.XtraTreeList.AfterDragNodeEventArgs(front))
         window.Hide()
-        Assert.True(Core.GUIActionControl.SaveProject())
-        file.Refresh()
-        Assert.True(Core.GUIActionControl.OpenRecentProject(file))
+        SaveAndOpenAgain(file)
         tree = BehindTheCheck.Screen(Of frmScreen_SelectionGroups)().TreeList
         Assert.Equal({"Back", "Front"}, tree.GetNodeList().Select(Function(n) tree.GetDataRecordByNode(n).Name))
         Core.CloseSession()
@@ -204,9 +190,7 @@ Public Class SessionTests
         BehindTheCheck.SelectOnly(ShowControlTests.Fixture(101, 1), ShowControlTests.Fixture(102, 7))
         BehindTheCheck.TypeIn("Front")
         BehindTheCheck.Screen(Of frmScreen_SelectionGroups)().btnGroupSelected.PerformClick()
-        Assert.True(Core.GUIActionControl.SaveProject())
-        file.Refresh()
-        Assert.True(Core.GUIActionControl.OpenRecentProject(file))
+        SaveAndOpenAgain(file)
         ' The user adds a page and drags the group's row onto it.
         Dim schematic = BehindTheCheck.Screen(Of frmScreen_SchematicView)()
         BehindTheCheck.TypeIn("Stage")
@@ -232,9 +216,7 @@ Public Class SessionTests
         Dim distributor = Core.Session.Project.AllFixtures.Single(Function(f) f IsNot spot)
         BehindTheCheck.SelectOnly(distributor, spot)
         Click(main.EditToolStripMenuItem, main.AutoConnectDependenciesToolStripMenuItem)
-        Assert.True(Core.GUIActionControl.SaveProject())
-        file.Refresh()
-        Assert.True(Core.GUIActionControl.OpenRecentProject(file))
+        SaveAndOpenAgain(file)
         Dim input = Core.Session.Project.FindFixtureByGUID(spot.GUID).Connectors.Single()
         Assert.Equal(distributor.GUID, input.ConnectedTo.MyFixture.GUID)
         Assert.Same(input, input.ConnectedTo.ConnectedTo)
