@@ -231,14 +231,26 @@ Public Class EngineSettingsTests
     End Sub
 
     <Fact>
-    Public Sub ImportAnimationLogsThatNoFileIsReadAndLeavesTheAnimation()
+    Public Sub ImportAnimationTakesAFileWithAnAnimationAndLeavesTheAnimationForOneWithout()
         Dim animation = DirectCast(Core.GUIAction3D.AddSceneObject(GetType(TBoneAnimation), True, True), TBoneAnimation)
-        Dim file = Path.Combine(projectFile.DirectoryName, "walk" & Guid.NewGuid().ToString("N") & ".fbx")
-        IO.File.WriteAllText(file, "")
-        BehindTheCheck.Answer = Function(f) PickFile(f, file, "Open")
+        Dim still = Path.Combine(projectFile.DirectoryName, "still" & Guid.NewGuid().ToString("N") & ".obj")
+        IO.File.WriteAllText(still, "o Box" & vbLf & "v 0 0 0" & vbLf & "v 1 0 0" & vbLf & "v 0 1 0" & vbLf & "f 1 2 3" & vbLf)
+        BehindTheCheck.Answer = Function(f) PickFile(f, still, "Open")
         Screen(Of frmScreen_Hierachy)().ImportAnimationToolStripMenuItem.PerformClick()
         Assert.Null(animation.AnimationFile)
-        Assert.Contains("Animation import is not available: the engine stand-in has no model reader." & vbTab & file, ScreenTests.LogText())
+        Assert.Contains("The file holds no animation." & vbTab & still, ScreenTests.LogText())
+
+        ' A glTF file whose node "Arm" moves 1 along x in a second.
+        Dim keys = {0F, 1.0F, 0F, 0F, 0F, 1.0F, 0F, 0F}.SelectMany(AddressOf BitConverter.GetBytes).ToArray()
+        Dim walk = Path.ChangeExtension(still, ".gltf")
+        IO.File.WriteAllText(walk, "{""asset"":{""version"":""2.0""},""scene"":0,""scenes"":[{""nodes"":[0]}],""nodes"":[{""name"":""Arm""}]," &
+            """buffers"":[{""byteLength"":32,""uri"":""data:application/octet-stream;base64," & Convert.ToBase64String(keys) & """}]," &
+            """bufferViews"":[{""buffer"":0,""byteLength"":8},{""buffer"":0,""byteOffset"":8,""byteLength"":24}]," &
+            """accessors"":[{""bufferView"":0,""componentType"":5126,""count"":2,""type"":""SCALAR"",""min"":[0],""max"":[1]},{""bufferView"":1,""componentType"":5126,""count"":2,""type"":""VEC3""}]," &
+            """animations"":[{""channels"":[{""sampler"":0,""target"":{""node"":0,""path"":""translation""}}],""samplers"":[{""input"":0,""output"":1}]}]}")
+        BehindTheCheck.Answer = Function(f) PickFile(f, walk, "Open")
+        Screen(Of frmScreen_Hierachy)().ImportAnimationToolStripMenuItem.PerformClick()
+        Assert.Equal(walk, animation.AnimationFile)
         Assert.Empty(BehindTheCheck.Dialogs)
     End Sub
 

@@ -121,6 +121,51 @@ Public Class ImporterTests
         Core.CloseSession()
     End Sub
 
+    <Fact>
+    Public Sub Import3DModelAddsTheFilesObjectsWithTheirSizesAndUndoTakesThemAway()
+        Dim main = BehindTheCheck.Start()
+        OpenFreshSession()
+        Dim model = Path.Combine(Path.GetDirectoryName(BehindTheCheck.NewProjectFile().FullName), "stage.obj")
+        File.WriteAllText(model, String.Join(vbLf, "o Riser", "v 0 0 0", "v 2 0 0", "v 2 1 0", "v 0 1 3", "f 1 2 3 4", "o Post", "v 10 0 0", "v 11 0 0", "v 11 5 0", "f 5 6 7", ""))
+        BehindTheCheck.Answer = Function(f) BehindTheCheck.PickFile(f, model, "Open")
+        BehindTheCheck.Click(main.FileToolStripMenuItem, main.Import3DModelToolStripMenuItem)
+
+        Dim models = Core.Session.Project.AllObjects.OfType(Of T3DModel)().OrderBy(Function(m) m.Name).ToList()
+        Assert.Equal({"Post", "Riser"}, models.Select(Function(m) m.Name))
+        Assert.Equal(New SlimDX.Vector3(1, 5, 0), models(0).Mesh.Size)
+        Assert.Equal(New SlimDX.Vector3(10.5F, 2.5F, 0), models(0).GetWorldSpacePosition())
+        Assert.Equal(New SlimDX.Vector3(2, 1, 3), models(1).Mesh.Size)
+        BehindTheCheck.Click(main.EditToolStripMenuItem, main.UndoToolStripMenuItem)
+        Assert.Empty(Core.Session.Project.AllObjects)
+        Assert.Empty(BehindTheCheck.Dialogs)
+        Core.CloseSession()
+    End Sub
+
+    <Fact>
+    Public Sub AnMVRSceneObjectsMeshComesInScaledAndCentredUnderTheObject()
+        OpenFreshSession()
+        ' The sample with its scene object's mesh in the file: millimetres, 100 by 20 by 40 cm.
+        Dim mvr = Path.Combine(Path.GetDirectoryName(BehindTheCheck.NewProjectFile().FullName), "pipe.mvr")
+        Using original = Ionic.Zip.ZipFile.Read(Sample("MVR", "sample.mvr")), scene As New MemoryStream(), zip As New Ionic.Zip.ZipFile()
+            original("GeneralSceneDescription.xml").Extract(scene)
+            zip.AddEntry("GeneralSceneDescription.xml", Text.Encoding.UTF8.GetString(scene.ToArray()).Replace("pipe.3ds", "pipe.obj"))
+            zip.AddEntry("pipe.obj", String.Join(vbLf, "o Pipe", "v 0 0 0", "v 1000 0 0", "v 1000 200 0", "v 0 200 400", "f 1 2 3 4", ""))
+            zip.Save(mvr)
+        End Using
+        MatchTo("Generic@Spot.gdtf;Standard")
+        Assert.True(New MVRImport.TMVRImporter().ImportFromFile(mvr))
+        PressOK()
+
+        Dim pipe = Core.Session.Project.AllObjects.OfType(Of T3DModel)().Single()
+        Dim top = pipe.ParentObject.ParentObject
+        Assert.Equal("Pipe 1", top.Name)
+        Assert.Equal(New SlimDX.Vector3(100, 20, 40), pipe.Mesh.Size)
+        Dim offset = pipe.GetWorldSpacePosition() - top.GetWorldSpacePosition()
+        Assert.True(offset.Length() < 0.001F, offset.ToString())
+        Assert.Equal("Stage", pipe.Layer.Name)
+        Core.CloseSession()
+    End Sub
+
     ''' <summary>
     ''' A new session; the first in a fresh settings folder says that the default layout (which an
     ''' installed program ships) is missing, which is not the importers' concern.

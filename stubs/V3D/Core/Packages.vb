@@ -1,9 +1,10 @@
 ' Plain stand-in for the engine's asset packages (TPackageFile, PackageInfo), library drag data
 ' and the model importer. A package this stand-in writes is a zip archive holding package.xml
 ' (the package info), objects.xml or material.xml, and the files put into TempPath (e.g.
-' thumb.png); it reads those back. Packages of the real engine, and 3D model or animation files,
-' cannot be read without the engine: those calls say so with an exception (the object import and
-' the package info with a line in the command log, handing back no objects and a blank info).
+' thumb.png); it reads those back. Packages of the real engine cannot be read without the engine:
+' those calls say so with an exception (the object import and the package info with a line in the
+' command log, handing back no objects and a blank info). 3D model and animation files are read by
+' the AssimpNetter package.
 Imports System.IO
 Imports System.Globalization
 Imports System.Xml
@@ -233,14 +234,33 @@ Namespace V3D
         Public Property RevisionDate As Date
     End Class
 
-    ''' <summary>Imports models and animations; without the engine's importer it cannot read any.</summary>
+    ''' <summary>Imports animations; the file is read by AssimpNetter (also for TProject.Import3DModel).</summary>
     Partial Public Class TAssimpImporter
         Public Sub Init(ByVal engine As TV3DEngine, ByVal flipNormals As Boolean, ByVal optimize As Boolean)
         End Sub
 
-        ''' <summary>Logs that no animation can be read; the target is left as it is.</summary>
+        ''' <summary>A file that holds an animation becomes the target's AnimationFile; else the error
+        ''' is logged and the target is left as it is.</summary>
         Public Sub ImportAnimationFromFile(ByVal fileName As String, ByVal target As TBoneAnimation)
-            Global.Rentelin.Shared.TCommand.Do(Global.Rentelin.Shared.TCommand.TCommandTypes.Error, "Animation import is not available: the engine stand-in has no model reader.", fileName)
+            Dim scene = ReadScene(fileName)
+            If scene Is Nothing Then Return
+            If Not scene.HasAnimations Then
+                Global.Rentelin.Shared.TCommand.Do(Global.Rentelin.Shared.TCommand.TCommandTypes.Error, "The file holds no animation.", fileName)
+                Return
+            End If
+            target.AnimationFile = fileName
         End Sub
+
+        ''' <summary>The file's scene; Nothing, with the error logged, when the file can't be read.</summary>
+        Friend Shared Function ReadScene(ByVal fileName As String) As Assimp.Scene
+            Try
+                Using context As New Assimp.AssimpContext()
+                    Return context.ImportFile(fileName)
+                End Using
+            Catch ex As Assimp.AssimpException
+                Global.Rentelin.Shared.TCommand.Do(Global.Rentelin.Shared.TCommand.TCommandTypes.Error, "The 3D file can't be read: " & ex.Message, fileName)
+                Return Nothing
+            End Try
+        End Function
     End Class
 End Namespace

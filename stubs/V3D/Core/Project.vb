@@ -508,10 +508,82 @@ Namespace V3D
             End Get
         End Property
 
-        ''' <summary>The stand-in has no model importer: it says so and returns no objects.</summary>
+        ''' <summary>Reads the file (AssimpNetter, through TAssimpImporter.ReadScene) and adds its node
+        ''' tree: a node becomes a TNullObject, each of its meshes a T3DModel under it, as big as its
+        ''' vertices' box and placed at the box's middle; positions and sizes are times scale. The file's
+        ''' own root node is left out (its transform goes to its children). With asGroup the objects hang
+        ''' under one top object named after the file; with center the middle of their box goes to the
+        ''' origin. Returns the objects made, the top one first; none for a file that can't be read.</summary>
         Public Function Import3DModel(ByVal file As FileInfo, ByVal asGroup As Boolean, ByVal center As Boolean, Optional ByVal scale As Single = 1) As List(Of TNullObject)
-            Global.Rentelin.Shared.TCommand.Do(Global.Rentelin.Shared.TCommand.TCommandTypes.Error, "3D model import is not available: the engine stand-in has no model reader.", file.FullName)
-            Return New List(Of TNullObject)
+            Dim made As New List(Of TNullObject)
+            Dim scene = TAssimpImporter.ReadScene(file.FullName)
+            If scene Is Nothing Then Return made
+            Dim top As TNullObject = Nothing
+            If asGroup Then
+                top = New TNullObject With {.Name = Path.GetFileNameWithoutExtension(file.Name)}
+                made.Add(top)
+            End If
+            Dim rootMatrix = ImportedMatrix(scene.RootNode, scale)
+            Dim roots As New List(Of TNullObject)
+            For Each index In scene.RootNode.MeshIndices
+                roots.Add(ImportedModel(scene, index, top, scale, made))
+            Next
+            For Each child In scene.RootNode.Children
+                roots.Add(ImportedNode(scene, child, top, scale, made))
+            Next
+            For Each r In roots
+                r.BringInMatrix(rootMatrix)
+            Next
+            Dim models = made.OfType(Of T3DModel)()
+            If center AndAlso models.Any() Then
+                Dim box = models.Select(Function(m) m.GetWSBoundingBoxForMapping()).Aggregate(AddressOf BoundingBox.Merge)
+                For Each r In roots
+                    r.Position -= (box.Minimum + box.Maximum) * 0.5F
+                Next
+            End If
+            AddObjects(If(asGroup, {top}.ToList(), roots))
+            Return made
+        End Function
+
+        ''' <summary>The node's transform (the file's is for column vectors), its position times scale.</summary>
+        Private Shared Function ImportedMatrix(ByVal node As Assimp.Node, ByVal scale As Single) As Matrix
+            Dim s As System.Numerics.Vector3, r As System.Numerics.Quaternion, t As System.Numerics.Vector3
+            System.Numerics.Matrix4x4.Decompose(System.Numerics.Matrix4x4.Transpose(node.Transform), s, r, t)
+            Return Matrix.Scaling(s.X, s.Y, s.Z) * Matrix.RotationQuaternion(New Quaternion(r.X, r.Y, r.Z, r.W)) * Matrix.Translation(New Vector3(t.X, t.Y, t.Z) * scale)
+        End Function
+
+        ''' <summary>A TNullObject for the node under parent, with T3DModels for its meshes and objects for its children.</summary>
+        Private Function ImportedNode(ByVal scene As Assimp.Scene, ByVal node As Assimp.Node, ByVal parent As TNullObject, ByVal scale As Single, ByVal made As List(Of TNullObject)) As TNullObject
+            Dim obj As New TNullObject With {.Name = node.Name, .ParentObject = parent}
+            obj.BringInMatrix(ImportedMatrix(node, scale))
+            made.Add(obj)
+            For Each index In node.MeshIndices
+                ImportedModel(scene, index, obj, scale, made)
+            Next
+            For Each child In node.Children
+                ImportedNode(scene, child, obj, scale, made)
+            Next
+            Return obj
+        End Function
+
+        ''' <summary>A T3DModel for the scene's mesh under parent: its vertices' box and its material's diffuse colour.</summary>
+        Private Function ImportedModel(ByVal scene As Assimp.Scene, ByVal index As Integer, ByVal parent As TNullObject, ByVal scale As Single, ByVal made As List(Of TNullObject)) As T3DModel
+            Dim mesh = scene.Meshes(index)
+            Dim low = mesh.Vertices.Aggregate(AddressOf System.Numerics.Vector3.Min) * scale, high = mesh.Vertices.Aggregate(AddressOf System.Numerics.Vector3.Max) * scale
+            Dim material As New TPBRMaterial()
+            If mesh.MaterialIndex >= 0 AndAlso mesh.MaterialIndex < scene.MaterialCount Then
+                Dim m = scene.Materials(mesh.MaterialIndex)
+                If m.HasName Then material.Name = m.Name
+                If m.HasColorDiffuse Then
+                    Dim c = System.Numerics.Vector4.Clamp(m.ColorDiffuse, System.Numerics.Vector4.Zero, System.Numerics.Vector4.One) * 255
+                    material.DiffuseColor = System.Drawing.Color.FromArgb(CInt(c.W), CInt(c.X), CInt(c.Y), CInt(c.Z))
+                End If
+            End If
+            Dim model As New T3DModel With {.Name = mesh.Name, .ParentObject = parent, .Material = material,
+                .Mesh = New Global.V3D.Meshes.TBaseMesh(mesh.Name, New Vector3(high.X - low.X, high.Y - low.Y, high.Z - low.Z)),
+                .Position = New Vector3(low.X + high.X, low.Y + high.Y, low.Z + high.Z) * 0.5F}
+            made.Add(model)
+            Return model
         End Function
 
         ''' <summary>Writes the object's settings (name, transform) as XML.</summary>
