@@ -122,21 +122,25 @@ Public Class ImporterTests
     End Sub
 
     <Fact>
-    Public Sub Import3DModelAddsTheFilesObjectsWithTheirSizesAndUndoTakesThemAway()
+    Public Sub Import3DModelAddsTheFilesObjectsWithTheirSizesWhichUndoTakesAwayAndSaveKeeps()
         Dim main = BehindTheCheck.Start()
-        OpenFreshSession()
-        Dim model = Path.Combine(Path.GetDirectoryName(BehindTheCheck.NewProjectFile().FullName), "stage.obj")
+        Dim project = BehindTheCheck.NewProjectFile()
+        Assert.True(Core.GUIActionControl.OpenRecentProject(project))
+        BehindTheCheck.Dialogs.Clear()
+        Dim model = Path.Combine(project.DirectoryName, "stage.obj")
         File.WriteAllText(model, String.Join(vbLf, "o Riser", "v 0 0 0", "v 2 0 0", "v 2 1 0", "v 0 1 3", "f 1 2 3 4", "o Post", "v 10 0 0", "v 11 0 0", "v 11 5 0", "f 5 6 7", ""))
         BehindTheCheck.Answer = Function(f) BehindTheCheck.PickFile(f, model, "Open")
         BehindTheCheck.Click(main.FileToolStripMenuItem, main.Import3DModelToolStripMenuItem)
+        Dim models = Function() Core.Session.Project.AllObjects.OfType(Of T3DModel)().OrderBy(Function(m) m.Name).ToList()
+        Assert.Equal({"Post", "Riser"}, models().Select(Function(m) m.Name))
+        Assert.Equal(New SlimDX.Vector3(10.5F, 2.5F, 0), models()(0).GetWorldSpacePosition())
 
-        Dim models = Core.Session.Project.AllObjects.OfType(Of T3DModel)().OrderBy(Function(m) m.Name).ToList()
-        Assert.Equal({"Post", "Riser"}, models.Select(Function(m) m.Name))
-        Assert.Equal(New SlimDX.Vector3(1, 5, 0), models(0).Mesh.Size)
-        Assert.Equal(New SlimDX.Vector3(10.5F, 2.5F, 0), models(0).GetWorldSpacePosition())
-        Assert.Equal(New SlimDX.Vector3(2, 1, 3), models(1).Mesh.Size)
         BehindTheCheck.Click(main.EditToolStripMenuItem, main.UndoToolStripMenuItem)
         Assert.Empty(Core.Session.Project.AllObjects)
+        BehindTheCheck.Click(main.EditToolStripMenuItem, main.RedoToolStripMenuItem)
+        BehindTheCheck.SaveAndOpenAgain(project)
+        Assert.Equal({New SlimDX.Vector3(1, 5, 0), New SlimDX.Vector3(2, 1, 3)}, models().Select(Function(m) m.Mesh.Size))
+        Assert.Equal(New SlimDX.Vector3(10.5F, 2.5F, 0), models()(0).GetWorldSpacePosition())
         Assert.Empty(BehindTheCheck.Dialogs)
         Core.CloseSession()
     End Sub

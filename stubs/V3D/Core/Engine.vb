@@ -287,6 +287,10 @@ End Namespace
 Namespace V3D.Meshes
     ''' <summary>A mesh: its name and the size of its bounding box.</summary>
     Partial Public Class TBaseMesh
+        ''' <summary>An empty mesh, as the project file reader makes it before it sets the name and size.</summary>
+        Public Sub New()
+        End Sub
+
         Public Sub New(ByVal name As String, ByVal size As Vector3)
             Me.Name = name
             Me.Size = size

@@ -1049,8 +1049,8 @@ Namespace V3D
 
         ''' <summary>Writes each setting of a simple kind (numbers, Boolean, text, enums, colours, vectors)
         ''' that no attribute holds as a Setting child; the settings objects of the scene objects'
-        ''' namespace (e.g. a projector's geometric correction) and a model's material (with its type)
-        ''' one level deep the same way.</summary>
+        ''' namespace (e.g. a projector's geometric correction) and a model's material and mesh (with
+        ''' their types) one level deep the same way.</summary>
         Private Sub WriteSettings(ByVal n As XmlElement, ByVal o As Object, ByVal nested As Boolean)
             For Each p In Settings(o)
                 Dim v = p.GetValue(o), t = p.PropertyType
@@ -1061,8 +1061,8 @@ Namespace V3D
                     sn.SetAttribute("Value", p.Converter.ConvertToInvariantString(v))
                 ElseIf t.Namespace = "SlimDX" AndAlso t.Name.StartsWith("Vector") Then
                     sn.SetAttribute("Value", Vec(t.GetFields().Select(Function(x) CSng(x.GetValue(v))).ToArray()))
-                ElseIf nested AndAlso (t.Namespace = GetType(TNullObject).Namespace AndAlso Not TypeOf v Is TDepenceObject OrElse TypeOf v Is IMaterial) Then
-                    If TypeOf v Is IMaterial Then sn.SetAttribute("Type", v.GetType().AssemblyQualifiedName)
+                ElseIf nested AndAlso (t.Namespace = GetType(TNullObject).Namespace AndAlso Not TypeOf v Is TDepenceObject OrElse TypeOf v Is IMaterial OrElse TypeOf v Is Global.V3D.Meshes.TBaseMesh) Then
+                    If TypeOf v Is IMaterial OrElse TypeOf v Is Global.V3D.Meshes.TBaseMesh Then sn.SetAttribute("Type", v.GetType().AssemblyQualifiedName)
                     WriteSettings(sn, v, False)
                     If Not sn.HasChildNodes AndAlso Not sn.HasAttribute("Type") Then Continue For
                 Else
