@@ -88,6 +88,26 @@ Public Class EditingTests
     End Sub
 
     <Fact>
+    Public Sub TheFixtureManagerListsEachFixtureOfAModuleOnce()
+        Dim window = Screen(Of frmScreen_FixtureManager)()
+        window.Show()
+        Try
+            Dim fixtures = {ScreenTests.PatchedFixture(1), ScreenTests.PatchedFixture(5)}
+            ' The user makes a module of the two with the viewport's object menu.
+            SelectOnly(fixtures)
+            Dim view = RenderView()
+            BehindTheCheck.Invoke(view.ContextMenu_Object, "OnOpening", New CancelEventArgs())
+            view.CreateFixtureModuleToolStripMenuItem.PerformClick()
+            window.ShowAllFixturesToolStripMenuItem.PerformClick()
+            Dim listed = window.DataGrid.Rows.Cast(Of DataGridViewRow)().Select(Function(r) DirectCast(r.DataBoundItem, TFixtureManagerTableItem).GetFixture()).ToList()
+            Assert.Equal({"Fixture Module", "Spot", "Spot"}, listed.Select(Function(f) f.Name))
+            Assert.Equal(fixtures, listed.Skip(1))
+        Finally
+            window.Hide()
+        End Try
+    End Sub
+
+    <Fact>
     Public Sub TheFixtureManagersLaserSourceNumbersStayWithTheFixturesLasers()
         Dim window = Screen(Of frmScreen_FixtureManager)()
         window.Show()

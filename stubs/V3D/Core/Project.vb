@@ -35,11 +35,27 @@ Namespace V3D
         Public ReadOnly Property SchematicView As TSchematicView
         Public ReadOnly Property MultiPatch As TMultiPatch
 
+        ''' <summary>The fixtures but those inside a fixture module, which the fixture manager lists under their module.</summary>
         Public ReadOnly Property AllFixtures As List(Of TFixture)
+            Get
+                Return EveryFixture.Where(Function(f) Not InModule(f)).ToList()
+            End Get
+        End Property
+
+        ''' <summary>Every fixture, a module's too, for the patch and the channel map.</summary>
+        Friend ReadOnly Property EveryFixture As List(Of TFixture)
             Get
                 Return AllObjects.OfType(Of TFixture)().ToList()
             End Get
         End Property
+
+        Private Shared Function InModule(ByVal obj As TNullObject) As Boolean
+            Dim p = obj.ParentObject
+            While p IsNot Nothing AndAlso Not (TypeOf p Is TFixture AndAlso DirectCast(p, TFixture).IsAggregat)
+                p = p.ParentObject
+            End While
+            Return p IsNot Nothing
+        End Function
 
         ''' <summary>The virtual masters among the show content.</summary>
         Public Overridable Function GetAllVirtualMaster() As List(Of TVirtualMaster)

@@ -28,7 +28,7 @@ Namespace V3D
             If line < 0 OrElse line >= DMX_Buffer.Lines OrElse start < 1 OrElse start + count - 1 > 512 Then Return False
             Dim first As Integer = line * 512 + start
             Dim last As Integer = first + count - 1
-            For Each f As TFixture In _project.AllFixtures
+            For Each f As TFixture In _project.EveryFixture
                 If Not f.IsPatched OrElse f.PatchedMode Is Nothing Then Continue For
                 If except IsNot Nothing AndAlso except.Contains(f) Then Continue For
                 Dim fFirst As Integer = f.DMXLine * 512 + f.DMXStartAddr
@@ -107,12 +107,12 @@ Namespace V3D
         ''' <summary>True when id is a fixture ID (above 0) that no fixture but except has.</summary>
         Public Function FixtureID_IsFree(id As Integer, except As TFixture) As Boolean
             If id < 1 Then Return False
-            Return Not _project.AllFixtures.Exists(Function(f) f IsNot except AndAlso f.FixtureID = id)
+            Return Not _project.EveryFixture.Exists(Function(f) f IsNot except AndAlso f.FixtureID = id)
         End Function
 
         ''' <summary>The first free fixture ID from start on (IDs count from 1).</summary>
         Public Function GetNextFreeFixtureID(start As Integer, except As TFixture) As Integer
-            Dim used As New HashSet(Of Integer)(_project.AllFixtures.Where(Function(f) f IsNot except).Select(Function(f) f.FixtureID))
+            Dim used As New HashSet(Of Integer)(_project.EveryFixture.Where(Function(f) f IsNot except).Select(Function(f) f.FixtureID))
             Dim id As Integer = Math.Max(1, start)
             While used.Contains(id)
                 id += 1
@@ -123,7 +123,7 @@ Namespace V3D
         ''' <summary>The highest fixture ID in use, 0 when there is none.</summary>
         Public Function GetLastFixtureID() As Integer
             Dim last As Integer = 0
-            For Each f As TFixture In _project.AllFixtures
+            For Each f As TFixture In _project.EveryFixture
                 last = Math.Max(last, f.FixtureID)
             Next
             Return last
@@ -143,7 +143,7 @@ Namespace V3D
         Public Sub UpdateCurrentMultiPatch()
             Dim items As List(Of TPatchInfoFixtureItem) = _project.MultiPatch.CurrentPatch.Items
             items.Clear()
-            For Each f As TFixture In _project.AllFixtures
+            For Each f As TFixture In _project.EveryFixture
                 Dim item As New TPatchInfoFixtureItem With {.Fixture = f, .FixtureGUID = f.GUID, .IsPatched = f.IsPatched}
                 If f.PatchedMode IsNot Nothing Then
                     item.ModeGUID = f.PatchedMode.GUID
@@ -169,7 +169,7 @@ Namespace V3D
 
         Public Sub Update()
             _channels.Clear()
-            For Each f As TFixture In _project.AllFixtures
+            For Each f As TFixture In _project.EveryFixture
                 If Not f.IsPatched OrElse f.PatchedMode Is Nothing Then Continue For
                 ' The addresses come from this fixture.
                 Dim start As Integer = f.DMXLine * 512 + f.DMXStartAddr - 1
