@@ -70,6 +70,7 @@ Public Class dlgEditSelectionGroup
         UndoRedo.UndoManager.EndAction()
         GroupToEdit.Items.Clear()
         GroupToEdit.Items.AddRange(WorkingGroup.Items)
+        GroupToEdit.UpdateSubFixtures()
 
         DialogResult = DialogResult.OK
         Close()

@@ -163,6 +163,39 @@ Public Class EditingTests
     End Sub
 
     <Fact>
+    Public Sub AFixtureTakenOutOfAGroupWithEditIsNotPlacedWhenTheGroupIsDroppedOnASchematicPage()
+        Dim window = Screen(Of frmScreen_SelectionGroups)()
+        window.Show()
+        Try
+            SelectOnly(ScreenTests.PatchedFixture(1), ScreenTests.PatchedFixture(5))
+            TypeIn("Front wash")
+            window.btnGroupSelected.PerformClick()
+            ' The user right-clicks the group's row, picks Edit, deletes the first fixture's row and presses OK.
+            Dim node = window.TreeList.GetNodeList().Single()
+            Click(window.TreeList, New Point(node.Bounds.Left + 2, node.Bounds.Top + 2), MouseButtons.Right)
+            Answer = Function(f)
+                         If Not TypeOf f Is dlgEditSelectionGroup Then Return False
+                         Dim dialog = DirectCast(f, dlgEditSelectionGroup)
+                         dialog.GridView1.SelectRow(0)
+                         dialog.btnDelete.PerformClick()
+                         dialog.btnOK.PerformClick()
+                         Return True
+                     End Function
+            window.EditToolStripMenuItem.PerformClick()
+            Assert.Empty(BehindTheCheck.Dialogs)
+            ' The user adds a schematic page and drags the group's row onto it.
+            Dim schematic = Screen(Of frmScreen_SchematicView)()
+            TypeIn("Stage")
+            DirectCast(BehindTheCheck.Find(Of ToolStrip)(schematic, "ToolStrip2").Items("btnAddPage"), ToolStripButton).PerformClick()
+            Press(Of frmGetSchematicViewOptions)("btnOK")
+            BehindTheCheck.Invoke(schematic, "pDraw_DragDrop", Nothing, New DragEventArgs(New DataObject(node), 0, 10, 10, DragDropEffects.Move, DragDropEffects.Move))
+            Assert.Equal(1, Core.Session.Project.SchematicView.Pages.Single().Items.Count)
+        Finally
+            window.Hide()
+        End Try
+    End Sub
+
+    <Fact>
     Public Sub AValueSetWithTheProgrammersFaderShowsInTheDMXOutput()
         Dim programmer = Screen(Of frmScreen_Programmer)()
         programmer.Show()

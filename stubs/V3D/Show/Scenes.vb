@@ -206,7 +206,7 @@ Namespace V3D
     ''' <summary>A named list of fixtures (and their sub fixtures) to select together.</summary>
     Partial Public Class TSelectionGroup
         Private _items As New List(Of TFixtureGroupItem)
-        Private ReadOnly _subFixtures As New List(Of TSubFixture)
+        Private _subFixtures As New List(Of TSubFixture)
 
         Public Property Items As List(Of TFixtureGroupItem)
             Get
@@ -241,6 +241,7 @@ Namespace V3D
         Public Function Clone(deep As Boolean) As TSelectionGroup
             Dim c As TSelectionGroup = CType(MemberwiseClone(), TSelectionGroup)
             c._items = New List(Of TFixtureGroupItem)(_items)
+            c._subFixtures = New List(Of TSubFixture)(_subFixtures)
             Return c
         End Function
 
