@@ -140,6 +140,8 @@ Public Class ImporterTests
         BehindTheCheck.Click(main.EditToolStripMenuItem, main.RedoToolStripMenuItem)
         BehindTheCheck.SaveAndOpenAgain(project)
         Assert.Equal({New SlimDX.Vector3(1, 5, 0), New SlimDX.Vector3(2, 1, 3)}, models().Select(Function(m) m.Mesh.Size))
+        Assert.Equal({"Post", "Riser"}, models().Select(Function(m) m.Mesh.Name))
+        Assert.All(models(), Sub(m) Assert.Equal("DefaultMaterial", m.Material.Name))
         Assert.Equal(New SlimDX.Vector3(10.5F, 2.5F, 0), models()(0).GetWorldSpacePosition())
         Assert.Empty(BehindTheCheck.Dialogs)
         Core.CloseSession()

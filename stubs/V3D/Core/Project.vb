@@ -1070,7 +1070,7 @@ Namespace V3D
         Private Sub WriteSettings(ByVal n As XmlElement, ByVal o As Object, ByVal nested As Boolean)
             For Each p In Settings(o)
                 Dim v = p.GetValue(o), t = p.PropertyType
-                If v Is Nothing OrElse n.HasAttribute(p.Name) Then Continue For
+                If v Is Nothing OrElse n.Name <> "Setting" AndAlso n.HasAttribute(p.Name) Then Continue For ' a Setting's own Name is no setting of its object
                 Dim sn = n.OwnerDocument.CreateElement("Setting")
                 sn.SetAttribute("Name", p.Name)
                 If t.IsPrimitive OrElse t.IsEnum OrElse t Is GetType(String) OrElse t Is GetType(Color) OrElse t Is GetType(Guid) Then
