@@ -146,6 +146,18 @@ Public Class HierarchyTests
     End Sub
 
     <Fact>
+    Public Sub SelectMeshesWithTheSameMaterialSelectsTheImportedMeshesOfTheFilesMaterial()
+        Dim model = IO.Path.Combine(IO.Path.GetDirectoryName(BehindTheCheck.NewProjectFile().FullName), "posts.obj")
+        IO.File.WriteAllText(model, String.Join(vbLf, "o Left", "v 0 0 0", "v 1 0 0", "v 1 5 0", "f 1 2 3", "o Right", "v 9 0 0", "v 10 0 0", "v 10 5 0", "f 4 5 6", ""))
+        BehindTheCheck.Answer = Function(f) PickFile(f, model, "Open")
+        Click(main.ObjectsToolStripMenuItem, main.Import3DModelToolStripMenuItem1)
+        SelectOnly(Core.Session.Project.All3DModels.First(Function(m) m.Name = "Left"))
+        Dim settings = Screen(Of frmScreen_ObjectSettings)().Controls.Find("cContainer", True).Single().Controls.OfType(Of MeshObjectsControl)().Single()
+        settings.SelectAllMeshesWithSameMaterialToolStripMenuItem.PerformClick()
+        Assert.Equal({"Left", "Right"}, Selection.SelectedObjects.Values.Select(Function(o) o.Name).OrderBy(Function(n) n).ToArray())
+    End Sub
+
+    <Fact>
     Public Sub TheMaterialPageShowsTheMaterialTypeChosenLast()
         Dim window = Screen(Of frmScreen_ObjectSettings)()
         Dim a = AddCube(0, 0, 0)

@@ -534,6 +534,7 @@ Namespace V3D
             Dim made As New List(Of TNullObject)
             Dim scene = TAssimpImporter.ReadScene(file.FullName)
             If scene Is Nothing Then Return made
+            importedMaterials.Clear()
             Dim top As TNullObject = Nothing
             If asGroup Then
                 top = New TNullObject With {.Name = Path.GetFileNameWithoutExtension(file.Name)}
@@ -582,11 +583,15 @@ Namespace V3D
             Return obj
         End Function
 
+        ''' <summary>The materials made for the file being imported, by its material index: the meshes of one material share it.</summary>
+        Private ReadOnly importedMaterials As New Dictionary(Of Integer, TPBRMaterial)
+
         ''' <summary>A T3DModel for the scene's mesh under parent: its vertices' box and its material's diffuse colour.</summary>
         Private Function ImportedModel(ByVal scene As Assimp.Scene, ByVal index As Integer, ByVal parent As TNullObject, ByVal scale As Single, ByVal made As List(Of TNullObject)) As T3DModel
             Dim mesh = scene.Meshes(index)
             Dim low = mesh.Vertices.Aggregate(AddressOf System.Numerics.Vector3.Min) * scale, high = mesh.Vertices.Aggregate(AddressOf System.Numerics.Vector3.Max) * scale
-            Dim material As New TPBRMaterial()
+            Dim material As TPBRMaterial = Nothing
+            If Not importedMaterials.TryGetValue(mesh.MaterialIndex, material) Then material = New TPBRMaterial() : importedMaterials(mesh.MaterialIndex) = material
             If mesh.MaterialIndex >= 0 AndAlso mesh.MaterialIndex < scene.MaterialCount Then
                 Dim m = scene.Materials(mesh.MaterialIndex)
                 If m.HasName Then material.Name = m.Name
