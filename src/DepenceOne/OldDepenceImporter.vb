@@ -245,7 +245,7 @@ Public Class OldDepenceImporter
                     Dim modelObjTemplate As List(Of Objects.TNullObject) = importedModelsDic(objModelinfo.FullName)
 
                     For Each item As Objects.TNullObject In modelObjTemplate
-                        modelObjList.Add(item.Clone(True))
+                        modelObjList.Add(item.Clone(False))
                     Next
                 Else
                     modelObjList = Core.Session.Project.Import3DModel(objModelinfo, True, True, 1.0F)

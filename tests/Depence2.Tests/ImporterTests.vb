@@ -172,6 +172,27 @@ Public Class ImporterTests
         Core.CloseSession()
     End Sub
 
+    <Fact>
+    Public Sub ADepence1ModelFileUsedByTwoObjectsComesInOnceForEach()
+        OpenFreshSession()
+        Dim folder = Path.Combine(Path.GetDirectoryName(BehindTheCheck.NewProjectFile().FullName), "ImportD1Risers")
+        Directory.CreateDirectory(folder)
+        File.Copy(Sample("Depence1", "ImportD1Sample", "SyncroWorld.xml"), Path.Combine(folder, "SyncroWorld.xml"))
+        File.WriteAllText(Path.Combine(folder, "riser.obj"), TwoMeshes)
+        File.WriteAllText(Path.Combine(folder, "SyncroWorld3D.xml"), "<RentelinShowProject><objects>" &
+            "<object ObjectType=""1"" GUID=""a"" File3D=""riser.obj"" Name=""Left"" X=""-100"" /><object ObjectType=""1"" GUID=""b"" File3D=""riser.obj"" Name=""Right"" X=""100"" />" &
+            "</objects></RentelinShowProject>")
+        MatchTo("Spot.xml -  Chn: 2")
+        Assert.True(New DepenceOne.OldDepenceImporter().ImportProject(New FileInfo(Path.Combine(folder, "SyncroWorld.xml"))))
+        PressOK()
+
+        Assert.Equal({"Riser", "Riser", "Step", "Step"}, Core.Session.Project.All3DModels.Select(Function(m) m.Name).OrderBy(Function(n) n))
+        Core.CloseSession()
+    End Sub
+
+    ''' <summary>A model file with two meshes.</summary>
+    Private Shared ReadOnly TwoMeshes As String = String.Join(vbLf, "o Riser", "v 0 0 0", "v 2 0 0", "v 2 1 0", "f 1 2 3", "o Step", "v 0 0 1", "v 1 0 1", "v 1 1 1", "f 4 5 6", "")
+
     ''' <summary>
     ''' A new session; the first in a fresh settings folder says that the default layout (which an
     ''' installed program ships) is missing, which is not the importers' concern.
