@@ -308,7 +308,7 @@ Namespace RealizzerOne
                     AllModels = New List(Of V3D.Objects.TNullObject)
                     Dim objlist = gDone_Models.Item(fiImport.FullName)
                     For Each obj_old In objlist
-                        Dim obj_new = obj_old.Clone(True)
+                        Dim obj_new = obj_old.Clone(False)
                         AllModels.Add(obj_new)
                     Next
                 Else

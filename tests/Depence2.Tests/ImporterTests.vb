@@ -190,6 +190,22 @@ Public Class ImporterTests
         Core.CloseSession()
     End Sub
 
+    <Fact>
+    Public Sub ARealizzer1ModelFileUsedByTwoObjectsComesInOnceForEach()
+        OpenFreshSession()
+        Dim folder = Path.Combine(Path.GetDirectoryName(BehindTheCheck.NewProjectFile().FullName), "ImportR1Risers")
+        Directory.CreateDirectory(Path.Combine(folder, "Models", "riser.obj"))
+        File.WriteAllText(Path.Combine(folder, "Models", "riser.obj", "riser.obj"), TwoMeshes)
+        File.WriteAllText(Path.Combine(folder, "show.project"), File.ReadAllText(Sample("Realizzer1", "ImportR1Sample", "show.project")).Replace("</AllObjects>",
+            "<Object ObjectType=""1"" Name=""Left"" File3D=""riser.obj"" X=""-100"" /><Object ObjectType=""1"" Name=""Right"" File3D=""riser.obj"" X=""100"" /></AllObjects>"))
+        MatchTo("Spot, Mode 1")
+        Assert.True(New RealizzerOne.OldRealizzerImporter().ImportProject(New FileInfo(Path.Combine(folder, "show.project"))))
+        PressOK()
+
+        Assert.Equal({"Riser", "Riser", "Step", "Step"}, Core.Session.Project.All3DModels.Select(Function(m) m.Name).OrderBy(Function(n) n))
+        Core.CloseSession()
+    End Sub
+
     ''' <summary>A model file with two meshes.</summary>
     Private Shared ReadOnly TwoMeshes As String = String.Join(vbLf, "o Riser", "v 0 0 0", "v 2 0 0", "v 2 1 0", "f 1 2 3", "o Step", "v 0 0 1", "v 1 0 1", "v 1 1 1", "f 4 5 6", "")
 
