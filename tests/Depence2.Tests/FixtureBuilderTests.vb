@@ -200,4 +200,29 @@ Public Class FixtureBuilderTests
         Assert.Equal(4, slots(1).PrismFacetPosScale.Count)
     End Sub
 
+    <Fact>
+    Public Sub AWheelLinkedToAFeatureIsSavedWithTheFixtureAndListedInTheFeatureSettingsAgain()
+        RedChannel(Function(s) New Features.TFeature_Red(s))
+        Screen(Of frmScreen_Hierachy)().ColorWheelToolStripMenuItem.PerformClick()
+        Dim wheel = Core.Session.Project.AllWheelObjects.Single()
+        wheel.ParentObject = Core.Session.CurrentFixture
+        ' The user picks the feature, selects the wheel and adds it to the feature's links.
+        Dim settings = Screen(Of screen_DMXSettings)()
+        settings.Show()
+        Dim handle = settings.tvSources.Handle
+        settings.tvSources.SelectedNode = settings.tvSources.Nodes(0).Nodes(0).Nodes(0)
+        SelectOnly(wheel)
+        BehindTheCheck.Answer = Function(f) PressText(f, "Yes")
+        settings.FeatureSettings.ToolStripButton1.PerformClick()
+        settings.Hide()
+
+        SaveAssetCloseAndOpenAgain(main, "Spot.dfix")
+        settings = Screen(Of screen_DMXSettings)()
+        settings.Show()
+        handle = settings.tvSources.Handle
+        settings.tvSources.SelectedNode = settings.tvSources.Nodes(0).Nodes(0).Nodes(0)
+        settings.Hide()
+        Assert.Same(Core.Session.Project.AllWheelObjects.Single(), settings.FeatureSettings.ListBox1.Items.Cast(Of Object)().Single())
+    End Sub
+
 End Class

@@ -73,6 +73,9 @@ Namespace V3D
                 If o IsNot Nothing Then all.Add(o)
             Next
             Dim byGuid = all.ToDictionary(Function(o) o.GUID)
+            For Each n As XmlElement In doc.SelectNodes("/Objects/Object")
+                SceneXml.ReadLinks(n, Function(g) If(byGuid.ContainsKey(g), byGuid(g), Nothing))
+            Next
             For Each o In all
                 Dim p As Global.V3D.Objects.TNullObject = Nothing
                 If byGuid.TryGetValue(o.ParentObjectGUID, p) Then o.ParentObject = p Else o.ParentObjectGUID = Guid.Empty

@@ -723,9 +723,10 @@ Namespace V3D
                 If o.MyEngine Is Nothing Then o.MyEngine = Engine
                 If Not AllObjects.Contains(o) Then AllObjects.Add(o)
             Next
-            ' Plugged connectors, once every fixture is there: each names the fixture and the index of the
-            ' connector it is plugged into (a fixture no longer in the project plugs in nothing).
+            ' Features' linked objects and plugged connectors, once every object is there: each connector names the fixture
+            ' and the index of the connector it is plugged into (a fixture no longer in the project plugs in nothing).
             For Each n As XmlElement In node.SelectNodes("Objects/Object")
+                ReadLinks(n, AddressOf FindObjectByGUID)
                 Dim cns = n.SelectNodes("Connector")
                 For i = 0 To cns.Count - 1
                     Dim link = DirectCast(cns(i), XmlElement).GetAttribute("ConnectedTo").Split(";"c)
@@ -796,7 +797,7 @@ Namespace V3D
         End Sub
     End Class
 
-    ''' <summary>Writes and reads scene objects as XML elements (projects and packages); a fixture keeps its modes, their sources with the sources' features (with what the feature settings grid edits), its connectors (with the fixture and connector each is plugged into) and its weight.</summary>
+    ''' <summary>Writes and reads scene objects as XML elements (projects and packages); a fixture keeps its modes, their sources with the sources' features (with what the feature settings grid edits and the objects linked to each, by GUID), its connectors (with the fixture and connector each is plugged into) and its weight.</summary>
     Friend Module SceneXml
         Private ReadOnly Inv As CultureInfo = CultureInfo.InvariantCulture
 
@@ -855,6 +856,8 @@ Namespace V3D
                             fn.SetAttribute("Description", ft.Description)
                             fn.SetAttribute("IdentifyKey", ft.IdentifyKey)
                             fn.SetAttribute("FeatureGroup", ft.FeatureGroup.ToString())
+                            ' The objects linked to the feature (the fixture's wheels, lights ...), by GUID.
+                            fn.SetAttribute("Linked", String.Join(";", ft.LinkedObjects.OfType(Of TDepenceObject)().Select(Function(x) x.GUID.ToString())))
                             ' Each condition of the feature, its ranges as from;to pairs.
                             For Each cd In ft.Conditions
                                 DirectCast(fn.AppendChild(doc.CreateElement("Condition")), XmlElement).SetAttribute("Ranges", Vec(cd.Ranges.SelectMany(Function(r) {r.Minimum, r.Maximum}).ToArray()))
@@ -1005,6 +1008,23 @@ Namespace V3D
                 Next
             End If
             ReadSettings(n, o)
+        End Sub
+
+        ''' <summary>Links the features of the fixture n holds to the objects their Linked attribute names,
+        ''' found by find once every object is read (one not found is left out).</summary>
+        Public Sub ReadLinks(ByVal n As XmlElement, ByVal find As Func(Of Guid, TNullObject))
+            Dim f = TryCast(find(New Guid(n.GetAttribute("GUID"))), TFixture)
+            If f Is Nothing Then Return
+            Dim features = f.Modes.SelectMany(Function(m) m.DataSources).SelectMany(Function(s) s.Features).ToList()
+            Dim fns = n.SelectNodes("Mode/Source/Feature")
+            For i = 0 To fns.Count - 1
+                For Each g In DirectCast(fns(i), XmlElement).GetAttribute("Linked").Split({";"c}, StringSplitOptions.RemoveEmptyEntries)
+                    Dim linked = find(New Guid(g))
+                    If linked Is Nothing Then Continue For
+                    features(i).LinkedObjects.Add(linked)
+                    features(i).LinkedObjectGUIDs.Add(linked.SpecifiedObjectGUID)
+                Next
+            Next
         End Sub
 
         ''' <summary>The project's video sources, trackers, tracker cameras or selection groups: each as an element with its type and its settings (a selection group with its fixtures).</summary>
