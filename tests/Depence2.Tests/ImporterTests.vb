@@ -106,6 +106,33 @@ Public Class ImporterTests
     End Sub
 
     <Fact>
+    Public Sub ADepence1ModelsTextureIsKeptWhenTheImportedProjectIsSavedAndOpened()
+        Dim main = BehindTheCheck.Start()
+        OpenFreshSession()
+        ' The sample project with a floor model whose tag gives it the texture images\wood.png.
+        Dim folder = BehindTheCheck.NewProjectFile().Directory
+        File.Copy(Sample("Depence1", "ImportD1Sample", "SyncroWorld.xml"), Path.Combine(folder.FullName, "SyncroWorld.xml"))
+        File.WriteAllText(Path.Combine(folder.FullName, "floor.obj"), String.Join(vbLf, "o Floor", "v 0 0 0", "v 2 0 0", "v 2 0 2", "f 1 2 3", ""))
+        Directory.CreateDirectory(Path.Combine(folder.FullName, "images"))
+        Using picture As New Bitmap(4, 4)
+            picture.Save(Path.Combine(folder.FullName, "images", "wood.png"))
+        End Using
+        File.WriteAllText(Path.Combine(folder.FullName, "SyncroWorld3D.xml"), "<RentelinShowProject><SN3D><ObjectTags><Tag ObjectGUID=""c1"" TextureMap=""wood.png"" /></ObjectTags></SN3D>" &
+            "<objects><object ObjectType=""1"" GUID=""c1"" Name=""Floor"" File3D=""floor.obj"" /></objects></RentelinShowProject>")
+        MatchTo("Spot.xml -  Chn: 2")
+        BehindTheCheck.Answer = Function(f) BehindTheCheck.PickFile(f, Path.Combine(folder.FullName, "SyncroWorld.xml"), "Open")
+        BehindTheCheck.Click(main.FileToolStripMenuItem, main.ImportDepence1ProjectToolStripMenuItem)
+        BehindTheCheck.Answer = Nothing
+        PressOK()
+
+        BehindTheCheck.SaveAndOpenAgain(New FileInfo(Path.Combine(Globals.Folders.Path_AllProjects.FullName, folder.Name, "importD1Project.depence")))
+        Dim material = DirectCast(Core.Session.Project.All3DModels.Single().Material, TPBRMaterial)
+        Assert.EndsWith("wood.png", material.DiffuseMap.File.FullName)
+        Assert.Equal(4, material.DiffuseMap.Image.Width)
+        Core.CloseSession()
+    End Sub
+
+    <Fact>
     Public Sub RefusedLegacyImportsLeaveLaterFilesReadWithDecimalPoints()
         OpenFreshSession()
         ' A file of another kind: both legacy importers refuse it.

@@ -1067,8 +1067,8 @@ Namespace V3D
             Return ComponentModel.TypeDescriptor.GetProperties(o).Cast(Of ComponentModel.PropertyDescriptor)().Where(Function(p) p.IsBrowsable AndAlso Not p.IsReadOnly AndAlso Not NoSetting.Contains(p.Name)).ToList()
         End Function
 
-        ''' <summary>Writes each setting of a simple kind (numbers, Boolean, text, enums, colours, vectors)
-        ''' that no attribute holds as a Setting child; the settings objects of the scene objects'
+        ''' <summary>Writes each setting of a simple kind (numbers, Boolean, text, enums, colours, vectors;
+        ''' a texture by its file) that no attribute holds as a Setting child; the settings objects of the scene objects'
         ''' namespace (e.g. a projector's geometric correction) and a model's material and mesh (with
         ''' their types) one level deep the same way.</summary>
         Private Sub WriteSettings(ByVal n As XmlElement, ByVal o As Object, ByVal nested As Boolean)
@@ -1081,6 +1081,8 @@ Namespace V3D
                     sn.SetAttribute("Value", p.Converter.ConvertToInvariantString(v))
                 ElseIf t.Namespace = "SlimDX" AndAlso t.Name.StartsWith("Vector") Then
                     sn.SetAttribute("Value", Vec(t.GetFields().Select(Function(x) CSng(x.GetValue(v))).ToArray()))
+                ElseIf TypeOf v Is TTexture AndAlso DirectCast(v, TTexture).File IsNot Nothing Then
+                    sn.SetAttribute("File", DirectCast(v, TTexture).File.FullName)
                 ElseIf nested AndAlso (t.Namespace = GetType(TNullObject).Namespace AndAlso Not TypeOf v Is TDepenceObject OrElse TypeOf v Is IMaterial OrElse TypeOf v Is Global.V3D.Meshes.TBaseMesh) Then
                     If TypeOf v Is IMaterial OrElse TypeOf v Is Global.V3D.Meshes.TBaseMesh Then sn.SetAttribute("Type", v.GetType().AssemblyQualifiedName)
                     WriteSettings(sn, v, False)
@@ -1101,7 +1103,9 @@ Namespace V3D
                 If p Is Nothing Then Continue For
                 Dim t = p.PropertyType
                 If sn.HasAttribute("Type") Then p.SetValue(o, Activator.CreateInstance(Type.GetType(sn.GetAttribute("Type"))))
-                If Not sn.HasAttribute("Value") Then
+                If sn.HasAttribute("File") Then
+                    p.SetValue(o, New TTexturePool().AddFromFile(sn.GetAttribute("File")))
+                ElseIf Not sn.HasAttribute("Value") Then
                     If p.GetValue(o) IsNot Nothing Then ReadSettings(sn, p.GetValue(o))
                 ElseIf t.Namespace = "SlimDX" Then
                     p.SetValue(o, Activator.CreateInstance(t, Nums(sn.GetAttribute("Value")).Cast(Of Object)().ToArray()))
