@@ -30,4 +30,38 @@ Public Class PhotometricTests
         Core.CloseSession()
     End Sub
 
+    <Fact>
+    Public Sub AnIESCurveImportedInTheLightsSettingsIsKeptWhenTheProjectIsSavedAndOpened()
+        BehindTheCheck.Start()
+        Dim project = BehindTheCheck.NewProjectFile()
+        Assert.True(Core.GUIActionControl.OpenRecentProject(project))
+        Core.GUIAction3D.AddSceneObject(GetType(V3D.TOmniLight), True, True)
+        ' In the light's settings the user opens the Photometric row, adds a curve and reads the IES file into it.
+        Dim file As String = Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "Data", "IES", "spot.ies")
+        Dim answered As Boolean = False
+        BehindTheCheck.Answer = Function(f)
+                                    If PickFile(f, file, "Open") Then Return True
+                                    Dim dlg = TryCast(f, frmPhotometricDialog)
+                                    If dlg Is Nothing Then Return False
+                                    ' The dialog stays open while its file dialog is answered: it is answered once.
+                                    If answered Then Return True
+                                    answered = True
+                                    dlg.btnAdd.PerformClick()
+                                    dlg.Button1.PerformClick()
+                                    dlg.Close()
+                                    Return True
+                                End Function
+        Dim window = BehindTheCheck.Screen(Of frmScreen_ObjectSettings)()
+        window.Show()
+        OpenRow(window.Controls.Find("SnPropertyGrid1", True).Cast(Of SNPropertyGrid)().Single(), "Photometric")
+        window.Hide()
+        BehindTheCheck.Answer = Nothing
+        BehindTheCheck.SaveAndOpenAgain(project)
+        Dim curves = Core.Session.Project.AllSpotlights.Single().Photometric.Entries
+        Assert.Equal(2, curves.Count)
+        Assert.Equal({1000.0F, 60.0F}, {curves(1).PeakCandela, curves(1).MaxFieldAngle})
+        Assert.Equal(0.1F, curves(1).CandelaValues.Last(), 3)
+        Core.CloseSession()
+    End Sub
+
 End Class

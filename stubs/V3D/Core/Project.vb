@@ -797,7 +797,7 @@ Namespace V3D
         End Sub
     End Class
 
-    ''' <summary>Writes and reads scene objects as XML elements (projects and packages); a fixture keeps its modes, their sources with the sources' features (with what the feature settings grid edits and the objects linked to each, by GUID), its connectors (with the fixture and connector each is plugged into) and its weight.</summary>
+    ''' <summary>Writes and reads scene objects as XML elements (projects and packages); a fixture keeps its modes, their sources with the sources' features (with what the feature settings grid edits and the objects linked to each, by GUID), its connectors (with the fixture and connector each is plugged into) and its weight; a light keeps its photometric curves.</summary>
     Friend Module SceneXml
         Private ReadOnly Inv As CultureInfo = CultureInfo.InvariantCulture
 
@@ -886,6 +886,13 @@ Namespace V3D
                     If sl.Tex IsNot Nothing Then wn.SetAttribute("Texture", If(sl.Tex.File Is Nothing, "", sl.Tex.File.FullName))
                 Next
             End If
+            ' A light's photometric curves: name, peak candela and field angle, and the relative values.
+            For Each c In If(TryCast(o, TLight)?.Photometric.Entries, New List(Of TPhotometricInfo))
+                Dim pn = DirectCast(n.AppendChild(doc.CreateElement("Photometric")), XmlElement)
+                pn.SetAttribute("Name", c.Name)
+                pn.SetAttribute("Peak", Vec(c.PeakCandela, c.MaxFieldAngle))
+                pn.SetAttribute("Values", Vec(c.CandelaValues.ToArray()))
+            Next
             WriteSettings(n, o, True)
             Return n
         End Function
@@ -1005,6 +1012,14 @@ Namespace V3D
                     ElseIf wn.HasAttribute("Texture") Then
                         w.Slots.FillSlotWithColor(w.Slots.Entries.Count - 1, sl.Color)
                     End If
+                Next
+            End If
+            Dim l = TryCast(o, TLight)
+            If l IsNot Nothing AndAlso n.SelectNodes("Photometric").Count > 0 Then
+                l.Photometric.Entries.Clear()
+                For Each pn As XmlElement In n.SelectNodes("Photometric")
+                    Dim peak = Nums(pn.GetAttribute("Peak"))
+                    l.Photometric.Entries.Add(New TPhotometricInfo With {.Name = pn.GetAttribute("Name"), .PeakCandela = peak(0), .MaxFieldAngle = peak(1), .CandelaValues = Nums(pn.GetAttribute("Values")).ToList()})
                 Next
             End If
             ReadSettings(n, o)
