@@ -130,6 +130,24 @@ Public Class SessionTests
     End Sub
 
     <Fact>
+    Public Sub ACopyKeepsSharingTheMaterialOfItsOriginalWhenTheProjectIsSavedAndOpened()
+        BehindTheCheck.Start()
+        Dim file = BehindTheCheck.NewProjectFile()
+        Assert.True(Core.GUIActionControl.OpenRecentProject(file))
+        BehindTheCheck.SelectOnly(Core.GUIAction3D.AddSceneObject(GetType(T3DCube), True, True))
+        BehindTheCheck.Press(Of frmAddObjects)("btnOK")
+        BehindTheCheck.Screen(Of frmScreen_Hierachy)().DuplicateSelectedToolStripMenuItem.PerformClick()
+        SaveAndOpenAgain(file)
+        ' On the material page of the first cube the user selects all meshes with its material.
+        BehindTheCheck.SelectOnly(Core.Session.Project.All3DModels(0))
+        Dim settings = AllControls(BehindTheCheck.Screen(Of frmScreen_ObjectSettings)()).OfType(Of MeshObjectsControl)().Single()
+        settings.buttonGroup.SelectedIndex = 1
+        settings.SelectAllMeshesWithSameMaterialToolStripMenuItem.PerformClick()
+        Assert.Equal(2, BehindTheCheck.Selection.SelectedObjects.Count)
+        Core.CloseSession()
+    End Sub
+
+    <Fact>
     Public Sub SelectionGroupsAndTheirFoldersAreKeptWhenTheProjectIsSavedAndOpened()
         BehindTheCheck.Start()
         Dim file = BehindTheCheck.NewProjectFile()

@@ -638,7 +638,7 @@ Namespace V3D
         ' Saving and loading
         Private Shared ReadOnly Inv As CultureInfo = CultureInfo.InvariantCulture
 
-        ''' <summary>Writes layers, objects (with their transforms, parents and patch, a projector with its video source), render settings, video sources, trackers and selection groups.</summary>
+        ''' <summary>Writes layers, objects (with their transforms, parents and patch, a projector with its video source, a model with the GUID of an earlier model that has its material), render settings, video sources, trackers and selection groups.</summary>
         Public Sub PatchAndWorldData_ToXML(ByVal node As XmlNode)
             Dim doc = node.OwnerDocument
             Dim e = DirectCast(node, XmlElement)
@@ -662,8 +662,13 @@ Namespace V3D
                 layers.AppendChild(n)
             Next
             Dim objs = node.AppendChild(doc.CreateElement("Objects"))
+            Dim firstWith As New Dictionary(Of IMaterial, TNullObject)
             For Each o In AllObjects
                 Dim n = objs.AppendChild(WriteObject(doc, o))
+                ' A material shared by several models: each after the first names the first model that has it.
+                Dim m = TryCast(o, T3DModel)?.Material
+                If m IsNot Nothing AndAlso firstWith.ContainsKey(m) Then DirectCast(n, XmlElement).SetAttribute("MaterialOf", firstWith(m).GUID.ToString())
+                If m IsNot Nothing AndAlso Not firstWith.ContainsKey(m) Then firstWith(m) = o
                 ' The video source a projector or a model's video wall material shows, by its place among the project's video sources.
                 Dim wall = TryCast(TryCast(o, T3DModel)?.Material, TVideoWallMaterial)
                 If TypeOf o Is TVideoProjector Then DirectCast(n, XmlElement).SetAttribute("VideoSource", VideoSources.IndexOf(DirectCast(o, TVideoProjector).VideoSource).ToString(Inv))
@@ -732,6 +737,9 @@ Namespace V3D
                     Dim link = DirectCast(cns(i), XmlElement).GetAttribute("ConnectedTo").Split(";"c)
                     If link.Length = 2 Then FindFixtureByGUID(n.GetAttribute("GUID")).Connectors(i).ConnectedTo = FindFixtureByGUID(link(0))?.Connectors(Integer.Parse(link(1), Inv))
                 Next
+            Next
+            For Each n As XmlElement In node.SelectNodes("Objects/Object[@MaterialOf]")
+                DirectCast(FindObjectByGUID(New Guid(n.GetAttribute("GUID"))), T3DModel).Material = DirectCast(FindObjectByGUID(New Guid(n.GetAttribute("MaterialOf"))), T3DModel).Material
             Next
             For Each n As XmlElement In node.SelectNodes("Background/Object")
                 Dim o = ReadObject(n)
