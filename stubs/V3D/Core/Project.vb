@@ -659,7 +659,7 @@ Namespace V3D
         ' Saving and loading
         Private Shared ReadOnly Inv As CultureInfo = CultureInfo.InvariantCulture
 
-        ''' <summary>Writes layers, objects (with their transforms, parents and patch, a projector with its video source), render settings, video sources, trackers and selection groups.</summary>
+        ''' <summary>Writes layers, objects (with their transforms, parents and patch, a projector with its video source, a model with the GUID of an earlier model that has its material), render settings, video sources, trackers and selection groups.</summary>
         Public Sub PatchAndWorldData_ToXML(ByVal node As XmlNode)
             Dim doc = node.OwnerDocument
             Dim e = DirectCast(node, XmlElement)
@@ -683,8 +683,13 @@ Namespace V3D
                 layers.AppendChild(n)
             Next
             Dim objs = node.AppendChild(doc.CreateElement("Objects"))
+            Dim firstWith As New Dictionary(Of IMaterial, TNullObject)
             For Each o In AllObjects
                 Dim n = objs.AppendChild(WriteObject(doc, o))
+                ' A material shared by several models: each after the first names the first model that has it.
+                Dim m = TryCast(o, T3DModel)?.Material
+                If m IsNot Nothing AndAlso firstWith.ContainsKey(m) Then DirectCast(n, XmlElement).SetAttribute("MaterialOf", firstWith(m).GUID.ToString())
+                If m IsNot Nothing AndAlso Not firstWith.ContainsKey(m) Then firstWith(m) = o
                 ' The video source a projector or a model's video wall material shows, by its place among the project's video sources.
                 Dim wall = TryCast(TryCast(o, T3DModel)?.Material, TVideoWallMaterial)
                 If TypeOf o Is TVideoProjector Then DirectCast(n, XmlElement).SetAttribute("VideoSource", VideoSources.IndexOf(DirectCast(o, TVideoProjector).VideoSource).ToString(Inv))
@@ -744,14 +749,18 @@ Namespace V3D
                 If o.MyEngine Is Nothing Then o.MyEngine = Engine
                 If Not AllObjects.Contains(o) Then AllObjects.Add(o)
             Next
-            ' Plugged connectors, once every fixture is there: each names the fixture and the index of the
-            ' connector it is plugged into (a fixture no longer in the project plugs in nothing).
+            ' Features' linked objects and plugged connectors, once every object is there: each connector names the fixture
+            ' and the index of the connector it is plugged into (a fixture no longer in the project plugs in nothing).
             For Each n As XmlElement In node.SelectNodes("Objects/Object")
+                ReadLinks(n, AddressOf FindObjectByGUID)
                 Dim cns = n.SelectNodes("Connector")
                 For i = 0 To cns.Count - 1
                     Dim link = DirectCast(cns(i), XmlElement).GetAttribute("ConnectedTo").Split(";"c)
                     If link.Length = 2 Then FindFixtureByGUID(n.GetAttribute("GUID")).Connectors(i).ConnectedTo = FindFixtureByGUID(link(0))?.Connectors(Integer.Parse(link(1), Inv))
                 Next
+            Next
+            For Each n As XmlElement In node.SelectNodes("Objects/Object[@MaterialOf]")
+                DirectCast(FindObjectByGUID(New Guid(n.GetAttribute("GUID"))), T3DModel).Material = DirectCast(FindObjectByGUID(New Guid(n.GetAttribute("MaterialOf"))), T3DModel).Material
             Next
             For Each n As XmlElement In node.SelectNodes("Background/Object")
                 Dim o = ReadObject(n)
@@ -817,7 +826,7 @@ Namespace V3D
         End Sub
     End Class
 
-    ''' <summary>Writes and reads scene objects as XML elements (projects and packages); a fixture keeps its modes, their sources with the sources' features (with what the feature settings grid edits), its connectors (with the fixture and connector each is plugged into) and its weight.</summary>
+    ''' <summary>Writes and reads scene objects as XML elements (projects and packages); a fixture keeps its modes, their sources with the sources' features (with what the feature settings grid edits and the objects linked to each, by GUID), its connectors (with the fixture and connector each is plugged into) and its weight; a light keeps its photometric curves.</summary>
     Friend Module SceneXml
         Private ReadOnly Inv As CultureInfo = CultureInfo.InvariantCulture
 
@@ -876,6 +885,8 @@ Namespace V3D
                             fn.SetAttribute("Description", ft.Description)
                             fn.SetAttribute("IdentifyKey", ft.IdentifyKey)
                             fn.SetAttribute("FeatureGroup", ft.FeatureGroup.ToString())
+                            ' The objects linked to the feature (the fixture's wheels, lights ...), by GUID.
+                            fn.SetAttribute("Linked", String.Join(";", ft.LinkedObjects.OfType(Of TDepenceObject)().Select(Function(x) x.GUID.ToString())))
                             ' Each condition of the feature, its ranges as from;to pairs.
                             For Each cd In ft.Conditions
                                 DirectCast(fn.AppendChild(doc.CreateElement("Condition")), XmlElement).SetAttribute("Ranges", Vec(cd.Ranges.SelectMany(Function(r) {r.Minimum, r.Maximum}).ToArray()))
@@ -904,6 +915,13 @@ Namespace V3D
                     If sl.Tex IsNot Nothing Then wn.SetAttribute("Texture", If(sl.Tex.File Is Nothing, "", sl.Tex.File.FullName))
                 Next
             End If
+            ' A light's photometric curves: name, peak candela and field angle, and the relative values.
+            For Each c In If(TryCast(o, TLight)?.Photometric.Entries, New List(Of TPhotometricInfo))
+                Dim pn = DirectCast(n.AppendChild(doc.CreateElement("Photometric")), XmlElement)
+                pn.SetAttribute("Name", c.Name)
+                pn.SetAttribute("Peak", Vec(c.PeakCandela, c.MaxFieldAngle))
+                pn.SetAttribute("Values", Vec(c.CandelaValues.ToArray()))
+            Next
             WriteSettings(n, o, True)
             Return n
         End Function
@@ -1025,7 +1043,32 @@ Namespace V3D
                     End If
                 Next
             End If
+            Dim l = TryCast(o, TLight)
+            If l IsNot Nothing AndAlso n.SelectNodes("Photometric").Count > 0 Then
+                l.Photometric.Entries.Clear()
+                For Each pn As XmlElement In n.SelectNodes("Photometric")
+                    Dim peak = Nums(pn.GetAttribute("Peak"))
+                    l.Photometric.Entries.Add(New TPhotometricInfo With {.Name = pn.GetAttribute("Name"), .PeakCandela = peak(0), .MaxFieldAngle = peak(1), .CandelaValues = Nums(pn.GetAttribute("Values")).ToList()})
+                Next
+            End If
             ReadSettings(n, o)
+        End Sub
+
+        ''' <summary>Links the features of the fixture n holds to the objects their Linked attribute names,
+        ''' found by find once every object is read (one not found is left out).</summary>
+        Public Sub ReadLinks(ByVal n As XmlElement, ByVal find As Func(Of Guid, TNullObject))
+            Dim f = TryCast(find(New Guid(n.GetAttribute("GUID"))), TFixture)
+            If f Is Nothing Then Return
+            Dim features = f.Modes.SelectMany(Function(m) m.DataSources).SelectMany(Function(s) s.Features).ToList()
+            Dim fns = n.SelectNodes("Mode/Source/Feature")
+            For i = 0 To fns.Count - 1
+                For Each g In DirectCast(fns(i), XmlElement).GetAttribute("Linked").Split({";"c}, StringSplitOptions.RemoveEmptyEntries)
+                    Dim linked = find(New Guid(g))
+                    If linked Is Nothing Then Continue For
+                    features(i).LinkedObjects.Add(linked)
+                    features(i).LinkedObjectGUIDs.Add(linked.SpecifiedObjectGUID)
+                Next
+            Next
         End Sub
 
         ''' <summary>The project's video sources, trackers, tracker cameras or selection groups: each as an element with its type and its settings (a selection group with its fixtures).</summary>
@@ -1068,8 +1111,8 @@ Namespace V3D
             Return ComponentModel.TypeDescriptor.GetProperties(o).Cast(Of ComponentModel.PropertyDescriptor)().Where(Function(p) p.IsBrowsable AndAlso Not p.IsReadOnly AndAlso Not NoSetting.Contains(p.Name)).ToList()
         End Function
 
-        ''' <summary>Writes each setting of a simple kind (numbers, Boolean, text, enums, colours, vectors)
-        ''' that no attribute holds as a Setting child; the settings objects of the scene objects'
+        ''' <summary>Writes each setting of a simple kind (numbers, Boolean, text, enums, colours, vectors;
+        ''' a texture by its file) that no attribute holds as a Setting child; the settings objects of the scene objects'
         ''' namespace (e.g. a projector's geometric correction) and a model's material and mesh (with
         ''' their types) one level deep the same way.</summary>
         Private Sub WriteSettings(ByVal n As XmlElement, ByVal o As Object, ByVal nested As Boolean)
@@ -1082,6 +1125,8 @@ Namespace V3D
                     sn.SetAttribute("Value", p.Converter.ConvertToInvariantString(v))
                 ElseIf t.Namespace = "SlimDX" AndAlso t.Name.StartsWith("Vector") Then
                     sn.SetAttribute("Value", Vec(t.GetFields().Select(Function(x) CSng(x.GetValue(v))).ToArray()))
+                ElseIf TypeOf v Is TTexture AndAlso DirectCast(v, TTexture).File IsNot Nothing Then
+                    sn.SetAttribute("File", DirectCast(v, TTexture).File.FullName)
                 ElseIf nested AndAlso (t.Namespace = GetType(TNullObject).Namespace AndAlso Not TypeOf v Is TDepenceObject OrElse TypeOf v Is IMaterial OrElse TypeOf v Is Global.V3D.Meshes.TBaseMesh) Then
                     If TypeOf v Is IMaterial OrElse TypeOf v Is Global.V3D.Meshes.TBaseMesh Then sn.SetAttribute("Type", v.GetType().AssemblyQualifiedName)
                     WriteSettings(sn, v, False)
@@ -1102,7 +1147,9 @@ Namespace V3D
                 If p Is Nothing Then Continue For
                 Dim t = p.PropertyType
                 If sn.HasAttribute("Type") Then p.SetValue(o, Activator.CreateInstance(Type.GetType(sn.GetAttribute("Type"))))
-                If Not sn.HasAttribute("Value") Then
+                If sn.HasAttribute("File") Then
+                    p.SetValue(o, New TTexturePool().AddFromFile(sn.GetAttribute("File")))
+                ElseIf Not sn.HasAttribute("Value") Then
                     If p.GetValue(o) IsNot Nothing Then ReadSettings(sn, p.GetValue(o))
                 ElseIf t.Namespace = "SlimDX" Then
                     p.SetValue(o, Activator.CreateInstance(t, Nums(sn.GetAttribute("Value")).Cast(Of Object)().ToArray()))
