@@ -224,6 +224,22 @@ Public Class SessionTests
     End Sub
 
     <Fact>
+    Public Sub ATerrainsTextureLayersAreKeptWhenTheProjectIsSavedAndOpened()
+        BehindTheCheck.Start()
+        Dim file = BehindTheCheck.NewProjectFile()
+        Assert.True(Core.GUIActionControl.OpenRecentProject(file))
+        ' Create Environment and the Terrain Painter, as the RenderSDK and Terrains modules would open them; the user adds a layer.
+        Core.GUIAction3D.CreateEnvironment()
+        Dim painter As New TerrainTexturingTool(Core.Session.V3DEngine.Toolset.TerrainTexturePainter)
+        painter.AddLayerToolStripMenuItem.PerformClick()
+        SaveAndOpenAgain(file)
+        painter = New TerrainTexturingTool(Core.Session.V3DEngine.Toolset.TerrainTexturePainter)
+        Assert.Equal({"Grass", "Layer 2"}, painter.HorzImageList1.Items.Select(Function(i) i.Name))
+        Assert.True(Core.Session.Project.AllTerrains.Single().Layers(0).IsGrass)
+        Core.CloseSession()
+    End Sub
+
+    <Fact>
     Public Sub EachWorkspaceOpensWithItsScreens()
         Dim main As frmMain = BehindTheCheck.Start()
         Assert.True(Core.GUIActionControl.OpenRecentProject(BehindTheCheck.NewProjectFile()))

@@ -817,7 +817,7 @@ Namespace V3D
         End Sub
     End Class
 
-    ''' <summary>Writes and reads scene objects as XML elements (projects and packages); a fixture keeps its modes, their sources with the sources' features (with what the feature settings grid edits), its connectors (with the fixture and connector each is plugged into) and its weight.</summary>
+    ''' <summary>Writes and reads scene objects as XML elements (projects and packages); a fixture keeps its modes, their sources with the sources' features (with what the feature settings grid edits), its connectors (with the fixture and connector each is plugged into) and its weight; a terrain its texture layers.</summary>
     Friend Module SceneXml
         Private ReadOnly Inv As CultureInfo = CultureInfo.InvariantCulture
 
@@ -902,6 +902,13 @@ Namespace V3D
                     wn.SetAttribute("BeamFactor", sl.BeamFactor.ToString("R", Inv))
                     wn.SetAttribute("Facets", Vec(sl.PrismFacetPosScale.SelectMany(Function(v) {v.X, v.Y, v.Z, v.W}).ToArray()))
                     If sl.Tex IsNot Nothing Then wn.SetAttribute("Texture", If(sl.Tex.File Is Nothing, "", sl.Tex.File.FullName))
+                Next
+            End If
+            ' A terrain's texture layers with their simple settings (not their maps).
+            Dim tr = TryCast(o, TTerrain)
+            If tr IsNot Nothing Then
+                For Each l In tr.Layers
+                    WriteSettings(DirectCast(n.AppendChild(doc.CreateElement("TerrainLayer")), XmlElement), l, False)
                 Next
             End If
             WriteSettings(n, o, True)
@@ -1023,6 +1030,15 @@ Namespace V3D
                     ElseIf wn.HasAttribute("Texture") Then
                         w.Slots.FillSlotWithColor(w.Slots.Entries.Count - 1, sl.Color)
                     End If
+                Next
+            End If
+            Dim tr = TryCast(o, TTerrain)
+            If tr IsNot Nothing Then
+                tr.Layers.Clear()
+                For Each ln As XmlElement In n.SelectNodes("TerrainLayer")
+                    Dim l As New TTerrainLayer(tr)
+                    ReadSettings(ln, l)
+                    tr.Layers.Add(l)
                 Next
             End If
             ReadSettings(n, o)
