@@ -826,7 +826,7 @@ Namespace V3D
         End Sub
     End Class
 
-    ''' <summary>Writes and reads scene objects as XML elements (projects and packages); a fixture keeps its modes, their sources with the sources' features (with what the feature settings grid edits and the objects linked to each, by GUID), its connectors (with the fixture and connector each is plugged into) and its weight; a light keeps its photometric curves.</summary>
+    ''' <summary>Writes and reads scene objects as XML elements (projects and packages); a fixture keeps its modes, their sources with the sources' features (with what the feature settings grid edits and the objects linked to each, by GUID), its connectors (with the fixture and connector each is plugged into) and its weight; a light keeps its photometric curves, a terrain its texture layers.</summary>
     Friend Module SceneXml
         Private ReadOnly Inv As CultureInfo = CultureInfo.InvariantCulture
 
@@ -922,6 +922,13 @@ Namespace V3D
                 pn.SetAttribute("Peak", Vec(c.PeakCandela, c.MaxFieldAngle))
                 pn.SetAttribute("Values", Vec(c.CandelaValues.ToArray()))
             Next
+            ' A terrain's texture layers with their simple settings and maps (by their files).
+            Dim tr = TryCast(o, TTerrain)
+            If tr IsNot Nothing Then
+                For Each layer In tr.Layers
+                    WriteSettings(DirectCast(n.AppendChild(doc.CreateElement("TerrainLayer")), XmlElement), layer, False)
+                Next
+            End If
             WriteSettings(n, o, True)
             Return n
         End Function
@@ -1049,6 +1056,15 @@ Namespace V3D
                 For Each pn As XmlElement In n.SelectNodes("Photometric")
                     Dim peak = Nums(pn.GetAttribute("Peak"))
                     l.Photometric.Entries.Add(New TPhotometricInfo With {.Name = pn.GetAttribute("Name"), .PeakCandela = peak(0), .MaxFieldAngle = peak(1), .CandelaValues = Nums(pn.GetAttribute("Values")).ToList()})
+                Next
+            End If
+            Dim tr = TryCast(o, TTerrain)
+            If tr IsNot Nothing Then
+                tr.Layers.Clear()
+                For Each ln As XmlElement In n.SelectNodes("TerrainLayer")
+                    Dim layer As New TTerrainLayer(tr)
+                    ReadSettings(ln, layer)
+                    tr.Layers.Add(layer)
                 Next
             End If
             ReadSettings(n, o)
