@@ -262,6 +262,23 @@ Public Class ShowControlTests
     End Sub
 
     <Fact>
+    Public Sub TheWaveToolsWidthStaysAtFullAfterTheAmplitudeIsTyped()
+        Dim programmer = Screen(Of frmScreen_Programmer)()
+        programmer.Show()
+        Try
+            Dim spot = Fixture(101, 1)
+            Dim wave = NewWave(programmer, spot)
+            TypeIn("20...80")
+            BehindTheCheck.Invoke(wave.lblMinMax, "OnDoubleClick", EventArgs.Empty)
+            ' The channel picked again shows the wave's width as it was: 100 %.
+            PickFirstColumn(programmer)
+            Assert.Equal(100.0, wave.ilWidth.Value)
+        Finally
+            programmer.Hide()
+        End Try
+    End Sub
+
+    <Fact>
     Public Sub AfterTheGradientToolsNewButtonItsCountSetsTheEffect()
         Dim sources = Fixture(101, 1).PatchedMode.DataSources.Take(1).ToList()
         Dim tool = NewGradient(sources)

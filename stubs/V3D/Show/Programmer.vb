@@ -159,8 +159,8 @@ Namespace V3D
                 Case TChaseChannel.FADE_VALUE_TYPES.Rate, TChaseChannel.FADE_VALUE_TYPES.SPEED_TYPE
                     cv.Rate = Value
                 Case TChaseChannel.FADE_VALUE_TYPES.Width, TChaseChannel.FADE_VALUE_TYPES.Length, TChaseChannel.FADE_VALUE_TYPES.FEATURE_RANGE
+                    ' The span of the level the effect swings over; the effect's own width is set by the effect tools.
                     cv.Width = Value
-                    If cv.Effect IsNot Nothing Then cv.Effect.Width = Value
                 Case TChaseChannel.FADE_VALUE_TYPES.CUTLEFT, TChaseChannel.FADE_VALUE_TYPES.CUT_LEFT
                     If cv.Effect IsNot Nothing Then cv.Effect.CutLeft = Value
                 Case TChaseChannel.FADE_VALUE_TYPES.CUTRIGHT, TChaseChannel.FADE_VALUE_TYPES.CUT_RIGHT
