@@ -432,6 +432,23 @@ Public Class SequencerTests
     End Sub
 
     <Fact>
+    Public Sub ASceneTrackStoredFromTheProgrammerKeepsItsWaveAsStored()
+        Dim programmer = BehindTheCheck.Screen(Of frmScreen_Programmer)()
+        programmer.Show()
+        Try
+            Dim wave = ShowControlTests.NewWave(programmer, ShowControlTests.Fixture(101, 1))
+            TypeIn("Intro")
+            screen.NewSceneTrackFromProgrammerToolStripMenuItem.PerformClick()
+            Dim item As TSceneItem = Assert.Single(CType(seq.TracksInHirachy.Single(), TTrack_Scenes).Scene.Items)
+            ' The programmer's wave repeated twice after the scene was stored: the scene's runs once.
+            BehindTheCheck.Invoke(wave.nudCountEffect, "OnKeyDown", New KeyEventArgs(Keys.Up))
+            Assert.Equal(1, item.ChannelValue.Effect.EffectCount)
+        Finally
+            programmer.Hide()
+        End Try
+    End Sub
+
+    <Fact>
     Public Sub CancelInTheFadePathEditorKeepsTheDelaysOfBothTabs()
         Dim programmer = BehindTheCheck.Screen(Of frmScreen_Programmer)()
         programmer.Show()

@@ -44,7 +44,7 @@ Public Class ShowControlTests
     End Sub
 
     ''' <summary>The fixtures alone selected, their first channel picked and a new wave made in the programmer's wave tool.</summary>
-    Private Shared Function NewWave(ByVal programmer As frmScreen_Programmer, ParamArray fixtures As TFixture()) As ctrFXWaveTool_R2
+    Friend Shared Function NewWave(ByVal programmer As frmScreen_Programmer, ParamArray fixtures As TFixture()) As ctrFXWaveTool_R2
         SelectOnly(fixtures)
         PickFirstColumn(programmer)
         Dim wave = programmer.CtrFXContainer1.Controls.OfType(Of ctrFXWaveTool_R2)().Single()

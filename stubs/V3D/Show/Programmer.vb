@@ -30,8 +30,11 @@ Namespace V3D
             Return Math.Min(1.0F, Center + Width / 2)
         End Function
 
+        ''' <summary>A copy with its own copy of the effect, so later edits of either leave the other as it was.</summary>
         Public Function Clone() As TChannelValue
-            Return CType(MemberwiseClone(), TChannelValue)
+            Dim c As TChannelValue = CType(MemberwiseClone(), TChannelValue)
+            If Effect IsNot Nothing Then c.Effect = Effect.Clone(True)
+            Return c
         End Function
     End Class
 
