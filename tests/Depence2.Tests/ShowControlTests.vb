@@ -348,4 +348,26 @@ Public Class ShowControlTests
         End Try
     End Sub
 
+    <Fact>
+    Public Sub ReleaseTakesTheMarkerOffTheColourMixPage()
+        Dim programmer = Screen(Of frmScreen_Programmer)()
+        programmer.Show()
+        Try
+            Dim spot = Fixture(101, 1)
+            spot.PatchedMode.DataSources(0).Parameter = Globals.PARAMETER_TYPES.RGB
+            SelectOnly(spot)
+            PickFirstColumn(programmer)
+            ' The colour mixer's first colour cell (white) sent to the fixture marks the page.
+            programmer.TabPane1.SelectedPage = programmer.TabPage_ColorMix
+            Dim cells = programmer.CtrColorMixer1.ColorGridTable1
+            BehindTheCheck.Invoke(cells, "OnMouseClick", New MouseEventArgs(MouseButtons.Left, 1, 2, 2, 0))
+            Assert.Equal(255, CInt(DMX_Buffer.GetDMXOutput_ByChannel_Buffer4(0)))
+            Assert.NotNull(programmer.TabPage_ColorMix.Image)
+            programmer.tsbRelease.PerformClick()
+            Assert.Null(programmer.TabPage_ColorMix.Image)
+        Finally
+            programmer.Hide()
+        End Try
+    End Sub
+
 End Class

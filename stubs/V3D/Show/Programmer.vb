@@ -320,11 +320,13 @@ Namespace V3D
             If _chase.ContainsChannel(source) Then _chase.Items(source).CanStore = canStore
         End Sub
 
-        ''' <summary>Releases every channel of the programmer; the output falls back to the home values.</summary>
+        ''' <summary>Releases every channel of the programmer; the output falls back to the home values, and the
+        ''' programmer's pages are told (they clear their markers).</summary>
         Public Sub ReleaseChannels()
             For Each s As TSource_DMX In _chase.Items.Keys.ToList
                 Programmer_ClearChannel(s)
             Next
+            TEvent.Raise_AfterClickRelease(Me)
         End Sub
 
         Public Sub PauseProgrammerEffects(pause As Boolean)
