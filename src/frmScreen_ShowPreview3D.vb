@@ -26,7 +26,7 @@ Public Class frmScreen_ShowPreview3D
   Public Sub FromXML(ByVal n As System.Xml.XmlNode) Implements Rentelin.Shared.IXML.FromXML
     Dim nView As System.Xml.XmlNode = XMLIO.GetNode(n, "Show3DPreview")
     If nView IsNot Nothing Then
-      Me.View.View.FromXML(n)
+      Me.View.View.FromXML(nView)
     Else
       ' A layout without a Show3DPreview node falls back to shaded rendering.
       InitDefaultValues()

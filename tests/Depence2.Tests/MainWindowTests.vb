@@ -392,6 +392,27 @@ Public Class MainWindowTests
     End Sub
 
     <Fact>
+    Public Sub WindowsSaveWorkspaceKeepsTheShow3DPreviewsViewForTheNextProject()
+        OpenNewProject()
+        Dim preview = Core.Session.ScreenManager.LoockUpScreenList.OfType(Of frmScreen_ShowPreview3D)().Single()
+        OpenMenu(main.WindowsToolStripMenuItem).OfType(Of ToolStripMenuItem)().First(Function(i) i.Tag Is preview).PerformClick()
+        Dim view = BehindTheCheck.Find(Of TRenderViewControl)(preview, "View")
+        view.TopToolStripMenuItem.PerformClick()
+        view.PhotorealisticToolStripMenuItem.PerformClick()
+        Dim saved As New FileInfo(Path.Combine(Globals.Folders.Path_UserWorkspace.FullName, "ConstructionMode.dws"))
+        Try
+            Click(main.WindowsToolStripMenuItem, main.SaveWorkspaceToolStripMenuItem)
+            Core.CloseSession()
+            OpenNewProject()
+            view = BehindTheCheck.Find(Of TRenderViewControl)(Core.Session.ScreenManager.LoockUpScreenList.OfType(Of frmScreen_ShowPreview3D)().Single(), "View")
+            Assert.Equal(Defines.TViewMode.Top, view.View.ViewMode)
+            Assert.Equal(Defines.RenderMode.Photorealistic, view.View.RenderMode)
+        Finally
+            saved.Delete()
+        End Try
+    End Sub
+
+    <Fact>
     Public Sub WindowsFullscreenOKOpensTheViewAtTheChosenSizeAndAbortOpensNone()
         OpenNewProject()
         Dim button As String = "OK"
