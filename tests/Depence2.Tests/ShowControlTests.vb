@@ -234,13 +234,29 @@ Public Class ShowControlTests
     End Sub
 
     <Fact>
-    Public Sub TheGradientToolSavesTheGradientUnderTheTypedName()
+    Public Sub TheGradientToolSavesTheGradientUnderTheTypedNameAndOpensItAfterSaveAndOpen()
         Dim sources = Fixture(101, 1).PatchedMode.DataSources.Take(1).ToList()
         Dim tool = NewGradient(sources)
         TypeIn("Sunset")
         tool.btnSaveSettings.PerformClick()
         Dim saved = Assert.IsType(Of TFXColorGardient)(Core.Session.Project.AllEffectTypes.Single())
         Assert.Equal("Sunset", saved.Name)
+
+        ' Saved and opened again, the tool's Open lists it; a double-click puts it on the channel.
+        SaveAndOpenAgain(New IO.FileInfo(IO.Path.Combine(Globals.Folders.Path_CurrentProjectFinal.FullName, Core.CurrentProjectFileTitle)))
+        sources = Core.Session.Project.AllFixtures.Single().PatchedMode.DataSources.Take(1).ToList()
+        tool = NewGradient(sources)
+        BehindTheCheck.Answer = Function(f)
+                                    If Not TypeOf f Is frmChooseEffect Then Return False
+                                    Dim list = AllControls(f).OfType(Of ListView)().Single()
+                                    Dim at = list.Items.Cast(Of ListViewItem)().Single().Bounds.Location + New Size(5, 5)
+                                    BehindTheCheck.Invoke(list, "OnMouseDoubleClick", New MouseEventArgs(MouseButtons.Left, 2, at.X, at.Y, 0))
+                                    Return True
+                                End Function
+        tool.btnOpenSettings.PerformClick()
+        Dim opened = Assert.IsType(Of TFXColorGardient)(Core.Session.Project.ProgrammerTools.GetProgrammerChase().GetEffect(sources(0)))
+        Assert.Equal("Sunset", opened.Name)
+        Assert.Equal(saved.GetColors.Select(Function(c) c.ToArgb()), opened.GetColors.Select(Function(c) c.ToArgb()))
     End Sub
 
     <Fact>

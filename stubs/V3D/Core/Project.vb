@@ -659,7 +659,7 @@ Namespace V3D
         ' Saving and loading
         Private Shared ReadOnly Inv As CultureInfo = CultureInfo.InvariantCulture
 
-        ''' <summary>Writes layers, objects (with their transforms, parents and patch, a projector with its video source, a model with the GUID of an earlier model that has its material), render settings, video sources, trackers and selection groups.</summary>
+        ''' <summary>Writes layers, objects (with their transforms, parents and patch, a projector with its video source, a model with the GUID of an earlier model that has its material), render settings, video sources, trackers, selection groups and the saved effects.</summary>
         Public Sub PatchAndWorldData_ToXML(ByVal node As XmlNode)
             Dim doc = node.OwnerDocument
             Dim e = DirectCast(node, XmlElement)
@@ -713,6 +713,7 @@ Namespace V3D
             WriteItems(node, "Trackers", "Tracker", Tracker)
             WriteItems(node, "TrackerCameras", "Camera", Camera)
             WriteItems(node, "SelectionGroups", "Group", SelectionGroups)
+            WriteItems(node, "Effects", "Effect", AllEffectTypes)
         End Sub
 
         ''' <summary>Reads what PatchAndWorldData_ToXML wrote; object types that cannot be found are skipped.</summary>
@@ -793,6 +794,7 @@ Namespace V3D
             ReadItems(node, "Trackers/Tracker", Tracker)
             ReadItems(node, "TrackerCameras/Camera", Camera)
             ReadItems(node, "SelectionGroups/Group", SelectionGroups)
+            ReadItems(node, "Effects/Effect", AllEffectTypes)
             For Each g In SelectionGroups
                 g.Reorg(Me)
                 For Each i In If(TryCast(g, TSelectionGroup)?.Items, New List(Of TFixtureGroupItem))
@@ -1087,7 +1089,7 @@ Namespace V3D
             Next
         End Sub
 
-        ''' <summary>The project's video sources, trackers, tracker cameras or selection groups: each as an element with its type and its settings (a selection group with its fixtures).</summary>
+        ''' <summary>The project's video sources, trackers, tracker cameras, selection groups or effects (a scene item's too): each as an element with its type and its settings (a selection group with its fixtures, a wave with its key points, a gradient with its colours).</summary>
         Public Sub WriteItems(ByVal node As XmlNode, ByVal listName As String, ByVal itemName As String, ByVal items As IEnumerable)
             Dim l = node.AppendChild(node.OwnerDocument.CreateElement(listName))
             For Each item In items
@@ -1099,6 +1101,9 @@ Namespace V3D
                     e.SetAttribute("Fixture", i.FixtureGUID.ToString())
                     e.SetAttribute("SelectionIndex", i.SelectionIndex.ToString(Inv))
                 Next
+                Dim w = TryCast(item, TFXWave), g = TryCast(item, TFXColorGardient)
+                If w IsNot Nothing Then n.SetAttribute("KeyPoints", Vec(w.KeyPointList.SelectMany(Function(k) {k.x, k.y}).ToArray()))
+                If g IsNot Nothing Then n.SetAttribute("Positions", Vec(g.GetPositions())) : n.SetAttribute("Colors", String.Join(";", g.GetColors.Select(Function(c) c.ToArgb().ToString(Inv))))
                 l.AppendChild(n)
             Next
         End Sub
@@ -1113,6 +1118,9 @@ Namespace V3D
                 For Each e As XmlElement In n.SelectNodes("Item")
                     DirectCast(item, TSelectionGroup).Items.Add(New TFixtureGroupItem With {.FixtureGUID = New Guid(e.GetAttribute("Fixture")), .SelectionIndex = Integer.Parse(e.GetAttribute("SelectionIndex"), Inv)})
                 Next
+                Dim w = TryCast(item, TFXWave), g = TryCast(item, TFXColorGardient), v = Nums(n.GetAttribute("KeyPoints"))
+                If w IsNot Nothing Then w.KeyPointList = Enumerable.Range(0, v.Length \ 2).Select(Function(i) New TKeyPoint(v(2 * i), v(2 * i + 1))).ToList() : w.UpdateEffect()
+                If g IsNot Nothing Then g.SetGradient(Nums(n.GetAttribute("Positions")), n.GetAttribute("Colors").Split({";"c}, StringSplitOptions.RemoveEmptyEntries).Select(Function(c) Color.FromArgb(Integer.Parse(c, Inv))).ToArray())
                 items.Add(DirectCast(item, T))
             Next
         End Sub
