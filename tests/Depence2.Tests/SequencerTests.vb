@@ -432,7 +432,7 @@ Public Class SequencerTests
     End Sub
 
     <Fact>
-    Public Sub ASceneTrackStoredFromTheProgrammerKeepsItsWaveAsStored()
+    Public Sub ASceneTrackStoredFromTheProgrammerKeepsItsWaveAsStoredThroughSaveAndOpen()
         Dim programmer = BehindTheCheck.Screen(Of frmScreen_Programmer)()
         programmer.Show()
         Try
@@ -443,6 +443,12 @@ Public Class SequencerTests
             ' The programmer's wave repeated twice after the scene was stored: the scene's runs once.
             BehindTheCheck.Invoke(wave.nudCountEffect, "OnKeyDown", New KeyEventArgs(Keys.Up))
             Assert.Equal(1, item.ChannelValue.Effect.EffectCount)
+            ' Saved and opened again, the scene still holds the stored wave: the default sine, once.
+            SaveAndOpenAgain(file)
+            Dim track = Assert.IsType(Of TTrack_Scenes)(ShowSequencer().TimeLine1.Sequence.TracksInHirachy.Single())
+            Dim kept = Assert.IsType(Of TFXWave)(track.Scene.Items.Single().ChannelValue.Effect)
+            Assert.Equal(1, kept.EffectCount)
+            Assert.Equal(TFXWave.CreateSinus().KeyPointList.Select(Function(k) k.y), kept.KeyPointList.Select(Function(k) k.y))
         Finally
             programmer.Hide()
         End Try

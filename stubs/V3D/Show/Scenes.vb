@@ -69,7 +69,7 @@ Namespace V3D
         End Sub
 
         ''' <summary>Writes a Scene element with the scene's plain settings into node, and each item with its fade
-        ''' settings, its channel (the fixture's GUID and the source's IdentifyGUID) and its value.</summary>
+        ''' settings, its channel (the fixture's GUID and the source's IdentifyGUID), its value and its effect.</summary>
         Public Sub ToXML(node As Xml.XmlNode)
             Dim e As Xml.XmlElement = node.OwnerDocument.CreateElement("Scene")
             ShowXml.WriteProperties(e, Me)
@@ -81,6 +81,7 @@ Namespace V3D
                     ie.SetAttribute("IdentifyGUID", i.Source.IdentifyGUID.ToString)
                 End If
                 ShowXml.WriteProperties(CType(ie.AppendChild(node.OwnerDocument.CreateElement("Value")), Xml.XmlElement), i.ChannelValue)
+                If i.ChannelValue.Effect IsNot Nothing Then SceneXml.WriteItems(ie, "Effects", "Effect", {i.ChannelValue.Effect})
             Next
             node.AppendChild(e)
         End Sub
@@ -92,6 +93,9 @@ Namespace V3D
                 Dim i As New TSceneItem
                 ShowXml.ReadProperties(ie, i)
                 ShowXml.ReadProperties(CType(ie.SelectSingleNode("Value"), Xml.XmlElement), i.ChannelValue)
+                Dim fx As New List(Of TFXBase)
+                SceneXml.ReadItems(ie, "Effects/Effect", fx)
+                i.ChannelValue.Effect = fx.FirstOrDefault()
                 i.Fixture = project.FindFixtureByGUID(i.FixtureGUID)
                 If i.Fixture IsNot Nothing Then i.Source = i.Fixture.Modes.SelectMany(Function(m) m.DataSources).FirstOrDefault(Function(src) src.IdentifyGUID = i.IdentifyGUID)
                 _items.Add(i)
