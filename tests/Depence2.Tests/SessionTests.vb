@@ -221,6 +221,29 @@ Public Class SessionTests
     End Sub
 
     <Fact>
+    Public Sub ASchematicPageIsKeptWithItsFixtureAndTextWhenTheProjectIsSavedAndOpened()
+        BehindTheCheck.Start()
+        Dim file = BehindTheCheck.NewProjectFile()
+        Assert.True(Core.GUIActionControl.OpenRecentProject(file))
+        ' The user adds a page, places a fixture on it and writes a text beside it with the Add Text tool.
+        Dim schematic = BehindTheCheck.Screen(Of frmScreen_SchematicView)()
+        BehindTheCheck.TypeIn("Stage")
+        DirectCast(BehindTheCheck.Find(Of ToolStrip)(schematic, "ToolStrip2").Items("btnAddPage"), ToolStripButton).PerformClick()
+        BehindTheCheck.Press(Of frmGetSchematicViewOptions)("btnOK")
+        BehindTheCheck.Invoke(schematic, "PasteSchematic_Fixtures", ScreenTests.PatchedFixture(1).SubFixtures, New Point(20, 20))
+        DirectCast(BehindTheCheck.Find(Of ToolStrip)(schematic, "ToolStrip1").Items("btnAddText"), ToolStripButton).PerformClick()
+        BehindTheCheck.TypeIn("Front truss")
+        BehindTheCheck.Click(BehindTheCheck.Find(Of Control)(schematic, "pDraw"), New Point(100, 100))
+        SaveAndOpenAgain(file)
+        Dim page = Core.Session.Project.SchematicView.Pages.Single()
+        Assert.Equal("Stage", page.Name)
+        Assert.Same(Core.Session.Project.AllObjects.OfType(Of TFixture)().Single(), page.Items.OfType(Of V3D.TSchematic_FixtureObject)().Single().SubFixture.ParentFixture)
+        Dim text = page.Items.OfType(Of V3D.TSchematic_TextObject)().Single()
+        Assert.Equal({"Front truss", "-300", "-200"}, {text.Text, CStr(text.x), CStr(text.y)})
+        Core.CloseSession()
+    End Sub
+
+    <Fact>
     Public Sub ConnectionsBetweenFixturesAreKeptWhenTheProjectIsSavedAndOpened()
         Dim main As frmMain = BehindTheCheck.Start()
         Dim file = BehindTheCheck.NewProjectFile()

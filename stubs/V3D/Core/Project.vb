@@ -659,7 +659,7 @@ Namespace V3D
         ' Saving and loading
         Private Shared ReadOnly Inv As CultureInfo = CultureInfo.InvariantCulture
 
-        ''' <summary>Writes layers, objects (with their transforms, parents and patch, a projector with its video source, a model with the GUID of an earlier model that has its material), render settings, video sources, trackers, selection groups and the saved effects.</summary>
+        ''' <summary>Writes layers, objects (with their transforms, parents and patch, a projector with its video source, a model with the GUID of an earlier model that has its material), render settings, video sources, trackers, selection groups, the saved effects and the schematic pages.</summary>
         Public Sub PatchAndWorldData_ToXML(ByVal node As XmlNode)
             Dim doc = node.OwnerDocument
             Dim e = DirectCast(node, XmlElement)
@@ -714,6 +714,19 @@ Namespace V3D
             WriteItems(node, "TrackerCameras", "Camera", Camera)
             WriteItems(node, "SelectionGroups", "Group", SelectionGroups)
             WriteItems(node, "Effects", "Effect", AllEffectTypes)
+            ' The schematic pages (name, view, zoom, lock) with their objects: place and size, a fixture's object with its
+            ' fixture's GUID and sub fixture number, a text with its text, colour and font.
+            WriteItems(node, "SchematicPages", "Page", SchematicView.Pages)
+            Dim pageNodes = node.SelectNodes("SchematicPages/Page")
+            For i = 0 To pageNodes.Count - 1
+                For Each o In SchematicView.Pages(i).Items
+                    Dim n = DirectCast(pageNodes(i).AppendChild(doc.CreateElement("Object")), XmlElement)
+                    n.SetAttribute("Bounds", Vec(o.x, o.y, o.Width, o.Height))
+                    Dim sf = TryCast(o, TSchematic_FixtureObject)?.SubFixture, t = TryCast(o, TSchematic_TextObject)
+                    If sf?.ParentFixture IsNot Nothing Then n.SetAttribute("SubFixture", sf.ParentFixture.GUID.ToString() & ";" & sf.SubFixID.ToString(Inv))
+                    If t IsNot Nothing Then n.SetAttribute("Text", t.Text) : n.SetAttribute("Color", t.Color.ToArgb().ToString(Inv)) : n.SetAttribute("Font", If(t.Font Is Nothing, "", New FontConverter().ConvertToInvariantString(t.Font)))
+                Next
+            Next
         End Sub
 
         ''' <summary>Reads what PatchAndWorldData_ToXML wrote; object types that cannot be found are skipped.</summary>
@@ -801,6 +814,23 @@ Namespace V3D
                     i.Fixture = FindFixtureByGUID(i.FixtureGUID)
                 Next
                 TryCast(g, TSelectionGroup)?.UpdateSubFixtures()
+            Next
+            Dim firstPage = SchematicView.Pages.Count
+            ReadItems(node, "SchematicPages/Page", SchematicView.Pages)
+            Dim pageNodes = node.SelectNodes("SchematicPages/Page")
+            For i = 0 To pageNodes.Count - 1
+                Dim page = SchematicView.Pages(firstPage + i)
+                For Each n As XmlElement In pageNodes(i).SelectNodes("Object")
+                    Dim o As TSchematic_BaseObject, link = n.GetAttribute("SubFixture").Split(";"c), b = Nums(n.GetAttribute("Bounds"))
+                    If n.HasAttribute("Text") Then
+                        o = New TSchematic_TextObject(page) With {.Text = n.GetAttribute("Text"), .Color = Color.FromArgb(Integer.Parse(n.GetAttribute("Color"), Inv)), .Font = If(n.GetAttribute("Font") = "", Nothing, DirectCast(New FontConverter().ConvertFromInvariantString(n.GetAttribute("Font")), Font))}
+                    Else
+                        Dim f = If(link.Length = 2, FindFixtureByGUID(link(0)), Nothing)
+                        o = New TSchematic_FixtureObject With {.SubFixture = f?.SubFixtures.FirstOrDefault(Function(s) s.ParentFixture Is f AndAlso s.SubFixID = Integer.Parse(link(1), Inv))}
+                    End If
+                    o.x = b(0) : o.y = b(1) : o.Width = b(2) : o.Height = b(3)
+                    page.Items.Add(o)
+                Next
             Next
             UpdateSceneGraph()
             UpdateLayerHierachy()
