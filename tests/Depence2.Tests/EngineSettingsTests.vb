@@ -51,6 +51,21 @@ Public Class EngineSettingsTests
     End Sub
 
     <Fact>
+    Public Sub TheEditorCameraTakesTheViewBackToWhereItWasBeforeASceneCamera()
+        Dim view = RenderView()
+        BehindTheCheck.Invoke(view, "RenderPanel_MouseEnter", Nothing, EventArgs.Empty)
+        Click(main.ObjectsToolStripMenuItem, main.CameraToolStripMenuItem)
+        Core.Session.Project.AllCameras.Single().Position_X = 1000
+        view.ResetCameraToolStripMenuItem.PerformClick()
+        ' Camera > Scene Camera: the new camera, then the Editor Camera again.
+        For Each pick In {1, 0}
+            BehindTheCheck.Invoke(view.CameraToolStripMenuItem, "OnDropDownShow", EventArgs.Empty)
+            view.SceneCameraToolStripMenuItem.DropDownItems.OfType(Of ToolStripMenuItem)()(pick).PerformClick()
+        Next
+        Assert.Equal({0.0F, 500.0F, -1000.0F}, {view.View.Camera.Position.X, view.View.Camera.Position.Y, view.View.Camera.Position.Z})
+    End Sub
+
+    <Fact>
     Public Sub CancelOnAddPageAddsNoSchematicPage()
         Dim schematic = Screen(Of frmScreen_SchematicView)()
         Dim pages = Core.Session.Project.SchematicView.Pages

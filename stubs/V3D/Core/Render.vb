@@ -96,6 +96,8 @@ Namespace V3D
         End Sub
 
         Public Sub SetActiveCamera(ByVal camera As Global.V3D.Objects.TRTSCamera)
+            ' Leaving the editor camera, it keeps the view's pose, so picking it again goes back there.
+            If ActiveCamera Is Nothing OrElse ActiveCamera Is EditorCamera Then EditorCamera.Position = Me.Camera.Position : EditorCamera.Rotation = Me.Camera.Rotation
             ActiveCamera = camera
             If camera IsNot Nothing Then
                 Me.Camera.Position = camera.Position
