@@ -153,6 +153,22 @@ Public Class SequencerTests
     End Sub
 
     <Fact>
+    Public Sub AVideoTracksSettingsPickTheVideoSourceItPlays()
+        Core.Session.Project.VideoSources.Add(New TMediaPlayerSource With {.Name = "Clip"})
+        screen.VideoTrackToolStripMenuItem.PerformClick()
+        ' A click on the track shows it in the object settings, whose Video Source row drops down the project's sources.
+        Repaint()
+        BehindTheCheck.Invoke(screen, "TimeLine1_OnTrackView_MouseDown", screen.TimeLine1.pTrack, New MouseEventArgs(MouseButtons.Left, 1, 10, Row(0), 0))
+        Dim window = BehindTheCheck.Screen(Of frmScreen_ObjectSettings)()
+        Try
+            BehindTheCheck.OpenRow(window.Controls.Find("SnPropertyGrid1", True).Cast(Of SNPropertyGrid)().Single(), "VideoSource", pick:="Clip")
+        Finally
+            window.Hide()
+        End Try
+        Assert.Same(Core.Session.Project.VideoSources.Single(), DirectCast(seq.TracksInHirachy.Single(), TTrack_Video).VideoSource)
+    End Sub
+
+    <Fact>
     Public Sub DroppingASceneOnTheTrackViewAddsItsSceneTrack()
         Dim track As TTrack_Scenes = AddSceneTrack()
         Assert.Equal("Intro", track.Name)

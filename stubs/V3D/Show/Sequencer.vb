@@ -548,6 +548,7 @@ Namespace V3D
     End Class
 
     Partial Public Class TTrack_Video
+        <Global.Globals.UseVideoChannelEditor>
         Public Property VideoSource As TBaseVideoSource
 
         ''' <summary>Overlapping video blocks get their fade times set to the overlap.</summary>
