@@ -169,6 +169,16 @@ Public Class SequencerTests
     End Sub
 
     <Fact>
+    Public Sub AVideoTracksSourceIsKeptWhenTheProjectIsSavedAndOpened()
+        Core.Session.Project.VideoSources.AddRange({New TMediaPlayerSource With {.Name = "Intro"}, New TMediaPlayerSource With {.Name = "Show"}})
+        screen.VideoTrackToolStripMenuItem.PerformClick()
+        DirectCast(seq.TracksInHirachy.Single(), TTrack_Video).VideoSource = Core.Session.Project.VideoSources(1)
+        SaveAndOpenAgain(file)
+        Dim track = DirectCast(Core.Session.Project.GetAllSequences().Single().TracksInHirachy.Single(), TTrack_Video)
+        Assert.Same(Core.Session.Project.VideoSources(1), track.VideoSource)
+    End Sub
+
+    <Fact>
     Public Sub DroppingASceneOnTheTrackViewAddsItsSceneTrack()
         Dim track As TTrack_Scenes = AddSceneTrack()
         Assert.Equal("Intro", track.Name)

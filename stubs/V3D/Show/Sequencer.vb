@@ -212,7 +212,7 @@ Namespace V3D
 
     ''' <summary>
     ''' Writes and reads tracks and blocks as elements holding their plain read/write properties; a
-    ''' fixture track names its fixtures by GUID, and a scene track and a block their scene by GUID; a
+    ''' fixture track names its fixtures by GUID, a video track its video source by its place in the project's list, and a scene track and a block their scene by GUID; a
     ''' block's scene that neither the sequence nor the project holds (a copied block's) is written in the block.
     ''' </summary>
     Friend Module ShowXml
@@ -252,6 +252,8 @@ Namespace V3D
             e.SetAttribute("Type", t.GetType.FullName)
             WriteProperties(e, t)
             If TypeOf t Is TTrack_Scenes AndAlso CType(t, TTrack_Scenes).Scene IsNot Nothing Then e.SetAttribute("SceneGUID", CType(t, TTrack_Scenes).Scene.GUID.ToString)
+            ' A video track's source, by its place among the project's video sources.
+            If TypeOf t Is TTrack_Video Then e.SetAttribute("VideoSource", t.MySequence._project.VideoSources.IndexOf(CType(t, TTrack_Video).VideoSource).ToString(Globalization.CultureInfo.InvariantCulture))
             If TypeOf t Is TTrack_FixtureGroup AndAlso CType(t, TTrack_FixtureGroup).FixtureGroup IsNot Nothing Then
                 For Each i As TFixtureGroupItem In CType(t, TTrack_FixtureGroup).FixtureGroup.Items
                     If i.Fixture IsNot Nothing Then CType(e.AppendChild(doc.CreateElement("Fixture")), Xml.XmlElement).SetAttribute("GUID", i.Fixture.GUID.ToString)
@@ -283,6 +285,7 @@ Namespace V3D
             ReadProperties(e, t)
             t.MySequence = sequence
             If TypeOf t Is TTrack_Scenes Then CType(t, TTrack_Scenes).Scene = sequence.InternalSceneList.Find(Function(sc) sc.GUID.ToString = e.GetAttribute("SceneGUID"))
+            If TypeOf t Is TTrack_Video Then CType(t, TTrack_Video).VideoSource = sequence._project.VideoSources.ElementAtOrDefault(If(e.HasAttribute("VideoSource"), Integer.Parse(e.GetAttribute("VideoSource"), Globalization.CultureInfo.InvariantCulture), -1))
             If TypeOf t Is TTrack_FixtureGroup AndAlso e.SelectNodes("Fixture").Count > 0 Then
                 Dim fixtures As New List(Of TFixture)
                 For Each fe As Xml.XmlElement In e.SelectNodes("Fixture")
