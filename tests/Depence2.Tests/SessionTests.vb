@@ -265,6 +265,34 @@ Public Class SessionTests
     End Sub
 
     <Fact>
+    Public Sub AShowPlayersIPAddressTypedInItsSettingsIsKeptWhenTheProjectIsSavedAndOpened()
+        Dim main As frmMain = BehindTheCheck.Start()
+        Dim file = BehindTheCheck.NewProjectFile()
+        Assert.True(Core.GUIActionControl.OpenRecentProject(file))
+        ' The Hardware Manager, from the Windows menu, with its Properties button pressed: the settings window's rows.
+        Dim deviceSettings = Function(add As Boolean)
+                                 OpenMenu(main.WindowsToolStripMenuItem).OfType(Of ToolStripMenuItem)().First(Function(i) i.Text = "Hardware Manager").PerformClick()
+                                 Dim manager = BehindTheCheck.Screen(Of frmScreen_HardwareManager)()
+                                 If add Then manager.bAddDevice.PerformClick()
+                                 manager.btnProperty.PerformClick()
+                                 Return BehindTheCheck.Screen(Of frmScreen_ObjectSettings)().Controls.Find("SnPropertyGrid1", True).Cast(Of SNPropertyGrid)().Single()
+                             End Function
+        ' The user adds a VizKey and types its address.
+        BehindTheCheck.Answer = Function(f)
+                                    Dim list = TryCast(f, frmTool_GetFromList)
+                                    If list Is Nothing Then Return False
+                                    list.ListBox1.SelectedIndex = list.ListBox1.FindStringExact("VizKey")
+                                    list.btnOK.PerformClick()
+                                    Return True
+                                End Function
+        GridRow(deviceSettings(True), "IPAddress").PropertyDescriptor.SetValue(Nothing, "10.0.0.5")
+        BehindTheCheck.Answer = Nothing
+        SaveAndOpenAgain(file)
+        Assert.Equal("10.0.0.5", GridRow(deviceSettings(False), "IPAddress").Value)
+        Core.CloseSession()
+    End Sub
+
+    <Fact>
     Public Sub ATerrainsTextureLayersAreKeptWhenTheProjectIsSavedAndOpened()
         BehindTheCheck.Start()
         Dim file = BehindTheCheck.NewProjectFile()

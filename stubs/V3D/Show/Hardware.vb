@@ -123,7 +123,7 @@ Namespace V3D
         Function MissingModulesCount() As Integer
     End Interface
 
-    ''' <summary>Holds the project's current show player and keeps its type and name in Controller.xml.</summary>
+    ''' <summary>Holds the project's current show player and keeps its type and text settings in Controller.xml.</summary>
     Public Class THardwareManager
         Implements IHardwareManager
 
@@ -150,7 +150,9 @@ Namespace V3D
             doc.AppendChild(root)
             If _device IsNot Nothing Then
                 root.SetAttribute("Type", _device.GetType.FullName)
-                root.SetAttribute("Name", _device.Name)
+                For Each p In TextSettings()
+                    root.SetAttribute(p.Name, CStr(p.GetValue(_device, Nothing)))
+                Next
             End If
             doc.Save(IO.Path.Combine(folder.FullName, "Controller.xml"))
         End Sub
@@ -165,8 +167,15 @@ Namespace V3D
             Dim t As Type = GetType(TBaseShowPlayerHardware).Assembly.GetType(doc.DocumentElement.GetAttribute("Type"))
             If t Is Nothing OrElse Not t.IsSubclassOf(GetType(TBaseShowPlayerHardware)) Then Return
             _device = CType(Activator.CreateInstance(t, _project), TBaseShowPlayerHardware)
-            _device.Name = doc.DocumentElement.GetAttribute("Name")
+            For Each p In TextSettings()
+                If doc.DocumentElement.HasAttribute(p.Name) Then p.SetValue(_device, doc.DocumentElement.GetAttribute(p.Name), Nothing)
+            Next
         End Sub
+
+        ''' <summary>The device's texts the settings window edits: its name, IP address and what a poll reports (type, version, label, serial number, long name).</summary>
+        Private Shared Function TextSettings() As IEnumerable(Of Reflection.PropertyInfo)
+            Return GetType(TBaseShowPlayerHardware).GetProperties().Where(Function(p) p.CanWrite AndAlso p.PropertyType Is GetType(String))
+        End Function
 
         ''' <summary>The licence modules the loaded device needs; every device but the virtual one and VizKey needs Device_Depence2, which is never licensed here.</summary>
         Public Function MissingModulesCount() As Integer Implements IHardwareManager.MissingModulesCount
