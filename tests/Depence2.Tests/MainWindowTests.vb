@@ -363,6 +363,23 @@ Public Class MainWindowTests
     End Sub
 
     <Fact>
+    Public Sub SettingsNetworkSettingsShowsTheAdapterEachProtocolSendsOn()
+        Dim shown As New List(Of String)
+        BehindTheCheck.Answer = Function(f)
+                                    Dim window = TryCast(f, frmNetworkSettings)
+                                    If window Is Nothing Then Return False
+                                    shown.AddRange(window.DGV.Rows.Cast(Of DataGridViewRow)().Select(Function(r) CStr(r.Cells(1).Value)))
+                                    shown.Add(CStr(window.colAdapter.Items(0)))
+                                    window.Button2.PerformClick()
+                                    Return True
+                                End Function
+        Click(main.SettingsToolStripMenuItem, main.NetworkSettingsToolStripMenuItem)
+        ' Art-Net and sACN, none changed by the user: each shows the first adapter the window lists, not Undefined.
+        Assert.Equal(3, shown.Count)
+        Assert.All(shown, Sub(s) Assert.Equal(shown.Last(), s))
+    End Sub
+
+    <Fact>
     Public Sub WindowsMenuShowsAHiddenScreen()
         OpenNewProject()
         Dim hierarchy = main.DockPanel1.Contents.OfType(Of frmScreen_Hierachy)().First()

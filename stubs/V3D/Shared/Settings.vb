@@ -70,8 +70,10 @@ Namespace Globals
             End Try
             setting_Network.Protocols.Clear()
             If adapters.Length > 0 Then
+                ' The first adapter that is up, as the Network Settings window lists only those.
+                Dim first = If(TNetworkTools.GetNetworkInterfaces(True).FirstOrDefault(), adapters(0))
                 For Each name In mProtocolNames
-                    setting_Network.Protocols(name) = adapters(0)
+                    setting_Network.Protocols(name) = first
                 Next
             End If
 
