@@ -302,4 +302,28 @@ Public Class HierarchyTests
         Assert.All(Core.Session.Project.AllObjects, Sub(o) Assert.Same(Core.Session.Project.CurrentActiveLayer, o.Layer))
     End Sub
 
+    <Fact>
+    Public Sub ACurveOrNozzleHeightAddedToADuplicateLeavesTheOriginalAsItWas()
+        Screen(Of frmScreen_Hierachy)().OmnidirectionalLightToolStripMenuItem.PerformClick()
+        Dim light = Selection.SelectedObjects.Values.Single()
+        Dim fountain = Core.GUIAction3D.AddSceneObject(GetType(TFountainObject), True, True)
+        SelectOnly(light, fountain)
+        Press(Of frmAddObjects)("btnOK")
+        Screen(Of frmScreen_Hierachy)().DuplicateSelectedToolStripMenuItem.PerformClick()
+        ' In each copy's settings the user opens the row's dialog and presses its Add button.
+        BehindTheCheck.Answer = Function(f)
+                                    If TypeOf f Is frmPhotometricDialog Then DirectCast(f, frmPhotometricDialog).btnAdd.PerformClick()
+                                    If TypeOf f Is dlgNozzleCharacteristics Then DirectCast(f, dlgNozzleCharacteristics).ToolStripButton1.PerformClick()
+                                    f.Close()
+                                    Return True
+                                End Function
+        Dim grid = AllControls(Screen(Of frmScreen_ObjectSettings)()).OfType(Of SNPropertyGrid)().First()
+        For Each copy In Core.Session.Project.AllObjects.Except({light, fountain}).ToList()
+            SelectOnly(copy)
+            OpenRow(grid, If(TypeOf copy Is TLight, "Photometric", "Characteristic"))
+        Next
+        Assert.Single(DirectCast(light, TLight).Photometric.Entries)
+        Assert.Empty(DirectCast(fountain, TFountainObject).Characteristic.Items)
+    End Sub
+
 End Class

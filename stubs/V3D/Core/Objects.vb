@@ -433,6 +433,13 @@ Namespace V3D.Objects
         Public Property IntensityFactor As Single = 1
         Public Property UnderwaterSpot As Boolean
         Public Property VolumetricBeams As Boolean
+
+        ''' <summary>A copy with its own photometric curves.</summary>
+        Public Overrides Function Clone(ByVal deep As Boolean) As TNullObject
+            Dim c = DirectCast(MyBase.Clone(deep), TLight)
+            c.Photometric = Photometric.Clone()
+            Return c
+        End Function
     End Class
 
     Partial Public Class TVideoProjector
@@ -630,6 +637,13 @@ Namespace V3D.Objects
         <Global.Globals.UseNozzleCharacteristicEditor>
         Public Property Characteristic As TNozzleCharacteristic = New TNozzleCharacteristic()
         Public Property FountainHeight As Single = 1000
+
+        ''' <summary>A copy with its own nozzle heights.</summary>
+        Public Overrides Function Clone(ByVal deep As Boolean) As TNullObject
+            Dim c = DirectCast(MyBase.Clone(deep), TFountainObject)
+            c.Characteristic = Characteristic.Clone()
+            Return c
+        End Function
     End Class
 
     ''' <summary>How high a nozzle sprays at each level.</summary>
