@@ -285,6 +285,23 @@ Public Class EngineSettingsTests
     End Sub
 
     <Fact>
+    Public Sub AFountainsNozzleHeightsAreKeptWhenTheProjectIsSavedAndOpened()
+        Core.GUIAction3D.AddSceneObject(GetType(TFountainObject), True, True)
+        ' The user adds a row in the fountain's nozzle dialog and types 800 as its height.
+        BehindTheCheck.Answer = Function(f)
+                                    If Not TypeOf f Is dlgNozzleCharacteristics Then Return False
+                                    Dim dlg = DirectCast(f, dlgNozzleCharacteristics)
+                                    dlg.ToolStripButton1.PerformClick()
+                                    dlg.GridControl1.Rows(0).Cells.Cast(Of DataGridViewCell)().Single(Function(c) c.OwningColumn.DataPropertyName = "Height").Value = 800.0F
+                                    f.DialogResult = DialogResult.OK
+                                    Return True
+                                End Function
+        OpenRow(AllControls(Screen(Of frmScreen_ObjectSettings)()).OfType(Of SNPropertyGrid)().First(), "Characteristic")
+        BehindTheCheck.SaveAndOpenAgain(projectFile)
+        Assert.Equal(800.0F, Core.Session.Project.AllObjects.OfType(Of TFountainObject)().Single().Characteristic.Items.Single().Height)
+    End Sub
+
+    <Fact>
     Public Sub TheGeometricCorrectionKeepsTheWaterScreenMaskAndShowsItAgain()
         Dim window = Screen(Of frmScreen_ObjectSettings)()
         window.Show()

@@ -858,7 +858,7 @@ Namespace V3D
         End Sub
     End Class
 
-    ''' <summary>Writes and reads scene objects as XML elements (projects and packages); a fixture keeps its modes, their sources with the sources' features (with what the feature settings grid edits and the objects linked to each, by GUID), its connectors (with the fixture and connector each is plugged into) and its weight; a light keeps its photometric curves, a terrain its texture layers.</summary>
+    ''' <summary>Writes and reads scene objects as XML elements (projects and packages); a fixture keeps its modes, their sources with the sources' features (with what the feature settings grid edits and the objects linked to each, by GUID), its connectors (with the fixture and connector each is plugged into) and its weight; a light keeps its photometric curves, a fountain its nozzle heights, a terrain its texture layers.</summary>
     Friend Module SceneXml
         Private ReadOnly Inv As CultureInfo = CultureInfo.InvariantCulture
 
@@ -953,6 +953,10 @@ Namespace V3D
                 pn.SetAttribute("Name", c.Name)
                 pn.SetAttribute("Peak", Vec(c.PeakCandela, c.MaxFieldAngle))
                 pn.SetAttribute("Values", Vec(c.CandelaValues.ToArray()))
+            Next
+            ' A fountain's nozzle heights: the level and the height the nozzle sprays to at it.
+            For Each i In If(TryCast(o, TFountainObject)?.Characteristic.Items, New List(Of TNozzleHeightInfo))
+                DirectCast(n.AppendChild(doc.CreateElement("Nozzle")), XmlElement).SetAttribute("Height", Vec(i.Value, i.Height))
             Next
             ' A terrain's texture layers with their simple settings and maps (by their files).
             Dim tr = TryCast(o, TTerrain)
@@ -1088,6 +1092,14 @@ Namespace V3D
                 For Each pn As XmlElement In n.SelectNodes("Photometric")
                     Dim peak = Nums(pn.GetAttribute("Peak"))
                     l.Photometric.Entries.Add(New TPhotometricInfo With {.Name = pn.GetAttribute("Name"), .PeakCandela = peak(0), .MaxFieldAngle = peak(1), .CandelaValues = Nums(pn.GetAttribute("Values")).ToList()})
+                Next
+            End If
+            Dim fo = TryCast(o, TFountainObject)
+            If fo IsNot Nothing AndAlso n.SelectNodes("Nozzle").Count > 0 Then
+                fo.Characteristic.Items.Clear()
+                For Each nn As XmlElement In n.SelectNodes("Nozzle")
+                    Dim h = Nums(nn.GetAttribute("Height"))
+                    fo.Characteristic.Items.Add(New TNozzleHeightInfo With {.Value = h(0), .Height = h(1)})
                 Next
             End If
             Dim tr = TryCast(o, TTerrain)
