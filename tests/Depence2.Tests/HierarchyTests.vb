@@ -303,27 +303,37 @@ Public Class HierarchyTests
     End Sub
 
     <Fact>
-    Public Sub ACurveOrNozzleHeightAddedToADuplicateLeavesTheOriginalAsItWas()
+    Public Sub ASettingEditedOnADuplicateLeavesTheOriginalAsItWas()
         Screen(Of frmScreen_Hierachy)().OmnidirectionalLightToolStripMenuItem.PerformClick()
         Dim light = Selection.SelectedObjects.Values.Single()
         Dim fountain = Core.GUIAction3D.AddSceneObject(GetType(TFountainObject), True, True)
-        SelectOnly(light, fountain)
+        Screen(Of frmScreen_Hierachy)().VideoProjectorToolStripMenuItem.PerformClick()
+        Dim projector = Selection.SelectedObjects.Values.Single()
+        Screen(Of frmScreen_Hierachy)().ColorWheelToolStripMenuItem.PerformClick()
+        Dim wheel = Selection.SelectedObjects.Values.Single()
+        SelectOnly(light, fountain, projector, wheel)
         Press(Of frmAddObjects)("btnOK")
         Screen(Of frmScreen_Hierachy)().DuplicateSelectedToolStripMenuItem.PerformClick()
-        ' In each copy's settings the user opens the row's dialog and presses its Add button.
+        ' In each copy's settings the user opens the row's dialog and presses its Add button,
+        ' ticks Invert H, or adds a slot (keeping the 1 the wheel editor offers).
         BehindTheCheck.Answer = Function(f)
+                                    If f.Controls.OfType(Of TextBox)().Any() Then f.AcceptButton.PerformClick() : Return True
                                     If TypeOf f Is frmPhotometricDialog Then DirectCast(f, frmPhotometricDialog).btnAdd.PerformClick()
                                     If TypeOf f Is dlgNozzleCharacteristics Then DirectCast(f, dlgNozzleCharacteristics).ToolStripButton1.PerformClick()
+                                    If TypeOf f Is dlgGeometricCorrection Then DirectCast(f, dlgGeometricCorrection).cbInvertH.Checked = True
                                     f.Close()
                                     Return True
                                 End Function
         Dim grid = AllControls(Screen(Of frmScreen_ObjectSettings)()).OfType(Of SNPropertyGrid)().First()
-        For Each copy In Core.Session.Project.AllObjects.Except({light, fountain}).ToList()
+        For Each copy In Core.Session.Project.AllObjects.Except({light, fountain, projector, wheel}).ToList()
             SelectOnly(copy)
-            OpenRow(grid, If(TypeOf copy Is TLight, "Photometric", "Characteristic"))
+            Dim row = OpenRow(grid, If(TypeOf copy Is TLight, "Photometric", If(TypeOf copy Is TFountainObject, "Characteristic", If(TypeOf copy Is TVideoProjector, "GeoCorrection", "Slots"))))
+            If TypeOf copy Is TWheelObject Then DirectCast(row.DroppedDown, TPGEdit_Wheel).WheelEdit.AddSlotToolStripMenuItem.PerformClick()
         Next
         Assert.Single(DirectCast(light, TLight).Photometric.Entries)
         Assert.Empty(DirectCast(fountain, TFountainObject).Characteristic.Items)
+        Assert.False(DirectCast(projector, TVideoProjector).GeoCorrection.InvertH)
+        Assert.Empty(DirectCast(wheel, TWheelObject).Slots.Entries)
     End Sub
 
 End Class

@@ -466,6 +466,13 @@ Namespace V3D.Objects
             Dim p = GetWorldSpacePosition()
             Return New BoundingBox(p, p)
         End Function
+
+        ''' <summary>A copy with its own geometric correction.</summary>
+        Public Overrides Function Clone(ByVal deep As Boolean) As TNullObject
+            Dim c = DirectCast(MyBase.Clone(deep), TVideoProjector)
+            c.GeoCorrection = GeoCorrection.Clone()
+            Return c
+        End Function
     End Class
 
     ''' <summary>Keystone corners and soft edges of a projection.</summary>
@@ -489,6 +496,10 @@ Namespace V3D.Objects
         Public Sub Generate()
             Generated = True
         End Sub
+
+        Public Function Clone() As TGeoCorrection
+            Return DirectCast(MemberwiseClone(), TGeoCorrection)
+        End Function
     End Class
 
     Partial Public Class TSpline3D
@@ -557,6 +568,14 @@ Namespace V3D.Objects
         ''' <summary>Would redraw the wheel's texture; the stand-in draws nothing.</summary>
         Public Sub UpdateWheelImage()
         End Sub
+
+        ''' <summary>A copy with its own slots.</summary>
+        Public Overrides Function Clone(ByVal deep As Boolean) As TNullObject
+            Dim c = DirectCast(MyBase.Clone(deep), TWheelObject)
+            c._Slots = New TWheelSlotList(c)
+            c.Slots.Entries.AddRange(Slots.Entries.Select(Function(e) e.Clone()))
+            Return c
+        End Function
     End Class
 
     ''' <summary>The slots of a wheel.</summary>
