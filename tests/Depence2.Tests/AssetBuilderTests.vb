@@ -82,10 +82,16 @@ Public Class AssetBuilderTests
     Public Sub AMaterialSavedFromTheMenuOpensAgainWithItsSettings()
         Click(main.FileAssetToolStripMenuItem, main.MaterialAssetToolStripMenuItem)
         DirectCast(main.CurrentMaterial, TPBRMaterial).DiffuseColor = Color.FromArgb(10, 20, 30)
+        Dim target As String = Path.Combine(Path.GetDirectoryName(BehindTheCheck.NewProjectFile().FullName), "Oak.dmat")
+        ' A diffuse map, as an import gives a material (the material settings' texture rows have no editor in this build).
+        Dim oak As String = Path.ChangeExtension(target, "png")
+        Using picture As New Bitmap(4, 4)
+            picture.Save(oak)
+        End Using
+        DirectCast(main.CurrentMaterial, TPBRMaterial).DiffuseMap = Core.Session.V3DEngine.TexturePool.AddFromFile(oak)
         ' The user looks at the shader ball, then goes to the menu.
         BehindTheCheck.Invoke(RenderView(), "RenderPanel_MouseEnter", Nothing, EventArgs.Empty)
         BehindTheCheck.Invoke(RenderView(), "RenderPanel_MouseLeave", Nothing, EventArgs.Empty)
-        Dim target As String = Path.Combine(Path.GetDirectoryName(BehindTheCheck.NewProjectFile().FullName), "Oak.dmat")
         BehindTheCheck.Answer = Function(f) PickFile(f, target, "Save")
         Click(main.FileAssetToolStripMenuItem, main.SaveAsAssetToolStripMenuItem)
         Assert.Empty(BehindTheCheck.Dialogs)
@@ -93,6 +99,7 @@ Public Class AssetBuilderTests
         BehindTheCheck.Answer = Function(f) PickFile(f, target, "Open")
         Click(main.FileAssetToolStripMenuItem, main.OpenAssetToolStripMenuItem)
         Assert.Equal(Color.FromArgb(10, 20, 30).ToArgb(), DirectCast(main.CurrentMaterial, TPBRMaterial).DiffuseColor.ToArgb())
+        Assert.Equal(oak, DirectCast(main.CurrentMaterial, TPBRMaterial).DiffuseMap?.File.FullName)
     End Sub
 
     <Fact>

@@ -93,7 +93,7 @@ Namespace V3D
             Return all.Where(Function(o) o.ParentObject Is Nothing).ToList()
         End Function
 
-        ''' <summary>Writes a PBR material's settings as a package.</summary>
+        ''' <summary>Writes a material's settings as a package (its textures by their files, as the project does).</summary>
         Public Sub ExportMaterialToPackage(ByVal material As IMaterial, ByVal fileName As String)
             Dim doc As New XmlDocument()
             Dim e = doc.CreateElement("Material")
@@ -112,6 +112,7 @@ Namespace V3D
                 e.SetAttribute("MappingMode", pbr.MappingMode.ToString())
                 e.SetAttribute("InvertNormal", pbr.InvertNormal.ToString())
             End If
+            SceneXml.WriteSettings(e, material, False)
             WritePackage(fileName, "material.xml", doc)
         End Sub
 
@@ -136,6 +137,7 @@ Namespace V3D
                 [Enum].TryParse(e.GetAttribute("MappingMode"), pbr.MappingMode)
                 pbr.InvertNormal = Boolean.Parse(e.GetAttribute("InvertNormal"))
             End If
+            SceneXml.ReadSettings(e, m)
             If Engine IsNot Nothing Then m.Init(Engine)
             Return m
         End Function

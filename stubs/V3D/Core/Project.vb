@@ -1181,7 +1181,7 @@ Namespace V3D
         ''' a texture by its file) that no attribute holds as a Setting child; the settings objects of the scene objects'
         ''' namespace (e.g. a projector's geometric correction) and a model's material and mesh (with
         ''' their types) one level deep the same way.</summary>
-        Private Sub WriteSettings(ByVal n As XmlElement, ByVal o As Object, ByVal nested As Boolean)
+        Public Sub WriteSettings(ByVal n As XmlElement, ByVal o As Object, ByVal nested As Boolean)
             For Each p In Settings(o)
                 Dim v = p.GetValue(o), t = p.PropertyType
                 If v Is Nothing OrElse n.Name <> "Setting" AndAlso n.HasAttribute(p.Name) Then Continue For ' a Setting's own Name is no setting of its object
@@ -1205,7 +1205,7 @@ Namespace V3D
         End Sub
 
         ''' <summary>Sets back what WriteSettings wrote; a setting the file lacks keeps its default.</summary>
-        Private Sub ReadSettings(ByVal n As XmlElement, ByVal o As Object)
+        Public Sub ReadSettings(ByVal n As XmlElement, ByVal o As Object)
             Dim props = Settings(o)
             For Each sn As XmlElement In n.SelectNodes("Setting")
                 Dim name = sn.GetAttribute("Name")
