@@ -534,7 +534,8 @@ Namespace V3D
             Dim made As New List(Of TNullObject)
             Dim scene = TAssimpImporter.ReadScene(file.FullName)
             If scene Is Nothing Then Return made
-            importedMaterials.Clear()
+            ' One material for each of the file's materials, which its meshes share.
+            Dim materials = scene.Materials.Select(AddressOf ImportedMaterial).ToList()
             Dim top As TNullObject = Nothing
             If asGroup Then
                 top = New TNullObject With {.Name = Path.GetFileNameWithoutExtension(file.Name)}
@@ -543,10 +544,10 @@ Namespace V3D
             Dim rootMatrix = ImportedMatrix(scene.RootNode, scale)
             Dim roots As New List(Of TNullObject)
             For Each index In scene.RootNode.MeshIndices
-                roots.Add(ImportedModel(scene, index, top, scale, made))
+                roots.Add(ImportedModel(scene, materials, index, top, scale, made))
             Next
             For Each child In scene.RootNode.Children
-                roots.Add(ImportedNode(scene, child, top, scale, made))
+                roots.Add(ImportedNode(scene, materials, child, top, scale, made))
             Next
             For Each r In roots
                 r.BringInMatrix(rootMatrix)
@@ -570,37 +571,35 @@ Namespace V3D
         End Function
 
         ''' <summary>A TNullObject for the node under parent, with T3DModels for its meshes and objects for its children.</summary>
-        Private Function ImportedNode(ByVal scene As Assimp.Scene, ByVal node As Assimp.Node, ByVal parent As TNullObject, ByVal scale As Single, ByVal made As List(Of TNullObject)) As TNullObject
+        Private Function ImportedNode(ByVal scene As Assimp.Scene, ByVal materials As List(Of TPBRMaterial), ByVal node As Assimp.Node, ByVal parent As TNullObject, ByVal scale As Single, ByVal made As List(Of TNullObject)) As TNullObject
             Dim obj As New TNullObject With {.Name = node.Name, .ParentObject = parent}
             obj.BringInMatrix(ImportedMatrix(node, scale))
             made.Add(obj)
             For Each index In node.MeshIndices
-                ImportedModel(scene, index, obj, scale, made)
+                ImportedModel(scene, materials, index, obj, scale, made)
             Next
             For Each child In node.Children
-                ImportedNode(scene, child, obj, scale, made)
+                ImportedNode(scene, materials, child, obj, scale, made)
             Next
             Return obj
         End Function
 
-        ''' <summary>The materials made for the file being imported, by its material index: the meshes of one material share it.</summary>
-        Private ReadOnly importedMaterials As New Dictionary(Of Integer, TPBRMaterial)
+        ''' <summary>A PBR material with the file material's name and diffuse colour.</summary>
+        Private Shared Function ImportedMaterial(ByVal m As Assimp.Material) As TPBRMaterial
+            Dim material As New TPBRMaterial()
+            If m.HasName Then material.Name = m.Name
+            If m.HasColorDiffuse Then
+                Dim c = System.Numerics.Vector4.Clamp(m.ColorDiffuse, System.Numerics.Vector4.Zero, System.Numerics.Vector4.One) * 255
+                material.DiffuseColor = System.Drawing.Color.FromArgb(CInt(c.W), CInt(c.X), CInt(c.Y), CInt(c.Z))
+            End If
+            Return material
+        End Function
 
-        ''' <summary>A T3DModel for the scene's mesh under parent: its vertices' box and its material's diffuse colour.</summary>
-        Private Function ImportedModel(ByVal scene As Assimp.Scene, ByVal index As Integer, ByVal parent As TNullObject, ByVal scale As Single, ByVal made As List(Of TNullObject)) As T3DModel
+        ''' <summary>A T3DModel for the scene's mesh under parent: its vertices' box and the material made for its file material.</summary>
+        Private Function ImportedModel(ByVal scene As Assimp.Scene, ByVal materials As List(Of TPBRMaterial), ByVal index As Integer, ByVal parent As TNullObject, ByVal scale As Single, ByVal made As List(Of TNullObject)) As T3DModel
             Dim mesh = scene.Meshes(index)
             Dim low = mesh.Vertices.Aggregate(AddressOf System.Numerics.Vector3.Min) * scale, high = mesh.Vertices.Aggregate(AddressOf System.Numerics.Vector3.Max) * scale
-            Dim material As TPBRMaterial = Nothing
-            If Not importedMaterials.TryGetValue(mesh.MaterialIndex, material) Then material = New TPBRMaterial() : importedMaterials(mesh.MaterialIndex) = material
-            If mesh.MaterialIndex >= 0 AndAlso mesh.MaterialIndex < scene.MaterialCount Then
-                Dim m = scene.Materials(mesh.MaterialIndex)
-                If m.HasName Then material.Name = m.Name
-                If m.HasColorDiffuse Then
-                    Dim c = System.Numerics.Vector4.Clamp(m.ColorDiffuse, System.Numerics.Vector4.Zero, System.Numerics.Vector4.One) * 255
-                    material.DiffuseColor = System.Drawing.Color.FromArgb(CInt(c.W), CInt(c.X), CInt(c.Y), CInt(c.Z))
-                End If
-            End If
-            Dim model As New T3DModel With {.Name = mesh.Name, .ParentObject = parent, .Material = material,
+            Dim model As New T3DModel With {.Name = mesh.Name, .ParentObject = parent, .Material = If(materials.ElementAtOrDefault(mesh.MaterialIndex), New TPBRMaterial()),
                 .Mesh = New Global.V3D.Meshes.TBaseMesh(mesh.Name, New Vector3(high.X - low.X, high.Y - low.Y, high.Z - low.Z)),
                 .Position = New Vector3(low.X + high.X, low.Y + high.Y, low.Z + high.Z) * 0.5F}
             made.Add(model)
