@@ -324,6 +324,7 @@ Partial Public Class ArrangeTool
 
     Private Sub btnArrangeSpline_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnArrangeSpline.Click
         If Core.Session.Project.SelectionManager.SelectedObjectsSorted.Count = 0 Then Exit Sub
+        UndoManager.BeforePropertyChangeList("Arrange Spline", Core.Session.Project.SelectionManager.SelectedObjectsSorted.ToArray, {"Position", "Rotation"})
         ArrangeBySpline(Core.Session.Project.SelectionManager.SelectedObjectsSorted)
     End Sub
 
@@ -635,6 +636,7 @@ Partial Public Class ArrangeTool
 
                     newY = 0
                     If zOrder = ZOrders.Front_to_Back And corner = StartCorners.LeftTop Then newz += 1
+                    If zOrder = ZOrders.Front_to_Back And corner = StartCorners.RightTop Then newz += 1
 
                 End If
 
