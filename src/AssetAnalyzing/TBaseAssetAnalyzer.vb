@@ -11,6 +11,7 @@ Namespace AssetAnalyzing
         Private List As List(Of TBaseAssetAnalyzer)
         Private RunningThread As Boolean = False
         Private StopThread As Boolean = False
+        Private ReadOnly _threadLock As New Object()
         Private _RunningTests As ConcurrentDictionary(Of Integer, TBaseAssetAnalyzerResult)
 #End Region
 
@@ -47,20 +48,36 @@ Namespace AssetAnalyzing
 #Region "Methods"
 
         Public Sub Start()
-            If RunningThread = False Then
-                Me.StopThread = False
-                _RunningTests = New ConcurrentDictionary(Of Integer, TBaseAssetAnalyzerResult)
-                Dim thr = New Thread(AddressOf RunAnalyzers) With {.IsBackground = True}
-                thr.Start()
-            End If
+            SyncLock _threadLock
+                If RunningThread = False Then
+                    Me.StopThread = False
+                    RunningThread = True
+                    _RunningTests = New ConcurrentDictionary(Of Integer, TBaseAssetAnalyzerResult)
+                    Dim thr = New Thread(AddressOf RunAnalyzers) With {.IsBackground = True}
+                    thr.Start()
+                Else
+                    Me.StopThread = False
+                End If
+            End SyncLock
         End Sub
 
         Public Sub [Stop]()
-            If RunningThread = True Then
-                ' This only sets a flag. The thread ends after its current sleep and check finish.
-                Me.StopThread = True
-            End If
+            SyncLock _threadLock
+                If RunningThread = True Then
+                    ' This only sets a flag. The thread ends after its current sleep and check finish.
+                    Me.StopThread = True
+                End If
+            End SyncLock
         End Sub
+
+        Private Function ContinueRunning() As Boolean
+            SyncLock _threadLock
+                If StopThread Then
+                    RunningThread = False
+                End If
+                Return Not StopThread
+            End SyncLock
+        End Function
 
 
         Private Function GetDerivedTypes() As List(Of TBaseAssetAnalyzer)
@@ -88,13 +105,12 @@ Namespace AssetAnalyzing
             RunningThread = True
             ' The first check runs at once, and later ones follow each sleep.
             CheckStructure()
-            While (StopThread = False)
+            While (ContinueRunning())
                 ' The interval is in seconds and is read again on every loop, so a change takes
                 ' effect on the next sleep; for example, 2.5 gives 2500 ms.
                 Thread.Sleep(CInt(Me._testInterval * 1000))
                 CheckStructure()
             End While
-            RunningThread = False
         End Sub
 
         Private Sub CheckStructure()
@@ -154,9 +170,8 @@ Namespace AssetAnalyzing
         End Sub
 
         Private Sub AddResult(TBaseAssetAnalyzerResult As TBaseAssetAnalyzerResult)
-            ' Duplicates are detected by hash alone. Results whose strings hold the same
-            ' characters in any order collide, e.g. "ab" and "ba" both give 195, and the second
-            ' one is dropped.
+            ' Duplicates are detected by hash alone. Results whose strings have the same hash
+            ' code collide, and the second one is dropped.
             Dim hash = TBaseAssetAnalyzerResult.GetHash()
             If _RunningTests.ContainsKey(hash) = False Then
                 _RunningTests.TryAdd(hash, TBaseAssetAnalyzerResult)
@@ -188,8 +203,12 @@ Namespace AssetAnalyzing
         ''' </summary>
         Public Function GetMessageByHandle(handle As Integer) As TBaseAssetAnalyzerResult
 
-            If _RunningTests.ContainsKey(handle) Then
-                Return _RunningTests(handle)
+            Dim tests = _RunningTests
+            If tests IsNot Nothing Then
+                Dim found As TBaseAssetAnalyzerResult = Nothing
+                If tests.TryGetValue(handle, found) Then
+                    Return found
+                End If
             End If
             Return Nothing
 
@@ -266,11 +285,7 @@ Namespace AssetAnalyzing
 
         Public Function GetHash() As Integer
             Dim s = ToString()
-            Dim result = 0
-            For Each c In s
-                result += Asc(c)
-            Next
-            Return result
+            Return s.GetHashCode()
         End Function
 
         Public Overrides Function ToString() As String
