@@ -31,6 +31,7 @@ Public Class AssetBuilderCertificate
     Public Sub FromFile(AFilename As String)
 
         Dim Z As ZipFile = New ZipFile(AFilename)
+        Try
         Z.Password = "ZIP_PASSWORD_PLACEHOLDER"
         Dim e As ZipEntry = Nothing
         For Each ZE As ZipEntry In Z.Entries
@@ -63,6 +64,9 @@ Public Class AssetBuilderCertificate
             Z = Nothing
 
         End If
+        Finally
+            If (Z IsNot Nothing) Then Z.Dispose()
+        End Try
     End Sub
 
     Public Sub ToFile(AFilename As String)
