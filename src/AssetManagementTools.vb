@@ -106,14 +106,17 @@ Public Class AssetManagementTools
             request.Credentials = New NetworkCredential(userName, password)
             request.Method = "NLST"
 
-            Dim response As FtpWebResponse = DirectCast(request.GetResponse(), FtpWebResponse)
-            Dim store As Stream = response.GetResponseStream()
+            Dim Output As String
+            Using response As FtpWebResponse = DirectCast(request.GetResponse(), FtpWebResponse)
+                Dim store As Stream = response.GetResponseStream()
 
-            Dim reader As StreamReader = New StreamReader(store)
-            Dim Output As String = reader.ReadToEnd()
+                Using reader As StreamReader = New StreamReader(store)
+                    Output = reader.ReadToEnd()
 
-            reader.Close()
-            response.Close()
+                    reader.Close()
+                    response.Close()
+                End Using
+            End Using
 
             ExistingFiles.AddRange(Output.Split(New String() {vbCrLf}, StringSplitOptions.RemoveEmptyEntries))
 
@@ -159,7 +162,7 @@ Public Class AssetManagementTools
 
 
         Try
-            My.Computer.FileSystem.CopyFile(AssetFile.FullName, "E:\C_TEMP\" & ServerFileName, FileIO.UIOption.OnlyErrorDialogs, FileIO.UICancelOption.DoNothing)
+            My.Computer.FileSystem.CopyFile(AssetFile.FullName, System.IO.Path.Combine(System.IO.Path.GetTempPath(), ServerFileName), FileIO.UIOption.OnlyErrorDialogs, FileIO.UICancelOption.DoNothing)
         Catch ex As Exception
             Core.ShowError(ex.Message, MsgBoxStyle.OkOnly, Nothing)
             Return False
