@@ -16,13 +16,18 @@ Public MustInherit Class tBaseFormEditorTool
 
 
   Protected Friend Function FindMiddlePoint() As Drawing.PointF
-    ' Min starts at 1 and max at 0, so the result is the bounding-box centre only for points in
-    ' 0..1. Example: x from 0.2 to 0.6 gives 0.4. An empty list gives (0.5, 0.5).
+    ' Min and max are seeded from the first key point, so the result is the bounding-box centre
+    ' of all points. Example: x from 0.2 to 0.6 gives 0.4. An empty list gives (0.5, 0.5).
     Dim X6 As Single = 1
     Dim X1 As Single = 0
     Dim Y6 As Single = 1
     Dim Y1 As Single = 0
+    Dim first As Boolean = True
     For Each p In Me.FormsEditor.PathEffect.KeyPointList
+      If first Then
+        X6 = p.x : X1 = p.x : Y6 = p.y : Y1 = p.y
+        first = False
+      End If
       If p.x > X1 Then X1 = p.x
       If p.x < X6 Then X6 = p.x
       If p.y > Y1 Then Y1 = p.y
