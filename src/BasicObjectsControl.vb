@@ -22,9 +22,8 @@ Public Class BasicObjectsControl
         End If
         lbObjectType.Text = objName
 
-        ' With an empty selection or a Nothing first entry, the icon from the previous selection
-        ' stays.
-        If ObjList.Count > 0 AndAlso ObjList(0) IsNot Nothing Then PictureBox1.BackgroundImage = V3D.Objects.ObjectImages.GetImageForType(ObjList(0).GetType)
+        ' With an empty selection or a Nothing first entry, the icon is cleared.
+        If ObjList.Count > 0 AndAlso ObjList(0) IsNot Nothing Then PictureBox1.BackgroundImage = V3D.Objects.ObjectImages.GetImageForType(ObjList(0).GetType) Else PictureBox1.BackgroundImage = Nothing
 
 
         ' Both selection properties are cleared and the rows refreshed first, so no rows from the
