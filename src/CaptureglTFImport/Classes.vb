@@ -19,7 +19,8 @@ Namespace CaptureglTFImport
       ''' DoMatching when the dialog raises MatchingDone.
       ''' </summary>
       Public Function ImportPatch(AFilename As String) As Boolean
-         Dim sr As New StreamReader(AFilename)
+         Dim LRoot As Root
+         Using sr As New StreamReader(AFilename)
          _file = AFilename
 
          Dim jsonSerializer As JsonSerializer = New JsonSerializer() With {
@@ -27,7 +28,8 @@ Namespace CaptureglTFImport
                   .TypeNameHandling = TypeNameHandling.None
           }
 
-         Dim LRoot As Root = jsonSerializer.Deserialize(sr, GetType(Root))
+         LRoot = jsonSerializer.Deserialize(sr, GetType(Root))
+         End Using
          Dim MatchList As New List(Of String)
 
          If LRoot IsNot Nothing Then
@@ -69,6 +71,7 @@ Namespace CaptureglTFImport
          ' Threads stay paused for the whole import; every path must reach ResumeThread_All at the
          ' end.
          V3D.ThreadSync.PauseThread_All()
+         Try
          Dim V3DObjects As New List(Of V3D.Objects.TNullObject)
 
          TCommand.CurrentProgress = "Import Geometries..."
@@ -179,7 +182,9 @@ Namespace CaptureglTFImport
          TEvent.Raise_AfterSelectionGroupListChanged(Me)
          Core.Session.Project.UpdateLayerHierachy()
          TEvent.Raise_RefreshLayerWindow(Me)
-         ThreadSync.ResumeThread_All()
+         Finally
+            ThreadSync.ResumeThread_All()
+         End Try
 
       End Sub
 
@@ -285,10 +290,27 @@ Namespace CaptureglTFImport
    Public Class Node
       Public Property mesh As Int32
       Public Property matrix As List(Of Double)
+      Public Property translation As List(Of Double)
+      Public Property rotation As List(Of Double)
+      Public Property scale As List(Of Double)
       Public Property extensions As Extensions2
 
       Public Function GetNodeMatrix() As SlimDX.Matrix
          Dim EMatrix As SlimDX.Matrix = SlimDX.Matrix.Identity
+
+         If matrix Is Nothing Then
+            ' Without a matrix the node gives optional translation, rotation (x, y, z, w) and scale.
+            If scale IsNot Nothing Then
+               EMatrix = EMatrix * SlimDX.Matrix.Scaling(CSng(scale(0)), CSng(scale(1)), CSng(scale(2)))
+            End If
+            If rotation IsNot Nothing Then
+               EMatrix = EMatrix * SlimDX.Matrix.RotationQuaternion(New SlimDX.Quaternion(CSng(rotation(0)), CSng(rotation(1)), CSng(rotation(2)), CSng(rotation(3))))
+            End If
+            If translation IsNot Nothing Then
+               EMatrix = EMatrix * SlimDX.Matrix.Translation(New SlimDX.Vector3(CSng(translation(0)), CSng(translation(1)), CSng(translation(2))))
+            End If
+            Return EMatrix
+         End If
 
          Dim Counter As Integer = 0
 
