@@ -23,6 +23,7 @@ Public Class ColorPickerHSV
     Private Sub ScaleColorBmp()
         Dim w As Integer = Me.Width
         Dim h As Integer = Me.Height
+        Dim oldBMP As Bitmap = pickerBMP
         pickerBMP = New Bitmap(w, h)
         For i As Integer = 0 To w - 1
             For j As Integer = 0 To h - 1
@@ -30,6 +31,7 @@ Public Class ColorPickerHSV
             Next
         Next
         Me.BackgroundImage = pickerBMP
+        If oldBMP IsNot Nothing Then oldBMP.Dispose()
         Me.BackgroundImageLayout = ImageLayout.Stretch
         BmpChanged = False
     End Sub
