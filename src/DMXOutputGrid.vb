@@ -193,7 +193,9 @@ Public Class DMXOutputGrid
 
                 'Patch Color 
                 Dim PatchBar As New Rectangle(rc1.Left, rc1.Bottom - 3, rc1.Width, 3)
-                e.Graphics.FillRectangle(New SolidBrush(ts.MyFixture.PatchColor), PatchBar)
+                Using PatchBrush As New SolidBrush(ts.MyFixture.PatchColor)
+                  e.Graphics.FillRectangle(PatchBrush, PatchBar)
+                End Using
                 e.Graphics.DrawRectangle(SystemPens.ControlLight, PatchBar)
 
               End If
@@ -202,7 +204,12 @@ Public Class DMXOutputGrid
         Next
       Next
 
+      MyBrush1.Dispose()
+      MyBrush2.Dispose()
+      MyBrush3.Dispose()
+      MyBrush4.Dispose()
     End If
+    stringFormat2.Dispose()
   End Sub
 
   Private Sub DMXOutput_Scroll(ByVal sender As Object, ByVal e As System.Windows.Forms.ScrollEventArgs) Handles HS1.Scroll, VS1.Scroll
