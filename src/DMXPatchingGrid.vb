@@ -113,6 +113,7 @@ Public Class DMXPatchingGrid
         If NeedsVScroll Then
             ' VB "/" gives a fraction that rounds on assignment, and the +1 covers the part row.
             ' With 10 columns, 51.2 rounds to 51, plus 1 gives 52 rows, or 832 px.
+            If newCountX < 1 Then newCountX = 1
             newCountY = 512 / newCountX + 1
             Dim maxY As Integer = newCountY * CellHeight - fHeight
             If maxY < 0 Then maxY = 0
@@ -160,11 +161,11 @@ Public Class DMXPatchingGrid
 
                     Dim myfix As V3D.TSource_DMX = Core.Session.Project.ChannelInfo.GetFirstSourceFromStack(calcChannel)
 
+                    Dim FontColor As Color = System.Drawing.SystemColors.ControlLightLight
                     If Not myfix Is Nothing Then
 
                         Dim chCanStore As Boolean = tprogrammerTools.GetProgrammerChase.GetChannelCanStore(myfix)
-                        Dim ChanOutput As Byte = V3D.DMX_Buffer.GetDMXOutput_ByChannel_Buffer4(calcChannel)
-                        Dim FontColor As Color = System.Drawing.SystemColors.ControlLightLight
+                        Dim ChanOutput As Byte = V3D.DMX_Buffer.GetDMXOutput_ByChannel_Buffer4(calcChannel - 1)
                         If ChanOutput > 0 Then FontColor = SystemColors.Highlight
                         If chCanStore Then FontColor = Color.Orange
 
@@ -177,16 +178,17 @@ Public Class DMXPatchingGrid
 
                         If DrawAll And myfix.MyFixture.Selected = False Then
                             BackgroundColor = Scale(BackgroundColor, 0.6)
-                            xPen = New Pen(Color.Gray)
+                            xPen.Color = Color.Gray
                         End If
 
                         If myfix.MyFixture.Selected Then
                             BackgroundColor = Color.FromArgb(180, BackgroundColor)
-                            xPen = New Pen(Color.Red)
+                            xPen.Color = Color.Red
                         End If
 
 
                         e.Graphics.DrawRectangle(SystemPens.ControlLight, xRecangle)
+                        xPen.Dispose()
 
 
                         ' A fill reaches 4 px into the gap on each side where the fixture
@@ -207,14 +209,18 @@ Public Class DMXPatchingGrid
                             backRec = New Rectangle(xRecangle.Left - 4, xRecangle.Top, xRecangle.Width + 8, xRecangle.Height)
                         End If
 
-                        e.Graphics.FillRectangle(New SolidBrush(BackgroundColor), backRec)
+                        Using backBrush As New SolidBrush(BackgroundColor)
+                            e.Graphics.FillRectangle(backBrush, backRec)
+                        End Using
 
                     End If
 
                     If DrawAll And myfix Is Nothing Then
                         e.Graphics.DrawString(Counter.ToString, Globals.Fonts.VerySmalFont, SystemBrushes.HotTrack, CellBounds, nsf)
                     Else
-                        e.Graphics.DrawString(Counter.ToString, Globals.Fonts.VerySmalFont, SystemBrushes.ControlLightLight, CellBounds, nsf)
+                        Using fontBrush As New SolidBrush(FontColor)
+                            e.Graphics.DrawString(Counter.ToString, Globals.Fonts.VerySmalFont, fontBrush, CellBounds, nsf)
+                        End Using
                     End If
 
                     ' Hover is resolved during painting, over visible cells only. With the pointer
@@ -226,7 +232,9 @@ Public Class DMXPatchingGrid
                         ' An offset of 10 with 1 in the list marks cell 11.
                         Dim ghostValue As Integer = Counter - GhostOffset
                         If GhostChannelList.IndexOf(ghostValue) > -1 Then
-                            e.Graphics.FillRectangle(New SolidBrush(Color.FromArgb(150, Color.Yellow)), CellBounds)
+                            Using ghostBrush As New SolidBrush(Color.FromArgb(150, Color.Yellow))
+                                e.Graphics.FillRectangle(ghostBrush, CellBounds)
+                            End Using
                         End If
 
                     End If
@@ -234,6 +242,7 @@ Public Class DMXPatchingGrid
 SkipCell:
             Next
         Next
+        nsf.Dispose()
     End Sub
 
     Private Function IsFirstCell(ByVal fix As V3D.TSource_DMX) As Boolean
@@ -273,6 +282,7 @@ SkipCell:
             If NewValue < 0 Then NewValue = 0
             If NewValue > VS1.Maximum Then NewValue = VS1.Maximum
             VS1.Value = NewValue
+            Me.Invalidate()
         End If
     End Sub
 
