@@ -58,6 +58,7 @@ Public Class DatabaseDump
         TransferCategories = New Dictionary(Of String, Integer)
 
         Dump = New SQLite.SQLiteConnection()
+        Try
 
         Dump.ConnectionString = "Data Source=" & AFilename
         Dump.Open()
@@ -166,11 +167,13 @@ Public Class DatabaseDump
         Command.Dispose()
 
 
+        Finally
         Dump.Close()
         Dump.Dispose()
         Dump = Nothing
         GC.Collect()
         GC.WaitForPendingFinalizers()
+        End Try
 
         Return True
     End Function
