@@ -360,7 +360,7 @@ Public Class OldDepenceImporter
             End If
 
         Catch ex As Exception
-
+            ShowMsgBox(ex.Message, MsgBoxStyle.Critical, Nothing)
         Finally
             doc = Nothing
             XMLIO.MyCulture = Globalization.CultureInfo.InvariantCulture
@@ -421,6 +421,7 @@ Public Class OldDepenceImporter
         ' Other threads stay paused while the scene and the patch are rebuilt. Every path out of
         ' this method has to reach ResumeThread_All at the end.
         ThreadSync.PauseThread_All()
+        Try
 
         For Each fix As DP1_Fixture In list_Fixtures
             Dim libGuid As String = fix.LibGUID
@@ -520,7 +521,9 @@ Public Class OldDepenceImporter
         TCommand.CurrentProgress = "Please wait!"
         TCommand.CurrentProgressPercent = -1
 
-        ThreadSync.ResumeThread_All()
+        Finally
+            ThreadSync.ResumeThread_All()
+        End Try
 
     End Sub
 
@@ -624,7 +627,9 @@ Public Class OldDepenceImporter
     End Sub
 
     Private Sub FixImportAbort()
-        Core.Session.Project.AddObjects(list_ImportedObjects)
+        If list_ImportedObjects IsNot Nothing Then
+            Core.Session.Project.AddObjects(list_ImportedObjects)
+        End If
     End Sub
 
     <LocalizedField>
@@ -753,10 +758,16 @@ Public Class OldDepenceImporter
                 Dim disPos As Vector3 = GetMiddePos(ifc)
 
                 Dim dis As Objects.TFixture = Core.Session.Project.AddDistributor(ty, disPos)
-                Core.Session.Project.SingleConnect(dis, GetTFixtureFromDP1Fixture(ifc.SourceFixture), False, True)
+                Dim sfix As Objects.TFixture = GetTFixtureFromDP1Fixture(ifc.SourceFixture)
+                If sfix IsNot Nothing Then
+                    Core.Session.Project.SingleConnect(dis, sfix, False, True)
+                End If
 
                 For Each fix As DP1_Fixture In ifc.DestinationFixtures
-                    Core.Session.Project.SingleConnect(GetTFixtureFromDP1Fixture(fix), dis, False, True)
+                    Dim dfix As Objects.TFixture = GetTFixtureFromDP1Fixture(fix)
+                    If dfix IsNot Nothing Then
+                        Core.Session.Project.SingleConnect(dfix, dis, False, True)
+                    End If
                 Next
             End If
         Next
