@@ -33,6 +33,7 @@ Public Class FixtureHangTool
             HorzImageList1.Items.Add(I)
         Next
 
+        bLock = True
         cbSplineAlign.Items.Clear()
         cbSplineAlign.DataSource = [Enum].GetValues(GetType(Defines.TOrientation))
         cbSplineAlign.SelectedIndex = 1
@@ -121,6 +122,7 @@ Public Class FixtureHangTool
 
                 ' A missing or non-package file is ignored. ArrangeEntries still runs afterwards.
                 If (PFile.Exists AndAlso Defines.FileSupport.FileIsPackage(PFile)) Then
+                    Try
                     Dim Package As New TPackageFile(Core.Session.V3DEngine)
                     Dim AddedObjects As List(Of TNullObject) = Package.ImportObjectFromFile(PFile.FullName, False)
 
@@ -143,6 +145,10 @@ Public Class FixtureHangTool
                     HorzImageList1.DragDropAddingNewItemDrop = False
                     HorzImageList1.DragDropReplaceItem = -1
                     HorzImageList1.Invalidate()
+                    Catch
+                        ThreadSync.ResumeThread_3D_Only()
+                        Throw
+                    End Try
                 End If
             End If
 
@@ -166,7 +172,7 @@ Public Class FixtureHangTool
     End Sub
 
     Private Sub HorzImageList1_DragOver(sender As Object, e As DragEventArgs) Handles HorzImageList1.DragOver
-        If HorzImageList1.DragDropReplaceItem = 0 Then Exit Sub
+        If HorzImageList1.DragDropReplaceItem < 0 AndAlso Not HorzImageList1.DragDropAddingNewItemDrop Then Exit Sub
         e.Effect = e.AllowedEffect
     End Sub
 
@@ -260,7 +266,7 @@ Public Class FixtureHangTool
     Dim bLock As Boolean = False
     Private Sub SetControlValues()
         bLock = True
-        Me.HorzImageList1.Items.Clear()
+        UpdateBar()
         Me.HorzImageList1.DragDropAddingNewItemDrop = False
         Me.HorzImageList1.DragDropReplaceItem = -1
         Me.HorzImageList1.Invalidate()
@@ -309,11 +315,14 @@ Public Class FixtureHangTool
         ' ObjectsToPlace, then the selection follows the moved entry.
         If HorzImageList1.SelectedIndex > 0 Then
             Dim index = HorzImageList1.SelectedIndex
+            ThreadSync.PauseThread_3D_Only()
             Dim entry = hangTool.ObjectsToPlace(index - 1)
             hangTool.ObjectsToPlace(index - 1) = hangTool.ObjectsToPlace(index)
             hangTool.ObjectsToPlace(index) = entry
 
             UpdateBar()
+            hangTool.ArrangeEntries()
+            ThreadSync.ResumeThread_3D_Only()
             HorzImageList1.SelectedIndex = index - 1
         End If
     End Sub
@@ -322,11 +331,14 @@ Public Class FixtureHangTool
         ' The last entry has no right neighbour.
         If HorzImageList1.SelectedIndex >= 0 And HorzImageList1.SelectedIndex < hangTool.ObjectsToPlace.Count - 1 Then
             Dim index = HorzImageList1.SelectedIndex
+            ThreadSync.PauseThread_3D_Only()
             Dim entry = hangTool.ObjectsToPlace(index + 1)
             hangTool.ObjectsToPlace(index + 1) = hangTool.ObjectsToPlace(index)
             hangTool.ObjectsToPlace(index) = entry
 
             UpdateBar()
+            hangTool.ArrangeEntries()
+            ThreadSync.ResumeThread_3D_Only()
             HorzImageList1.SelectedIndex = index + 1
         End If
     End Sub
