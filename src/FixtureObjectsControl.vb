@@ -76,8 +76,10 @@ Public Class FixtureObjectsControl
         End If
         lbObjectType.Text = n
         If ObjList.Count > 0 Then
-            ' With an empty selection, the icon of the previous selection stays.
             PictureBox1.BackgroundImage = ObjectImages.GetImageForType(ObjList.ElementAtOrDefault(0).GetType)
+        Else
+            ' With an empty selection, the icon is cleared.
+            PictureBox1.BackgroundImage = Nothing
         End If
         ' The list is cleared and reused rather than replaced, because CustomPropertyDescriptors
         ' recognises it by reference.
@@ -119,9 +121,9 @@ Public Class FixtureObjectsControl
                         Dim ABC As THingeAxis = DirectCast(ItemOfFixture, THingeAxis)
                         Select Case ABC.Axis
                             Case TOneAxis.Pan
-                                CurrentAngle.Add(ABC)
-                            Case TOneAxis.Tilt
                                 CurrentAngle2.Add(ABC)
+                            Case TOneAxis.Tilt
+                                CurrentAngle.Add(ABC)
                             Case TOneAxis.Rotate
                                 CurrentAngle3.Add(ABC)
                         End Select
