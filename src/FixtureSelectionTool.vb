@@ -67,6 +67,8 @@ Public Class FixtureSelectionTool
         End If
 
         Me.SnButtonGroup1.SelectedIndex = Me.selectionTool.ArrangerType
+        Me.CollapsePanel2.Visible = (Me.SnButtonGroup1.SelectedIndex <= GraphicArrangeTypes.Patch)
+        Me.CollapsePanel3.Visible = (Me.SnButtonGroup1.SelectedIndex <= GraphicArrangeTypes.Patch)
         Me.SnButtonGroup2.SelectedIndex = Me.selectionTool.PanoramaType
 
         ' If ArrangerMode matches none of these, the radio button checked before stays checked.
