@@ -40,7 +40,7 @@ Public Class TMVRImporter
 
 
         Dim zip As Ionic.Zip.ZipFile = New Ionic.Zip.ZipFile(AFilename)
-
+        Try
         For i = 0 To zip.EntryFileNames.Count - 1
 
             ' Only entries that form a valid path and resolve inside the temp folder are
@@ -51,7 +51,9 @@ Public Class TMVRImporter
             End If
 
         Next
+        Finally
         zip.Dispose()
+        End Try
         zip = Nothing
 
         Dim GeneralSceneDescriptionFileinfo As FileInfo = New FileInfo(Path.Combine(tempDir.FullName, "GeneralSceneDescription.xml"))
@@ -319,6 +321,7 @@ Public Class TMVRImporter
     ''' </summary>
     Private Sub OnMatchingDone()
         ThreadSync.PauseThread_All()
+        Try
 
         Dim swImport As Stopwatch = New Stopwatch
         swImport.Start()
@@ -456,7 +459,17 @@ Public Class TMVRImporter
                         ' index-aligned with SubFixturesToPatch.
                         If fi.Addresses.Count > 0 Then
                             If IsNumeric(fi.Addresses(0).Address) Then
-                                Dim intAddress As Integer = Integer.Parse(fi.Addresses(0).Address)
+                                Dim intAddress As Integer = 0
+                                ' The address is absolute, or Universe.Address with the universe
+                                ' counted from 1: "2.101" is the absolute address 613.
+                                Dim parts As String() = fi.Addresses(0).Address.Split("."c)
+                                Dim universe As Integer
+                                Dim channel As Integer
+                                If parts.Length = 2 AndAlso Integer.TryParse(parts(0), universe) AndAlso Integer.TryParse(parts(1), channel) Then
+                                    intAddress = (universe - 1) * 512 + channel
+                                Else
+                                    Integer.TryParse(fi.Addresses(0).Address, intAddress)
+                                End If
                                 If intAddress > 0 Then
                                     mDMXAddress = New Globals.TDMXAddress(intAddress)
                                     Dim dmXline As Integer = mDMXAddress.DMXLine
@@ -527,8 +540,9 @@ Public Class TMVRImporter
         SetUpConnectionBetweenFwAndCWCurrentNewImported()
         swImport.Stop()
 
-
+        Finally
         ThreadSync.ResumeThread_All()
+        End Try
         ' Deletes the temp folder, so the extracted meshes are gone after this.
         Me.Close()
 
