@@ -73,11 +73,12 @@ Public Class MappingControl
             Color2 = Color.FromArgb(255, 40, 100, 100)
         End If
 
-        Dim gPath As New Drawing2D.GraphicsPath
-        gPath.AddPolygon(GetMappingElementPoints(mappingElement))
-        gPath.CloseFigure()
-        g.FillPath(New SolidBrush(Color1), gPath)
-        g.DrawPath(New Pen(New SolidBrush(Color2)), gPath)
+        Using gPath As New Drawing2D.GraphicsPath, b As New SolidBrush(Color1), pn As New Pen(Color2)
+            gPath.AddPolygon(GetMappingElementPoints(mappingElement))
+            gPath.CloseFigure()
+            g.FillPath(b, gPath)
+            g.DrawPath(pn, gPath)
+        End Using
 
     End Sub
 
@@ -136,20 +137,22 @@ Public Class MappingControl
         If SelectedItems.Count <= 0 Then Exit Sub
 
         Dim r() As PointF = GetInteractiveSelectionFrame()
-        Dim gPath As New Drawing2D.GraphicsPath
+        Using gPath As New Drawing2D.GraphicsPath, p As New Pen(Color.FromArgb(255, 40, 100, 100))
 
-        gPath.AddPolygon(r)
-        gPath.CloseAllFigures()
-        Dim p As New Pen(Color.FromArgb(255, 40, 100, 100))
-        p.DashStyle = Drawing2D.DashStyle.Dash
-        g.DrawPath(p, gPath)
+            gPath.AddPolygon(r)
+            gPath.CloseAllFigures()
+            p.DashStyle = Drawing2D.DashStyle.Dash
+            g.DrawPath(p, gPath)
+        End Using
 
         For i As Integer = 0 To r.Count - 1
             Dim c As Color = Color.FromArgb(255, 40, 100, 100)
             If MouseOverPointIndex = i Then
                 c = Color.FromArgb(255, 255, 128, 0)
             End If
-            g.FillRectangle(New SolidBrush(c), GetPointRect(New Point(r(i).X, r(i).Y), 8))
+            Using b As New SolidBrush(c)
+                g.FillRectangle(b, GetPointRect(New Point(r(i).X, r(i).Y), 8))
+            End Using
         Next
 
     End Sub
