@@ -45,6 +45,8 @@ Public Class MeshObjectsControl
         If ObjList.Count > 0 Then
             ' The icon comes from the first object's type, even when that object is not a model.
             PictureBox1.BackgroundImage = V3D.Objects.ObjectImages.GetImageForType(ObjList(0).GetType)
+        Else
+            PictureBox1.BackgroundImage = Nothing
         End If
         Dim ml As New Generic.List(Of V3D.Objects.T3DModel)
         For Each o In ObjList
@@ -124,13 +126,14 @@ Public Class MeshObjectsControl
         If _SelectedObjects.Count > 0 Then
             If TypeOf (DirectCast(_SelectedObjects(0), V3D.Objects.T3DModel).Material) Is TPBRMaterial Then
                 Dim m As TPBRMaterial = DirectCast(DirectCast(_SelectedObjects(0), V3D.Objects.T3DModel).Material, V3D.TPBRMaterial)
-                Dim d As New SaveFileDialog
-                d.Filter = "Depence Material|*.dmat"
-                If d.ShowDialog = DialogResult.OK Then
-                    Dim p As New TPackageFile(Core.Session.V3DEngine)
-                    p.PackageInfo.PackageType = PackageType.PBRMaterial
-                    p.ExportMaterialToPackage(m, d.FileName)
-                End If
+                Using d As New SaveFileDialog
+                    d.Filter = "Depence Material|*.dmat"
+                    If d.ShowDialog = DialogResult.OK Then
+                        Dim p As New TPackageFile(Core.Session.V3DEngine)
+                        p.PackageInfo.PackageType = PackageType.PBRMaterial
+                        p.ExportMaterialToPackage(m, d.FileName)
+                    End If
+                End Using
             End If
         End If
     End Sub
@@ -143,6 +146,7 @@ Public Class MeshObjectsControl
         ' The 3D thread is paused while the old material is freed and replaced, and it resumes
         ' only after the sort lists are rebuilt.
         V3D.ThreadSync.PauseThread_3D_Only()
+        Dim freedMats As New Generic.List(Of V3D.IMaterial)
 
         For Each o In _SelectedObjects
             If TypeOf o Is V3D.Objects.T3DModel Then
@@ -150,7 +154,10 @@ Public Class MeshObjectsControl
                 ' Models that already have the chosen type keep their existing material and
                 ' settings.
                 If Not TypeOf nm.Material Is V3D.TPBRMaterial Then
-                    Util.FreeObject(nm.Material)
+                    If Not freedMats.Contains(nm.Material) Then
+                        freedMats.Add(nm.Material)
+                        Util.FreeObject(nm.Material)
+                    End If
                     nm.Material = New V3D.TPBRMaterial
                     nm.Material.Init(Core.Session.V3DEngine)
                     ' In fixture builder mode, the material builder is moved to the new material
@@ -169,12 +176,16 @@ Public Class MeshObjectsControl
 
     Private Sub WaterShaderToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles WaterShaderToolStripMenuItem.Click
         V3D.ThreadSync.PauseThread_3D_Only()
+        Dim freedMats As New Generic.List(Of V3D.IMaterial)
 
         For Each o In _SelectedObjects
             If TypeOf o Is V3D.Objects.T3DModel Then
                 Dim nm As V3D.Objects.T3DModel = DirectCast(o, V3D.Objects.T3DModel)
                 If Not TypeOf nm.Material Is V3D.TWaterMaterial Then
-                    Util.FreeObject(nm.Material)
+                    If Not freedMats.Contains(nm.Material) Then
+                        freedMats.Add(nm.Material)
+                        Util.FreeObject(nm.Material)
+                    End If
                     nm.Material = New V3D.TWaterMaterial
                     nm.Material.Init(Core.Session.V3DEngine)
                     If Globals.TGlobal.IsFixtureBuilder And Core.MainForm.CurrentMaterial IsNot Nothing Then
@@ -190,12 +201,16 @@ Public Class MeshObjectsControl
 
     Private Sub LightEmitterToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles LightEmitterToolStripMenuItem.Click
         V3D.ThreadSync.PauseThread_3D_Only()
+        Dim freedMats As New Generic.List(Of V3D.IMaterial)
 
         For Each o In _SelectedObjects
             If TypeOf o Is V3D.Objects.T3DModel Then
                 Dim nm As V3D.Objects.T3DModel = DirectCast(o, V3D.Objects.T3DModel)
                 If Not TypeOf nm.Material Is V3D.TBulbMaterial Then
-                    Util.FreeObject(nm.Material)
+                    If Not freedMats.Contains(nm.Material) Then
+                        freedMats.Add(nm.Material)
+                        Util.FreeObject(nm.Material)
+                    End If
                     nm.Material = New V3D.TBulbMaterial
                     nm.Material.Init(Core.Session.V3DEngine)
                     If Globals.TGlobal.IsFixtureBuilder And Core.MainForm.CurrentMaterial IsNot Nothing Then
@@ -212,12 +227,16 @@ Public Class MeshObjectsControl
 
     Private Sub VideoWallToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles VideoWallToolStripMenuItem.Click
         V3D.ThreadSync.PauseThread_3D_Only()
+        Dim freedMats As New Generic.List(Of V3D.IMaterial)
 
         For Each o In _SelectedObjects
             If TypeOf o Is V3D.Objects.T3DModel Then
                 Dim nm As V3D.Objects.T3DModel = DirectCast(o, V3D.Objects.T3DModel)
                 If Not TypeOf nm.Material Is V3D.TVideoWallMaterial Then
-                    Util.FreeObject(nm.Material)
+                    If Not freedMats.Contains(nm.Material) Then
+                        freedMats.Add(nm.Material)
+                        Util.FreeObject(nm.Material)
+                    End If
                     nm.Material = New V3D.TVideoWallMaterial
                     nm.Material.Init(Core.Session.V3DEngine)
                     If Globals.TGlobal.IsFixtureBuilder And Core.MainForm.CurrentMaterial IsNot Nothing Then
