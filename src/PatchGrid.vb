@@ -61,7 +61,7 @@ Public Class PatchGrid
         Dim TopGap As Single = 0
         Dim LeftGap As Single = 0
         Dim XPos As Integer = Int((MousePos.X + LeftGap) / CellWidth)
-        If XPos > NumberCellsHorizontal - 1 Then Return Nothing
+        If XPos < 0 Or XPos > NumberCellsHorizontal - 1 Then Return Nothing
         Dim YPos As Integer = Int((MousePos.Y + TopGap) / CellHeight)
         If YPos > NumberRows - 1 Then Return Nothing
         Dim I As Integer = (YPos * NumberCellsHorizontal) + XPos
@@ -70,11 +70,11 @@ Public Class PatchGrid
         Return gCellLookUp(I)
     End Function
     ''' <summary>
-    ''' Channel is 1-based. Channels outside 1 to 511 return Nothing.
+    ''' Channel is 1-based. Channels outside 1 to 512 return Nothing.
     ''' </summary>
     Public Function GetItemAtAddress(ByVal Channel As Integer) As PatchGridItems
         If Channel < 1 Then Return Nothing
-        If Channel > 511 Then Return Nothing
+        If Channel > 512 Then Return Nothing
         Return gCellLookUp(Channel - 1)
     End Function
     ''' <summary>
@@ -85,7 +85,7 @@ Public Class PatchGrid
         Dim TopGap As Single = 0
         Dim LeftGap As Single = 0
         Dim XPos As Integer = Int((MousePos.X + LeftGap) / CellWidth)
-        If XPos > NumberCellsHorizontal - 1 Then Return -1
+        If XPos < 0 Or XPos > NumberCellsHorizontal - 1 Then Return -1
         Dim YPos As Integer = Int((MousePos.Y + TopGap) / CellHeight)
         If YPos > NumberRows - 1 Then Return -1
         Dim I As Integer = (YPos * NumberCellsHorizontal) + XPos
@@ -115,6 +115,10 @@ Public Class PatchGrid
         ' be hit.
         ReDim gCellLookUp(512)
 
+        If ShowGrid Then
+            DrawTheGrid(e.Graphics)
+        End If
+
         If ShowAddresses Then
             DrawAddresses(e.Graphics)
         End If
@@ -130,11 +134,8 @@ Public Class PatchGrid
         'Put selected one at the end so it usually is visible over the other rectangular objects
         For Each PatchItemi As PatchGridItems In _patchGridItems
             If PatchItemi.Selected Then
-                ' A selected item is skipped outright, lookup included, when its last cell index
-                ' passes 512. For example, start 510 with 4 cells ends at 513.
-                If PatchItemi.StartByCell + (PatchItemi.NumberOfCells - 1) <= 512 Then
-                    DrawPatchItem(e.Graphics, PatchItemi)
-                End If
+                ' Cells past index 511 are clipped in DrawPatchItem, as for unselected items.
+                DrawPatchItem(e.Graphics, PatchItemi)
             End If
         Next
 
@@ -314,10 +315,15 @@ Public Class PatchGrid
 
         ' The 5 × 5 px BaseColor marker appears only where an item begins.
         If CellStyle = CellStyles.FirstCell Then
-            Graphics.FillRectangle(New SolidBrush(m_PatchGridItem.BaseColor), New Rectangle(R.Left + 2, R.Top + 2, 5, 5))
+            Using MarkerBrush As New SolidBrush(m_PatchGridItem.BaseColor)
+                Graphics.FillRectangle(MarkerBrush, New Rectangle(R.Left + 2, R.Top + 2, 5, 5))
+            End Using
         ElseIf CellStyle = CellStyles.SingleCell Then
-            Graphics.FillRectangle(New SolidBrush(m_PatchGridItem.BaseColor), New Rectangle(R.Left + 2, R.Top + 2, 5, 5))
+            Using MarkerBrush As New SolidBrush(m_PatchGridItem.BaseColor)
+                Graphics.FillRectangle(MarkerBrush, New Rectangle(R.Left + 2, R.Top + 2, 5, 5))
+            End Using
         End If
+        myPen.Dispose()
 
     End Sub
 
@@ -353,7 +359,7 @@ Public Class PatchGrid
                 PointList.Add(New PointF(Rect.Left, Rect.Bottom))
                 PointList.Add(New PointF(Rect.Right - Offset, Rect.Bottom))
                 Dim CircleStart2 As New PointF(Rect.Right - Offset, Rect.Bottom - Offset)
-                PointList.AddRange(DrawArc(270, CircleStart2, Offset))
+                PointList.AddRange(DrawArc(0, CircleStart2, Offset))
 
                 PointList.Add(New PointF(Rect.Right, Rect.Bottom - Offset))
                 PointList.Add(New PointF(Rect.Right, Rect.Top + Offset))
