@@ -6,6 +6,7 @@ Public Class PlayListEditorTool
 
     Private playListEditor As TPlayListEditor
     Private selectedRow As Integer
+    Private rowMenu As ContextMenuStrip
 
     Public Sub New(ByVal _editor As TPlayListEditor)
         playListEditor = _editor
@@ -50,7 +51,7 @@ Public Class PlayListEditorTool
     End Sub
 
     Private Sub DataGrid_DragDrop(ByVal sender As Object, ByVal e As System.Windows.Forms.DragEventArgs) Handles DataGrid.DragDrop
-        If ValidateData(e) Then
+        If ValidateData(e) AndAlso Not playListEditor.PlayList Is Nothing Then
 
             Dim tPL As New TPlayListItem
             tPL.Sequence = CType(e.Data.GetData("V3D.TSequence"), TSequence)
@@ -71,7 +72,9 @@ Public Class PlayListEditorTool
             ' Kept for the menu callback, which only receives the menu item.
             selectedRow = e.RowHandle
 
+            If Not rowMenu Is Nothing Then rowMenu.Dispose()
             Dim mnu As New ContextMenuStrip
+            rowMenu = mnu
             mnu.Tag = e
             mnu.Items.Add("Delete", Nothing, AddressOf PlaybackListDeleteItem)
             mnu.Show(Control.MousePosition)
