@@ -594,7 +594,7 @@ Public Class ProgrammerGrid
 
         Dim xOffset As Integer = HScrollBar1.Value
 
-        Dim linePen As New Pen(New SolidBrush(Color.FromArgb(40, 40, 40)))
+        Dim linePen As New Pen(Color.FromArgb(40, 40, 40))
         linePen.Width = 1
 
 
@@ -607,6 +607,7 @@ Public Class ProgrammerGrid
         Next
 
         paintEventArgs.Graphics.ResetClip()
+        linePen.Dispose()
 
     End Sub
 
@@ -670,6 +671,8 @@ Public Class ProgrammerGrid
         Next
 
         paintEventArgs.Graphics.ResetClip()
+        bg1.Dispose()
+        bg2.Dispose()
 
 
         ''''''''''''''
@@ -734,6 +737,8 @@ Public Class ProgrammerGrid
         Next
 
         paintEventArgs.Graphics.ResetClip()
+        bgData1.Dispose()
+        bgData2.Dispose()
 
     End Sub
 
@@ -839,7 +844,7 @@ Public Class ProgrammerGrid
                 ' of the screen.
                 If Math.Abs(ScreenValue.Y) > 60 Then
                     Cursor.Position = Me.MidButtonDownOnScreenLocation
-                    Me.MidButtonDown_Value = Me.MidButtonDownOnScreenLocation
+                    Me.MidButtonDown_Value = Me.pDraw.PointToClient(Me.MidButtonDownOnScreenLocation)
                 End If
 
 
