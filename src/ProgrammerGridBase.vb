@@ -157,18 +157,22 @@ Public Class TProgrammerGridRow
                     Dim bPaintCell As Boolean = True
 
                     ' Cells starting past the drawing surface, or ending left of x = 175, are
-                    ' skipped. Skipped cells keep the DrawRectangle from their last paint.
+                    ' skipped. Skipped cells get an empty DrawRectangle.
                     If rCell.Left > ProgrammerGrid.pDraw.Width Then bPaintCell = False
                     If rCell.Right < 175 Then bPaintCell = False
 
                     If bPaintCell Then
                         cell.Paint(g, rCell)
+                    Else
+                        cell.DrawRectangle = Rectangle.Empty
                     End If
                 Else
                     ' A column with no matching cell still gets a dark fill so the grid stays
                     ' continuous.
                     Dim rCell As New Rectangle(ParameterColumn.DrawRectangle.Left + iFunctionColumn, rc.Top, 50, 24)
-                    g.FillRectangle(New SolidBrush(Color.FromArgb(21, 21, 21)), rCell)
+                    Using brEmpty As New SolidBrush(Color.FromArgb(21, 21, 21))
+                        g.FillRectangle(brEmpty, rCell)
+                    End Using
                 End If
 
                 iFunctionColumn += FunctionColumn.DrawRectangle.Width
@@ -282,7 +286,9 @@ Public Class TProgrammerGridCell
     Public Sub Paint(g As Graphics, rc As Rectangle)
         DrawRectangle = rc
         If Me.ValueText <> "" Then
-            g.FillRectangle(New SolidBrush(Color.FromArgb(100, 70, 70, 70)), rc)
+            Using brValue As New SolidBrush(Color.FromArgb(100, 70, 70, 70))
+                g.FillRectangle(brValue, rc)
+            End Using
 
         End If
 
@@ -323,18 +329,22 @@ Public Class TProgrammerGridCell
 
                 Dim r As New Rectangle(rc.Left + 1, rc.Top + 1, rc.Width - 2, 6)
                 Dim c As Color = Me.Row.GetColorMix(Me.Column.ParameterColumn.ParameterID)
-                g.FillRectangle(New SolidBrush(c), r)
+                Using brColor As New SolidBrush(c)
+                    g.FillRectangle(brColor, r)
+                End Using
                 bColorMix = True
             Else
                 If GlobalSettings.setting_Programmer.ShowPhaseInfo Then
                     Dim r As Rectangle
                     r = Rectangle.FromLTRB(rc.Left + 30, rc.Top + 6, rc.Right - 5, rc.Top + 7)
-                    g.DrawLine(New Pen(Color.FromArgb(100, 200, 200)), r.Left, r.Top, r.Right, r.Top)
+                    Using pPhase As New Pen(Color.FromArgb(100, 200, 200))
+                        g.DrawLine(pPhase, r.Left, r.Top, r.Right, r.Top)
 
-                    ' For a cell at x = 0 that is 50 wide, the line runs from 30 to 45, a width of
-                    ' 15. A DelayPoint of 0.5 puts the marker at 37.5.
-                    Dim x = r.Width * Me.DelayPoint + r.Left
-                    g.DrawLine(New Pen(Color.FromArgb(100, 200, 200)), x, r.Top - 1, x, r.Bottom + 1)
+                        ' For a cell at x = 0 that is 50 wide, the line runs from 30 to 45, a width of
+                        ' 15. A DelayPoint of 0.5 puts the marker at 37.5.
+                        Dim x = r.Width * Me.DelayPoint + r.Left
+                        g.DrawLine(pPhase, x, r.Top - 1, x, r.Bottom + 1)
+                    End Using
                 End If
 
             End If
