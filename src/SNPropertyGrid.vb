@@ -126,6 +126,21 @@ Public Class SNPropertyGrid
     Private ColorPickList As New List(Of Control)
     Private EditRepList As New Dictionary(Of String, DevExpress.XtraEditors.CustomEditor.RepositoryItemAnyControl)
     Private EditRepList2 As New Dictionary(Of String, DevExpress.XtraEditors.CustomEditor.RepositoryItemAnyControl)
+    ' Wheel editors are kept per row until the data source changes.
+    Private WheelRepList As New Dictionary(Of DevExpress.XtraVerticalGrid.Rows.BaseRow, DevExpress.XtraEditors.CustomEditor.RepositoryItemAnyControl)
+
+    ''' <summary>
+    ''' Returns the wheel editor kept for the row, creating it on first use.
+    ''' </summary>
+    Private Function GetWheelRep(ByVal row As DevExpress.XtraVerticalGrid.Rows.BaseRow) As DevExpress.XtraEditors.CustomEditor.RepositoryItemAnyControl
+        Dim ep As DevExpress.XtraEditors.CustomEditor.RepositoryItemAnyControl = Nothing
+        If (Not Me.WheelRepList.TryGetValue(row, ep)) Then
+            ep = New DevExpress.XtraEditors.CustomEditor.RepositoryItemAnyControl
+            ep.Control = New TPGEdit_Wheel()
+            Me.WheelRepList.Add(row, ep)
+        End If
+        Return ep
+    End Function
 
     ''' <summary>
     ''' This cache is keyed by property name and cleared on every data source change.
@@ -149,6 +164,14 @@ Public Class SNPropertyGrid
         ' The connector list is cleared first, so that only a null object with a parent fixture
         ' gets any choices.
         Me.ConnectorSelection.Items.Clear()
+        For Each rep As DevExpress.XtraEditors.CustomEditor.RepositoryItemAnyControl In Me.WheelRepList.Values
+            Dim c As Control = TryCast(rep.Control, Control)
+            If (c IsNot Nothing) Then
+                c.Dispose()
+            End If
+            rep.Dispose()
+        Next
+        Me.WheelRepList.Clear()
         If (Me.Grid.SelectedObject IsNot Nothing) Then
             Me.Grid.ExpandAllRows()
 
@@ -329,9 +352,9 @@ Public Class SNPropertyGrid
                         e.RepositoryItem = NumEditor
                     End If
 
-                    ' ListItemSelect is one shared item, so its Items hold the list built most
-                    ' recently here. Lists are built only the first time a property name is seen
-                    ' after a data source change.
+                    ' ListItemSelect is one shared item, so its Items are reloaded from the cached
+                    ' list of the row asked for here. Lists are built only the first time a property
+                    ' name is seen after a data source change.
                     If (TypeOf obj Is Globals.UseListIndexSelector) Then
                         e.RepositoryItem = ListItemSelect
                         Dim listProperty As String = DirectCast(obj, Globals.UseListIndexSelector).ListProperty
@@ -363,12 +386,12 @@ Public Class SNPropertyGrid
 
                                     Me.StringListItems.Add(key, ListItems)
 
-                                    Me.ListItemSelect.Items.Clear()
-                                    Me.ListItemSelect.Items.AddRange(ListItems)
-
                                     Me.ListItemSelect.ExportMode = DevExpress.XtraEditors.Repository.ExportMode.DisplayText
                                     Me.ListItemSelect.EditValueChangedFiringMode = DevExpress.XtraEditors.Controls.EditValueChangedFiringMode.Default
                                 End If
+
+                                Me.ListItemSelect.Items.Clear()
+                                Me.ListItemSelect.Items.AddRange(Me.StringListItems(key))
 
                             End If
                         End If
@@ -393,12 +416,12 @@ Public Class SNPropertyGrid
 
                                     Me.StringListItems.Add(key, ListItems)
 
-                                    Me.ListItemSelect.Items.Clear()
-                                    Me.ListItemSelect.Items.AddRange(ListItems)
-
                                     Me.ListItemSelect.ExportMode = DevExpress.XtraEditors.Repository.ExportMode.DisplayText
                                     Me.ListItemSelect.EditValueChangedFiringMode = DevExpress.XtraEditors.Controls.EditValueChangedFiringMode.Default
                                 End If
+
+                                Me.ListItemSelect.Items.Clear()
+                                Me.ListItemSelect.Items.AddRange(Me.StringListItems(key))
 
                             End If
                         End If
@@ -538,13 +561,13 @@ Public Class SNPropertyGrid
 
                     If (TypeOf obj Is Globals.UseWheelEditor) Then
 
-                        ' A Single wheel value gets a fresh read-only wheel editor. Its slots come
+                        ' A Single wheel value gets a read-only wheel editor kept per row. Its slots come
                         ' from the first TWheelObject linked to the selected feature. When no
                         ' wheel is linked, SlotList stays unset.
                         If (pd.PropertyType Is GetType(Single)) Then
                             If (TypeOf Me.Grid.SelectedObject Is V3D.TBaseFeature) Then
-                                Dim ep As New DevExpress.XtraEditors.CustomEditor.RepositoryItemAnyControl
-                                Dim ctl As New TPGEdit_Wheel()
+                                Dim ep As DevExpress.XtraEditors.CustomEditor.RepositoryItemAnyControl = GetWheelRep(e.Row)
+                                Dim ctl As TPGEdit_Wheel = DirectCast(ep.Control, TPGEdit_Wheel)
                                 ctl.WheelEdit.EditMode = False
 
                                 Dim m As V3D.TBaseFeature = Me.Grid.SelectedObject
@@ -576,8 +599,8 @@ Public Class SNPropertyGrid
                         ' until the first wheel is seen, and objects that are not wheels are
                         ' skipped.
                         If (pd.PropertyType Is GetType(TWheelSlotList)) Then
-                            Dim ep As New DevExpress.XtraEditors.CustomEditor.RepositoryItemAnyControl
-                            Dim ctl As New TPGEdit_Wheel()
+                            Dim ep As DevExpress.XtraEditors.CustomEditor.RepositoryItemAnyControl = GetWheelRep(e.Row)
+                            Dim ctl As TPGEdit_Wheel = DirectCast(ep.Control, TPGEdit_Wheel)
                             ctl.WheelEdit.EditMode = True
                             ep.Control = ctl
                             ep.EditValueChangedFiringMode = DevExpress.XtraEditors.Controls.EditValueChangedFiringMode.Buffered
@@ -711,6 +734,7 @@ Public Class SNPropertyGrid
                     Me.Grid.SetCellValue(Grid.FocusedRow, Grid.FocusedRecord, fi.FullName)
                     GC.Collect()
                     fi.Refresh()
+                    RaiseEvent OnTextureWasChanged(Me, New EventArgs)
                 End If
             End If
             Exit Sub
