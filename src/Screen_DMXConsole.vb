@@ -77,7 +77,8 @@ Public Class screen_DMXConsole
     End Sub
     'Cancel Events for Updating Listener
     Private Sub CancelEvents()
-        For Each _Control As Control In Panel1.Controls
+        For i As Integer = Panel1.Controls.Count - 1 To 0 Step -1
+            Dim _Control As Control = Panel1.Controls(i)
             If TypeOf _Control Is ctrBoardFader Then
                 Dim _fader As ctrBoardFader = CType(_Control, ctrBoardFader)
                 RemoveHandler _fader.UserChangeValue, AddressOf _fader_UserChangeValue
