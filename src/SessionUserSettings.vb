@@ -66,6 +66,7 @@ Public Class TLastSessionList
         Dim N1 As String = Left(SFile, 3) & "....."
         Dim NS() As String = Split(SFile, "\")
         Dim N2 As String = ""
+        Dim Trimmed As Boolean = False
         ' Whole segments are prepended from the end until the tail passes 30 characters.
         ' Example: D:\Data\Shows\Archive\Winter\Touring\Main becomes
         ' D:\.....\Shows\Archive\Winter\Touring\Main.
@@ -74,10 +75,11 @@ Public Class TLastSessionList
           N2 = "\" & N2A
           If N2A.Length > 30 Then
             N2 = N2A
+            Trimmed = True
             Exit For
           End If
         Next
-        SFile = N1 & "\" & N2
+        If Trimmed Then SFile = N1 & "\" & N2
       End If
       SNameItems.Add(SFile)
     Next
