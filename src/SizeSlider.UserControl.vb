@@ -75,6 +75,8 @@ Public Class SizeSlider
     e.Graphics.DrawLine(penMark, New Point(x, y + 1), New Point(x, y + 5))
     e.Graphics.DrawLine(penMark, New Point(_ActPartScroll.Left, _ActPartScroll.Top + (_ActPartScroll.Height / 2)), New Point(_ActPartScroll.Right, _ActPartScroll.Height / 2))
     e.Graphics.DrawLine(penLine1, New Point(_ActPartScroll.Left, _ActPartScroll.Top + (_ActPartScroll.Height / 2) - 1), New Point(_ActPartScroll.Right, _ActPartScroll.Height / 2 - 1))
+    penMark.Dispose()
+    penLine1.Dispose()
 
     x = (_ActPartScroll.Width / (Maximum - Minimum)) * (Value - Minimum) + _ActPartScroll.Left
     Dim Marker As New Rectangle(x - 4, (_ActPartScroll.Height / 2) - 4, 8, 8)
@@ -116,6 +118,8 @@ Public Class SizeSlider
     e.Graphics.DrawLine(penMark, New Point(x + 1, y), New Point(x + 5, y))
     e.Graphics.DrawLine(penMark, New Point(_ActPartScroll.Width / 2, _ActPartScroll.Top), New Point(_ActPartScroll.Width / 2, _ActPartScroll.Bottom))
     e.Graphics.DrawLine(penLine1, New Point(_ActPartScroll.Width / 2 - 1, _ActPartScroll.Top), New Point(_ActPartScroll.Width / 2 - 1, _ActPartScroll.Bottom))
+    penMark.Dispose()
+    penLine1.Dispose()
 
     y = (_ActPartScroll.Height / (Maximum - Minimum)) * (Value - Minimum) + _ActPartScroll.Top
     Dim marker As New Rectangle(_ActPartScroll.Width / 2 - 4, y - 4, 8, 8)
@@ -141,8 +145,11 @@ Public Class SizeSlider
     Dim back As Color = Globals.Colors.ApplicationBackground
     If mouseOver Then back = Globals.Colors.ButtonHover
     If mouseClick Then back = Globals.Colors.ButtonPressed
-    e.Graphics.FillRectangle(New SolidBrush(back), bounds)
+    Using backBrush As New SolidBrush(back)
+      e.Graphics.FillRectangle(backBrush, bounds)
+    End Using
     e.Graphics.DrawString(text, SystemFonts.DefaultFont, Brushes.Gray, bounds, sf)
+    sf.Dispose()
   End Sub
 
   Private Sub SizeSlider_MouseDown(sender As Object, e As MouseEventArgs) Handles Me.MouseDown
