@@ -215,40 +215,41 @@ Public Class TGUIActionControl : Implements IDisposable
     ''' </summary>
     Public Sub DeleteShowTimeObject(vData As TBaseShowTime)
         ThreadSync.PauseThread_Control_Only()
+        Try
+            If Core.Session.Project.AllShowContentObjects.Contains(vData) Then
 
-        If Core.Session.Project.AllShowContentObjects.Contains(vData) Then
+                UndoManager.BeginAction("Delete Object")
+                Core.Session.Project.AllShowContentObjects.Remove(vData)
 
-            UndoManager.BeginAction("Delete Object")
-            Core.Session.Project.AllShowContentObjects.Remove(vData)
+                UndoManager.DeleteObject(Core.Session.Project.AllShowContentObjects, vData)
 
-            UndoManager.DeleteObject(Core.Session.Project.AllShowContentObjects, vData)
+                UndoManager.EndAction()
+                Core.Session.Project.ReorgShowContent()
 
-            UndoManager.EndAction()
-            Core.Session.Project.ReorgShowContent()
+                UndoManager.Reset()
 
-            UndoManager.Reset()
+                ' Sequences also own stream files and a "<GUID>.show" file under Showfiles in the
+                ' current project folder. A failed file delete is ignored, so removing the object
+                ' still completes.
+                If TypeOf vData Is TSequence Then
+                    DirectCast(vData, TSequence).DeleteStreamFiles()
 
-            ' Sequences also own stream files and a "<GUID>.show" file under Showfiles in the
-            ' current project folder. A failed file delete is ignored, so removing the object
-            ' still completes.
-            If TypeOf vData Is TSequence Then
-                DirectCast(vData, TSequence).DeleteStreamFiles()
+                    ' Datei löschen
+                    Dim name As String = vData.GUID.ToString + ".show"
+                    Dim cueInfo As New FileInfo(Path.Combine(Folders.Path_CurrentProject.FullName, "Showfiles\" + name))
+                    If cueInfo.Exists Then
+                        Try
+                            cueInfo.Delete()
+                        Catch
+                        End Try
+                    End If
 
-                ' Datei löschen
-                Dim name As String = vData.GUID.ToString + ".show"
-                Dim cueInfo As New FileInfo(Path.Combine(Folders.Path_CurrentProject.FullName, "Showfiles\" + name))
-                If cueInfo.Exists Then
-                    Try
-                        cueInfo.Delete()
-                    Catch
-                    End Try
                 End If
 
             End If
-
-        End If
-
-        ThreadSync.ResumeThread_Control_Only()
+        Finally
+            ThreadSync.ResumeThread_Control_Only()
+        End Try
     End Sub
 
     ''' <summary>
@@ -268,10 +269,10 @@ Public Class TGUIActionControl : Implements IDisposable
 
                 Globals.ProjectBrowserInfo.AddLastUsedProject(ProjectFile)
 
-                OpenRecentProject(ProjectFile)
+                Dim opened = OpenRecentProject(ProjectFile)
 
                 setting_Globals.Flag_SavedOnPreSaveFolder = False
-                Return True
+                Return opened
             Else
                 Return False
             End If
@@ -286,8 +287,7 @@ Public Class TGUIActionControl : Implements IDisposable
             Core.CurrentProjectFileTitle = projectFile.Name
 
             setting_Globals.Flag_SavedOnPreSaveFolder = True
-            OpenRecentProject(projectFile)
-            Return True
+            Return OpenRecentProject(projectFile)
         End If
 
     End Function
@@ -326,7 +326,7 @@ Public Class TGUIActionControl : Implements IDisposable
                 Return False
             End Try
             Try
-                Folders.Path_CurrentProjectPreSaveFolder.Delete(True)
+                If Directory.Exists(Folders.Path_CurrentProjectPreSaveFolder.FullName) Then Folders.Path_CurrentProjectPreSaveFolder.Delete(True)
             Catch
                 Return False
             End Try
