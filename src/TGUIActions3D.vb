@@ -545,6 +545,7 @@ Public Class TGUIActions3D
             Pack = Nothing
             ThreadSync.ResumeThread_All()
         Catch
+            ThreadSync.ResumeThread_All()
             MsgBox(STR_SAVE_ERROR)
             Exit Sub
         End Try
@@ -594,6 +595,11 @@ Public Class TGUIActions3D
     End Sub
 
     Public Sub MaterialBuider_SaveMaterial(File As FileInfo, Material As IMaterial)
+        Dim rView As TRenderView = Session.V3DEngine.FocusedView
+        If rView Is Nothing Then
+            MsgBox(STR_NO_ACTIVE_VIEW)
+            Return
+        End If
         Try
             If File.Exists Then
                 File.Delete()
@@ -607,11 +613,6 @@ Public Class TGUIActions3D
         Pack.PackageInfo.PackageType = PackageType.Material
         If Session.CurrentAsset IsNot Nothing Then
             Pack.PackageInfo.LibraryGUID = Session.CurrentAsset.LibraryGUID
-        End If
-        Dim rView As TRenderView = Session.V3DEngine.FocusedView
-        If rView Is Nothing Then
-            MsgBox(STR_NO_ACTIVE_VIEW)
-            Return
         End If
         Dim renderPath As TMain3DRenderPath = rView.RenderPath
         renderPath.MySettings.BackgroundTexture = Session.V3DEngine.PreviewBackground
@@ -650,7 +651,7 @@ Public Class TGUIActions3D
         Pack.PackageInfo.PackageType = PackageType.Asset
         Dim NewObjects As List(Of TNullObject) = Pack.ImportObjectFromFile(File.FullName, False)
         Dim NewFixture As TNullObject = Nothing
-        If NewObjects.Count > 0 Then
+        If NewObjects IsNot Nothing AndAlso NewObjects.Count > 0 Then
             ' Only the first imported object can become the current fixture, and only if it is
             ' a TFixture.
             NewFixture = NewObjects(0)
