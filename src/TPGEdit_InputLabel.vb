@@ -103,7 +103,7 @@ Public Class TPGEdit_InputLabel
         Set(ByVal value As Object)
             ' The setter raises no EditValueChanged, so a value pushed in by the host is not
             ' reported back as an edit.
-            If editValueObject <> value Then
+            If (editValueObject Is Nothing AndAlso value IsNot Nothing) OrElse editValueObject <> value Then
                 editValueObject = value
                 InputLabel.Value = CType(value, Double)
             End If
