@@ -75,6 +75,7 @@ Public Class TProgrammerGridParameterColumn
             HasDrawing = True
             Dim backbrush As New SolidBrush(Color.FromArgb(25, 25, 25))
             g.FillRectangle(backbrush, rc)
+            backbrush.Dispose()
             g.DrawLine(SystemPens.Control, New Point(rc.Left, rc.Bottom - 1), New Point(rc.Right, rc.Bottom - 1))
             g.DrawLine(SystemPens.Control, New Point(rc.Right - 1, rc.Top), New Point(rc.Right - 1, rc.Bottom))
             Dim text As String
