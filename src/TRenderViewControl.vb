@@ -91,7 +91,8 @@ Public Class TRenderViewControl
     Private Sub TRenderViewControl_Disposed(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Disposed
 
         ' This runs twice on dispose: once called directly from Dispose, and once through Handles
-        ' Me.Disposed. Setting View to Nothing makes the second run do nothing.
+        ' Me.Disposed. Setting View to Nothing makes the second run skip disposing the view.
+        RemoveHandler TEvent.OnViewLiveModeChange, AddressOf V3DEngineChanged
         If Not View Is Nothing Then
             View.Dispose()
             View = Nothing
