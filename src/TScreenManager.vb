@@ -451,6 +451,7 @@ Public Class TScreenManager
         Dim FullScreenSettings As New dlgSelectDisplay
 
         Dim Displaylist As New List(Of Output)
+        Dim UsedDisplay As Output = Nothing
 
         ' Outputs of all adapters go into one flat list, adapter by adapter. The display chosen in
         ' the dialog is used as an index into this list, so the dialog must list the array in the
@@ -465,6 +466,8 @@ Public Class TScreenManager
                 Displaylist.Add(Display)
 
             Next
+
+            Adapter9.Dispose()
 
         Next
 
@@ -487,7 +490,9 @@ Public Class TScreenManager
                         ScalingFactor = 0.5F
                 End Select
 
+                CloseFullScreenWindow()
                 FullScreenWindow = New V3D.TFullScreenRenderView(Core.Session.V3DEngine, Display, ScalingFactor)
+                UsedDisplay = Display
                 ' When the view asks to close, CloseFullScreenWindow disposes it and clears the
                 ' field.
                 AddHandler FullScreenWindow.ForceToClose, AddressOf FullScreenWindow_ForceToClose
@@ -497,6 +502,12 @@ Public Class TScreenManager
         Else
             MsgBoxStyleEx("No Screens found!", "Fullscreen")
         End If
+
+        For Each UnusedDisplay As Output In Displaylist
+            If Not UnusedDisplay Is UsedDisplay Then UnusedDisplay.Dispose()
+        Next
+
+        FullScreenSettings.Dispose()
 
     End Sub
 
@@ -510,6 +521,7 @@ Public Class TScreenManager
     ''' </summary>
     Public Sub CloseFullScreenWindow()
         If Not FullScreenWindow Is Nothing Then
+            RemoveHandler FullScreenWindow.ForceToClose, AddressOf FullScreenWindow_ForceToClose
             FullScreenWindow.Dispose()
             FullScreenWindow = Nothing
         End If

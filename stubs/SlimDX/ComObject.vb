@@ -1,5 +1,6 @@
 ' Stand-in for SlimDX's ComObject and ObjectTable: a plain stand-in. Nothing wraps a COM object;
-' each ComObject enters the table when it is made, so the table lists the stand-in objects alive.
+' each ComObject enters the table when it is made and leaves it when disposed, so the table lists
+' the stand-in objects alive.
 Imports System.Collections.ObjectModel
 
 Namespace SlimDX
@@ -7,6 +8,10 @@ Namespace SlimDX
     Public MustInherit Class ComObject
         Protected Sub New()
             ObjectTable.Add(Me)
+        End Sub
+
+        Public Sub Dispose()
+            ObjectTable.Remove(Me)
         End Sub
     End Class
 
@@ -28,6 +33,12 @@ Namespace SlimDX
         Friend Shared Sub Add(item As ComObject)
             SyncLock table
                 table.Add(item)
+            End SyncLock
+        End Sub
+
+        Friend Shared Sub Remove(item As ComObject)
+            SyncLock table
+                table.Remove(item)
             End SyncLock
         End Sub
     End Class
