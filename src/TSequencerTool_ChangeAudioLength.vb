@@ -88,8 +88,9 @@ Public Class TSequencerTool_ChangeAudioLength
                     RefNewLength = .StartTime + .LengthTime
                     ' RefNewLength − RefStartTime equals LengthTime. When it reaches zero or less,
                     ' the block becomes 1 long and ends at the old end. StartTimeInAudioStream
-                    ' keeps the moved value.
+                    ' moves back by the same amount as the start.
                     If (RefNewLength - RefStartTime <= 0) Then
+                        .StartTimeInAudioStream += (RefNewLength - 1) - RefStartTime
                         .StartTime = RefNewLength - 1
                         .LengthTime = 1
                     End If
