@@ -290,10 +290,14 @@ Public Class TSequencerTool_ChangeBlockLenght
                         End If
 
                         ' The start is kept at zero or later. The fade-in goes back to its memo
-                        ' value, but the length is not recalculated.
+                        ' value, and without tracking the end stays where it was.
                         If .StartTime < 0 Then
                             .StartTime = 0
                             .FadeOptions.FadeTime_In = .Memo_FadeTime_In
+                            If Not .Tracking Then
+                                UndoRedo.UndoManager.BeforePropertyChange(blok, "LengthTime")
+                                .LengthTime = .Memo_StartTime + .Memo_Lenght
+                            End If
                         End If
                     End With
                 End If
@@ -310,7 +314,7 @@ Public Class TSequencerTool_ChangeBlockLenght
                         'gilt für Szenen: LengthTime geändert, FadeTime_In und LengthTime anpassen...
                         If .Tracking Then
                             If .FadeOptions.FadeTime_In >= 0 Then
-                                UndoRedo.UndoManager.BeforePropertyChange(blok, "FadeTime_In")
+                                UndoRedo.UndoManager.BeforePropertyChange(.FadeOptions, "FadeTime_In")
                                 UndoRedo.UndoManager.BeforePropertyChange(blok, "LengthTime")
                                 ' With tracking, the length follows the fade-in plus delay-in,
                                 ' overriding the plain length set above.
@@ -320,7 +324,7 @@ Public Class TSequencerTool_ChangeBlockLenght
                             End If
 
                             If .FadeOptions.FadeTime_In < 0 Then
-                                UndoRedo.UndoManager.BeforePropertyChange(blok, "FadeTime_In")
+                                UndoRedo.UndoManager.BeforePropertyChange(.FadeOptions, "FadeTime_In")
                                 .FadeOptions.FadeTime_In = 0
                             End If
                         End If
