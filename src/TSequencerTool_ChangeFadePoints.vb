@@ -209,6 +209,7 @@ Public Class TSequencerTool_ChangeFadePoints
                     UndoRedo.UndoManager.BeforePropertyChange(Block, "FadeTime_Out")
                     DirectCast(Block, TBlock_AudioFile).FadeTime_Out = _fadeOutTime
                 ElseIf TypeOf Block Is TBlock_VideoFile Then
+                    UndoRedo.UndoManager.BeforePropertyChange(Block, "FadeTime_Out")
                     DirectCast(Block, TBlock_VideoFile).FadeTime_Out = _fadeOutTime
                 ElseIf TypeOf Block Is TBlock_Scene Then
                     Dim Cross_Block As TBlock_Scene = DirectCast(Block, TBlock_Scene)
