@@ -15,6 +15,7 @@ Public Class TSequencerTool_SelectFromFrame
         memPoint = e.Location
         Handled = False
         If e.Button = Windows.Forms.MouseButtons.Right Then
+            framedraged = False
             TimeLine.SelectionFrame_SetPoint1(e.Location)
         End If
     End Sub
