@@ -48,6 +48,8 @@ Public Class TSpaceMouse
     Public Sub CloseDevice()
         If hdl <> IntPtr.Zero Then
             SiApp.SiClose(hdl)
+        End If
+        If retVal = 0 Then
             SiApp.SiTerminate()
         End If
     End Sub
