@@ -22,7 +22,9 @@ Public Class TWatchChannel
     Sub Paint(Sender As Object, g As Graphics)
         ' DrawLines needs at least two points.
         If PointList.Count > 1 Then
-            g.DrawLines(New Pen(Color), PointList.ToArray)
+            Using p As New Pen(Color)
+                g.DrawLines(p, PointList.ToArray)
+            End Using
 
         End If
 
