@@ -61,38 +61,41 @@ Public Class TerrainMeshPainterTool
                         ' The 3D thread stays paused while MeshList changes; every path past this
                         ' point must reach the resume call.
                         ThreadSync.PauseThread_3D_Only()
-                        Dim pf As New TPackageFile(Core.Session.V3DEngine)
-                        Dim lst As List(Of Objects.TNullObject) = pf.ImportObjectFromFile(fi.FullName, False)
-                        Dim th As Image = TPackageFile.GetThumbnailFromPackageFile(fi.FullName)
+                        Try
+                            Dim pf As New TPackageFile(Core.Session.V3DEngine)
+                            Dim lst As List(Of Objects.TNullObject) = pf.ImportObjectFromFile(fi.FullName, False)
+                            Dim th As Image = TPackageFile.GetThumbnailFromPackageFile(fi.FullName)
 
-                        ' The picture list and meshPainter.MeshList share indexes, so every add,
-                        ' replace or remove must touch both at the same position.
-                        If HorzImageList1.DragDropAddingNewItemDrop Then
-                            Dim hil As New DControls.HorzImageListItem
-                            hil.Name = fi.Name
-                            hil.Image = th
-                            HorzImageList1.AddItem(hil)
+                            ' The picture list and meshPainter.MeshList share indexes, so every add,
+                            ' replace or remove must touch both at the same position.
+                            If HorzImageList1.DragDropAddingNewItemDrop Then
+                                Dim hil As New DControls.HorzImageListItem
+                                hil.Name = fi.Name
+                                hil.Image = th
+                                HorzImageList1.AddItem(hil)
 
-                            Dim mi As New TMeshPainterItem
-                            mi.Filename = fi
-                            mi.ImportedObjects = lst
-                            mi.Thumbnail = th
-                            meshPainter.MeshList.Add(mi)
-                        Else
-                            Dim idx As Integer = HorzImageList1.DragDropReplaceItem
-                            HorzImageList1.Items(idx).Image = th
-                            HorzImageList1.Items(idx).Name = fi.Name
-                            meshPainter.MeshList(idx).Filename = fi
-                            meshPainter.MeshList(idx).ImportedObjects = lst
-                            meshPainter.MeshList(idx).Thumbnail = th
-                        End If
-                        ' Clears the drop state so the next drop is neither an add nor a replace
-                        ' until the list sets it again.
-                        HorzImageList1.DragDropAddingNewItemDrop = False
-                        HorzImageList1.DragDropReplaceItem = -1
+                                Dim mi As New TMeshPainterItem
+                                mi.Filename = fi
+                                mi.ImportedObjects = lst
+                                mi.Thumbnail = th
+                                meshPainter.MeshList.Add(mi)
+                            Else
+                                Dim idx As Integer = HorzImageList1.DragDropReplaceItem
+                                HorzImageList1.Items(idx).Image = th
+                                HorzImageList1.Items(idx).Name = fi.Name
+                                meshPainter.MeshList(idx).Filename = fi
+                                meshPainter.MeshList(idx).ImportedObjects = lst
+                                meshPainter.MeshList(idx).Thumbnail = th
+                            End If
+                            ' Clears the drop state so the next drop is neither an add nor a replace
+                            ' until the list sets it again.
+                            HorzImageList1.DragDropAddingNewItemDrop = False
+                            HorzImageList1.DragDropReplaceItem = -1
 
-                        HorzImageList1.Invalidate()
-                        ThreadSync.ResumeThread_3D_Only()
+                            HorzImageList1.Invalidate()
+                        Finally
+                            ThreadSync.ResumeThread_3D_Only()
+                        End Try
                     End If
                 End If
             End If
@@ -102,7 +105,7 @@ Public Class TerrainMeshPainterTool
     End Sub
 
     Private Sub HorzImageList1_DragOver(sender As Object, e As DragEventArgs) Handles HorzImageList1.DragOver
-        If HorzImageList1.DragDropReplaceItem <> 0 Then
+        If HorzImageList1.DragDropAddingNewItemDrop OrElse HorzImageList1.DragDropReplaceItem >= 0 Then
             e.Effect = e.AllowedEffect
         End If
     End Sub
