@@ -108,6 +108,7 @@ Public Class TerrainSurfaceTool
                 If ddlg.ShowDialog = DialogResult.OK Then
                     tterrainTool.LoadHeightField(d.FileName, ddlg.edMinHeight.Value, ddlg.edMaxHeight.Value)
                 End If
+                ddlg.Dispose()
             End If
         End If
     End Sub
