@@ -264,6 +264,10 @@ Public Class TerrainTexturingTool
     Private Sub btnPattern_DropDownOpening(sender As Object, e As EventArgs) Handles btnPattern.DropDownOpening
         ' The menu is rebuilt on every opening so that the folder's current files are listed. This
         ' also removes the designer's None item.
+        For Each oldItem As ToolStripItem In Me.btnPattern.DropDownItems
+            Dim oldImg As Image = TryCast(oldItem.Tag, Image)
+            If (oldImg IsNot Nothing AndAlso oldImg IsNot Me.btnPattern.Image) Then oldImg.Dispose()
+        Next
         Me.btnPattern.DropDownItems.Clear()
 
         Dim miDefault As New ToolStripMenuItem()
@@ -276,7 +280,10 @@ Public Class TerrainTexturingTool
         If (dirPatterns.Exists = True) Then
             For Each f As IO.FileInfo In dirPatterns.GetFiles("*.png")
                 Dim mi As New ToolStripMenuItem()
-                Dim img As Image = Image.FromFile(f.FullName)
+                Dim img As Image
+                Using src As Image = Image.FromFile(f.FullName)
+                    img = New Bitmap(src)
+                End Using
                 mi.Tag = img
                 mi.Image = img
                 ' Drops the 4-character ".png" suffix, so "Rocks.png" is shown as "Rocks".
@@ -288,7 +295,7 @@ Public Class TerrainTexturingTool
     End Sub
 
     Private Sub HorzImageList1_DragOver(sender As Object, e As DragEventArgs) Handles HorzImageList1.DragOver
-        If Me.HorzImageList1.DragDropReplaceItem <> 0 Then
+        If Me.HorzImageList1.DragDropReplaceItem >= 0 OrElse Me.HorzImageList1.DragDropAddingNewItemDrop = True Then
             e.Effect = e.AllowedEffect
         End If
     End Sub
@@ -307,21 +314,21 @@ Public Class TerrainTexturingTool
                     If (file.Exists = True AndAlso V3D.Defines.FileSupport.FileIsMaterial(file) = True) Then
                         Dim imp As New V3D.TPackageFile(Core.Session.V3DEngine)
                         Dim m As V3D.IMaterial = imp.ImportMaterialFromPackage(file)
-                        ' Materials other than TPBRMaterial are ignored.
-                        If (TypeOf (m) Is V3D.TPBRMaterial) Then
+                        ' Materials other than TPBRMaterial are ignored, as are drops that would add a ninth layer.
+                        If (TypeOf (m) Is V3D.TPBRMaterial AndAlso Not (Me.HorzImageList1.DragDropAddingNewItemDrop = True AndAlso Me.tterrain.Layers.Count >= 8)) Then
                             Dim pbr As V3D.TPBRMaterial = CType(m, V3D.TPBRMaterial)
 
                             Dim l As V3D.TTerrainLayer = Nothing
                             If (Me.HorzImageList1.DragDropAddingNewItemDrop = True) Then
                                 'backward addon (add new layer on d&d)
                                 l = New V3D.TTerrainLayer(Me.tterrain)
+                                l.Name = "Layer " & Me.tterrain.Layers.Count + 1
                                 Me.tterrain.Layers.Add(l)
 
                                 Dim sl As New DControls.HorzImageListItem
-                                ' This name is taken after the Add, so with 3 layers before the
-                                ' drop the new fourth item is labelled "Layer 5". The layer's own
-                                ' Name is not set here.
-                                sl.Name = "Layer " & Me.tterrain.Layers.Count + 1
+                                ' This name is taken before the Add, so with 3 layers before the
+                                ' drop the new fourth item is labelled "Layer 4".
+                                sl.Name = l.Name
                                 Me.HorzImageList1.AddItem(sl)
                             Else
                                 Dim layerIdx As Integer = Me.HorzImageList1.DragDropReplaceItem
