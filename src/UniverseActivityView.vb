@@ -244,9 +244,9 @@ Public Class UniverseActivityView
                     e.Graphics.FillPolygon(SystemBrushes.ControlDarkDark, P1)
                     e.Graphics.FillPolygon(SystemBrushes.ControlLight, P2)
 
-                    If _IndexVisible = True Then
-                        ' Only cell indices 0 to 255 have an entry here. A higher index throws
-                        ' IndexOutOfRangeException while numbers are shown.
+                    If _IndexVisible = True AndAlso Index <= NetDMXUniverseID.Length - 1 Then
+                        ' Only cell indices 0 to 255 have an entry here. Cells with a higher index
+                        ' show no numbers.
                         Dim NetDMXId As Integer = NetDMXUniverseID(Index)
 
                         ' The label is one-based, so cell 0 shows "1".
@@ -275,6 +275,11 @@ Public Class UniverseActivityView
             ActualY += LED_Height
             ActualY += LED_Distance_Y
         Next
+
+        BrushLedStateOn.Dispose()
+        BrushTextColor.Dispose()
+        penLedBorder.Dispose()
+        ch.Dispose()
     End Sub
 
 End Class
