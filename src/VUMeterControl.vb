@@ -21,6 +21,13 @@ Public Class VUMeterControl
     Private FPSMenu As DevExpress.XtraBars.PopupMenu
     Private WithEvents BarManager1 As DevExpress.XtraBars.BarManager
 
+    Private Sub VUMeterControl_Disposed(sender As Object, e As EventArgs) Handles Me.Disposed
+        timeFont.Dispose()
+        fontSmall.Dispose()
+        FPSMenu.Dispose()
+        BarManager1.Dispose()
+    End Sub
+
     Public Sub New()
         InitializeComponent()
         ' Double buffering avoids flicker, since every SetPositionInfo call causes a full repaint.
@@ -86,7 +93,9 @@ Public Class VUMeterControl
         ' Hit areas are set while painting, so they are empty and ignore clicks until the first
         ' paint.
         FPSRect = New Rectangle(177, 32, 40, 24)
-        gr.DrawString(fpsString, fontSmall, activeBrushTextActive, FPSRect, New StringFormat(StringFormatFlags.FitBlackBox))
+        Using sf As New StringFormat(StringFormatFlags.FitBlackBox)
+            gr.DrawString(fpsString, fontSmall, activeBrushTextActive, FPSRect, sf)
+        End Using
 
         Dim mg As New Globals.GDIHelper.MirrorGradient(Color.White, 0.38F, 0.2F, 0.14F, 0.17F)
         ' The clip keeps the gloss inside the rounded corners. It is reset so the border stroke is
@@ -94,8 +103,10 @@ Public Class VUMeterControl
         gr.SetClip(pathBorder)
         mg.FillRectangle(gr, borderRect, 0.5F, 40)
         gr.ResetClip()
-        Dim lbrBorder As New System.Drawing.Drawing2D.LinearGradientBrush(System.Drawing.Rectangle.Inflate(borderRect, 1, 1), SystemColors.ControlDarkDark, SystemColors.ControlLight, System.Drawing.Drawing2D.LinearGradientMode.Vertical)
-        gr.DrawPath(New Pen(lbrBorder, 1), pathBorder)
+        Using lbrBorder As New System.Drawing.Drawing2D.LinearGradientBrush(System.Drawing.Rectangle.Inflate(borderRect, 1, 1), SystemColors.ControlDarkDark, SystemColors.ControlLight, System.Drawing.Drawing2D.LinearGradientMode.Vertical), borderPen As New Pen(lbrBorder, 1)
+            gr.DrawPath(borderPen, pathBorder)
+        End Using
+        pathBorder.Dispose()
 
     End Sub
 
@@ -162,14 +173,15 @@ Public Class VUMeterControl
         Dim upperBody As Rectangle = New Rectangle(barLeft, barTop + (28.0F - (28 * level2)), 8, 28 * level2)
         g.FillRectangle(SystemBrushes.Control, lowerBody)
         g.FillRectangle(SystemBrushes.Highlight, upperBody)
-        Dim mainShaft = New Pen(SystemColors.ControlDarkDark, 2)
-        ' Eight tick lines, 4 px apart, are drawn over the fill, from the top edge to 28 px below
-        ' it.
-        For i = 0 To 7
-            g.DrawLine(mainShaft, New PointF(barLeft - 1, barTop), New PointF(barLeft + 1 + barWidth, barTop))
+        Using mainShaft As New Pen(SystemColors.ControlDarkDark, 2)
+            ' Eight tick lines, 4 px apart, are drawn over the fill, from the top edge to 28 px
+            ' below it.
+            For i = 0 To 7
+                g.DrawLine(mainShaft, New PointF(barLeft - 1, barTop), New PointF(barLeft + 1 + barWidth, barTop))
 
-            barTop += 4
-        Next
+                barTop += 4
+            Next
+        End Using
     End Sub
 
     Private Sub VUMeterControl_MouseUp(sender As Object, e As MouseEventArgs) Handles Me.MouseUp
