@@ -49,8 +49,12 @@ Public Class VectorEditor
     End Sub
 
     Public Sub UpdateEditorControls()
-        ' Rebuilds all three labels. vect_Output is not written into the new labels, so they show
-        ' their own initial value until OutputValue changes.
+        ' Rebuilds all three labels. vect_Output is written into the new labels, so they show
+        ' the current vector components.
+        For Each lOld As DControls.InputLabel In lInputLabels
+            RemoveHandler lOld.AfterChangeValue, AddressOf lInputLabels_AfterChangeValue
+            lOld.Dispose()
+        Next
         lInputLabels.Clear()
         Me.TableLayoutPanel1.Controls.Clear()
         For i As Integer = 0 To 2
@@ -68,6 +72,7 @@ Public Class VectorEditor
             lI.InternalSize = InternalSize
             lI.Increment = Increment
             lI.HideCaption = HideCaptions
+            lI.Value = vect_Output(i)
             Select Case i
                 Case 0
                     lI.Caption = "X: "
