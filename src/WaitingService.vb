@@ -11,6 +11,7 @@ Public Class WaitingService
     Public Shared Sub Init()
 
         mKill = False
+        mLastTime = Now.Ticks
         mCurTimer = New System.Windows.Forms.Timer
         AddHandler mCurTimer.Tick, AddressOf t_Tick
         mCurTimer.Interval = 1
