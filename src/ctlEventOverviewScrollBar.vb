@@ -22,6 +22,8 @@ Public Class ctlEventOverviewScrollBar
     Private pd_Value As Double = 0
     Public Event Scroll As ScrollEventHandler
     Private _SequencerEventsVisible As Boolean = False
+    Private ReadOnly DrawImageLock As New Object
+    Private cm_Overview As ContextMenu
 
     Sub New()
 
@@ -33,6 +35,7 @@ Public Class ctlEventOverviewScrollBar
         ' While an arrow button is held, each tick shifts Value by one pixel's worth of sequence
         ' time.
         Timer.Interval = 10
+        Timer.SynchronizingObject = Me
 
         AddHandler Timer.Elapsed, AddressOf timer_Elapsed
         ' With no sequence this renders a plain grid-colored background, so pDraw has an image to
@@ -111,6 +114,7 @@ Public Class ctlEventOverviewScrollBar
     Public Sub StartUpdate(ByVal Sequence As V3D.TSequence)
         If Not DrawThreadIsRunning AndAlso Not DrawThreadIsDrawing Then
             _Sequence = Sequence
+            DrawThreadIsRunning = True
             Dim th As New Threading.Thread(AddressOf UpdateBackground)
             th.Start()
         End If
@@ -122,11 +126,14 @@ Public Class ctlEventOverviewScrollBar
         End If
 
         ' A bar without area (in a narrow window) draws nothing.
-        If Me.Width <= 0 OrElse Me.Height <= 0 Then Return
+        If Me.Width <= 0 OrElse Me.Height <= 0 Then
+            DrawThreadIsRunning = False
+            Return
+        End If
         DrawThreadIsRunning = True
-        pb_DrawImage = New Bitmap(Me.Width, Me.Height)
+        Dim NewImage As New Bitmap(Me.Width, Me.Height)
 
-        Dim g As Graphics = Graphics.FromImage(pb_DrawImage)
+        Dim g As Graphics = Graphics.FromImage(NewImage)
 
         g.Clear(Globals.Colors.GridColor)
 
@@ -142,9 +149,15 @@ Public Class ctlEventOverviewScrollBar
                 Next
             Next
         End If
+        EventPen.Dispose()
+        g.Dispose()
+        SyncLock DrawImageLock
+            If pb_DrawImage IsNot Nothing Then pb_DrawImage.Dispose()
+            pb_DrawImage = NewImage
+        End SyncLock
         ' Clearing the flag lets pDraw_Paint use the new image.
         DrawThreadIsRunning = False
-        Me.pDraw.Invalidate()
+        If Me.IsHandleCreated Then Me.BeginInvoke(New MethodInvoker(AddressOf Me.pDraw.Invalidate))
     End Sub
     Protected Overrides Sub OnPaint(ByVal e As PaintEventArgs)
         MyBase.OnPaint(e)
@@ -168,7 +181,7 @@ Public Class ctlEventOverviewScrollBar
     End Sub
     Private Sub DrawView(ByVal graphics_g As Graphics)
 
-        If _Sequence IsNot Nothing Then
+        If _Sequence IsNot Nothing AndAlso _Sequence.SequenceLenght > 0 Then
             Dim Length As Double = _Sequence.SequenceLenght
             Dim x As Integer = CInt(pDraw.Width / Length * Value)
             Dim ddd As Integer = CInt(pDraw.Width / Length * pd_ViewWidth)
@@ -178,12 +191,14 @@ Public Class ctlEventOverviewScrollBar
             ' instead.
             Dim ViewArea As New Rectangle(x, 3, ddd, pDraw.Height - 6)
             If _SequencerEventsVisible Then
+                ViewBrush.Dispose()
                 ViewBrush = New SolidBrush(Color.FromArgb(45, 0, 255, 255))
 
                 ViewArea = New Rectangle(x, 1, ddd, pDraw.Height - 2)
             End If
 
             graphics_g.FillRectangle(ViewBrush, ViewArea)
+            ViewBrush.Dispose()
 
         End If
     End Sub
@@ -191,7 +206,9 @@ Public Class ctlEventOverviewScrollBar
         ' Order matters: background first, then the view rectangle, then the play line on top.
         If Not DrawThreadIsRunning AndAlso Not pb_DrawImage Is Nothing Then
             DrawThreadIsDrawing = True
-            e.Graphics.DrawImageUnscaled(pb_DrawImage, New Point(0, 0))
+            SyncLock DrawImageLock
+                e.Graphics.DrawImageUnscaled(pb_DrawImage, New Point(0, 0))
+            End SyncLock
             DrawThreadIsDrawing = False
             DrawView(e.Graphics)
             If _SequencerEventsVisible Then Draw_CurrentPosition(e.Graphics)
@@ -226,9 +243,12 @@ Public Class ctlEventOverviewScrollBar
     End Sub
     Private Sub pDraw_MouseUp(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles pDraw.MouseUp
         If e.Button = Windows.Forms.MouseButtons.Right Then
-            Dim cm As New ContextMenu()
-            cm.MenuItems.Add("Show Event Overview", AddressOf Menu_ShowEventOverview).Checked = _SequencerEventsVisible
-            cm.Show(pDraw, e.Location)
+            If cm_Overview Is Nothing Then
+                cm_Overview = New ContextMenu()
+                cm_Overview.MenuItems.Add("Show Event Overview", AddressOf Menu_ShowEventOverview)
+            End If
+            cm_Overview.MenuItems(0).Checked = _SequencerEventsVisible
+            cm_Overview.Show(pDraw, e.Location)
         End If
     End Sub
     Private Sub Menu_ShowEventOverview(ByVal sender As Object, ByVal e As System.EventArgs)
@@ -263,7 +283,9 @@ Public Class ctlEventOverviewScrollBar
             ar.Add(New Point(rect.Right, rect.Bottom))
         End If
 
-        e.Graphics.FillPolygon(New SolidBrush(Color.FromArgb(80, 80, 80)), ar.ToArray)
+        Using ArrowBrush As New SolidBrush(Color.FromArgb(80, 80, 80))
+            e.Graphics.FillPolygon(ArrowBrush, ar.ToArray)
+        End Using
     End Sub
     ''' <summary>
     ''' MouseHover fires only after the pointer rests, so the hover color shows after a delay.
