@@ -132,8 +132,10 @@ Imports System.Drawing.Drawing2D
             ' Integer assignment rounds: with 8 items and _faderLen = -90, 8 / 360 * -90 = -2,
             ' giving index 2.
             newint = (Items.Count / 360) * _faderLen
-            _state_owned = newint * -1
-            RaiseEvent SelectedIndexChanged(Me, New System.EventArgs)
+            If _state_owned <> newint * -1 Then
+                _state_owned = newint * -1
+                RaiseEvent SelectedIndexChanged(Me, New System.EventArgs)
+            End If
 
             pDraw.Refresh()
             Timer1.Enabled = False
@@ -216,7 +218,7 @@ Imports System.Drawing.Drawing2D
             Dim img As Image = _defaultThumbnail
             Dim s As String = Items(i).ImageKey
             If (Not (StateImageList Is Nothing)) AndAlso s <> "" Then
-                img = StateImageList.Images(s)
+                If StateImageList.Images.ContainsKey(s) Then img = StateImageList.Images(s)
 
             End If
             e.Graphics.DrawImage(img, xd, yd, w, w)
@@ -323,11 +325,11 @@ Imports System.Drawing.Drawing2D
         End If
 
         If Items.Count > 0 AndAlso _faderLen <> Single.NegativeInfinity Then
-            Dim newint As Integer = (Items.Count / 360) * _faderLen
+            Dim newint As Integer = -((Items.Count / 360) * _faderLen)
 
             Dim dvnd As Single = (360 / Items.Count)
 
-            Dim toWrite As Single = -((360 / Items.Count) * newint)
+            Dim toWrite As Single = (360 / Items.Count) * newint
             If toWrite < 0 Then toWrite = 0
             ' Past the end, the target is set to the last item's slot; with 8 items that is 360 -
             ' 45 = 315.
@@ -443,6 +445,9 @@ Imports System.Drawing.Drawing2D
 
         ' Below 60 pixels wide, the existing brushes are kept.
         If pDraw.Width < 60 Then Exit Sub
+
+        If _lineGradientBrush1 IsNot Nothing Then _lineGradientBrush1.Dispose()
+        If _lineGradientBrush2 IsNot Nothing Then _lineGradientBrush2.Dispose()
 
         _lineGradientBrush1 = New LinearGradientBrush(New Point(s1, 0), New Point(st, 0), Color.FromArgb(250, 0, 0, 0), Color.FromArgb(0, 0, 0, 0))
         _lineGradientBrush2 = New LinearGradientBrush(New Point(s2, 0), New Point(st2, 0), Color.FromArgb(0, 0, 0, 0), Color.FromArgb(250, 0, 0, 0))
