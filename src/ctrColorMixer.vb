@@ -94,11 +94,12 @@ Public Class ctrColorMixer
     Private Sub picResultColor_Click(sender As Object, e As EventArgs) Handles picResultColor.Click
         ColorChanged()
         ' The update event is raised only after one fade loop has passed.
-        _FadeMath.WaitOneLoop()
+        If _FadeMath IsNot Nothing Then _FadeMath.WaitOneLoop()
         TEvent.Raise_UpdateProgrammerValues(Me)
     End Sub
 
     Private Sub ColorChanged()
+        If _FadeMath Is Nothing OrElse Programmertools Is Nothing Then Return
         ' Every command fades over a single frame time.
         Dim framedelta = _FadeMath.FRAMETIME()
         Dim list_fadecommands As New List(Of TFadeCommand)
@@ -195,7 +196,7 @@ Public Class ctrColorMixer
         ' color.
         ColorPickerHSV1_OnColorChanged(Nothing, Nothing)
         ColorPickerHSV1.ColorToPosition(ColorPickerHSV1.PickedColor)
-        _FadeMath.WaitOneLoop()
+        If _FadeMath IsNot Nothing Then _FadeMath.WaitOneLoop()
         TEvent.Raise_UpdateProgrammerValues(Me)
     End Sub
 
