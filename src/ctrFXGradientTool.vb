@@ -76,7 +76,7 @@ Public Class ctrFXGradientTool
 
     ''' <summary>
     ''' Keeps only sources with at least one colour feature. The displayed values are read from the
-    ''' first source passed in.
+    ''' first colour source kept.
     ''' </summary>
     Public Sub UpdateValue(Sources As List(Of TSource_DMX))
         Clear_Value()
@@ -113,7 +113,7 @@ Public Class ctrFXGradientTool
 
         ' With no colour source the controls stay at the defaults set by Clear_Value.
         If Me.ListOfSources.Count > 0 Then
-            If Sources.Count > 0 Then Update_Value(Sources(0))
+            Update_Value(Me.ListOfSources(0))
             Me.ColorView_UpdateGraphic()
         End If
 
@@ -131,6 +131,7 @@ Public Class ctrFXGradientTool
         pfCutLeft.Value = 0
         pfCutRight.Value = 0
         Me.ColorView.Effect = Nothing
+        Panel2.Enabled = False
         Me.ColorView_UpdateGraphic()
 
     End Sub
