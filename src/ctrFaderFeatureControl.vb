@@ -96,6 +96,7 @@ Public Class ctrFaderFeatureControl
     End Sub
 
     Public Sub Reset()
+        If m_SelectedFunctions Is Nothing Then m_SelectedFunctions = New List(Of TSource_DMX)
         m_SelectedFunctions.Clear()
         ' OnSelectionChange may have stored Nothing here.
         If m_UniqueFeatureList Is Nothing Then m_UniqueFeatureList = New List(Of TBaseFeature)
@@ -281,7 +282,7 @@ Public Class ctrFaderFeatureControl
         End If
 
         If m_ActualValueTypes = ValueDisplayType.percent Then
-            fs1 = Math.Round(tempRescale)
+            fs1 = Math.Round(value * 100)
             unit = "%"
         End If
 
@@ -487,10 +488,11 @@ Public Class ctrFaderFeatureControl
             If m_ActualValueTypes = ValueDisplayType.hex Then msgTitel = msgTitel & "hex value (00 - ff)"
 
             ' Val keeps only the leading number of the label, so "42%" prefills as 42.
-            Dim info As String = InputBox(msgTitel, "Value Input", Val(lblFaderValue.Text))
+            Dim info As String = InputBox(msgTitel, "Value Input", If(m_ActualValueTypes = ValueDisplayType.hex, lblFaderValue.Text.Split("."c)(0), CStr(Val(lblFaderValue.Text))))
 
             ' An empty entry or Cancel sends nothing.
             If info = "" Then Exit Sub
+            If m_ActualValueTypes <> ValueDisplayType.hex AndAlso Not IsNumeric(info) Then Exit Sub
 
 
             'Jetzt Dmx oder % senden
@@ -535,7 +537,12 @@ Public Class ctrFaderFeatureControl
 
                         Case ValueDisplayType.hex
                             ' The entry is read as base 16, so "80" gives 128.
-                            Dim fi As Integer = Convert.ToInt32(info, 16)
+                            Dim fi As Integer
+                            Try
+                                fi = Convert.ToInt32(info, 16)
+                            Catch ex As Exception When TypeOf ex Is FormatException OrElse TypeOf ex Is OverflowException OrElse TypeOf ex Is ArgumentException
+                                Exit Sub
+                            End Try
                             If fi > 255 Then fi = 255
                             If fi < 0 Then fi = 0
                             CalculatedDmxValue = fi / 255
