@@ -151,6 +151,7 @@ Public Class ctrFormsEditor
     End If
 
     e.Graphics.FillRectangle(brush_1, rect1)
+    If Object.ReferenceEquals(keyPoint, Me.SelectedKeyPoint) Then brush_1.Dispose()
     e.Graphics.DrawRectangle(SystemPens.ControlDarkDark, rect1)
   End Sub
 
