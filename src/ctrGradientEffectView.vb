@@ -60,9 +60,10 @@ Public Class ctrGradientEffectView
             ' blend. In either case the fill is skipped and only the name is drawn.
             Try
 
-                Dim Backgroundbrush As New LinearGradientBrush(Me.ClientRectangle, Color.Black, Color.Black, 0, False)
-                Backgroundbrush.InterpolationColors = myColorBlend
-                graphics.FillRectangle(Backgroundbrush, Me.ClientRectangle)
+                Using Backgroundbrush As New LinearGradientBrush(Me.ClientRectangle, Color.Black, Color.Black, 0, False)
+                    Backgroundbrush.InterpolationColors = myColorBlend
+                    graphics.FillRectangle(Backgroundbrush, Me.ClientRectangle)
+                End Using
             Catch ex As Exception
 
             End Try
