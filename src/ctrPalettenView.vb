@@ -110,6 +110,7 @@ Partial Public Class ctrPalettenView
         Dim selectedGroup As TBaseRepositoryObject = HiraGrid1.GetSelectedItem()
         Dim formConfigPaletteType As New frmConfigPaletteType
         formConfigPaletteType.ShowDialog(Core.MainForm, selectedGroup)
+        formConfigPaletteType.Dispose()
     End Sub
 
     Private Sub RenameFolderToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles RenameFolderToolStripMenuItem.Click
@@ -141,7 +142,7 @@ Partial Public Class ctrPalettenView
 
     Private Sub EditPaletteToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles EditPaletteToolStripMenuItem.Click
         Dim groupItem As ButtonGroupItem = cmOnButton.Tag
-        Dim paletteButton As Object
+        Dim paletteButton As Object = groupItem.Tag
         Dim palette As TPalette = paletteButton.Palette
 
         programmerTools.EditPalette(palette, currentPaletteButtonFolder.AllowStoreParameterType)
