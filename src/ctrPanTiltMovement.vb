@@ -73,11 +73,10 @@ Public Class ctrPanTiltMovement
         For Each xPanTilt As V3D.TSubFixture In selectedSubs
             'filter selected Subfixtures
             If xPanTilt.ParentFixture.PatchedMode Is Nothing Then Continue For
-            'Do something with selected subs
-            PanTiltSubList.Add(xPanTilt)
-
             Dim p As List(Of V3D.TFeatureFunction) = xPanTilt.ParentFixture.PatchedMode.GetFeatureList(Globals.PARAMETER_TYPES.POSITION_FEATURES, xPanTilt.SubFixID, True)
             If p.Count > 0 Then
+                'Do something with selected subs
+                PanTiltSubList.Add(xPanTilt)
                 ' SetSubCount receives the highest SubFixID that has position features, or 0 if
                 ' there is none.
                 If xPanTilt.SubFixID > _SubPointsExist Then
