@@ -159,6 +159,12 @@ Public Class ctrSet_DMXSourceSettings
         End If
 
     End Sub
+
+    Private Sub txtShortName_Validating(sender As Object, e As System.ComponentModel.CancelEventArgs) Handles txtShortName.Validating
+        If bSkipEvents = False Then
+            RaiseEvent EntryChanged(Me, New EventArgs)
+        End If
+    End Sub
     
     Private Sub NB1_ValueChanged(sender As System.Object, e As System.EventArgs) Handles NB1.ValueChanged
 
