@@ -78,7 +78,7 @@ Public Class ctrSet_FeatureSettings
                     ' Setting DataSource to Nothing first makes the ListBox re-read the same list
                     ' instance after it was changed in place.
                     Me.ListBox1.DataSource = Nothing
-                    Me.ListBox1.DataSource = f.LinkedObjects
+                    Me.ListBox1.DataSource = List_Features(0).LinkedObjects
                 End If
                 If e.Data.GetDataPresent(GetType(List(Of TLedSub))) = True Then
                     Dim col As List(Of TLedSub) = (e.Data.GetData(GetType(List(Of TLedSub))))
@@ -89,9 +89,10 @@ Public Class ctrSet_FeatureSettings
                         End If
                     Next
                     Me.ListBox1.DataSource = Nothing
-                    Me.ListBox1.DataSource = f.LinkedObjects
+                    Me.ListBox1.DataSource = List_Features(0).LinkedObjects
                 End If
             Next
+            RaiseEvent EntryChanged(Me, New System.EventArgs)
         End If
     End Sub
 
@@ -104,11 +105,13 @@ Public Class ctrSet_FeatureSettings
             Dim lst As List(Of TNullObject) = CType(CType(f.Source.MyFixture, TNullObject).MyEngine.MyProject, TBaseProject).SelectionManager.SelectedObjects.Values.ToList
             If lst.Count > 0 Then
                 For e1 As Integer = 0 To lst.Count - 1
-                    f.LinkedObjects.Add(lst(e1))
-                    f.LinkedObjectGUIDs.Add(lst(e1).SpecifiedObjectGUID)
+                    If f.LinkedObjects.IndexOf(lst(e1)) = -1 Then
+                        f.LinkedObjects.Add(lst(e1))
+                        f.LinkedObjectGUIDs.Add(lst(e1).SpecifiedObjectGUID)
+                    End If
                 Next
                 Me.ListBox1.DataSource = Nothing
-                Me.ListBox1.DataSource = f.LinkedObjects
+                Me.ListBox1.DataSource = List_Features(0).LinkedObjects
             End If
         Next
         RaiseEvent EntryChanged(Me, New System.EventArgs)
