@@ -98,6 +98,7 @@ Public Class ctrSubSelector
             For i As Integer = 0 To mCount
                 DrawItem(e.Graphics, i, New Rectangle(i * itmX, 0, itmX, itmY), itemBrush)
             Next
+            itemBrush.Dispose()
         End If ' mCount > 0 then
 
       
@@ -117,11 +118,15 @@ Public Class ctrSubSelector
         Dim fillBrush As LinearGradientBrush
         fillBrush = New LinearGradientBrush(rGrad, active1Color, active2Color, LinearGradientMode.Vertical)
 
-        GetRoundedRectPath(r, 4)
+        GetRoundedRectPath(r, 4).Dispose()
         Dim PathGrad As GraphicsPath = GetRoundedRectPath(rGrad, 4)
 
         paintEventArgs.Graphics.FillPath(fillBrush, PathGrad)
-        paintEventArgs.Graphics.FillRectangle(New SolidBrush(active1Color), r)
+        Dim backBrush As New SolidBrush(active1Color)
+        paintEventArgs.Graphics.FillRectangle(backBrush, r)
+        backBrush.Dispose()
+        PathGrad.Dispose()
+        fillBrush.Dispose()
 
     End Sub
 
@@ -148,6 +153,7 @@ Public Class ctrSubSelector
         g.DrawString(mItemText(index), Globals.Fonts.SmalFont, solidBrush, rect, stringFormat)
         solidBrush.Dispose()
         solidBrush = Nothing
+        stringFormat.Dispose()
     End Sub
 
     ''' <summary>
@@ -259,6 +265,9 @@ Public Class ctrSubSelector
         colorBlend2.Positions = New Single() {0.0F, ratioY, 1.0F - ratioY, 1.0F}
         linearGradientBrush2.InterpolationColors = colorBlend2
         g.FillPath(linearGradientBrush2, graphicsPath)
+        linearGradientBrush2.Dispose()
+        linearGradientBrush.Dispose()
+        If path Is Nothing Then graphicsPath.Dispose()
     End Sub
 
 
