@@ -137,6 +137,11 @@ Public Class ctrWaveEditor
     e.Graphics.DrawLines(SystemPens.Highlight, MyOutputPoint.ToArray)
   End Sub
 
+  Protected Overrides Sub OnResize(ByVal e As System.EventArgs)
+    MyBase.OnResize(e)
+    Compute()
+  End Sub
+
   Private Sub DrawKeyPoints(ByVal e As System.Windows.Forms.PaintEventArgs)
     For Each keyPoint As TKeyPoint In CurrentUserEffect.KeyPointList
       DrawKeyPoint(e, keyPoint)
@@ -152,7 +157,7 @@ Public Class ctrWaveEditor
     Dim rc As New Rectangle(x - 4, y - 4, 8, 8)
 
     Dim MyBrush As SolidBrush = SystemBrushes.Highlight
-    If keyPoint Is tkeyPoint_Drag Then MyBrush = New SolidBrush(Color.Orange)
+    If keyPoint Is tkeyPoint_Drag Then MyBrush = Brushes.Orange
 
     e.Graphics.FillRectangle(MyBrush, rc)
     e.Graphics.DrawRectangle(SystemPens.ControlDarkDark, rc)
