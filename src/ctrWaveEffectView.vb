@@ -32,6 +32,7 @@ Public Class ctrWaveEffectView
                 MyPen2.DashStyle = DashStyle.Dash
                 .DrawLine(MyPen2, New Point(MyRect.Left, MyRect.Height / 2), New Point(MyRect.Right, MyRect.Height / 2))
 
+                MyPen2.Dispose()
                 MyPen2 = New Pen(Color.FromArgb(0, 25, 44))
 
                 ' Eleven lines split the inner width into ten equal parts.
@@ -39,6 +40,7 @@ Public Class ctrWaveEffectView
                     Dim dx As Integer = MyBounds.Width / 10 * i + MyBounds.Left
                     .DrawLine(MyPen2, New Point(dx, 0), New Point(dx, MyRect.Height))
                 Next
+                MyPen2.Dispose()
 
 
                 ' Before every point calculation, the view writes its own cut range and repeat
@@ -51,10 +53,11 @@ Public Class ctrWaveEffectView
                 ' DrawLines needs at least two points.
                 If calcPoints.Count > 1 Then
                     ' The wide dark stroke under the thin highlight curve gives it a halo.
-                    Dim MyPen As New Pen(New SolidBrush(Color.FromArgb(0, 55, 74)), 6)
+                    Dim MyPen As New Pen(Color.FromArgb(0, 55, 74), 6)
                     e.Graphics.SmoothingMode = SmoothingMode.HighQuality
                     e.Graphics.DrawLines(MyPen, calcPoints.ToArray)
                     e.Graphics.DrawLines(SystemPens.Highlight, calcPoints.ToArray)
+                    MyPen.Dispose()
                     e.Graphics.SmoothingMode = SmoothingMode.Default
                 End If
 
