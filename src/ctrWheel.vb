@@ -39,6 +39,7 @@ Public Class ctrWheel
                 _SlotList = value
                 UpdateUIData()
             End If
+            If _SlotList Is Nothing OrElse SelectedSlotIndex >= _SlotList.Entries.Count Then SelectedSlotIndex = -1
         End Set
     End Property
 
@@ -235,6 +236,7 @@ Public Class ctrWheel
         If Not SlotList Is Nothing Then
             If SelectedSlotIndex >= 0 And SelectedSlotIndex < SlotList.Entries.Count Then
                 SlotList.Entries.RemoveAt(SelectedSlotIndex)
+                SelectedSlotIndex = -1
             End If
             UpdateUIData()
             Invalidate()
@@ -331,7 +333,7 @@ Public Class ctrWheel
                         If InFi.Extension.ToLower = ".bmp" Then Dataok = True
                         If InFi.Extension.ToLower = ".png" Then Dataok = True
                         If InFi.Extension.ToLower = ".tga" Then Dataok = True
-                        DroppedFile = InFi
+                        If Dataok Then DroppedFile = InFi
                         Return Dataok
                     End If
                 Next
@@ -515,7 +517,9 @@ Public Class ctrWheel
             Dim sf = New StringFormat
             sf.Alignment = StringAlignment.Center
             sf.LineAlignment = StringAlignment.Center
-            g.DrawString(ErrorText, New Font("Segoe UI", 8, FontStyle.Italic), Brushes.White, draw, sf)
+            Using errFont As New Font("Segoe UI", 8, FontStyle.Italic)
+                g.DrawString(ErrorText, errFont, Brushes.White, draw, sf)
+            End Using
             Exit Sub
         End If
 
@@ -537,12 +541,15 @@ Public Class ctrWheel
                 Dim sf = New StringFormat
                 sf.Alignment = StringAlignment.Center
                 sf.LineAlignment = StringAlignment.Center
-                g.DrawString("PR-" & SlotList.Entries(i).PrismFacetPosScale.Count, New Font("Segoe UI", 14, FontStyle.Bold), Brushes.White, _AllRect(i), sf)
+                Using prFont As New Font("Segoe UI", 14, FontStyle.Bold)
+                    g.DrawString("PR-" & SlotList.Entries(i).PrismFacetPosScale.Count, prFont, Brushes.White, _AllRect(i), sf)
+                End Using
             Else
                 If Not SlotList.Entries(i).Tex Is Nothing Then
                     If Not SlotList.Entries(i).Tex.Image Is Nothing Then
-                        Dim img = GetStandartIconImage(SlotList.Entries(i).Tex.Image)
-                        g.DrawImage(img, _AllRect(i))
+                        Using img = GetStandartIconImage(SlotList.Entries(i).Tex.Image)
+                            If img IsNot Nothing Then g.DrawImage(img, _AllRect(i))
+                        End Using
                     End If
                 Else
                     g.FillEllipse(Brushes.White, _AllRect(i))
@@ -554,7 +561,9 @@ Public Class ctrWheel
                 g.FillEllipse(Brushes.Red, _AllRect(i))
             End If
             If i = SelectedSlotIndex Then
-                g.DrawEllipse(New Pen(SystemBrushes.Highlight, 2), _AllRect(i))
+                Using selPen As New Pen(SystemBrushes.Highlight, 2)
+                    g.DrawEllipse(selPen, _AllRect(i))
+                End Using
             End If
             If i = MouseOverSlotIndex Then
                 g.DrawEllipse(SystemPens.Highlight, _AllRect(i))
@@ -575,7 +584,9 @@ Public Class ctrWheel
         Dim RR = _AllRect(0)
         ' The yellow ring marks slot 0. The early exit above means this line is reached only when
         ' there is at least one slot.
-        g.DrawEllipse(New Pen(New SolidBrush(Color.Yellow), 2), RR)
+        Using ringPen As New Pen(Color.Yellow, 2)
+            g.DrawEllipse(ringPen, RR)
+        End Using
 
     End Sub
 
@@ -583,22 +594,26 @@ Public Class ctrWheel
     ''' Returns a 64 x 64 round thumbnail, or Nothing if any step throws.
     ''' </summary>
     Private Function GetStandartIconImage(ByVal image As System.Drawing.Image) As Image
+        Dim dusto As Bitmap = Nothing
         Try
             Dim targetRectangle As New Rectangle(0, 0, 64, 64) 'blatt size
 
-            Dim dusto As New Bitmap(64, 64)
-            Dim grp As Graphics = Graphics.FromImage(dusto)
+            dusto = New Bitmap(64, 64)
+            Using grp As Graphics = Graphics.FromImage(dusto)
 
-            grp.FillRectangle(New SolidBrush(Color.Transparent), targetRectangle)
+                grp.FillRectangle(Brushes.Transparent, targetRectangle)
 
-            Dim scaleImage As System.Drawing.Bitmap = CType(image.GetThumbnailImage(64, 64, Nothing, Nothing), Bitmap)
+                Using scaleImage As System.Drawing.Bitmap = CType(image.GetThumbnailImage(64, 64, Nothing, Nothing), Bitmap)
 
-            Dim newBrush As New TextureBrush(scaleImage, targetRectangle)
+                    Using newBrush As New TextureBrush(scaleImage, targetRectangle)
 
-            grp.FillEllipse(newBrush, targetRectangle)
-            grp.Dispose()
+                        grp.FillEllipse(newBrush, targetRectangle)
+                    End Using
+                End Using
+            End Using
             Return dusto
         Catch
+            If dusto IsNot Nothing Then dusto.Dispose()
             Return Nothing
         End Try
     End Function
