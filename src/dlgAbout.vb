@@ -10,6 +10,7 @@ Public Class dlgAbout
     Private Sub lbCopyrightNotes_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles lbCopyrightNotes.Click
         Dim dlgCp As New dlgCopyright
         dlgCp.ShowDialog(Me)
+        dlgCp.Dispose()
 
     End Sub
 
