@@ -33,6 +33,11 @@ Public Class dlgConfigVirtualMaster
             ' Only rbStaticValue_CheckedChanged enables this again, when that button becomes
             ' checked.
             NumericUpDown1.Enabled = False
+
+            ' StaticValue is a 0..1 fraction, so 0.5 gives 127.5. A value outside 0..1 puts Value
+            ' past its range and makes it throw ArgumentOutOfRangeException.
+            NumericUpDown1.Value = Val(VirtualMaster.StaticValue * 255)
+
             Select Case VirtualMaster.MasterType
                 Case V3D.TVirtualMaster.VIRTUALMASTERTYPES.PROPORTIONAL
                     rbProportional.Checked = True
@@ -43,10 +48,6 @@ Public Class dlgConfigVirtualMaster
                 Case V3D.TVirtualMaster.VIRTUALMASTERTYPES.STATIC_VALUE
                     rbStaticValue.Checked = True
             End Select
-
-            ' StaticValue is a 0..1 fraction, so 0.5 gives 127.5. A value outside 0..1 puts Value
-            ' past its range and makes it throw ArgumentOutOfRangeException.
-            NumericUpDown1.Value = Val(VirtualMaster.StaticValue * 255)
 
         End If
     End Sub
