@@ -103,7 +103,7 @@ Public Class dlgEditSelectionGroup
             .GridControl.Focus()
             Dim index As Integer = .FocusedRowHandle
             ' The last row has nothing below it to swap with.
-            If index >= .DataRowCount - 1 Then Exit Sub
+            If index < 0 OrElse index >= .DataRowCount - 1 Then Exit Sub
 
             Dim fromItem As Object = .GetRow(index)
             Dim ToItem As Object = .GetRow(index + 1)
