@@ -83,7 +83,7 @@ Public Class dlgNozzleCharacteristics
 
         lView.ClearSelection()
 
-        If lIndex < fList(0).Items.Count - 1 Then
+        If lIndex >= 0 AndAlso lIndex < fList(0).Items.Count - 1 Then
 
             Dim tmpitem As TNozzleHeightInfo = fList(0).Items(lIndex)
             fList(0).Items(lIndex) = fList(0).Items(lIndex + 1)
