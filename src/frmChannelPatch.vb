@@ -131,13 +131,13 @@ Public Class frmChannelPatch
                 txtHome.Text = CStr(Func.DMXHomeValue)
                 txtBlackOut.Text = CStr(Func.DMXBlackOutValue)
                 txtHighLight.Text = CStr(Func.DMXHighLightValue)
-                chkBlackOutEnabled.Checked = Func.BlackOutEnabled
-                chkHighLightEnabled.Checked = Func.HighLightEnabled
+                chkBlackOutEnabled.CheckState = If(Func.BlackOutEnabled, CheckState.Checked, CheckState.Unchecked)
+                chkHighLightEnabled.CheckState = If(Func.HighLightEnabled, CheckState.Checked, CheckState.Unchecked)
                 cmbPriority.SelectedItem() = [Enum].GetName(GetType(TFixtureFunction.ChannelPrioritys), Func.Priority)
-                chkIsSnap.Checked = Func.Snap
-                chkHideInProgrammer.Checked = Func.HideInProgrammer
-                chkUserBlackOut.Checked = Func.UserChangedBlackOutValue
-                chkUserHightLight.Checked = Func.UserChangedHightLightValue
+                chkIsSnap.CheckState = If(Func.Snap, CheckState.Checked, CheckState.Unchecked)
+                chkHideInProgrammer.CheckState = If(Func.HideInProgrammer, CheckState.Checked, CheckState.Unchecked)
+                chkUserBlackOut.CheckState = If(Func.UserChangedBlackOutValue, CheckState.Checked, CheckState.Unchecked)
+                chkUserHightLight.CheckState = If(Func.UserChangedHightLightValue, CheckState.Checked, CheckState.Unchecked)
                 TempProfile = Func.Profile
                 ' NumericUpDown.Value raises ArgumentOutOfRangeException for a value outside the
                 ' control's Minimum..Maximum.
@@ -312,6 +312,7 @@ Public Class frmChannelPatch
                 LoadVirtualMaster(tempList)
             End If
         End If
+        FL.Dispose()
 
     End Sub
 
@@ -354,6 +355,7 @@ Public Class frmChannelPatch
             Next
             SelectProfile(TmpProfile)
         End If
+        frm.Dispose()
     End Sub
     ''' <summary>
     ''' Holds the profile currently shown. SelectProfile keeps it in step with the text box, the
@@ -533,6 +535,7 @@ Public Class frmChannelPatch
                 txtHome.Text = CStr(Value)
             End If
         End If
+        sel.Dispose()
 
     End Sub
 
@@ -560,6 +563,7 @@ Public Class frmChannelPatch
                 txtBlackOut.Text = CStr(Value)
             End If
         End If
+        sel.Dispose()
     End Sub
 
     Private Sub btnGetFeatureHighLight_Click(sender As Object, e As EventArgs) Handles btnGetFeatureHighLight.Click
@@ -586,6 +590,7 @@ Public Class frmChannelPatch
                 txtHighLight.Text = CStr(Value)
             End If
         End If
+        sel.Dispose()
     End Sub
 
     Private Sub chkUserHightLight_CheckedChanged(sender As Object, e As EventArgs) Handles chkUserHightLight.CheckedChanged
