@@ -21,6 +21,7 @@ Public Class frmChooseEffect
   End Sub
 
   Overloads Function ShowDialog(owner As Form, EffectsToChoose As List(Of TFXBase)) As TFXBase
+    m_FX = Nothing
     ShowList(EffectsToChoose)
     If MyBase.ShowDialog(owner) = Windows.Forms.DialogResult.OK Then
       Return m_FX
