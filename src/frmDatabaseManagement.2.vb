@@ -14,6 +14,7 @@ Partial Public Class frmDatabaseManagement
 
     Private mainForm As frmMain
     Private nodeToSelect As TreeNode
+    Private treeMenu As ContextMenuStrip
 
     Sub Show(_MainForm As frmMain, _DB As DBEngine)
         mainForm = _MainForm
@@ -243,6 +244,9 @@ Partial Public Class frmDatabaseManagement
                 End If
             Next
 
+            ' Rows whose parent can never be placed are left out of the tree.
+            If catHandled.Count = 0 Then Exit Do
+
 
             ' Placed rows are removed after the indexed loop, because removing them inside it
             ' would shift the indexes still to be visited.
@@ -305,7 +309,9 @@ Partial Public Class frmDatabaseManagement
     Private Sub TreeView1_MouseUp(ByVal sender As Object, ByVal e As MouseEventArgs) Handles TreeView1.MouseUp
         ' The menu opens only on a right click and only for users allowed to edit categories.
         If e.Button = MouseButtons.Right And database.IntToBool(currentUser.EditCategories) Then
+            If treeMenu IsNot Nothing Then treeMenu.Dispose()
             Dim menu As New ContextMenuStrip()
+            treeMenu = menu
 
             menu.Items.Add("Add new Node", Nothing, AddressOf NewNode_Click)
 
@@ -321,6 +327,13 @@ Partial Public Class frmDatabaseManagement
             End If
 
             menu.Show(Control.MousePosition)
+        End If
+    End Sub
+
+    Private Sub frmDatabaseManagement_TreeMenuFormClosed(ByVal sender As Object, ByVal e As FormClosedEventArgs) Handles Me.FormClosed
+        If treeMenu IsNot Nothing Then
+            treeMenu.Dispose()
+            treeMenu = Nothing
         End If
     End Sub
 
