@@ -91,6 +91,7 @@ Public Class frmEditLanguage
 
     Cursor.Current = Windows.Forms.Cursors.WaitCursor
     V3D.Translator.ImportFromCSV(fi, Me.selectedLanguage)
+    Me.ShowAllTranslations()
     Cursor.Current = Windows.Forms.Cursors.Default
   End Sub
 
