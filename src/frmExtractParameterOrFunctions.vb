@@ -50,7 +50,7 @@ Public Class frmExtractParameterOrFunctions
         For Each para In uniqueList
             For Each sourceObject In para.Source
                 Dim source_IdentifyTypeGUID = sourceObject.IdentifyTypeGUID
-                clbFunction.Items.add(source_IdentifyTypeGUID)
+                If Not clbFunction.Items.Contains(source_IdentifyTypeGUID) Then clbFunction.Items.add(source_IdentifyTypeGUID)
             Next
         Next
     End Sub
