@@ -113,6 +113,8 @@ Public Class frmFixtureMatch
         If hti.Type = DataGridViewHitTestType.Cell Then
             DGV1.Rows(hti.RowIndex).Cells(hti.ColumnIndex).Selected = True
             e.Effect = DragDropEffects.Move
+        Else
+            e.Effect = DragDropEffects.None
         End If
     End Sub
 
