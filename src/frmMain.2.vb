@@ -318,6 +318,8 @@ Partial Public Class frmMain
             startleft += 16 + dx
         End If
 
+        g.Dispose()
+
         Return bmp
 
     End Function
