@@ -6,6 +6,7 @@ Public Class frmNetworkSettings
 
     Private networkInterfaces As List(Of NetworkInterface)
     Private adapterLookup As New Dictionary(Of String, NetworkInterface)
+    Private originalAdapters As New Dictionary(Of String, NetworkInterface)
 
     Public Sub New()
         InitializeComponent()
@@ -65,7 +66,11 @@ Public Class frmNetworkSettings
             If str <> "Undefined" Then
                 Dim value As NetworkInterface = adapterLookup(str)
 
-                GlobalSettings.setting_Network.Protocols(CStr(DGV.Rows(e.RowIndex).Tag)) = value
+                Dim key As String = CStr(DGV.Rows(e.RowIndex).Tag)
+                If Not originalAdapters.ContainsKey(key) Then
+                    originalAdapters.Add(key, GlobalSettings.setting_Network.Protocols(key))
+                End If
+                GlobalSettings.setting_Network.Protocols(key) = value
 
 
             End If
@@ -86,6 +91,10 @@ Public Class frmNetworkSettings
     End Sub
 
     Private Sub Button2_Click(sender As Object, e As EventArgs) Handles Button2.Click
+        For Each pair In originalAdapters
+            GlobalSettings.setting_Network.Protocols(pair.Key) = pair.Value
+        Next
+        originalAdapters.Clear()
         Me.DialogResult = System.Windows.Forms.DialogResult.Abort
     End Sub
 End Class
