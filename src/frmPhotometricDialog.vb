@@ -49,15 +49,15 @@ Public Class frmPhotometricDialog
         If PhotometricInfo IsNot Nothing Then
             Chart1.Series(0).Points.Clear()
             For i As Integer = PhotometricInfo.CandelaValues.Count - 1 To 0 Step -1
-                ' Both loops spread the samples over 0..MaxFieldAngle and truncate to Integer.
-                ' With 64 values and MaxFieldAngle 60, i = 32 gives 30. The first loop runs
+                ' Both loops spread the samples over 0..MaxFieldAngle / 2 and truncate to Integer.
+                ' With 64 values and MaxFieldAngle 60, i = 32 gives 15. The first loop runs
                 ' backwards so the mirrored negative side is added in rising X order.
-                Dim AnglePoint As Integer = (i / PhotometricInfo.CandelaValues.Count) * PhotometricInfo.MaxFieldAngle
+                Dim AnglePoint As Integer = (i / PhotometricInfo.CandelaValues.Count) * PhotometricInfo.MaxFieldAngle / 2
                 Dim CandelaPoint As Double = PhotometricInfo.CandelaValues(i) * PhotometricInfo.PeakCandela
                 Chart1.Series(0).Points.AddXY(-AnglePoint, CandelaPoint)
             Next
             For i As Integer = 0 To PhotometricInfo.CandelaValues.Count - 1 Step 1
-                Dim AnglePoint As Integer = (i / PhotometricInfo.CandelaValues.Count) * PhotometricInfo.MaxFieldAngle
+                Dim AnglePoint As Integer = (i / PhotometricInfo.CandelaValues.Count) * PhotometricInfo.MaxFieldAngle / 2
                 Dim CandelaPoint As Single = PhotometricInfo.CandelaValues(i) * PhotometricInfo.PeakCandela
                 Chart1.Series(0).Points.AddXY(AnglePoint, CandelaPoint)
             Next
@@ -121,7 +121,7 @@ Public Class frmPhotometricDialog
     End Function
 
     Private Sub btnImportIES_Click(sender As Object, e As EventArgs) Handles Button1.Click
-        Dim ofd As New OpenFileDialog
+        Using ofd As New OpenFileDialog
         ofd.Filter = "IES Files|*.ies"
         If ofd.ShowDialog = Windows.Forms.DialogResult.OK Then
             Dim parser As New IESTools.IesParser(ofd.FileName)
@@ -163,6 +163,9 @@ Public Class frmPhotometricDialog
                 End If
             Next
 
+            If PhotometricInfo Is Nothing Then
+                btnAdd_Click(sender, e)
+            End If
             ' Samples 64 points from 0 to fieldAngle, each divided by the peak so values run 0..1.
             ' With fieldAngle 30, k = 21 reads the curve at 10°.
             For k As Integer = 0 To 63
@@ -175,6 +178,7 @@ Public Class frmPhotometricDialog
 
             RefreshGraph()
         End If
+        End Using
     End Sub
 
     Private Sub btnAdd_Click(sender As Object, e As EventArgs) Handles btnAdd.Click
@@ -197,6 +201,12 @@ Public Class frmPhotometricDialog
                 If ListBox1.Items.Count > 0 Then
                     ListBox1.SelectedIndex = 0
                     PhotometricInfo = ListBox1.SelectedItem
+                Else
+                    PhotometricInfo = Nothing
+                    Chart1.Series(0).Points.Clear()
+                    Chart1.Series(1).Points.Clear()
+                    SnPropertyGrid1.Grid.SelectedObject = Nothing
+                    PictureBox1.BackgroundImage = Nothing
                 End If
                 RefreshGraph()
             End If
@@ -218,6 +228,9 @@ Public Class frmPhotometricDialog
             Exit Sub
         End If
 
+        If PhotometricInfo Is Nothing Then
+            Exit Sub
+        End If
         PhotometricInfo.GenerateDefaultCandela(edBeamAngle.Value, edFieldAngle.Value, edMaxCD.Value)
         RefreshGraph()
 
@@ -250,6 +263,9 @@ Public Class frmPhotometricDialog
     Private Sub Button3_Click(sender As Object, e As EventArgs) Handles Button3.Click
         ' Reuses the profile that built the current entry. Otherwise one profile is kept across
         ' clicks.
+        If PhotometricInfo Is Nothing Then
+            Exit Sub
+        End If
         If PhotometricInfo.GeneratedByProfile IsNot Nothing Then
             _DefaultProfile = PhotometricInfo.GeneratedByProfile
         Else
