@@ -61,6 +61,7 @@ Public Class frmPrismEditor
         myPen.DashOffset = 2
         g.DrawLine(myPen, New Point(rec.Width / 2, 0), New Point(rec.Width / 2, rec.Height))
         g.DrawLine(myPen, New Point(0, rec.Height / 2), New Point(rec.Width, rec.Height / 2))
+        myPen.Dispose()
 
 
         For i As Integer = 0 To MySlot.PrismFacetPosScale.Count - 1
@@ -80,7 +81,9 @@ Public Class frmPrismEditor
             Dim isTV As Boolean = thePosScale.W = 3
             Dim col As Color = Color.FromArgb(100, Drawing.SystemColors.Highlight)
             If isT Or isV Or isTV Then col = Color.FromArgb(100, If(isT, 255, 50), If(isV, 255, 0), 50)
-            g.FillEllipse(New SolidBrush(col), facetRect)
+            Using facetBrush As New SolidBrush(col)
+                g.FillEllipse(facetBrush, facetRect)
+            End Using
 
 
             If PrismFacetIDs.Contains(i) Then
@@ -281,6 +284,7 @@ Public Class frmPrismEditor
         Dim overlap As Single = edOverlap.Value / 100
 
         MySlot.CreateDefaultFacettes(Count, False, overlap)
+        PrismFacetIDs.Clear()
 
         If MySlot.PrismFacetPosScale.Count > 0 Then
             blockUpdate = True
