@@ -382,10 +382,14 @@ Public Class frmScreen_FixtureManager
 		' An empty string equals Nothing in VB, so cancelling or entering nothing exits here.
 		If defaultPosText <> Nothing Then
 			Dim iAdd As Integer = InStr(defaultPosText, "#")
-			' Up to six characters after the first "#" are read as the start number. Example:
+			' Up to six digits after the first "#" are read as the start number. Example:
 			' "Truss #3" over three rows gives "Truss 3", "Truss 4", "Truss 5".
-			Dim stKey As Integer = Val(Mid(defaultPosText, iAdd + 1, 6))
-			Dim stIncKey As String = "#" + CStr(stKey)
+			Dim iDigits As Integer = 0
+			Do While iDigits < 6 AndAlso iAdd + iDigits < defaultPosText.Length AndAlso defaultPosText(iAdd + iDigits) >= "0"c AndAlso defaultPosText(iAdd + iDigits) <= "9"c
+				iDigits += 1
+			Loop
+			Dim stKey As Integer = Val(Mid(defaultPosText, iAdd + 1, iDigits))
+			Dim stIncKey As String = "#" + Mid(defaultPosText, iAdd + 1, iDigits)
 			Dim iKeyNext As Integer = stKey
 			Dim selectedRows() As Integer = Me.GridView1.GetSelectedRows
 			For Each RowIndex As Integer In selectedRows
