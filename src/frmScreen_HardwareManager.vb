@@ -158,7 +158,7 @@ Public Class frmScreen_HardwareManager
                 Return
             End If
 
-            Dim frm As New V3D.frmChooseFromListBox
+            Using frm As New V3D.frmChooseFromListBox
             frm.ListBox1.Items.AddRange(PollList.ToArray())
            
 
@@ -200,6 +200,7 @@ Public Class frmScreen_HardwareManager
                 End If
 
             End If
+            End Using
         End If
     End Sub
 
@@ -274,7 +275,7 @@ NoError:
 
         If objHardwareManager.CurrentDevice Is Nothing OrElse
                 MsgBox(strDeleteDeviceQuestion, MsgBoxStyle.YesNo Or MsgBoxStyle.Question) = Windows.Forms.DialogResult.Yes Then
-            Dim frmshowplayerList As New frmTool_GetFromList
+            Using frmshowplayerList As New frmTool_GetFromList
 
 
             Dim vals As New Dictionary(Of String, Integer)
@@ -348,6 +349,7 @@ NoError:
                     V3D.TEvent.Raise_HardwareManager_ShowPlayerChanged(Me)
                 End If
             End If
+            End Using
 
 
 
