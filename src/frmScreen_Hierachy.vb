@@ -158,7 +158,9 @@ Public Class frmScreen_Hierachy
             If null Is Nothing Then Exit Sub
             Dim gr = e.Graphics
             Dim r = e.Bounds
-            gr.FillRectangle(New Drawing.SolidBrush(null.Layer.Color), r)
+            Using br As New Drawing.SolidBrush(null.Layer.Color)
+                gr.FillRectangle(br, r)
+            End Using
         End If
     End Sub
 
@@ -526,8 +528,8 @@ Public Class frmScreen_Hierachy
             If Session.Project.SelectionManager.SelectedObjects.Values.Count = 1 Then
                 Dim parent As TNullObject = Session.Project.SelectionManager.SelectedObjects.Values.First
                 For Each obj In objectlist
-                    ' An object is never made its own parent.
-                    If Not obj Is parent Then
+                    ' An object is never made its own parent, nor the child of one of its descendants.
+                    If Not obj Is parent AndAlso Not IsAncestorOf(obj, parent) Then
                         ' Both the reference and the GUID are set; the tree builds its hierarchy
                         ' from ParentObjectGUID. No matrix conversion is done here, so the local
                         ' transform is kept relative to the new parent.
@@ -543,6 +545,15 @@ Public Class frmScreen_Hierachy
         End If
 
     End Sub
+
+    Private Function IsAncestorOf(ancestor As TNullObject, node As TNullObject) As Boolean
+        Dim p As TNullObject = node
+        While p IsNot Nothing
+            If p Is ancestor Then Return True
+            p = TryCast(p.ParentObject, TNullObject)
+        End While
+        Return False
+    End Function
 
     Private Sub BillboardToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles BillboardToolStripMenuItem.Click
         GUIAction3D.AddSceneObject(GetType(TBillboard), True, True)
