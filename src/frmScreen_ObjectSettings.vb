@@ -63,6 +63,11 @@ Public Class frmScreen_ObjectSettings
         Core.Raise_WindowVisibleChange(Me)
     End Sub
 
+    Private Sub frmScreen_ObjectSettings_Disposed(sender As Object, e As EventArgs) Handles Me.Disposed
+        RemoveHandler V3D.TEvent.AfterSelectionChange, AddressOf Me.AfterSelectionChange
+        RemoveHandler V3D.TEvent.DisplayExternalObjectInSettings, AddressOf Me.DisplayExternalObjectInSettings
+    End Sub
+
     Private Sub AfterSelectionChange(ByVal sender As Object)
         ' The handler sits on a shared event, so it can fire after this form is disposed.
         If Not Me.IsDisposed Then
