@@ -25,6 +25,7 @@ Public Class frmScreen_RenderWindow
     ''' Frees the views set up in the constructor.
     ''' </summary>
     Public Sub Release()
+        RemoveHandler V3D.TEvent.AfterChangeLayout, AddressOf Me.AfterChangeLayout
         QuadView1.ReleaseViews()
     End Sub
 
