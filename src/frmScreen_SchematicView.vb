@@ -69,8 +69,10 @@ Public Class frmScreen_SchematicView
 
     Private Sub TEvent_AfterLoadProject(tProject As TBaseProject)
         _Project = tProject
-        ' _currentPage is not cleared here. DisplayProjectData picks the first page only when
+        ' _currentPage is cleared here. DisplayProjectData picks the first page only when
         ' _currentPage is Nothing.
+        pDraw.Enabled = False
+        _currentPage = Nothing
         _selectionmanager = tProject.SelectionManager
         _initializing = True
         DisplayProjectData()
