@@ -407,6 +407,8 @@ Public Class frmScreen_SelectionGroups
                         UndoManager.AddObject(CType(Core.Session.Project, TBaseProject).SelectionGroups, tGroup)
                         UndoManager.EndAction()
 
+                        TEvent.Raise_AfterSelectionGroupListChanged(Me)
+
                         Me.ReorgItems()
                         Me.UpdateNodePositions()
                         Me.ReloadSelectionGroupList()
