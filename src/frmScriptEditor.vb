@@ -49,7 +49,7 @@ Public Class frmScriptEditor
   End Sub
 
   Private Sub btnImport_Click(sender As System.Object, e As System.EventArgs) Handles btnImport.Click
-    Dim ofd As New OpenFileDialog
+    Using ofd As New OpenFileDialog
     ofd.Filter = "Depence Scripts (*.dsr)|*dsr"
     If ofd.ShowDialog(Me) = Windows.Forms.DialogResult.OK Then
       Try
@@ -60,10 +60,11 @@ Public Class frmScriptEditor
       End Try
 
     End If
+    End Using
   End Sub
 
   Private Sub btnExport_Click(sender As System.Object, e As System.EventArgs) Handles btnExport.Click
-    Dim sfd As New SaveFileDialog
+    Using sfd As New SaveFileDialog
     sfd.Filter = "Depence Scripts (*.dsr)|*.dsr"
     If sfd.ShowDialog(Me) = Windows.Forms.DialogResult.OK Then
       Try
@@ -76,5 +77,6 @@ Public Class frmScriptEditor
       End Try
 
     End If
+    End Using
   End Sub
 End Class
