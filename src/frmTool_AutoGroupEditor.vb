@@ -121,9 +121,9 @@ Public Class frmTool_AutoGroupEditor
         AddSelectionGroup_LeftRange.ParentFolderGUID = parentFolder.GUID
 
         Dim counter As Integer = 0
-        ' The bound is a division of Count, so it is not an integer step. With 4 fixtures this
+        ' The bound is an integer division of Count. With 4 fixtures this
         ' takes indices 0 and 1, and with 0 fixtures it takes none.
-        For i As Integer = 0 To (list.Count / 2) - 1
+        For i As Integer = 0 To (list.Count \ 2) - 1
             Dim FixtureGroupItem As New TFixtureGroupItem
             FixtureGroupItem.FixtureGUID = list(i).GUID
             FixtureGroupItem.Fixture = list(i)
@@ -143,7 +143,7 @@ Public Class frmTool_AutoGroupEditor
         maxValue = list.Count
         ' The right half runs backwards from the last fixture, so the group starts with the
         ' outermost fixture. With 4 fixtures this takes indices 3 and then 2.
-        For i As Integer = maxValue - 1 To (maxValue / 2) Step -1
+        For i As Integer = maxValue - 1 To (maxValue \ 2) Step -1
             Dim FixtureGroupItem As New TFixtureGroupItem
             FixtureGroupItem.FixtureGUID = list(i).GUID
             FixtureGroupItem.Fixture = list(i)
@@ -209,7 +209,7 @@ Public Class frmTool_AutoGroupEditor
         For Each manufacturer In manufacturers
             Dim flc As New TFixtureListCollection
             flc.Text = manufacturer
-            flc.Fixtures = GetFixturesFromManufacturer(manufacturer)
+            flc.Fixtures = GetFixturesFromManufacturer(manufacturer).FindAll(Function(f) FromList.Contains(f))
             GetFixtureCollection_OrderByManufacturer.Add(flc)
         Next
     End Function
@@ -223,7 +223,7 @@ Public Class frmTool_AutoGroupEditor
             For Each Modus In Modes
                 Dim flc As New TFixtureListCollection
                 flc.Text = Type
-                flc.Fixtures = GetFixturesFromType(Type, Modus)
+                flc.Fixtures = GetFixturesFromType(Type, Modus).FindAll(Function(f) FromList.Contains(f))
                 GetFixtureCollection_OrderByType.Add(flc)
             Next
         Next
@@ -255,12 +255,12 @@ Public Class frmTool_AutoGroupEditor
         Next
     End Function
     ''' <summary>
-    ''' Keeps the order in which manufacturers are first seen. Names are compared case-sensitively.
+    ''' Keeps the order in which manufacturers are first seen. Names are compared case-insensitively.
     ''' </summary>
     Private Function GetManufacturer(ByVal list As List(Of TFixture)) As List(Of String)
         GetManufacturer = New List(Of String)
         For Each fx In list
-            If GetManufacturer.Contains(fx.Manufacturer) = False Then
+            If GetManufacturer.Exists(Function(m) m.ToLower = fx.Manufacturer.ToLower) = False Then
                 GetManufacturer.Add(fx.Manufacturer)
             End If
         Next
