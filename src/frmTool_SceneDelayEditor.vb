@@ -33,6 +33,9 @@ Public Class frmTool_SceneDelayEditor
     End Class
     Private Sub CreateDisplay()
 
+        For Each mOld As Control In pnFader.Controls.Cast(Of Control)().ToArray()
+            mOld.Dispose()
+        Next
         pnFader.Controls.Clear()
         pnFader.SuspendLayout()
         If RadioButton1.Checked Then
@@ -157,6 +160,7 @@ Public Class frmTool_SceneDelayEditor
         ' Both radio buttons raise this event on a switch, so only the newly checked one rebuilds
         ' the list.
         If sender.checked = True Then
+            ReadData()
             CreateDisplay()
         End If
     End Sub
