@@ -100,6 +100,7 @@ Public Class frmVideoSources
         ' Count + 1 is evaluated before the concatenation, so with 2 sources the proposed name is
         ' "Video Source 3".
         Dim MyNewName As String = ShowInputBox(STR_FORMVIDEOSOURCE_NAME_VIDEOSOURCE, "Name: ", "Video Source " & Core.Session.Project.VideoSources.Count + 1, False)
+        If String.IsNullOrEmpty(MyNewName) Then Return
         Dim NewSource As New TMediaPlayerSource
         NewSource.Name = MyNewName
         ' The 3D thread is paused so it does not touch VideoSources while the list changes.
@@ -113,6 +114,7 @@ Public Class frmVideoSources
     Private Sub AddNDISourceToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles AddNDISourceToolStripMenuItem.Click
         Dim MyNewName As String = ShowInputBox(STR_FORMVIDEOSOURCE_NAME_VIDEOSOURCE, "Name: ", "Video Source " & Core.Session.Project.VideoSources.Count + 1, False)
 
+        If String.IsNullOrEmpty(MyNewName) Then Return
         Dim NewSource As New TNDISource
         NewSource.Name = MyNewName
         ThreadSync.PauseThread_3D_Only()
@@ -147,7 +149,7 @@ Public Class frmVideoSources
     End Sub
 
     Private Sub btnSearch_Click(sender As Object, e As EventArgs) Handles btnSearch.Click
-        Dim dlg As New dlgAddNDISource
+        Using dlg As New dlgAddNDISource
         If dlg.ShowDialog(Me, Core.Session.V3DEngine.NDIVideo) = Windows.Forms.DialogResult.OK Then
             ' btnSearch sits on tabNDI, which UpdateValues shows only when MyObject is a
             ' TNDISource.
@@ -156,6 +158,7 @@ Public Class frmVideoSources
             myNDIsource.Connect()
             lbNDISourceName.Text = dlg.SelectedSource
         End If
+        End Using
     End Sub
 
     Private Sub cbNDIQuality_SelectedIndexChanged(sender As Object, e As EventArgs) Handles cbNDIQuality.SelectedIndexChanged
