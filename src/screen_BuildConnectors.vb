@@ -73,6 +73,7 @@ Public Class screen_BuildConnectors
     End Sub
 
     Private Sub btnInputElectrical_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnInputElectrical.Click
+        If _fixture Is Nothing Then Exit Sub
         Dim Conn As New TPowerConnector
         Conn.ConnectorType = ConnectorType.InputConnector
         Conn.MyFixture = _fixture
@@ -84,6 +85,7 @@ Public Class screen_BuildConnectors
     End Sub
 
     Private Sub btnInputWater_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnInputWater.Click
+        If _fixture Is Nothing Then Exit Sub
         Dim Conn As New TWaterConnector
         Conn.ConnectorType = ConnectorType.InputConnector
         Conn.MyFixture = _fixture
@@ -93,6 +95,7 @@ Public Class screen_BuildConnectors
     End Sub
 
     Private Sub btnInputLight_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnInputLight.Click
+        If _fixture Is Nothing Then Exit Sub
         Dim Conn As New TLightConnector
         Conn.ConnectorType = ConnectorType.InputConnector
         Conn.MyFixture = _fixture
@@ -114,6 +117,7 @@ Public Class screen_BuildConnectors
     End Sub
 
     Private Sub btnOutputElectrical_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnOutputElectrical.Click
+        If _fixture Is Nothing Then Exit Sub
         Dim Conn As New TPowerConnector
         Conn.ConnectorType = ConnectorType.OutputConnector
         Conn.MyFixture = _fixture
@@ -123,6 +127,7 @@ Public Class screen_BuildConnectors
     End Sub
 
     Private Sub btnOutputWater_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnOutputWater.Click
+        If _fixture Is Nothing Then Exit Sub
         Dim Conn As New TWaterConnector
         Conn.ConnectorType = ConnectorType.OutputConnector
         Conn.MyFixture = _fixture
@@ -132,6 +137,7 @@ Public Class screen_BuildConnectors
     End Sub
 
     Private Sub btnOutputLight_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnOutputLight.Click
+        If _fixture Is Nothing Then Exit Sub
         Dim Conn As New TLightConnector
         Conn.ConnectorType = ConnectorType.OutputConnector
         Conn.MyFixture = _fixture
@@ -159,7 +165,7 @@ Public Class screen_BuildConnectors
     End Sub
 
     Private Sub lvOutput_ItemDrag(ByVal sender As System.Object, ByVal e As System.Windows.Forms.ItemDragEventArgs) Handles lvOutput.ItemDrag
-        lvInput.DoDragDrop(CType(e.Item, ListViewItem), DragDropEffects.Link)
+        lvOutput.DoDragDrop(CType(e.Item, ListViewItem), DragDropEffects.Link)
     End Sub
 
     Private Sub lvInput_AfterLabelEdit(ByVal sender As System.Object, ByVal e As System.Windows.Forms.LabelEditEventArgs) Handles lvInput.AfterLabelEdit
