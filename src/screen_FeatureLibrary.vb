@@ -47,6 +47,7 @@ Public Class screen_FeatureLibrary
     Private Sub FillView(ByVal Category As String)
         Dim FeatureList As List(Of TBaseFeature) = getFeatures(Category)
         Dim l As ImageList = getImageList(FeatureList)
+        Dim oldList As ImageList = ListView1.LargeImageList
         ListView1.Items.Clear()
         ListView1.SuspendLayout()
         ListView1.View = View.Tile
@@ -58,6 +59,7 @@ Public Class screen_FeatureLibrary
         ListView1.StateImageList = l
         ListView1.LargeImageList = l
         ListView1.SmallImageList = l
+        If oldList IsNot Nothing AndAlso oldList IsNot l Then oldList.Dispose()
         For Each Feature As TBaseFeature In FeatureList
             ' The image key is the type name, the same key getImageList uses. A feature without an
             ' image shows no icon.
@@ -95,7 +97,7 @@ Public Class screen_FeatureLibrary
     Private Function getCategorys() As List(Of String)
         Dim Result As New List(Of String)
         For Each t As Type In TBaseFeature.GetAssemblys("V3D.Features")
-            Dim obj As Object = Activator.CreateInstance(t, New Object(0) {})
+            Dim obj As Object = Activator.CreateInstance(t)
             If TypeOf obj Is TBaseFeature Then
                 Dim [cObj] As TBaseFeature = DirectCast(obj, TBaseFeature)
                 Dim cat As String = [Enum].GetName(GetType(Globals.FEATURE_CATEGORYS), [cObj].FeatureGroup)
