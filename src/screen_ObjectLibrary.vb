@@ -97,6 +97,7 @@ Public Class screen_ObjectLibrary
 
     Private Sub ListBox1_MouseLeave(sender As System.Object, e As EventArgs) Handles ListBox1.MouseLeave
         toolTip1.Hide(ListBox1)
+        ShowItemName = Nothing
     End Sub
 
     Private Sub ListBox1_SelectedIndexChanged(sender As System.Object, e As EventArgs) Handles ListBox1.SelectedIndexChanged
