@@ -227,6 +227,15 @@ Public Class SequencerTests
     End Sub
 
     <Fact>
+    Public Sub DraggingTheStartOfABlockPastZeroKeepsItsEnd()
+        AddSceneTrack()
+        Dim block As TBaseBlock = DrawBlock(2, 6)
+        Drag(X(2), X(-1), Row(0))
+        Assert.Equal(0.0, block.StartTime)
+        Assert.InRange(block.LengthTime, 5.9, 6.1)
+    End Sub
+
+    <Fact>
     Public Sub CtrlDraggingABlockClonesIt()
         AddSceneTrack()
         Dim block As TBaseBlock = DrawBlock(2, 6)
