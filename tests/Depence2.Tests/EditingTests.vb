@@ -369,6 +369,27 @@ Public Class EditingTests
     End Sub
 
     <Fact>
+    Public Sub TheTerrainMeshPainterTakesADropOnItsFirstMesh()
+        Dim window = Screen(Of frmScreen_ToolSettings)()
+        Dim painter = Core.Session.V3DEngine.Toolset.TerrainMeshPainter
+        painter.MeshList.Add(New TMeshPainterItem With {.Filename = New IO.FileInfo("Tree.DePack")})
+        window.Show()
+        Try
+            TEvent.Raise_ShowToolSetting(Me, New TerrainMeshPainterTool(painter))
+            Dim strip = AllControls(window).OfType(Of TerrainMeshPainterTool)().Single().HorzImageList1
+            ' A package from the library is dragged over the first mesh to replace it.
+            Dim over As Point = strip.PointToScreen(New Point(10, 10))
+            Dim e As New DragEventArgs(New DataObject(), 0, over.X, over.Y, DragDropEffects.Copy, DragDropEffects.None)
+            BehindTheCheck.Invoke(strip, "OnDragOver", e)
+            Assert.Equal(0, strip.DragDropReplaceItem)
+            Assert.Equal(DragDropEffects.Copy, e.Effect)
+        Finally
+            window.Hide()
+            painter.MeshList.Clear()
+        End Try
+    End Sub
+
+    <Fact>
     Public Sub ObjectSettingsImportedFromAHungLightLeaveTheLightOutsideTheTruss()
         Dim truss = AddCube("Truss")
         Dim hung = Core.GUIAction3D.AddSceneObject(GetType(TLight), True, True)
