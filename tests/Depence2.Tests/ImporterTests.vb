@@ -233,6 +233,54 @@ Public Class ImporterTests
         Core.CloseSession()
     End Sub
 
+    <Fact>
+    Public Sub AGlTFFixtureNodeGivenByTranslationComesInWhereItSays()
+        OpenFreshSession()
+        ' The sample with its first fixture placed by a translation instead of a matrix.
+        Dim gltf = Path.Combine(Path.GetDirectoryName(BehindTheCheck.NewProjectFile().FullName), "translation.gltf")
+        File.WriteAllText(gltf, File.ReadAllText(Sample("glTF", "patch.gltf")).Replace("""matrix"": [ 1, 0, 0, 0, 0, 1, 0, 0, 0, 0, 1, 0, 1.25, 3, -2, 1 ]", """translation"": [ 1.25, 3, -2 ]"))
+        MatchTo("Generic Spot Mode 1 16ch")
+        Assert.True(New CaptureglTFImport.TglTFImport().ImportPatch(gltf))
+        PressOK()
+
+        ' The file's metres become centimetres, its z turned round.
+        Dim first = Core.Session.Project.AllFixtures.Single(Function(f) f.DMXStartAddressText = "1.1")
+        Assert.Equal({125.0F, 300.0F, 200.0F}, {first.Position.X, first.Position.Y, first.Position.Z})
+        Assert.Empty(BehindTheCheck.Dialogs)
+        Core.CloseSession()
+    End Sub
+
+    <Fact>
+    Public Sub AnMVRAddressGivenAsUniverseDotAddressIsPatchedThere()
+        OpenFreshSession()
+        ' The sample with its first fixture's address written as universe 2, address 101.
+        Dim mvr = Path.Combine(Path.GetDirectoryName(BehindTheCheck.NewProjectFile().FullName), "dotted.mvr")
+        Using original = Ionic.Zip.ZipFile.Read(Sample("MVR", "sample.mvr")), scene As New MemoryStream(), zip As New Ionic.Zip.ZipFile()
+            original("GeneralSceneDescription.xml").Extract(scene)
+            zip.AddEntry("GeneralSceneDescription.xml", Text.Encoding.UTF8.GetString(scene.ToArray()).Replace(">1</Address>", ">2.101</Address>"))
+            zip.Save(mvr)
+        End Using
+        MatchTo("Generic@Spot.gdtf;Standard")
+        Assert.True(New MVRImport.TMVRImporter().ImportFromFile(mvr))
+        PressOK()
+
+        Assert.Equal({"101 2.101", "102 2.1"}, Patches())
+        Core.CloseSession()
+    End Sub
+
+    <Fact>
+    Public Sub ADepence1ProjectWhoseMatchingIsCancelledComesInWithoutItsFixtures()
+        OpenFreshSession()
+        MatchTo("Spot.xml -  Chn: 2")
+        Assert.True(New DepenceOne.OldDepenceImporter().ImportProject(New FileInfo(Sample("Depence1", "ImportD1Sample", "SyncroWorld.xml"))))
+        Dim match = BehindTheCheck.OpenForms().OfType(Of frmFixtureMatch)().Single()
+        BehindTheCheck.Find(Of Button)(match, "Button2").PerformClick()
+
+        Assert.Contains(Core.Session.Project.AllObjects, Function(o) o.Name = "Stage")
+        Assert.Empty(Core.Session.Project.AllFixtures)
+        Core.CloseSession()
+    End Sub
+
     ''' <summary>A model file with two meshes.</summary>
     Private Shared ReadOnly TwoMeshes As String = String.Join(vbLf, "o Riser", "v 0 0 0", "v 2 0 0", "v 2 1 0", "f 1 2 3", "o Step", "v 0 0 1", "v 1 0 1", "v 1 1 1", "f 4 5 6", "")
 
