@@ -210,6 +210,15 @@ Public Class ScreenTests
         Assert.Equal("Group 2 Full", IO.File.ReadAllText(file & ".dsr"))
     End Sub
 
+    <Fact>
+    Public Sub ThePatchingGridPaintsWhenNarrowerThanACellBesideItsScrollbar()
+        ' One cell of 48 would fit the width, but not beside the vertical scrollbar.
+        Using grid As New DMXPatchingGrid With {.Size = New Size(60, 16 * 60)}, picture As New Bitmap(60, 16 * 60)
+            grid.DrawToBitmap(picture, New Rectangle(Point.Empty, grid.Size))
+            Assert.Equal(1, grid.GetChannelAtPosition(New Point(5, 3)))
+        End Using
+    End Sub
+
 End Class
 
 ' The fixture builder's screens, in the session that New Fixture Asset opens.
