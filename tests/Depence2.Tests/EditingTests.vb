@@ -435,4 +435,14 @@ Public Class EditingTests
         Assert.Empty(BehindTheCheck.Dialogs)
     End Sub
 
+    <Fact>
+    Public Sub TheArrangeToolsMatrixFromTheRightTopCornerFillsEveryLayer()
+        Using tool As New ArrangeTool
+            ' Two by two by two cells, row by row from the right top corner, front to back.
+            Dim choice = Function(enumName As String, value As String) [Enum].Parse(GetType(ArrangeTool).GetNestedType(enumName, BindingFlags.NonPublic), value)
+            Dim cells = DirectCast(BehindTheCheck.Invoke(tool, "CreateArray", 2, 2, 2, choice("StartCorners", "RightTop"), choice("OrientationTypes", "Horizontal"), choice("ZOrders", "Front_to_Back")), List(Of SlimDX.Vector3))
+            Assert.Equal(8, cells.Distinct().Count())
+        End Using
+    End Sub
+
 End Class
