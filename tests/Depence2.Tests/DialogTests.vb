@@ -1050,4 +1050,22 @@ Public Class DialogTests
         Return True
     End Function
 
+    <Fact>
+    Public Sub AStaticVirtualMastersSettingsShowItsValueAndKeepIt()
+        Dim master As New TVirtualMaster With {.MasterType = TVirtualMaster.VIRTUALMASTERTYPES.STATIC_VALUE, .StaticValue = 0.2F}
+        Dim shown As Decimal = -1
+        BehindTheCheck.Answer = Function(f)
+                                    If Not TypeOf f Is dlgConfigVirtualMaster Then Return False
+                                    shown = BehindTheCheck.Find(Of NumericUpDown)(f, "NumericUpDown1").Value
+                                    Return CloseIt(f)
+                                End Function
+        Using dlg As New dlgConfigVirtualMaster
+            dlg.ShowDialog(Nothing, master)
+        End Using
+        BehindTheCheck.Answer = Nothing
+        ' 0.2 of the full 255 is 51.
+        Assert.Equal(51.0, CDbl(shown), 3)
+        Assert.Equal(0.2F, master.StaticValue, 3)
+    End Sub
+
 End Class
