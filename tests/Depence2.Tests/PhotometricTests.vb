@@ -64,4 +64,27 @@ Public Class PhotometricTests
         Core.CloseSession()
     End Sub
 
+    <Fact>
+    Public Sub AnIESFileReadIntoALightWithoutCurvesGivesItACurve()
+        BehindTheCheck.Start()
+        Assert.True(Core.GUIActionControl.OpenRecentProject(BehindTheCheck.NewProjectFile()))
+        Dim light As TLight = Core.GUIAction3D.AddSceneObject(GetType(V3D.TOmniLight), True, True)
+        light.Photometric.Entries.Clear()
+        Dim file As String = Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "Data", "IES", "spot.ies")
+        Using dlg As New frmPhotometricDialog
+            dlg.Init(New List(Of TLight) From {light})
+            dlg.Show()
+            BehindTheCheck.Answer = Function(f) PickFile(f, file, "Open")
+            Try
+                dlg.Button1.PerformClick()
+            Finally
+                BehindTheCheck.Answer = Nothing
+            End Try
+        End Using
+        Dim curve = Assert.Single(light.Photometric.Entries)
+        Assert.Equal(1000.0F, curve.PeakCandela)
+        Assert.Equal(60.0F, curve.MaxFieldAngle)
+        Core.CloseSession()
+    End Sub
+
 End Class
