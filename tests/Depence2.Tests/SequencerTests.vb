@@ -524,6 +524,43 @@ Public Class SequencerTests
     End Sub
 
     <Fact>
+    Public Sub ADelaySetInTheFadePathEditorIsKeptWhenTheGroupingIsSwitchedBeforeOK()
+        Dim programmer = BehindTheCheck.Screen(Of frmScreen_Programmer)()
+        programmer.Show()
+        Try
+            SelectOnly(ShowControlTests.Fixture(101, 1))
+            ShowControlTests.PickFirstColumn(programmer)
+            ShowControlTests.FaderUp(programmer)
+            TypeIn("Intro")
+            screen.NewSceneTrackFromProgrammerToolStripMenuItem.PerformClick()
+            Dim item As TSceneItem = Assert.Single(CType(seq.TracksInHirachy.Single(), TTrack_Scenes).Scene.Items)
+            Repaint()
+            Click(screen.TimeLine1.pTrack, New Point(10, Row(0)), MouseButtons.Right)
+            screen.cmMenuOnTrackView.Close()
+
+            ' The row's delay set to the middle, the other grouping picked, then OK.
+            Dim delay As Single = -1
+            BehindTheCheck.Answer = Function(f)
+                                        If Not TypeOf f Is frmTool_SceneDelayEditor Then Return False
+                                        Dim fader = AllControls(f).OfType(Of ctFadeDelayPathItem)().Single().vFader
+                                        BehindTheCheck.Invoke(fader, "OnMouseDown", New MouseEventArgs(MouseButtons.Left, 1, 1, 5, 0))
+                                        BehindTheCheck.Invoke(fader, "OnMouseMove", New MouseEventArgs(MouseButtons.Left, 0, fader.Width \ 2, 5, 0))
+                                        BehindTheCheck.Invoke(fader, "OnMouseUp", New MouseEventArgs(MouseButtons.Left, 1, fader.Width \ 2, 5, 0))
+                                        delay = fader.Value
+                                        Find(Of RadioButton)(f, "RadioButton1").Checked = True
+                                        Find(Of Button)(f, "btnOK").PerformClick()
+                                        Return True
+                                    End Function
+            screen.EditSceneFadePathToolStripMenuItem.PerformClick()
+            BehindTheCheck.Answer = Nothing
+            Assert.True(delay > 0)
+            Assert.Equal(delay, item.DelayPathPoint_In)
+        Finally
+            programmer.Hide()
+        End Try
+    End Sub
+
+    <Fact>
     Public Sub ScenesExtractedToTheirOwnTrackAreKeptThroughSaveAndOpenAndRecalledByTheTestForm()
         Dim programmer = BehindTheCheck.Screen(Of frmScreen_Programmer)()
         programmer.Show()
