@@ -94,6 +94,21 @@ Public Class HierarchyTests
     End Sub
 
     <Fact>
+    Public Sub AGroupCutAndPastedOntoItsOwnChildStaysItsParent()
+        Dim a = AddCube(100, 0, 0)
+        Dim b = AddCube(300, 0, 40)
+        SelectOnly(a, b)
+        Click(main.EditToolStripMenuItem, main.GroupSelectedToolStripMenuItem)
+        Dim group = Selection.SelectedObjects.Values.Single()
+        Dim window = Screen(Of frmScreen_Hierachy)()
+        window.CutToolStripMenuItem.PerformClick()
+        SelectOnly(a)
+        window.PasteToolStripMenuItem.PerformClick()
+        Assert.Same(group, a.ParentObject)
+        Assert.Null(group.ParentObject)
+    End Sub
+
+    <Fact>
     Public Sub AFixtureTrackMadeFromTheSelectedFixturesHoldsThemAndTakesABlock()
         Dim seq As New TSequence(Core.Session.Project) With {.Name = "Opening"}
         Core.Session.Project.AllShowContentObjects.Add(seq)
