@@ -89,4 +89,23 @@ Public Class ControlTests
         End Using
     End Sub
 
+    <Fact>
+    Public Sub TheUniverseViewDrawsAGridOfMoreThan256CellsWithItsNumbers()
+        Dim view As New UniverseActivityView With {.Size = New Size(400, 400)}
+        view.LedCount_Vertical = 17
+        Assert.True(view.IndexVisible)
+        ' Cells 256 and on have no universe number; the view still paints them.
+        Render(view).Dispose()
+    End Sub
+
+    <Fact>
+    Public Sub TheVectorEditorKeepsShowingItsVectorWhenItsLabelsAreRebuilt()
+        Dim editor As New VectorEditor
+        editor.OutputValue = New SlimDX.Vector3(1, 2, 3)
+        editor.MaxValue = 50
+        editor.UpdateEditorControls()
+        Dim shown = editor.TableLayoutPanel1.Controls.OfType(Of DControls.InputLabel)().Select(Function(l) CSng(l.Value)).ToArray()
+        Assert.Equal({1.0F, 2.0F, 3.0F}, shown)
+    End Sub
+
 End Class
