@@ -222,10 +222,22 @@ Friend Module BehindTheCheck
         Return True
     End Function
 
+    Private pickingIn As Form
+    Private pickingSince As Date
+
     ''' <summary>Types the file name into a file dialog and presses its Open or Save button.</summary>
     Friend Function PickFile(ByVal f As Form, ByVal name As String, ByVal button As String) As Boolean
         Dim box = AllControls(f).OfType(Of ComboBox)().FirstOrDefault(Function(c) c.DropDownStyle = ComboBoxStyle.DropDown)
         If box Is Nothing OrElse Not AllControls(f).OfType(Of Button)().Any(Function(b) b.Text.Replace("&", "") = button) Then Return False
+        ' Mono's file dialog draws the thumbnails of the folder's images on a thread of its own that
+        ' calls into the window, and closing the dialog while that thread waits on it hangs both: the
+        ' name is typed once the dialog has stood half a second, as a user's would be.
+        If f IsNot pickingIn Then
+            pickingIn = f
+            pickingSince = Date.Now
+        End If
+        If Date.Now - pickingSince < TimeSpan.FromSeconds(0.5) Then Return True
+        pickingIn = Nothing
         box.Text = name
         Return PressText(f, button)
     End Function
