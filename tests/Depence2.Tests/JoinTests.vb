@@ -2,8 +2,8 @@ Imports Depence_2
 Imports V3D
 Imports Xunit
 
-' The windows that issue 16 and issue 11 found opened or filled by nothing, each doing its job
-' through the opener the program now joins it to.
+' The windows that nothing opened or filled, each doing its job through the opener the program now
+' joins it to.
 Public Class JoinTests
     Implements IDisposable
 
