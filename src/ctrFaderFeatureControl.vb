@@ -271,7 +271,7 @@ Public Class ctrFaderFeatureControl
     End Sub
 
     Private Function GetFaderValue(f As TBaseFeature, ByVal min As Single, ByVal max As Single, ByVal value As Single, ByVal unit As String, Optional ByVal IgnoreValueType As Boolean = False) As String
-        ' The value is scaled into the logical range before formatting. For example, min 0, max
+        ' Only the IgnoreValueType text is scaled into the logical range. For example, min 0, max
         ' 100 and value 0.42 give 42.
         Dim tempRescale As Single = (max - min) * value + min
         Dim fs1 As String = ""
