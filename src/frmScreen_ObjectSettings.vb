@@ -69,7 +69,7 @@ Public Class frmScreen_ObjectSettings
     End Sub
 
     Private Sub AfterSelectionChange(ByVal sender As Object)
-        ' The handler sits on a shared event, so it can fire after this form is disposed.
+        ' The Disposed handler removes this from the shared event; the check stays as a guard.
         If Not Me.IsDisposed Then
             SetSelection(CType(Core.Session.Project, TBaseProject).SelectionManager.SelectedObjects().Values)
         End If
