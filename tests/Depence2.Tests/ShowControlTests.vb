@@ -318,37 +318,7 @@ Public Class ShowControlTests
             TypeIn("200")
             BehindTheCheck.Invoke(fader.lblFaderValue, "OnDoubleClick", EventArgs.Empty)
             Assert.Equal({200, 200}, dimmers())
-            fader.btnValueType.PerformClick()
-            fader.btnValueType_Hex.PerformClick()
-            TypeIn("80")
-            BehindTheCheck.Invoke(fader.lblFaderValue, "OnDoubleClick", EventArgs.Empty)
-            Assert.Equal({128, 128}, dimmers())
-            ' An empty entry sends nothing.
-            TypeIn("")
-            BehindTheCheck.Invoke(fader.lblFaderValue, "OnDoubleClick", EventArgs.Empty)
-            Assert.Equal({128, 128}, dimmers())
-        Finally
-            Answer = Nothing
-            programmer.tsbRelease.PerformClick()
-            programmer.Hide()
-        End Try
-    End Sub
-
-    <Fact>
-    Public Sub TextThatIsNoNumberLeavesTheSelectedDimmersAsTheyAre()
-        Dim programmer = Screen(Of frmScreen_Programmer)()
-        programmer.Show()
-        Try
-            Dim fixtures = FourFixtures()
-            SelectOnly(fixtures(0), fixtures(2))
-            PickFirstColumn(programmer)
-            Dim fader = programmer.FaderControl
-            Dim dimmers As Func(Of Integer()) = Function() {CInt(DMX_Buffer.GetDMXOutput_ByChannel_Buffer4(0)), CInt(DMX_Buffer.GetDMXOutput_ByChannel_Buffer4(12))}
-            fader.btnValueType.PerformClick()
-            fader.btnValueType_DMX.PerformClick()
-            TypeIn("200")
-            BehindTheCheck.Invoke(fader.lblFaderValue, "OnDoubleClick", EventArgs.Empty)
-            Assert.Equal({200, 200}, dimmers())
+            ' Text that is no number sends nothing, in DMX and in HEX mode.
             TypeIn("abc")
             BehindTheCheck.Invoke(fader.lblFaderValue, "OnDoubleClick", EventArgs.Empty)
             Assert.Equal({200, 200}, dimmers())
@@ -357,6 +327,13 @@ Public Class ShowControlTests
             TypeIn("zz")
             BehindTheCheck.Invoke(fader.lblFaderValue, "OnDoubleClick", EventArgs.Empty)
             Assert.Equal({200, 200}, dimmers())
+            TypeIn("80")
+            BehindTheCheck.Invoke(fader.lblFaderValue, "OnDoubleClick", EventArgs.Empty)
+            Assert.Equal({128, 128}, dimmers())
+            ' An empty entry sends nothing.
+            TypeIn("")
+            BehindTheCheck.Invoke(fader.lblFaderValue, "OnDoubleClick", EventArgs.Empty)
+            Assert.Equal({128, 128}, dimmers())
         Finally
             Answer = Nothing
             programmer.tsbRelease.PerformClick()
