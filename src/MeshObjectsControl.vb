@@ -142,6 +142,15 @@ Public Class MeshObjectsControl
         ContextMenuStrip1.Show(MousePosition)
     End Sub
 
+    ''' <summary>
+    ''' Frees a replaced material once, also when several of the selected models share it.
+    ''' </summary>
+    Private Shared Sub FreeOnce(material As V3D.IMaterial, freedMats As Generic.List(Of V3D.IMaterial))
+        If freedMats.Contains(material) Then Exit Sub
+        freedMats.Add(material)
+        Util.FreeObject(material)
+    End Sub
+
     Private Sub PBRMaterialToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles PBRMaterialToolStripMenuItem.Click
         ' The 3D thread is paused while the old material is freed and replaced, and it resumes
         ' only after the sort lists are rebuilt.
@@ -154,10 +163,7 @@ Public Class MeshObjectsControl
                 ' Models that already have the chosen type keep their existing material and
                 ' settings.
                 If Not TypeOf nm.Material Is V3D.TPBRMaterial Then
-                    If Not freedMats.Contains(nm.Material) Then
-                        freedMats.Add(nm.Material)
-                        Util.FreeObject(nm.Material)
-                    End If
+                    FreeOnce(nm.Material, freedMats)
                     nm.Material = New V3D.TPBRMaterial
                     nm.Material.Init(Core.Session.V3DEngine)
                     ' In fixture builder mode, the material builder is moved to the new material
@@ -182,10 +188,7 @@ Public Class MeshObjectsControl
             If TypeOf o Is V3D.Objects.T3DModel Then
                 Dim nm As V3D.Objects.T3DModel = DirectCast(o, V3D.Objects.T3DModel)
                 If Not TypeOf nm.Material Is V3D.TWaterMaterial Then
-                    If Not freedMats.Contains(nm.Material) Then
-                        freedMats.Add(nm.Material)
-                        Util.FreeObject(nm.Material)
-                    End If
+                    FreeOnce(nm.Material, freedMats)
                     nm.Material = New V3D.TWaterMaterial
                     nm.Material.Init(Core.Session.V3DEngine)
                     If Globals.TGlobal.IsFixtureBuilder And Core.MainForm.CurrentMaterial IsNot Nothing Then
@@ -207,10 +210,7 @@ Public Class MeshObjectsControl
             If TypeOf o Is V3D.Objects.T3DModel Then
                 Dim nm As V3D.Objects.T3DModel = DirectCast(o, V3D.Objects.T3DModel)
                 If Not TypeOf nm.Material Is V3D.TBulbMaterial Then
-                    If Not freedMats.Contains(nm.Material) Then
-                        freedMats.Add(nm.Material)
-                        Util.FreeObject(nm.Material)
-                    End If
+                    FreeOnce(nm.Material, freedMats)
                     nm.Material = New V3D.TBulbMaterial
                     nm.Material.Init(Core.Session.V3DEngine)
                     If Globals.TGlobal.IsFixtureBuilder And Core.MainForm.CurrentMaterial IsNot Nothing Then
@@ -233,10 +233,7 @@ Public Class MeshObjectsControl
             If TypeOf o Is V3D.Objects.T3DModel Then
                 Dim nm As V3D.Objects.T3DModel = DirectCast(o, V3D.Objects.T3DModel)
                 If Not TypeOf nm.Material Is V3D.TVideoWallMaterial Then
-                    If Not freedMats.Contains(nm.Material) Then
-                        freedMats.Add(nm.Material)
-                        Util.FreeObject(nm.Material)
-                    End If
+                    FreeOnce(nm.Material, freedMats)
                     nm.Material = New V3D.TVideoWallMaterial
                     nm.Material.Init(Core.Session.V3DEngine)
                     If Globals.TGlobal.IsFixtureBuilder And Core.MainForm.CurrentMaterial IsNot Nothing Then
