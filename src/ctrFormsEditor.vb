@@ -147,11 +147,10 @@ Public Class ctrFormsEditor
     Dim brush_1 As SolidBrush = SystemBrushes.Highlight
     ' Identity, not equal coordinates, decides which point is orange.
     If Object.ReferenceEquals(keyPoint, Me.SelectedKeyPoint) Then
-      brush_1 = New SolidBrush(Color.Orange)
+      brush_1 = Brushes.Orange
     End If
 
     e.Graphics.FillRectangle(brush_1, rect1)
-    If Object.ReferenceEquals(keyPoint, Me.SelectedKeyPoint) Then brush_1.Dispose()
     e.Graphics.DrawRectangle(SystemPens.ControlDarkDark, rect1)
   End Sub
 
