@@ -112,9 +112,6 @@ Public Class AssetManagementTools
 
                 Using reader As StreamReader = New StreamReader(store)
                     Output = reader.ReadToEnd()
-
-                    reader.Close()
-                    response.Close()
                 End Using
             End Using
 
