@@ -81,19 +81,20 @@ Namespace RealizzerOne
                 Return False
             End If
 
-            ' The old file is read with German number formatting. The culture has to be set back
-            ' to invariant once reading is done, before anything else goes through XMLIO.
+            ' The old file is read with German number formatting. The culture is set back to
+            ' invariant once reading is done or fails, before anything else goes through XMLIO.
             XMLIO.MyCulture = New Globalization.CultureInfo("de-DE")
+            Try
+                Dim AllObjects = XMLIO.GetNode(XMLIO.GetNode(Eacon_Project_File, "patch"), "AllObjects")
 
-            Dim AllObjects = XMLIO.GetNode(XMLIO.GetNode(Eacon_Project_File, "patch"), "AllObjects")
+                oldObjects = New List(Of V3D.Objects.TNullObject)
 
-            oldObjects = New List(Of V3D.Objects.TNullObject)
-
-            For Each oldObj In AllObjects.ChildNodes
-                ReadObjects(oldObj)
-            Next
-
-            XMLIO.MyCulture = Globalization.CultureInfo.InvariantCulture
+                For Each oldObj In AllObjects.ChildNodes
+                    ReadObjects(oldObj)
+                Next
+            Finally
+                XMLIO.MyCulture = Globalization.CultureInfo.InvariantCulture
+            End Try
 
             Session.Project.UpdateSceneGraph(oldObjects)
 
@@ -129,81 +130,86 @@ Namespace RealizzerOne
         Private Sub OnMatchingDone()
             V3D.ThreadSync.PauseThread_All()
 
-            Dim cnt As Integer = 0
-            'Now do the import by given matches
-            Dim qrot As Quaternion = Quaternion.RotationAxis(Vector3.UnitZ, Math.PI)
+            Try
+                Dim cnt As Integer = 0
+                'Now do the import by given matches
+                Dim qrot As Quaternion = Quaternion.RotationAxis(Vector3.UnitZ, Math.PI)
 
-            For Each nFixt In NewFixtures
-                Dim fname As String = nFixt.Name & ", Mode " & (nFixt.PatchedMode + 1)
+                For Each nFixt In NewFixtures
+                    Dim fname As String = nFixt.Name & ", Mode " & (nFixt.PatchedMode + 1)
 
-                TCommand.CurrentProgress = "Import Fixture: " & nFixt.Name
-                ' With 5 fixtures this gives 0, 25, 50, 75, 100. A single fixture jumps straight
-                ' to 100, which avoids dividing by zero.
-                TCommand.CurrentProgressPercent = If(NewFixtures.Count > 1, (cnt / (NewFixtures.Count - 1)) * 100, 100)
+                    TCommand.CurrentProgress = "Import Fixture: " & nFixt.Name
+                    ' With 5 fixtures this gives 0, 25, 50, 75, 100. A single fixture jumps straight
+                    ' to 100, which avoids dividing by zero.
+                    TCommand.CurrentProgressPercent = If(NewFixtures.Count > 1, (cnt / (NewFixtures.Count - 1)) * 100, 100)
 
-                Dim fxMatch = FixtureMatching.Dictionary(fname)
-                ' Open means the user left this entry unmatched, so the fixture is dropped. cnt
-                ' still advances.
-                If fxMatch.Open = False Then
-                    'Do the import
-                    Dim NewObjs As List(Of V3D.Objects.TNullObject) = (New V3D.TPackageFile(Session.V3DEngine)).ImportObjectFromFile(fxMatch.Filename, False)
+                    Dim fxMatch = FixtureMatching.Dictionary(fname)
+                    ' Open means the user left this entry unmatched, so the fixture is dropped. cnt
+                    ' still advances.
+                    If fxMatch.Open = False Then
+                        'Do the import
+                        Dim NewObjs As List(Of V3D.Objects.TNullObject) = (New V3D.TPackageFile(Session.V3DEngine)).ImportObjectFromFile(fxMatch.Filename, False)
 
-                    ' The first imported object must be a TFixture, otherwise DirectCast throws.
-                    Dim NewFixture = DirectCast(NewObjs(0), V3D.Objects.TFixture)
+                        ' The first imported object must be a TFixture, otherwise DirectCast throws.
+                        Dim NewFixture = DirectCast(NewObjs(0), V3D.Objects.TFixture)
 
-                    NewFixture.Position = nFixt.Position
+                        NewFixture.Position = nFixt.Position
 
-                    ' The old rotation is combined with a half turn about Z. Normalizing keeps the
-                    ' product a unit quaternion.
-                    Dim qrot_new = qrot * nFixt.Rotation.RotationQuaternion
-                    qrot_new.Normalize()
-                    NewFixture.Rotation = New V3D.Defines.Rotation(qrot_new)
+                        ' The old rotation is combined with a half turn about Z. Normalizing keeps the
+                        ' product a unit quaternion.
+                        Dim qrot_new = qrot * nFixt.Rotation.RotationQuaternion
+                        qrot_new.Normalize()
+                        NewFixture.Rotation = New V3D.Defines.Rotation(qrot_new)
 
-                    ' A negative ModeIndex leaves the fixture without a mode, so it is never
-                    ' patched.
-                    If (fxMatch.ModeIndex >= 0) Then
-                        NewFixture.PatchedMode = NewFixture.Modes(fxMatch.ModeIndex)
-                    Else
-                        NewFixture.PatchedMode = Nothing
-                    End If
-                    NewFixture.ParentObjectGUID = nFixt.ParentObjectGUID
-                    ' IDs follow the position in NewFixtures, so skipped fixtures leave gaps, e.g.
-                    ' 101, 103.
-                    NewFixture.FixtureID = 101 + cnt
-
-                    If Not NewFixture.PatchedMode Is Nothing Then
-                        Dim chanCnt = NewFixture.PatchedMode.GetChannelCount()
-                        Dim start_adr As New TDMXAddress(nFixt.DMXLine, nFixt.DMXChan)
-                        ' The fixture is patched only if every channel from the start address is
-                        ' free. Otherwise it stays unpatched.
-                        If Session.Project.FixturePatchManager.CheckAddressRangeIsFree(start_adr, chanCnt) Then
-                            Session.Project.FixturePatchManager.PatchFixtureToAddress(NewFixture, start_adr, False)
+                        ' A negative ModeIndex leaves the fixture without a mode, so it is never
+                        ' patched.
+                        If (fxMatch.ModeIndex >= 0) Then
+                            NewFixture.PatchedMode = NewFixture.Modes(fxMatch.ModeIndex)
+                        Else
+                            NewFixture.PatchedMode = Nothing
                         End If
+                        NewFixture.ParentObjectGUID = nFixt.ParentObjectGUID
+                        ' IDs follow the position in NewFixtures, so skipped fixtures leave gaps, e.g.
+                        ' 101, 103.
+                        NewFixture.FixtureID = 101 + cnt
+
+                        If Not NewFixture.PatchedMode Is Nothing Then
+                            Dim chanCnt = NewFixture.PatchedMode.GetChannelCount()
+                            Dim start_adr As New TDMXAddress(nFixt.DMXLine, nFixt.DMXChan)
+                            ' The fixture is patched only if every channel from the start address is
+                            ' free. Otherwise it stays unpatched.
+                            If Session.Project.FixturePatchManager.CheckAddressRangeIsFree(start_adr, chanCnt) Then
+                                Session.Project.FixturePatchManager.PatchFixtureToAddress(NewFixture, start_adr, False)
+                            End If
+                        End If
+                        oldObjects.AddRange(NewObjs)
+
                     End If
-                    oldObjects.AddRange(NewObjs)
+                    cnt += 1
+                Next
+                Session.Project.AddObjects(oldObjects)
 
-                End If
-                cnt += 1
-            Next
-            Session.Project.AddObjects(oldObjects)
+                V3D.TEvent.Raise_DoPatchWasChanged(Nothing)
 
-            V3D.TEvent.Raise_DoPatchWasChanged(Nothing)
+                Session.Project.SelectionGroup_CreateHirachie()
 
-            Session.Project.SelectionGroup_CreateHirachie()
+                V3D.TEvent.Raise_AfterSelectionGroupListChanged(Me)
 
-            V3D.TEvent.Raise_AfterSelectionGroupListChanged(Me)
-
-            Session.Project.UpdateLayerHierachy()
-            V3D.TEvent.Raise_RefreshLayerWindow(Me)
-
-            V3D.ThreadSync.ResumeThread_All()
+                Session.Project.UpdateLayerHierachy()
+                V3D.TEvent.Raise_RefreshLayerWindow(Me)
+            Finally
+                V3D.ThreadSync.ResumeThread_All()
+            End Try
         End Sub
 
         ''' <summary>
-        ''' On abort no fixture is imported. Only the non-fixture objects are added.
+        ''' On abort no fixture is imported. Only the non-fixture objects are added, with render
+        ''' and engine threads paused as on the other paths.
         ''' </summary>
         Private Sub OnMatchingAbort()
+            V3D.ThreadSync.PauseThread_All()
             Session.Project.AddObjects(oldObjects)
+            V3D.ThreadSync.ResumeThread_All()
         End Sub
 
         ''' <summary>
