@@ -24,10 +24,10 @@ Public Class TSequencerSnapTool_DelayTimes
                 Dim sceneSelObj As TBlock_Scene = DirectCast(selObj, TBlock_Scene)
                 ' Delay start is start + fade in + delay in, and delay end is end − fade out −
                 ' delay out. A scene at 10 s, 20 s long, with fades of 2 s and delays of 1 s, has
-                ' its delay points at 13 s and 27 s. The fade and delay values come from the copy
-                ' taken at mouse down.
-                Dim selObjDelayStartTime As Double = sceneSelObj.StartTime + sceneSelObj.tempFadeOptions.FadeTime_In + sceneSelObj.tempFadeOptions.DelayTime_In
-                Dim selObjDelayEndTime As Double = sceneSelObj.StartTime + sceneSelObj.LengthTime - sceneSelObj.tempFadeOptions.FadeTime_Out - sceneSelObj.tempFadeOptions.DelayTime_Out
+                ' its delay points at 13 s and 27 s. Start, length, fade and delay values come from
+                ' the memo and the copy taken at mouse down, as the drag may move the block.
+                Dim selObjDelayStartTime As Double = sceneSelObj.Memo_StartTime + sceneSelObj.tempFadeOptions.FadeTime_In + sceneSelObj.tempFadeOptions.DelayTime_In
+                Dim selObjDelayEndTime As Double = sceneSelObj.Memo_StartTime + sceneSelObj.Memo_Lenght - sceneSelObj.tempFadeOptions.FadeTime_Out - sceneSelObj.tempFadeOptions.DelayTime_Out
                 For Each block As TBaseBlock In Me._allBlocks
                     If block.Selected = False And TypeOf block Is TBlock_Scene Then
                         Dim scene As TBlock_Scene = DirectCast(block, TBlock_Scene)

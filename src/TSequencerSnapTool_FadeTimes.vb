@@ -18,10 +18,11 @@ Public Class TSequencerSnapTool_FadeTimes
                 Dim b_scene = DirectCast(blk, V3D.TBlock_Scene)
 
                 ' Fade-in end of the selected scene, e.g. StartTime 10 plus FadeTime_In 2 gives
-                ' 12.
-                Dim FadeTime_Out = blk.StartTime + b_scene.tempFadeOptions.FadeTime_In
+                ' 12. Start and length are the memo taken at mouse down, as the drag may grow the
+                ' block.
+                Dim FadeTime_Out = blk.Memo_StartTime + b_scene.tempFadeOptions.FadeTime_In
                 ' Fade-out start, e.g. StartTime 10, LengthTime 8, FadeTime_Out 3 gives 15.
-                Dim FadeTime_In = (blk.StartTime + blk.LengthTime) -
+                Dim FadeTime_In = (blk.Memo_StartTime + blk.Memo_Lenght) -
                                                       b_scene.tempFadeOptions.FadeTime_Out
                 For Each block In _allBlocks
                     ' Selected blocks are never targets, so dragged blocks do not snap to each
