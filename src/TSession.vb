@@ -69,7 +69,7 @@ Public Class TSession
     End Sub
 
     Public Overridable Function Init(ByVal ProjectFile As FileInfo, ByVal StartMode As SessionStartModes) As Boolean
-        If Me._sessionStartMode = SessionStartModes.Depence2 Then
+        If StartMode = SessionStartModes.Depence2 Then
             ' Old-layout folders are only checked when the session starts as a project; other
             ' modes skip the conversion prompt.
             If Not CheckProjectConvert(ProjectFile.Directory) Then Return False
@@ -422,8 +422,9 @@ Public Class TSession
                 If Not V3D.Util.CheckZip(ZipFile.FullName) Then
                     TCommand.MessageDlg(TCommand.TCommandTypes.Error, "There was an error during the saving of the file. TSession.SaveProject - 05", "Check Zip", False)
                     ZipFile.Delete()
+                Else
+                    bReturn = True
                 End If
-                bReturn = True
             End If
             stopWatch.Stop()
             TCommand.Do(TCommand.TCommandTypes.Trace, "Project Saved in (ms): " & stopWatch.ElapsedMilliseconds)
