@@ -980,7 +980,8 @@ Public Class TimeLineControl
         Dim ScrollValue As Integer = TimeToPixel(Sequence.SequenceLenght)
         ScrollValue = ScrollValue - (pBlock.Width + 100)
         If ScrollValue < 0 Then ScrollValue = 0
-        Me.HScrollBar1.Maximum = ScrollValue
+        ' The scrollbar counts in seconds, so the pixel count is converted back to time.
+        Me.HScrollBar1.Maximum = CInt(PixelToTime(ScrollValue))
         'Draw EndOf Sequence
         Me.DrawEndOfSequence(gfx)
     End Sub
@@ -1007,7 +1008,7 @@ Public Class TimeLineControl
     End Sub
 
     Private Sub SumTrackHeight(ByVal Track As TBaseTrack, ByRef Top As Integer)
-        Top += Track.Height
+        Top += (Track.Height * Me.TrackZoomFactor)
         If Track.Expandet Then
             For Each TopTrack As TBaseTrack In Track.ChildTracks
                 SumTrackHeight(TopTrack, Top)
@@ -1236,8 +1237,7 @@ Public Class TimeLineControl
             Dim d0 As Double = 0
             d0 = Me.TimeWidth / 40
             If e.Delta > 0 Then d0 *= -1
-            ' d1 is Integer, so the result is rounded to whole seconds.
-            Dim d1 As Integer = Me.HScrollBar1.Value + d0
+            Dim d1 As Double = Me.HScrollBar1.Value + d0
             If d1 < 0 Then d1 = 0
             If d1 > Me.HScrollBar1.Maximum Then d1 = Me.HScrollBar1.Maximum
             Me.HScrollBar1.Value = d1
