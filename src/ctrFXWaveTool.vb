@@ -536,8 +536,8 @@ NotFound:
     Private Sub UpdateProgrammerValuesForFadeCommand(ByVal fadeCommands As List(Of TFadeCommand), ByVal Feature As TBaseFeature, ByVal Source As TSource_DMX, ByVal fade_VALUE_TYPES As TChaseChannel.FADE_VALUE_TYPES)
 
 
-        Dim ValueLow As Single = WaveView.Min
-        Dim ValueHi As Single = WaveView.Max
+        Dim ValueLow As Single = pfMin.Value
+        Dim ValueHi As Single = pfMax.Value
 
         If Not Feature Is Nothing Then
 
@@ -545,7 +545,7 @@ NotFound:
             ValueHi = Feature.Conv_FeatureValue_To_RAW(ValueHi)
 
             ' A raw value outside 0..1 after conversion is replaced by 0.5. With no feature
-            ' selected, the preview values are used unchanged.
+            ' selected, the fader values are used unchanged.
             If ValueLow < 0 Or ValueLow > 1 Then
 
                 ValueLow = 0.5
@@ -594,7 +594,7 @@ NotFound:
             fadeCommands.Add(New TFadeCommand(Source, TChaseChannel.FADE_VALUE_TYPES.Rate, ilSpeedRate.Value, 0, 0, True))
         End If
         If fade_VALUE_TYPES = TChaseChannel.FADE_VALUE_TYPES.Offset Then
-            fadeCommands.Add(New TFadeCommand(Source, TChaseChannel.FADE_VALUE_TYPES.Offset, WaveView.Offset, 0, 0, True))
+            fadeCommands.Add(New TFadeCommand(Source, TChaseChannel.FADE_VALUE_TYPES.Offset, pfOffset.Value, 0, 0, True))
 
         End If
 
@@ -680,15 +680,17 @@ NotFound:
 
         cRate = ilSpeedRate.Value
 
-        btnPaste.Enabled = True
+        ' Without a copied effect there is nothing to paste.
+        btnPaste.Enabled = Not cfxValue Is Nothing
 
     End Sub
 
     Private Sub btnFXPaste_Click(sender As Object, e As EventArgs) Handles btnPaste.Click
 
 
-        ' Paste assigns the stored instance and then pushes every value through FadeToValues.
-        WaveView.Effect = cfxValue
+        ' Paste assigns a copy of the stored effect, so later edits leave the stored one as it
+        ' was, and then pushes every value through FadeToValues.
+        WaveView.Effect = cfxValue.Clone(False)
 
         pfMin.Value = cMin
         pfMax.Value = cMax

@@ -561,10 +561,18 @@ Insert_This:
         ' speed and rate follow. Finally the controls are read back from the programmer.
         Update_Current_FX_Controls_To_Programmer(TChaseChannel.FADE_VALUE_TYPES.STATE)
         Dim list_fade As New List(Of TFadeCommand)
+        Dim tFeature As TBaseFeature = cmbFeature.SelectedItem
         For Each item As DControls.ProgressFaderDoubleFeature.ProgressFaderValueItem In pfMinMax.Values
             Dim source As TSource_DMX = item.Tag
             Dim low As Single = item.valueNewMin
             Dim hi As Single = item.valueNewMax
+            ' The fader items hold feature values, converted to raw 0..1 as in Update_AmpMinMax.
+            If tFeature IsNot Nothing Then
+                low = tFeature.Conv_FeatureValue_To_RAW(low)
+                hi = tFeature.Conv_FeatureValue_To_RAW(hi)
+                If low < 0 Or low > 1 Then low = 0.5
+                If hi < 0 Or hi > 1 Then hi = 0.5
+            End If
             list_fade.AddRange(Update_AmpMinMax_Value(source, low, hi))
         Next
         If list_fade.Count > 0 Then
@@ -597,11 +605,12 @@ Insert_This:
         cpyWidth = pfWidth.Value
         cpySpeed = pfSpeed.Value
         cpySpeedRate = ilSpeedRate.Value
-        btnPaste.Enabled = True
+        ' Without a copied effect there is nothing to paste.
+        btnPaste.Enabled = Not cpyWave Is Nothing
     End Sub
     ''' <summary>
     ''' The copy buffer belongs to this panel instance. Paste stays disabled until Copy has run
-    ''' once.
+    ''' while an effect was shown.
     ''' </summary>
     Dim cpyWave As TFXWave
     Dim cpyMin As Single
@@ -615,7 +624,8 @@ Insert_This:
     Dim cpySpeed As Single
     Dim cpySpeedRate As Single
     Private Sub btnPaste_Click(sender As Object, ByVal e As System.EventArgs) Handles btnPaste.Click
-        WaveView.Effect = cpyWave
+        ' A copy of the stored effect, so later edits leave the stored one as it was.
+        WaveView.Effect = cpyWave.Clone(False)
         pfMinMax.Clear(0.4, 0.6)
         pfCutMinMax.Clear(0, 1)
         ' Paste gives every current source the same copied amplitude and cut pair, replacing any
