@@ -117,6 +117,7 @@ Partial Public Class frmMain
 
         If Not OpenSession(New IO.FileInfo(IO.Path.Combine(m_LatestOutputPath, "project.depence")), ImportType) Then
             MsgBox("Error on open Project " & m_LatestOutputPath)
+            Exit Sub
         End If
 
         ' Assigned before loading, so the builder init code already sees which database asset, if
