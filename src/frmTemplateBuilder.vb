@@ -31,7 +31,7 @@ Public Class frmTemplateBuilder
             Case 0 : RVC.View.Camera.ViewMode = Defines.TViewMode.ISO 'ISO
 
             Case 1 'Top
-                RVC.View.Camera.ViewMode = Defines.TViewMode.TopLeft
+                RVC.View.Camera.ViewMode = Defines.TViewMode.Top
 
             Case 2
                 RVC.View.Camera.ViewMode = Defines.TViewMode.Front
