@@ -260,71 +260,73 @@ Public Class TMAPatchImport
     End Function
 
     Private Sub FixtureMatchCompleted()
-        ' All threads stay paused while objects are added and channel info is updated.
+        ' All threads stay paused while objects are added and channel info is updated, and
+        ' resume even when adding fails.
         ThreadSync.PauseThread_All()
+        Try
+            Dim fixtureCount As Integer = 0
+            Dim qBaseRotation As SlimDX.Quaternion = SlimDX.Quaternion.Identity
 
-        Dim fixtureCount As Integer = 0
-        Dim qBaseRotation As SlimDX.Quaternion = SlimDX.Quaternion.Identity
+            Dim mix As New List(Of V3D.Objects.TNullObject)
 
-        Dim mix As New List(Of V3D.Objects.TNullObject)
+            For Each impfx As MAImportFixture In [Imports]
+                TCommand.CurrentProgress = "Import Fixture: " + impfx.Name
+                ' Math.Max prevents division by zero when only one fixture is imported. With 5 imports
+                ' and a counter of 2, this gives 50.
+                TCommand.CurrentProgressPercent = CInt((fixtureCount / Math.Max([Imports].Count - 1, 1)) * 100.0)
 
-        For Each impfx As MAImportFixture In [Imports]
-            TCommand.CurrentProgress = "Import Fixture: " + impfx.Name
-            ' Math.Max prevents division by zero when only one fixture is imported. With 5 imports
-            ' and a counter of 2, this gives 50.
-            TCommand.CurrentProgressPercent = CInt((fixtureCount / Math.Max([Imports].Count - 1, 1)) * 100.0)
+                Dim fme As FixtureMatchDefinition = FM.Dictionary.Item(impfx.GetKey())
+                If fme IsNot Nothing Then
+                    If fme.AllowImport = True Then
+                        If fme.Filename <> "" Then
+                            Dim PF As New TPackageFile(Core.Session.V3DEngine)
+                            Dim x As List(Of TNullObject) = PF.ImportObjectFromFile(fme.Filename, False)
 
-            Dim fme As FixtureMatchDefinition = FM.Dictionary.Item(impfx.GetKey())
-            If fme IsNot Nothing Then
-                If fme.AllowImport = True Then
-                    If fme.Filename <> "" Then
-                        Dim PF As New TPackageFile(Core.Session.V3DEngine)
-                        Dim x As List(Of TNullObject) = PF.ImportObjectFromFile(fme.Filename, False)
+                            ' The first object from the package is taken as the fixture.
+                            Dim fx As Objects.TFixture = x.Item(0)
+                            fx.Position = impfx.Position
 
-                        ' The first object from the package is taken as the fixture.
-                        Dim fx As Objects.TFixture = x.Item(0)
-                        fx.Position = impfx.Position
+                            Dim rt As New V3D.Defines.Rotation(impfx.Rotation)
+                            ' The base rotation is the identity. The result is normalised before it is
+                            ' stored.
+                            Dim d As SlimDX.Quaternion = qBaseRotation * rt.RotationQuaternion
+                            d.Normalize()
+                            fx.Rotation = New V3D.Defines.Rotation(d)
+                            fx.DMXLine = impfx.Universe
+                            fx.DMXStartAddr = impfx.Address
+                            fx.PatchedMode = fx.Modes.Item(fme.ModeIndex)
+                            fx.UserPosition = impfx.PositionInfo
+                            fx.Name += " " + impfx.Name
+                            fx.RevisionDate = fme.RevisionDate
+                            ' A positive ID from the file is used. Otherwise the ID is 101 plus the
+                            ' number of allowed fixtures counted so far, so the third allowed fixture
+                            ' without an ID gets 103.
+                            If impfx.Fixture_id > 0 Then
+                                fx.FixtureID = impfx.Fixture_id
+                            Else
+                                fx.FixtureID = 101 + fixtureCount
+                            End If
 
-                        Dim rt As New V3D.Defines.Rotation(impfx.Rotation)
-                        ' The base rotation is the identity. The result is normalised before it is
-                        ' stored.
-                        Dim d As SlimDX.Quaternion = qBaseRotation * rt.RotationQuaternion
-                        d.Normalize()
-                        fx.Rotation = New V3D.Defines.Rotation(d)
-                        fx.DMXLine = impfx.Universe
-                        fx.DMXStartAddr = impfx.Address
-                        fx.PatchedMode = fx.Modes.Item(fme.ModeIndex)
-                        fx.UserPosition = impfx.PositionInfo
-                        fx.Name += " " + impfx.Name
-                        fx.RevisionDate = fme.RevisionDate
-                        ' A positive ID from the file is used. Otherwise the ID is 101 plus the
-                        ' number of allowed fixtures counted so far, so the third allowed fixture
-                        ' without an ID gets 103.
-                        If impfx.Fixture_id > 0 Then
-                            fx.FixtureID = impfx.Fixture_id
-                        Else
-                            fx.FixtureID = 101 + fixtureCount
+                            mix.AddRange(x)
                         End If
-
-                        mix.AddRange(x)
+                        ' The counter also counts allowed matches with no filename, so generated IDs
+                        ' and progress skip over them.
+                        fixtureCount += 1
                     End If
-                    ' The counter also counts allowed matches with no filename, so generated IDs
-                    ' and progress skip over them.
-                    fixtureCount += 1
+
                 End If
+            Next
 
+            ' Nothing is added and no undo step is recorded when no fixture was matched.
+            If mix.Count > 0 Then
+                Core.Session.Project.AddObjects(mix)
+                Core.Session.Project.ChannelInfo.Update()
+
+                UndoRedo.UndoManager.SingleActionAddObjectList("Add Objects", Core.Session.Project.AllObjects, mix.ToArray)
             End If
-        Next
-
-        ' Nothing is added and no undo step is recorded when no fixture was matched.
-        If mix.Count > 0 Then
-            Core.Session.Project.AddObjects(mix)
-            Core.Session.Project.ChannelInfo.Update()
-
-            UndoRedo.UndoManager.SingleActionAddObjectList("Add Objects", Core.Session.Project.AllObjects, mix.ToArray)
-        End If
-
-        ThreadSync.ResumeThread_All()
+        Finally
+            ThreadSync.ResumeThread_All()
+        End Try
     End Sub
 
     Private Sub FixtureMatchStop()
