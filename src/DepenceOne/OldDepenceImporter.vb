@@ -578,7 +578,7 @@ Public Class OldDepenceImporter
                         XMLIO.GetAttribute(ch2, "Channel", func.Channel)
                         XMLIO.GetAttribute(ch2, "ChannelFine", func.ChannelFine)
                         XMLIO.GetAttribute(ch2, "HighLightValue", func.HighLightDMXValue)
-                        XMLIO.GetAttribute(ch2, "ChannHomeelFine", func.Home)
+                        XMLIO.GetAttribute(ch2, "Home", func.Home)
                         XMLIO.GetAttribute(ch2, "Name", func.Name)
                         XMLIO.GetAttribute(ch2, "Snap", func.Snap)
                         XMLIO.GetAttribute(ch2, "UseHighLight", func.UseHighLight)
