@@ -294,6 +294,79 @@ Public Class ShowControlTests
         End Try
     End Sub
 
+    ' The user copies while the picked channel has no wave yet: there is nothing to paste, so
+    ' Paste stays off.
+    <Fact>
+    Public Sub TheWaveToolsPasteStaysOffAfterACopyWithoutAWave()
+        Dim programmer = Screen(Of frmScreen_Programmer)()
+        programmer.Show()
+        Try
+            SelectOnly(Fixture(101, 1))
+            PickFirstColumn(programmer)
+            Dim wave = programmer.CtrFXContainer1.Controls.OfType(Of ctrFXWaveTool_R2)().Single()
+            wave.btnCopy.PerformClick()
+            Assert.False(wave.btnPaste.Enabled)
+        Finally
+            programmer.Hide()
+        End Try
+    End Sub
+
+    ' The user copies a wave, pastes it on a second fixture and narrows the width there by one
+    ' step, then pastes on a third: the third gets the copied full width.
+    <Fact>
+    Public Sub TheWaveToolsPasteGivesTheCopiedWidthAfterAPastedWaveIsEdited()
+        Dim programmer = Screen(Of frmScreen_Programmer)()
+        programmer.Show()
+        Try
+            Dim fixtures = FourFixtures()
+            Dim wave = NewWave(programmer, fixtures(0))
+            wave.btnCopy.PerformClick()
+            SelectOnly(fixtures(1))
+            PickFirstColumn(programmer)
+            wave.btnPaste.PerformClick()
+            BehindTheCheck.Invoke(wave.ilWidth, "OnKeyDown", New KeyEventArgs(Keys.Down))
+            SelectOnly(fixtures(2))
+            PickFirstColumn(programmer)
+            wave.btnPaste.PerformClick()
+            Dim chase = Core.Session.Project.ProgrammerTools.GetProgrammerChase()
+            Assert.Equal(0.99, chase.GetEffect(fixtures(1).PatchedMode.DataSources(0)).Width, 4)
+            Assert.Equal(1.0, chase.GetEffect(fixtures(2).PatchedMode.DataSources(0)).Width, 4)
+        Finally
+            programmer.Hide()
+        End Try
+    End Sub
+
+    ' Two fixtures whose dimmer spans only the lower half of the channel. The user types the
+    ' wave's amplitude as 20...80 of the dimmer, copies it and pastes it on the second fixture:
+    ' its channel swings between the same levels as the first, a tenth and four tenths.
+    <Fact>
+    Public Sub TheWaveToolsPasteGivesTheCopiedAmplitudeOnADimmerOfHalfTheChannel()
+        Dim programmer = Screen(Of frmScreen_Programmer)()
+        programmer.Show()
+        Try
+            Dim fixtures = {Fixture(101, 1), Fixture(102, 7)}
+            Dim channels = fixtures.Select(Function(f) f.PatchedMode.DataSources(0)).ToArray()
+            For Each channel In channels
+                channel.Features(0).Maximum_Value = 0.5
+            Next
+            Dim wave = NewWave(programmer, fixtures(0))
+            TypeIn("20...80")
+            BehindTheCheck.Invoke(wave.lblMinMax, "OnDoubleClick", EventArgs.Empty)
+            wave.btnCopy.PerformClick()
+            SelectOnly(fixtures(1))
+            PickFirstColumn(programmer)
+            wave.btnPaste.PerformClick()
+            Dim chase = Core.Session.Project.ProgrammerTools.GetProgrammerChase()
+            For Each channel In channels
+                Dim value = chase.GetProgrammerValue(channel).ChannelValue
+                Assert.Equal(0.1, value.GetLow, 3)
+                Assert.Equal(0.4, value.GetHi, 3)
+            Next
+        Finally
+            programmer.Hide()
+        End Try
+    End Sub
+
     <Fact>
     Public Sub AfterTheGradientToolsNewButtonItsCountSetsTheEffect()
         Dim sources = Fixture(101, 1).PatchedMode.DataSources.Take(1).ToList()
