@@ -422,6 +422,39 @@ Public Class SequencerTests
         Assert.Equal(other.StartTime, block.StartTime + block.FadeOptions.FadeTime_In, 3)
     End Sub
 
+    ' A block whose in delay fills it grows as its fade-in handle is dragged right, and its end
+    ' snaps onto the start of a block on another track.
+    <Fact>
+    Public Sub AFadeHandleGrowingTheBlockSnapsItsEndToABlockOnAnotherTrack()
+        AddSceneTrack()
+        AddSceneTrack()
+        Dim other As TBaseBlock = DrawBlock(18, 22, 0)
+        Dim block As TBlock_Scene = CType(DrawBlock(10, 12, 1), TBlock_Scene)
+        ' The in delay handle, along the block's bottom edge, is dragged to the block's end.
+        Drag(X(10), X(12), Row(1) + 15)
+        ' Let go with the end 3 pixels short of the other block's start.
+        Drag(X(10), X(16) - 3, Row(1) - 15)
+        Assert.Equal(other.StartTime, block.StartTime + block.LengthTime, 3)
+    End Sub
+
+    ' A block with a fade-in of 1 s whose out delay reaches back to its start: dragging that delay
+    ' handle further left pushes the start along, and the in delay point snaps onto the end of a
+    ' block on another track.
+    <Fact>
+    Public Sub ADelayHandlePushingTheStartSnapsTheInDelayPointToABlockOnAnotherTrack()
+        AddSceneTrack()
+        AddSceneTrack()
+        Dim other As TBaseBlock = DrawBlock(2, 7, 0)
+        Dim block As TBlock_Scene = CType(DrawBlock(10, 14, 1), TBlock_Scene)
+        ' The fade-in handle on the top edge to 11 s, the out delay handle on the bottom edge to
+        ' the start.
+        Drag(X(10), X(11), Row(1) - 15)
+        Drag(X(14), X(10), Row(1) + 15)
+        ' Let go with the in delay point 3 pixels past the other block's end.
+        Drag(X(10), X(6) + 3, Row(1) + 15)
+        Assert.Equal(other.StartTime + other.LengthTime, block.StartTime + block.FadeOptions.FadeTime_In + block.FadeOptions.DelayTime_In, 3)
+    End Sub
+
     <Fact>
     Public Sub ARightClickOnABlockSelectsItAndOpensTheBlockMenu()
         AddSceneTrack()
@@ -727,6 +760,47 @@ Public Class SequencerTests
         BehindTheCheck.Invoke(timeline, "pTrack_DragDrop", timeline.pTrack, New DragEventArgs(over.Data, 0, p.X, p.Y, over.AllowedEffect, over.Effect))
         Assert.Equal({audio, scene}, seq.TracksInHirachy)
         Assert.Empty(scene.ChildTracks())
+    End Sub
+
+    ' Ctrl and the wheel scroll the 20 s wide view: each notch towards the user moves it a
+    ' fortieth of its width to the right, and scrolling on stops short of the sequence's end.
+    <Fact>
+    Public Sub CtrlAndTheWheelScrollTheViewByAFortiethOfItsWidthUpToTheSequenceEnd()
+        Repaint()
+        Dim width As Double = screen.TimeLine1.TimeWidth
+        HoldCtrl(True)
+        WheelTowardsTheUser()
+        Assert.Equal(width / 40, screen.TimeLine1.TimeLeft, 3)
+        For notch As Integer = 1 To 100
+            WheelTowardsTheUser()
+        Next
+        HoldCtrl(False)
+        Assert.InRange(screen.TimeLine1.TimeLeft, seq.SequenceLenght - 2 * width, seq.SequenceLenght - width)
+    End Sub
+
+    ' One notch of the wheel over the block view, and the view drawn again before the next.
+    Private Sub WheelTowardsTheUser()
+        BehindTheCheck.Invoke(screen.TimeLine1, "pBlock_MouseWheel", Blocks, New MouseEventArgs(MouseButtons.None, 0, X(5), Row(0), -120))
+        Repaint()
+    End Sub
+
+    ' With the first track anchored on top and the rows zoomed to twice their height, a block on
+    ' the second track is drawn in the second track's row.
+    <Fact>
+    Public Sub WithATrackAnchoredOnTopAndTheRowsZoomedABlockIsDrawnInItsTracksRow()
+        AddSceneTrack()
+        AddSceneTrack()
+        Dim block As TBaseBlock = DrawBlock(2, 6, 1)
+        ' A click on the first track in the track view selects it.
+        BehindTheCheck.Invoke(screen.TimeLine1, "pTrack_MouseDown", screen.TimeLine1.pTrack, New MouseEventArgs(MouseButtons.Left, 1, 20, Row(0), 0))
+        screen.AnchorSelectedTracksOnTopToolStripMenuItem.PerformClick()
+        ' The track zoom slider is moved to 2.
+        screen.TimeLine1.ZoomFader_Scroll(screen.TimeLine1.SizeSlider2, 2.0F)
+        Repaint()
+        Dim trackRow As Rectangle = seq.TracksInHirachy(1).DrawingRectangle
+        Assert.Equal(80, trackRow.Top)
+        Assert.InRange(block.DrawingRectangle.Top, trackRow.Top, trackRow.Bottom)
+        Assert.InRange(block.DrawingRectangle.Bottom, trackRow.Top, trackRow.Bottom)
     End Sub
 
 End Class
