@@ -85,6 +85,9 @@ Public Class ImporterTests
         Dim spots = Assert.Single(project.SelectionGroups, Function(g) g.Name = "All Spots")
         Assert.IsType(Of TGroupFolder)(spots.Parent)
         Assert.Equal("Stage", spots.Parent.Name)
+        ' Spot 1's pan and tilt keep the home value the file gives them.
+        Dim spot1 = project.AllFixtures.Single(Function(f) f.FixtureID = 11)
+        Assert.Equal({64, 64}, spot1.PatchedMode.DataSources.Where(Function(d) d.Slot1 <= 2).Select(Function(d) d.Function.DMXHomeValue))
         Assert.Empty(BehindTheCheck.Dialogs)
         Core.CloseSession()
     End Sub
@@ -139,6 +142,10 @@ Public Class ImporterTests
         Dim patch As New FileInfo(Sample("grandMA", "patch.xml"))
         Assert.False(New DepenceOne.OldDepenceImporter().ImportProject(patch))
         Assert.False(New RealizzerOne.OldRealizzerImporter().ImportProject(patch))
+        ' A Realizzer file of the right kind that holds no objects: reading it fails.
+        Dim empty = Path.Combine(Path.GetDirectoryName(BehindTheCheck.NewProjectFile().FullName), "empty.project")
+        File.WriteAllText(empty, "<EACON_PROJECTFILE_V_FV1 />")
+        Assert.ThrowsAny(Of Exception)(Function() New RealizzerOne.OldRealizzerImporter().ImportProject(New FileInfo(empty)))
 
         MatchTo("Spot, 2Ch ", "Dimmer, 1Ch ")
         Assert.True(New TMAPatchImport().ImportPatch(patch))
@@ -281,6 +288,34 @@ Public Class ImporterTests
         Core.CloseSession()
     End Sub
 
+    ' The earlier match names a file that is no fixture: the import stops at it, and the render
+    ' and engine threads run on.
+    <Fact>
+    Public Sub ARealizzer1FixtureMatchedToAFileThatIsNoFixtureLeavesTheThreadsRunning()
+        OpenFreshSession()
+        Dim notes = Path.Combine(Path.GetDirectoryName(BehindTheCheck.NewProjectFile().FullName), "Notes.d2fixture")
+        File.WriteAllText(notes, "not a fixture")
+        MatchTo("Spot, Mode 1")
+        ChangeMatches("Filename", notes)
+        Assert.True(New RealizzerOne.OldRealizzerImporter().ImportProject(New FileInfo(Sample("Realizzer1", "ImportR1Sample", "show.project"))))
+        Assert.ThrowsAny(Of Exception)(AddressOf PressOK)
+        Assert.False(ThreadSync.Is3DPaused OrElse ThreadSync.IsControlPaused)
+        Core.CloseSession()
+    End Sub
+
+    ' The earlier match names a second mode, and the library spot has one: the import stops at
+    ' it, and the render and engine threads run on.
+    <Fact>
+    Public Sub AGrandMAPatchMatchedToAModeTheLibraryFixtureLacksLeavesTheThreadsRunning()
+        OpenFreshSession()
+        MatchTo("Spot, 2Ch ", "Dimmer, 1Ch ")
+        ChangeMatches("ModeIndex", "1")
+        Assert.True(New TMAPatchImport().ImportPatch(New FileInfo(Sample("grandMA", "patch.xml"))))
+        Assert.ThrowsAny(Of Exception)(AddressOf PressOK)
+        Assert.False(ThreadSync.Is3DPaused OrElse ThreadSync.IsControlPaused)
+        Core.CloseSession()
+    End Sub
+
     ''' <summary>A model file with two meshes.</summary>
     Private Shared ReadOnly TwoMeshes As String = String.Join(vbLf, "o Riser", "v 0 0 0", "v 2 0 0", "v 2 1 0", "f 1 2 3", "o Step", "v 0 0 1", "v 1 0 1", "v 1 1 1", "f 4 5 6", "")
 
@@ -323,6 +358,17 @@ Public Class ImporterTests
             x.SetAttribute("AllowImport", "True")
         Next
         doc.Save(Path.Combine(Globals.Folders.Path_ApplicationSettings.FullName, "MatchInfo.xml"))
+    End Sub
+
+    ''' <summary>Sets the attribute of each stored match, as the user's earlier match left it.</summary>
+    Private Shared Sub ChangeMatches(ByVal name As String, ByVal value As String)
+        Dim file As String = Path.Combine(Globals.Folders.Path_ApplicationSettings.FullName, "MatchInfo.xml")
+        Dim doc As New XmlDocument
+        doc.Load(file)
+        For Each x As XmlElement In doc.DocumentElement.ChildNodes
+            x.SetAttribute(name, value)
+        Next
+        doc.Save(file)
     End Sub
 
     Friend Shared Sub PressOK()

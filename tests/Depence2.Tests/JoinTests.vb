@@ -35,6 +35,7 @@ Public Class JoinTests
         Dim builder As frmTemplateBuilder = Nothing
         Dim views As String() = Nothing
         Dim selected As Integer = -1
+        Dim mode As Defines.TViewMode
         BehindTheCheck.Answer = Function(f)
                                     Try
                                         builder = TryCast(f, frmTemplateBuilder)
@@ -42,6 +43,11 @@ Public Class JoinTests
                                         Dim buttons = BehindTheCheck.Find(Of DControls.SNButtonGroup)(f, "btnView")
                                         views = buttons.Items.Select(Function(i) i.Text).ToArray()
                                         selected = buttons.SelectedIndex
+                                        ' The user clicks 3D, then Top.
+                                        For Each index In {0, 1}
+                                            BehindTheCheck.Click(buttons, New Point(buttons.Width * (2 * index + 1) \ 6, buttons.Height \ 2))
+                                        Next
+                                        mode = BehindTheCheck.Find(Of TRenderViewControl)(f, "RVC").View.ViewMode
                                         f.Close()
                                         Return True
                                     Catch ex As Exception
@@ -51,9 +57,10 @@ Public Class JoinTests
         BehindTheCheck.Find(Of ToolStrip)(main, "ToolStrip2").Items("btnTemplateBuilder").PerformClick()
         Assert.NotNull(builder)
         Assert.NotNull(builder.Builder)
-        ' The builder's view offers 3D, Top and Front, and opens on Top.
+        ' The builder's view offers 3D, Top and Front, and opens on Top; its Top button shows the plain top view.
         Assert.Equal({"3D", "Top", "Front"}, views)
         Assert.Equal(1, selected)
+        Assert.Equal(Defines.TViewMode.Top, mode)
         Assert.Empty(BehindTheCheck.Dialogs)
     End Sub
 

@@ -470,6 +470,18 @@ Public Class MainWindowTests
         Assert.Equal(frmMain.CurrentScreen.BuilderMode, main.CurrentScreenMode)
         Assert.Same(Core.Session.CurrentFixture, Assert.Single(Core.Session.Project.AllFixtures))
         Assert.Equal(PackageType.pFixture, Core.Session.CurrentAssetPackageInfo.PackageType)
+
+        ' Again with a Content folder beside the builder's work project, as in a project folder of
+        ' the old layout: the builder asks nothing about converting it.
+        BehindTheCheck.Dialogs.Clear()
+        Dim content = Globals.Folders.Path_Temp_V3D.CreateSubdirectory("Content")
+        Try
+            Click(main.FileAssetToolStripMenuItem, main.FixtureAssetToolStripMenuItem)
+        Finally
+            content.Delete()
+        End Try
+        Assert.Empty(BehindTheCheck.Dialogs)
+        Assert.Same(Core.Session.CurrentFixture, Assert.Single(Core.Session.Project.AllFixtures))
     End Sub
 
     <Fact>
