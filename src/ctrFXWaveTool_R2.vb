@@ -560,24 +560,7 @@ Insert_This:
         ' The effect itself is sent first as STATE, then the amplitude, quantity, offset, phase,
         ' speed and rate follow. Finally the controls are read back from the programmer.
         Update_Current_FX_Controls_To_Programmer(TChaseChannel.FADE_VALUE_TYPES.STATE)
-        Dim list_fade As New List(Of TFadeCommand)
-        Dim tFeature As TBaseFeature = cmbFeature.SelectedItem
-        For Each item As DControls.ProgressFaderDoubleFeature.ProgressFaderValueItem In pfMinMax.Values
-            Dim source As TSource_DMX = item.Tag
-            Dim low As Single = item.valueNewMin
-            Dim hi As Single = item.valueNewMax
-            ' The fader items hold feature values, converted to raw 0..1 as in Update_AmpMinMax.
-            If tFeature IsNot Nothing Then
-                low = tFeature.Conv_FeatureValue_To_RAW(low)
-                hi = tFeature.Conv_FeatureValue_To_RAW(hi)
-                If low < 0 Or low > 1 Then low = 0.5
-                If hi < 0 Or hi > 1 Then hi = 0.5
-            End If
-            list_fade.AddRange(Update_AmpMinMax_Value(source, low, hi))
-        Next
-        If list_fade.Count > 0 Then
-            pProjectProgrammerTools.Programmer_FadeTo(list_fade)
-        End If
+        Update_AmpMinMax()
         Update_Current_FX_Controls_To_Programmer(TChaseChannel.FADE_VALUE_TYPES.QUANTITY)
         Update_Current_FX_Controls_To_Programmer(TChaseChannel.FADE_VALUE_TYPES.OFFSET)
         Update_Current_FX_Controls_To_Programmer(TChaseChannel.FADE_VALUE_TYPES.PHASE)
