@@ -470,18 +470,31 @@ Public Class SequencerTests
         screen.cmMenuOnBlockView.Close()
     End Sub
 
+    ' A scene track stored from the programmer as "Intro": one fixture's dimmer at half.
+    Private Function SceneTrackOfOneDimmer(ByVal programmer As frmScreen_Programmer) As TSceneItem
+        SelectOnly(ShowControlTests.Fixture(101, 1))
+        ShowControlTests.PickFirstColumn(programmer)
+        ShowControlTests.FaderUp(programmer)
+        TypeIn("Intro")
+        screen.NewSceneTrackFromProgrammerToolStripMenuItem.PerformClick()
+        Return Assert.Single(CType(seq.TracksInHirachy.Single(), TTrack_Scenes).Scene.Items)
+    End Function
+
+    ' In the fade path editor, the row's delay fader dragged from its start to the middle.
+    Private Shared Function DragTheDelayToTheMiddle(ByVal editor As Form) As DControls.ProgressFader
+        Dim fader = AllControls(editor).OfType(Of ctFadeDelayPathItem)().Single().vFader
+        BehindTheCheck.Invoke(fader, "OnMouseDown", New MouseEventArgs(MouseButtons.Left, 1, 1, 5, 0))
+        BehindTheCheck.Invoke(fader, "OnMouseMove", New MouseEventArgs(MouseButtons.Left, 0, fader.Width \ 2, 5, 0))
+        BehindTheCheck.Invoke(fader, "OnMouseUp", New MouseEventArgs(MouseButtons.Left, 1, fader.Width \ 2, 5, 0))
+        Return fader
+    End Function
+
     <Fact>
     Public Sub ASceneTracksSceneEditedInTheProgrammerTakesTheUpdatedDimmer()
         Dim programmer = BehindTheCheck.Screen(Of frmScreen_Programmer)()
         programmer.Show()
         Try
-            ' A scene track stored from the programmer: one fixture's dimmer at half.
-            SelectOnly(ShowControlTests.Fixture(101, 1))
-            ShowControlTests.PickFirstColumn(programmer)
-            ShowControlTests.FaderUp(programmer)
-            TypeIn("Intro")
-            screen.NewSceneTrackFromProgrammerToolStripMenuItem.PerformClick()
-            Dim item As TSceneItem = Assert.Single(CType(seq.TracksInHirachy.Single(), TTrack_Scenes).Scene.Items)
+            Dim item As TSceneItem = SceneTrackOfOneDimmer(programmer)
             programmer.tsbRelease.PerformClick()
 
             ' Edit Scene from the track's menu loads the dimmer into the programmer and enables Update.
@@ -527,12 +540,7 @@ Public Class SequencerTests
         Dim programmer = BehindTheCheck.Screen(Of frmScreen_Programmer)()
         programmer.Show()
         Try
-            SelectOnly(ShowControlTests.Fixture(101, 1))
-            ShowControlTests.PickFirstColumn(programmer)
-            ShowControlTests.FaderUp(programmer)
-            TypeIn("Intro")
-            screen.NewSceneTrackFromProgrammerToolStripMenuItem.PerformClick()
-            Dim item As TSceneItem = Assert.Single(CType(seq.TracksInHirachy.Single(), TTrack_Scenes).Scene.Items)
+            Dim item As TSceneItem = SceneTrackOfOneDimmer(programmer)
             Repaint()
             Click(screen.TimeLine1.pTrack, New Point(10, Row(0)), MouseButtons.Right)
             screen.cmMenuOnTrackView.Close()
@@ -540,10 +548,7 @@ Public Class SequencerTests
             ' The row's delay set to the middle on the Scene Start tab, the Scene End tab picked, then Cancel.
             BehindTheCheck.Answer = Function(f)
                                         If Not TypeOf f Is frmTool_SceneDelayEditor Then Return False
-                                        Dim fader = AllControls(f).OfType(Of ctFadeDelayPathItem)().Single().vFader
-                                        BehindTheCheck.Invoke(fader, "OnMouseDown", New MouseEventArgs(MouseButtons.Left, 1, 1, 5, 0))
-                                        BehindTheCheck.Invoke(fader, "OnMouseMove", New MouseEventArgs(MouseButtons.Left, 0, fader.Width \ 2, 5, 0))
-                                        BehindTheCheck.Invoke(fader, "OnMouseUp", New MouseEventArgs(MouseButtons.Left, 1, fader.Width \ 2, 5, 0))
+                                        DragTheDelayToTheMiddle(f)
                                         Dim tabs = Find(Of DControls.LinedTabSelector)(f, "SelectorInOut")
                                         tabs.Refresh()
                                         Click(tabs, New Point(TextRenderer.MeasureText(tabs.Items(0).Text, tabs.Font).Width + 2 * tabs.ItemPadding + 5, 5))
@@ -561,12 +566,7 @@ Public Class SequencerTests
         Dim programmer = BehindTheCheck.Screen(Of frmScreen_Programmer)()
         programmer.Show()
         Try
-            SelectOnly(ShowControlTests.Fixture(101, 1))
-            ShowControlTests.PickFirstColumn(programmer)
-            ShowControlTests.FaderUp(programmer)
-            TypeIn("Intro")
-            screen.NewSceneTrackFromProgrammerToolStripMenuItem.PerformClick()
-            Dim item As TSceneItem = Assert.Single(CType(seq.TracksInHirachy.Single(), TTrack_Scenes).Scene.Items)
+            Dim item As TSceneItem = SceneTrackOfOneDimmer(programmer)
             Repaint()
             Click(screen.TimeLine1.pTrack, New Point(10, Row(0)), MouseButtons.Right)
             screen.cmMenuOnTrackView.Close()
@@ -575,10 +575,7 @@ Public Class SequencerTests
             Dim delay As Single = -1
             BehindTheCheck.Answer = Function(f)
                                         If Not TypeOf f Is frmTool_SceneDelayEditor Then Return False
-                                        Dim fader = AllControls(f).OfType(Of ctFadeDelayPathItem)().Single().vFader
-                                        BehindTheCheck.Invoke(fader, "OnMouseDown", New MouseEventArgs(MouseButtons.Left, 1, 1, 5, 0))
-                                        BehindTheCheck.Invoke(fader, "OnMouseMove", New MouseEventArgs(MouseButtons.Left, 0, fader.Width \ 2, 5, 0))
-                                        BehindTheCheck.Invoke(fader, "OnMouseUp", New MouseEventArgs(MouseButtons.Left, 1, fader.Width \ 2, 5, 0))
+                                        Dim fader = DragTheDelayToTheMiddle(f)
                                         delay = fader.Value
                                         Find(Of RadioButton)(f, "RadioButton1").Checked = True
                                         Find(Of Button)(f, "btnOK").PerformClick()
