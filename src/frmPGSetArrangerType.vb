@@ -31,6 +31,7 @@ Public Class frmPGSetArrangerType
         Me.BG1.Items(2).Tag = V3D.PanoramaTypes.Right_Left
         Me.BG1.Items(3).Tag = V3D.PanoramaTypes.Out_Middle
         Me.BG1.Items(4).Tag = V3D.PanoramaTypes.Middle_Out
+        Me.BG1.Items(5).Tag = V3D.PanoramaTypes.X
         ' No direction is preselected. Wings and blocks start at 1, which is the controls'
         ' minimum.
         Me.BG1.SelectedIndex = -1

@@ -32,7 +32,7 @@ Public Class EngineSettingsTests
     End Sub
 
     <Fact>
-    Public Sub EachViewItemShowsItsViewAndTheSelectionToolKeepsThePanoramaPicked()
+    Public Sub EachViewItemShowsItsViewAndThePanoramaButtonsGiveTheDirectionPicked()
         Dim view = RenderView()
         Dim items = {view.LeftToolStripMenuItem, view.IsometricToolStripMenuItem, view.PerspectiveToolStripMenuItem}
         Dim modes = {TViewMode.Left, TViewMode.Isometric, TViewMode.Perspective}
@@ -48,6 +48,14 @@ Public Class EngineSettingsTests
         Dim tool = AllControls(Screen(Of frmScreen_ToolSettings)()).OfType(Of FixtureSelectionTool)().Single()
         Press(BehindTheCheck.Find(Of DControls.SNButtonGroup)(tool, "SnButtonGroup2"), 2)
         Assert.Equal(PanoramaTypes.Left_Right, Core.Session.V3DEngine.Toolset.FixtureSelectionTool.PanoramaType)
+
+        ' The arranger pop-up's sixth button raises the X direction.
+        Using popUp As New frmPGSetArrangerType()
+            Dim raised As PanoramaTypes = PanoramaTypes.Never
+            AddHandler popUp.OnChangeArrangerType, Sub(s, t) raised = t
+            Press(BehindTheCheck.Find(Of DControls.SNButtonGroup)(popUp, "BG1"), 5)
+            Assert.Equal(PanoramaTypes.X, raised)
+        End Using
     End Sub
 
     <Fact>

@@ -21,7 +21,8 @@ Namespace V3D
     End Interface
     Partial Public Class NDI
     End Class
-    ' The selection tool's panorama buttons stand for the first five numbers in order.
+    ' The selection tool's panorama buttons stand for the first five numbers in order; X is the
+    ' arranger pop-up's X button.
     Public Enum PanoramaTypes
         Never
         Right_Left
@@ -34,6 +35,7 @@ Namespace V3D
         Mono
         Wings_Decrease
         Wings_Increase
+        X
     End Enum
     Public Enum PositionProtocolType
         PSN
